@@ -1,0 +1,59 @@
+Partial Class frmLoad
+    Inherits PRILAVEX.frmTFBase
+
+    Friend WithEvents lnkDeleteCharge As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkEditCharge As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkAddCharge As System.Windows.Forms.LinkLabel
+    Friend WithEvents tflvwCharges As ctlTFListview
+    Friend WithEvents lnkAdjustCost As System.Windows.Forms.LinkLabel
+    Friend WithEvents panCostsButtons As System.Windows.Forms.Panel
+    Friend WithEvents lnkPrintCost As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkDeleteCost As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkEditCost As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkAddCost As System.Windows.Forms.LinkLabel
+    Friend WithEvents tflvwCosts As ctlTFListview
+    Friend WithEvents lnkBids As System.Windows.Forms.LinkLabel
+	Public WithEvents lblTotalChargesData As System.Windows.Forms.Label
+	Public WithEvents lblTotalChargesLabel As System.Windows.Forms.Label
+	Public WithEvents lblTotalCostsData As System.Windows.Forms.Label
+	Public WithEvents lblTotalCostsLabel As System.Windows.Forms.Label
+    Friend WithEvents lblNetRevenue As System.Windows.Forms.Label
+    Friend WithEvents lblNetRevenueData As System.Windows.Forms.Label
+    Friend WithEvents tabStops As System.Windows.Forms.TabControl
+    Friend WithEvents pagStopDetails As System.Windows.Forms.TabPage
+    Friend WithEvents txtStopAgentName As ctlTFTextBox
+    Public WithEvents txtStopAgentCode As ctlTFTextBox
+    Public WithEvents cboEquipmentType As System.Windows.Forms.ComboBox
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents tfphoAgentContactPersonPhone As ctlTFPhoneNumber
+    Friend WithEvents timPickupOrDropoffTimeBegin As ctlTFTime
+    Friend WithEvents timPickupOrDropoffTimeEnd As ctlTFTime
+    Friend WithEvents datPickupOrDropoffDate As ctlTFDate
+	Public WithEvents Label3 As System.Windows.Forms.Label
+	Public WithEvents lblComments As System.Windows.Forms.Label
+	Public WithEvents lblPickupOrDropoffDate As System.Windows.Forms.Label
+    Public WithEvents txtAgentContactPersonName As ctlTFTextBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents fraOrders As System.Windows.Forms.GroupBox
+    Friend WithEvents panOrdersButtons As System.Windows.Forms.Panel
+    Friend WithEvents lnkLoadOrdersImport As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadOrdersDelete As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadOrdersEdit As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadOrdersAdd As System.Windows.Forms.LinkLabel
+    Friend WithEvents tflvwOrders As ctlTFListview
+    Friend WithEvents pagStopOrders As System.Windows.Forms.TabPage
+    Public WithEvents lblTotalDimWeightData As System.Windows.Forms.Label
+    Public WithEvents lblTotalDimWeight As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents lnkEditItems As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents LinkLabel6 As System.Windows.Forms.LinkLabel
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmLoad
+    Inherits PRILAVEX.frmTFBase
+
+    Friend WithEvents LinkLabel7 As System.Windows.Forms.LinkLabel
+    Friend WithEvents optShowAllStops As System.Windows.Forms.RadioButton
+    Friend WithEvents optShowOrderStops As System.Windows.Forms.RadioButton
+    Friend WithEvents fraCosts As System.Windows.Forms.GroupBox
+    Friend WithEvents fraCharges As System.Windows.Forms.GroupBox
+    Friend WithEvents fraComments As System.Windows.Forms.GroupBox
+    Friend WithEvents lnkDeleteNote As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkAddNote As System.Windows.Forms.LinkLabel
+    Public WithEvents txtSpecialInstructions As PRILAVEX.ctlTFTextBox
+    Friend WithEvents tflvwOrderStops As PRILAVEX.ctlTFListview
+    Friend WithEvents panStopButtons As System.Windows.Forms.Panel
+    Friend WithEvents panStopOrderButtons As System.Windows.Forms.Panel
+    Friend WithEvents fraOrderStops As System.Windows.Forms.GroupBox
+    Public WithEvents txtDefaultAgentCode As PRILAVEX.ctlTFTextBox
+    Friend WithEvents lnkPOD As System.Windows.Forms.LinkLabel
+    Friend WithEvents panNoteButtons As System.Windows.Forms.Panel
+    Friend WithEvents panStopOrderTotals As System.Windows.Forms.Panel
+    Public WithEvents lblStopOrderCubeData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderCube As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderDimWeightData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderDimWeight As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderPalletsData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderPallets As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderMileageData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderPiecesData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderActualWeightData As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderMileage As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderActualWeight As System.Windows.Forms.Label
+    Public WithEvents lblStopOrderPieces As System.Windows.Forms.Label
+    Friend WithEvents panOrderTotals As System.Windows.Forms.Panel
+    Public WithEvents lblOrderCubeData As System.Windows.Forms.Label
+    Public WithEvents lblOrderCube As System.Windows.Forms.Label
+    Public WithEvents lblOrderDimWeightData As System.Windows.Forms.Label
+    Public WithEvents lblOrderDimWeight As System.Windows.Forms.Label
+    Public WithEvents lblOrderPalletsData As System.Windows.Forms.Label
+    Public WithEvents lblOrderPallets As System.Windows.Forms.Label
+    Public WithEvents lblOrderMileageData As System.Windows.Forms.Label
+    Public WithEvents lblOrderPiecesData As System.Windows.Forms.Label
+    Public WithEvents lblOrderActualWeightData As System.Windows.Forms.Label
+    Public WithEvents lblOrderMileage As System.Windows.Forms.Label
+    Public WithEvents lblOrderActualWeight As System.Windows.Forms.Label
+    Public WithEvents lblOrderPieces As System.Windows.Forms.Label
+    Friend WithEvents lnkGetDefaultAgentCode As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkGetStopAgentCode As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkGetAgentContact As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadStopOrdersAddNew As System.Windows.Forms.LinkLabel
+    Friend WithEvents tflvwLoadStopOrders As PRILAVEX.ctlTFListview
+    Friend WithEvents lnkLoadStopOrdersAdd As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadStopOrdersEdit As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadStopOrdersDelete As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkLoadStopOrdersEditItems As System.Windows.Forms.LinkLabel
+    Friend WithEvents pagEvents As System.Windows.Forms.TabPage
+    Friend WithEvents lnkAddTracking As System.Windows.Forms.LinkLabel
+End Class

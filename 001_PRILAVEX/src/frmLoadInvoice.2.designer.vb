@@ -1,0 +1,50 @@
+Partial Class frmLoadInvoice
+    Inherits PRILAVEX.frmTFBase
+
+	Public WithEvents txtOriginContainerNumber As PRILAVEX.ctlTFTextBox
+	Public WithEvents lblInbondTransitNumber As System.Windows.Forms.Label
+	Public WithEvents lblExportBookingNumber As System.Windows.Forms.Label
+	Public WithEvents lblOriginContainer As System.Windows.Forms.Label
+	Public WithEvents txtSealNumber As PRILAVEX.ctlTFTextBox
+	Public WithEvents Label21 As System.Windows.Forms.Label
+	Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+	Public WithEvents txtFreightForwarderCity As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtFreightForwarderStreet As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtFreightForwarderName As PRILAVEX.ctlTFTextBox
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents Label28 As System.Windows.Forms.Label
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Public WithEvents txtFreightForwarderZip As PRILAVEX.ctlTFTextBox
+    Public WithEvents txtFreightForwarderState As PRILAVEX.ctlTFTextBox
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents tfphoFreightForwarderFax As PRILAVEX.ctlTFPhoneNumber
+    Friend WithEvents tfphoFreightForwarderPhone As PRILAVEX.ctlTFPhoneNumber
+    Friend WithEvents tfcouFreightForwarderCountry As PRILAVEX.ctlTFCountry
+	Public WithEvents Label29 As System.Windows.Forms.Label
+	Friend WithEvents pagCOD As System.Windows.Forms.TabPage
+	Friend WithEvents tfdecCODAmount As PRILAVEX.ctlTFDecimal
+	Public WithEvents Label10 As System.Windows.Forms.Label
+	Public WithEvents Label35 As System.Windows.Forms.Label
+	Public WithEvents txtCODRemitToZip As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtCODRemitToState As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtCODRemitToCity As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtCODRemitToStreet As PRILAVEX.ctlTFTextBox
+	Public WithEvents txtCODRemitToName As PRILAVEX.ctlTFTextBox
+	Public WithEvents Label30 As System.Windows.Forms.Label
+    Public WithEvents lnkCODRemitToZip As System.Windows.Forms.LinkLabel
+    Friend WithEvents tfcouCODRemitToCountry As PRILAVEX.ctlTFCountry
+	Public WithEvents Label31 As System.Windows.Forms.Label
+	Public WithEvents Label32 As System.Windows.Forms.Label
+	Public WithEvents Label33 As System.Windows.Forms.Label
+	Public WithEvents Label34 As System.Windows.Forms.Label
+	Friend WithEvents fraCODPaymentType As System.Windows.Forms.GroupBox
+	Friend WithEvents optCODPaymentTypeCertifiedCheck As System.Windows.Forms.RadioButton
+	Friend WithEvents optCODPaymentTypeCompanyCheck As System.Windows.Forms.RadioButton
+	Friend WithEvents fraCODPaidBy As System.Windows.Forms.GroupBox
+	Friend WithEvents optCODPaidByConsignee As System.Windows.Forms.RadioButton
+	Friend WithEvents optCODPaidByShipper As System.Windows.Forms.RadioButton
+    Public WithEvents lnkFreightForwarderZip As System.Windows.Forms.LinkLabel
+    Public WithEvents cboPaymentStatus As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,101 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmLoadInvoiceReferenceNumber
+    Inherits frmTFBase
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents lnkOk As System.Windows.Forms.LinkLabel
+    Friend WithEvents fraMain As System.Windows.Forms.GroupBox
+    Public WithEvents txtReferenceNumber As ctlTFTextBox
+    Friend WithEvents lnkCancel As System.Windows.Forms.LinkLabel
+
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.lnkOk = New System.Windows.Forms.LinkLabel
+        Me.lnkCancel = New System.Windows.Forms.LinkLabel
+        Me.fraMain = New System.Windows.Forms.GroupBox
+        Me.txtReferenceNumber = New ctlTFTextBox
+        Me.fraMain.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'lnkOk
+        '
+        Me.lnkOk.AutoSize = True
+        Me.lnkOk.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lnkOk.Location = New System.Drawing.Point(119, 233)
+        Me.lnkOk.Name = "lnkOk"
+        Me.lnkOk.Size = New System.Drawing.Size(20, 13)
+        Me.lnkOk.TabIndex = 10
+        Me.lnkOk.TabStop = True
+        Me.lnkOk.Text = "Ok"
+        Me.lnkOk.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'lnkCancel
+        '
+        Me.lnkCancel.AutoSize = True
+        Me.lnkCancel.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lnkCancel.Location = New System.Drawing.Point(151, 233)
+        Me.lnkCancel.Name = "lnkCancel"
+        Me.lnkCancel.Size = New System.Drawing.Size(39, 13)
+        Me.lnkCancel.TabIndex = 11
+        Me.lnkCancel.TabStop = True
+        Me.lnkCancel.Text = "Cancel"
+        Me.lnkCancel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'fraMain
+        '
+        Me.fraMain.Controls.Add(Me.txtReferenceNumber)
+        Me.fraMain.Location = New System.Drawing.Point(7, 0)
+        Me.fraMain.Name = "fraMain"
+        Me.fraMain.Size = New System.Drawing.Size(192, 228)
+        Me.fraMain.TabIndex = 12
+        Me.fraMain.TabStop = False
+        '
+        'txtReferenceNumber
+        '
+        Me.txtReferenceNumber.AcceptsReturn = True
+        Me.txtReferenceNumber.AlwaysReadOnly = False
+        Me.txtReferenceNumber.BackColor = System.Drawing.SystemColors.Window
+        Me.txtReferenceNumber.Cursor = System.Windows.Forms.Cursors.IBeam
+        Me.txtReferenceNumber.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtReferenceNumber.ForeColor = System.Drawing.SystemColors.WindowText
+        Me.txtReferenceNumber.Location = New System.Drawing.Point(6, 19)
+        Me.txtReferenceNumber.MaxLength = 0
+        Me.txtReferenceNumber.Multiline = True
+        Me.txtReferenceNumber.Name = "txtReferenceNumber"
+        Me.txtReferenceNumber.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.txtReferenceNumber.Size = New System.Drawing.Size(177, 203)
+        Me.txtReferenceNumber.TabIndex = 5
+        '
+        'frmLoadInvoiceReferenceNumber
+        '
+        Me.ClientSize = New System.Drawing.Size(206, 254)
+        Me.Controls.Add(Me.fraMain)
+        Me.Controls.Add(Me.lnkCancel)
+        Me.Controls.Add(Me.lnkOk)
+        Me.MinimizeBox = False
+        Me.MinimumSize = New System.Drawing.Size(222, 293)
+        Me.Name = "frmLoadInvoiceReferenceNumber"
+        Me.Text = "Invoice Reference Number(s)"
+        Me.fraMain.ResumeLayout(False)
+        Me.fraMain.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+
+End Class

@@ -1,0 +1,273 @@
+Option Compare Text
+Option Strict Off
+
+Imports System.IO
+Imports System.Drawing.Printing
+Imports System.Drawing
+Imports BridaLin
+Public Class frmLoadTrackingMap
+    Inherits frmTFBase
+
+#Region "Properties"
+
+    Public Enum MapIcon
+        RedTruck = 1
+        GreenTruck = 1
+    End Enum
+    Private mstrPoints() As String
+    Private mstrPointNames() As String
+    Private mintMapIcon As MapIcon
+    Private mdecCenterLat As Decimal  ' output
+    Private mdecCenterLon As Decimal  ' output
+    Private mdecDistAcross As Decimal ' output
+    Private mstrPanDirection As String ' input (N, NE, E, SE, S, SW, W, NW)
+    Private mstrZoomOperation As String ' input (Zoom In, Zoom Out, box)
+
+    '' Input Parameters when user clicks and drag
+    Private mbflag As Boolean
+    Private mPen As Pen = New Pen(System.Drawing.Color.Blue)
+    Private mbmp As Bitmap
+    Private mbmpnew As Bitmap
+    Private mintx_access As Integer
+    Private minty_access As Integer
+    Private mintObjType As Short
+    Private mintxdummy_access As Integer
+    Private mintydummy_access As Integer
+    Private mintx1 As Integer             ' output
+    Private mintx2 As Integer             ' output
+    Private minty1 As Integer             ' output
+    Private minty2 As Integer             ' output
+#End Region
+
+#Region "Class Constructor"
+
+    Public Sub New()
+        Call MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+        'Add any initialization after the InitializeComponent() call
+        InitializeForm()
+    End Sub
+
+    Private Sub InitializeForm()
+        Call TFInitializeForm()
+    End Sub
+
+#End Region
+
+#Region "Methods"
+
+    '//****************************************
+    '// Name: SetMappingContext
+    '// Type: Method
+    '// Parameters: strPoints, strPointNames, intMapIcon
+    '// Returns: Nothing
+    '// Description: Set the points to show on the map
+    '//****************************************
+    Public Sub SetMappingContext(ByVal strPoints() As String, ByVal strPointNames() As String, ByVal intMapIcon As MapIcon)
+        Try
+
+            ' Points and names are paired by index, so unequal lengths are rejected before any
+            ' field changes; either array being Nothing throws here.
+            If strPoints.Length <> strPointNames.Length Then
+                Throw New Exception("Number of points must match number of names.")
+            End If
+
+            ' The arrays are kept by reference, so later changes by the caller show up on the next
+            ' DisplayMap.
+            mstrPoints = strPoints
+            mstrPointNames = strPointNames
+            mintMapIcon = intMapIcon
+
+        Catch ex As System.Exception
+            Throw ex
+        End Try
+    End Sub
+
+
+    '//****************************************
+    '// Name: DisplayMap
+    '// Type: Method
+    '// Parameters: None
+    '// Returns: Nothing
+    '// Description: Retrieve and display the map
+    '//****************************************
+    Public Sub DisplayMap()
+        Dim strTruckIcon As String
+        Dim objRemObject As BridaLin.ISystemUtilities
+        Try
+            ' The cursor is restored in Finally even if the remote call fails.
+            Cursor.Current = Cursors.WaitCursor
+            objRemObject = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ISystemUtilities,BridaLin")), BridaLin.ISystemUtilities)
+
+            Select Case mintMapIcon
+                Case MapIcon.RedTruck
+                    strTruckIcon = "GreenTruck"
+                Case Else
+                    strTruckIcon = "BigBlackTruck"
+            End Select
+            Dim udsResults As DataSet
+            Dim marrImage As Byte()
+
+            ' The center and width returned by the previous call are passed back with this
+            ' request's pan direction, zoom operation and box corners; on the first call they are
+            ' still zero. Height is passed before width.
+            udsResults = objRemObject.GenerateMapWithPoints( _
+                          basMain.pRequestSettings, _
+                          basMain.pobjUser.CompanyID, _
+                          basMain.pobjUser.SubscriberID, _
+                          mstrPoints, _
+                          mstrPointNames, _
+                          strTruckIcon, _
+                          picMap.Height, _
+                          picMap.Width, _
+                          mdecCenterLat, _
+                          mdecCenterLon, _
+                          mdecDistAcross, _
+                          mstrPanDirection, _
+                          mstrZoomOperation, _
+                          mintx1, _
+                          mintx2, _
+                          minty1, _
+                          minty2, _
+                          basMain.pobjUser.UserName)
+            ' Only the first row of the Map table is read; an empty table throws here.
+            marrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
+
+            ' These are kept only to be sent back on the next request.
+            mdecCenterLat = CDec(udsResults.Tables("Map").Rows(0)("CenterLat"))
+            mdecCenterLon = CDec(udsResults.Tables("Map").Rows(0)("CenterLon"))
+            mdecDistAcross = CDec(udsResults.Tables("Map").Rows(0)("DistAcross"))
+
+            marrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
+            Dim oMS As MemoryStream
+            oMS = New MemoryStream(marrImage)
+            picMap.Image = Image.FromStream(oMS)
+            ' The received map is kept unmarked so each drag step can draw on a fresh copy of it.
+            mbmp = CType(picMap.Image, System.Drawing.Bitmap)
+
+        Catch ex As System.Exception
+            Throw ex
+        Finally
+            objRemObject = Nothing
+            Cursor.Current = Cursors.Default
+            ' These are cleared even when the call fails, so each pan, zoom or box request is sent
+            ' only once and a later refresh carries none.
+            mstrPanDirection = ""
+            mstrZoomOperation = ""
+            mintx1 = 0
+            mintx2 = 0
+            minty1 = 0
+            minty2 = 0
+        End Try
+    End Sub
+
+    Private Sub lnkZoom_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkZoomIn.LinkClicked, lnkZoomOut.LinkClicked
+        Try
+            ' Cases must match the designer Name values; Option Compare Text makes the match
+            ' ignore case.
+            Select Case sender.name
+                Case "lnkZoomIn"
+                    mstrZoomOperation = "clickzoomin"
+                Case "lnkZoomOut"
+                    mstrZoomOperation = "clickzoomout"
+            End Select
+            DisplayMap()
+        Catch ex As Exception
+            basErrorHandler.ShowErrorMsg(ex, False)
+        End Try
+    End Sub
+
+    Private Sub lnkPan_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkPanNorth.LinkClicked, lnkPanSouth.LinkClicked, lnkPanEast.LinkClicked, lnkPanWest.LinkClicked, lnkPanNorthWest.LinkClicked, lnkPanNorthEast.LinkClicked, lnkPanSouthWest.LinkClicked, lnkPanSouthEast.LinkClicked
+        Try
+            ' An unmatched name leaves the direction empty and the map is simply fetched again.
+            Select Case sender.name
+                Case "lnkPanNorth"
+                    mstrPanDirection = "N"
+                Case "lnkPanSouth"
+                    mstrPanDirection = "S"
+                Case "lnkPanEast"
+                    mstrPanDirection = "E"
+                Case "lnkPanWest"
+                    mstrPanDirection = "W"
+                Case "lnkPanNorthWest"
+                    mstrPanDirection = "NW"
+                Case "lnkPanNorthEast"
+                    mstrPanDirection = "NE"
+                Case "lnkPanSouthWest"
+                    mstrPanDirection = "SW"
+                Case "lnkPanSouthEast"
+                    mstrPanDirection = "SE"
+            End Select
+            DisplayMap()
+        Catch ex As Exception
+            basErrorHandler.ShowErrorMsg(ex, False)
+        End Try
+    End Sub
+    Private Sub picMap_MouseDown(ByVal sender As Object, _
+ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseDown
+        ' MouseMove draws only while this is set.
+        mbflag = True
+        mintx_access = e.X
+        minty_access = e.Y
+        mintxdummy_access = e.X
+        mintydummy_access = e.Y
+    End Sub
+
+    Private Sub picMap_MouseUp(ByVal sender As Object, _
+ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseUp
+        Dim grapg As Graphics
+        Dim rect As Rectangle
+        mbflag = False
+        mPen.Width = 1.0F
+        If mintObjType = 2 Then
+            'rectangle was drawn. 
+            grapg = Graphics.FromImage(mbmp)
+            rect = New Rectangle(mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
+            grapg.DrawRectangle(mPen, rect)
+            picMap.Image = mbmp
+        ElseIf mintObjType = 3 Then
+            'ellipse was drawn.
+            grapg = Graphics.FromImage(mbmp)
+            grapg.DrawEllipse(mPen, mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
+            picMap.Image = mbmp
+        End If
+
+        ' Every mouse-up sends a box request with the press and release points in picture box
+        ' pixels, even after a plain click.
+        mstrZoomOperation = "box"
+        mintx1 = mintx_access
+        minty1 = minty_access
+        mintx2 = e.X
+        minty2 = e.Y
+        DisplayMap()
+    End Sub
+
+    Private Sub picMap_MouseMove(ByVal sender As Object, _
+ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseMove
+        Dim grapg As Graphics
+        Dim rect As Rectangle
+        If mbflag Then
+            ' There is nothing to draw on until a map has been shown.
+            If mbmp Is Nothing Then Exit Sub
+            mPen.Width = 1.0F
+            ' Copying the stored map on every move shows only the current rectangle instead of a
+            ' trail of earlier ones.
+            mbmpnew = New Bitmap(mbmp)
+            picMap.Image = mbmpnew
+            grapg = Graphics.FromImage(mbmpnew)
+            ' Width and height go negative when dragging up or left, for example from (100, 50) to
+            ' (40, 80) gives -60 by 30.
+            rect = New Rectangle(mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
+            grapg.DrawRectangle(mPen, rect)
+            mintxdummy_access = e.X
+            mintydummy_access = e.Y
+        End If
+    End Sub
+
+#End Region
+
+    Private Sub frmLoadTrackingMap_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+
+    End Sub
+End Class

@@ -1,0 +1,66 @@
+Partial Class frmQuote
+    Inherits frmTFBase
+
+    Public WithEvents cboChargeAgentContactServiceDescription As System.Windows.Forms.ComboBox
+    Friend WithEvents lnkGetBillAsCarrierContactCode As System.Windows.Forms.LinkLabel
+    Public WithEvents lblTotalLength As System.Windows.Forms.Label
+    Friend WithEvents tfdecTotalLength As ctlTFDecimal
+    Public WithEvents Label16 As System.Windows.Forms.Label
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents lnkConsigneeContactPersonName As System.Windows.Forms.LinkLabel
+    Public WithEvents lnkShipperContactPersonName As System.Windows.Forms.LinkLabel
+    Public WithEvents tfphoOrderContactPersonFax As ctlTFPhoneNumber
+    Public WithEvents tfphoConsigneeContactPersonFax As ctlTFPhoneNumber
+    Public WithEvents tfphoShipperContactPersonFax As ctlTFPhoneNumber
+    Public WithEvents txtReferenceNumber As ctlTFTextBox
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents lnkRoute As System.Windows.Forms.LinkLabel
+    Public WithEvents cboLoadType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents timDropoffRequestedTimeEnd As ctlTFTime
+    Friend WithEvents timPickupRequestedTimeEnd As ctlTFTime
+    Friend WithEvents lnkMatchContacts As System.Windows.Forms.LinkLabel
+    Friend WithEvents lblCostAgentAmount As System.Windows.Forms.Label
+    Friend WithEvents panCostAgent As System.Windows.Forms.Panel
+    Friend WithEvents lnkAutoRate As System.Windows.Forms.LinkLabel
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtOrderContactPersonEmail As ctlTFTextBox
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents txtConsigneeContactPersonEmail As ctlTFTextBox
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txtShipperContactPersonEmail As ctlTFTextBox
+    Friend WithEvents dgvItems As System.Windows.Forms.DataGridView
+    Friend WithEvents fraAccessorials As System.Windows.Forms.GroupBox
+    Friend WithEvents chkTSD As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTSP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLAD As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLAP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCSD As System.Windows.Forms.CheckBox
+    Friend WithEvents chkCSP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRES As System.Windows.Forms.CheckBox
+    Friend WithEvents chkREP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIDL As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIPU As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLFT As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLGP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHAZ As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAPT As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAPD As System.Windows.Forms.CheckBox
+    Friend WithEvents lnkCopyQuote As System.Windows.Forms.LinkLabel
+
+    Friend WithEvents lnkCreateFollowUpEmail As System.Windows.Forms.LinkLabel
+    Public WithEvents txtFollowUpNotes As ctlTFTextBox
+    Public WithEvents Label35 As Label
+    Public WithEvents lblFollowUpNotes As Label
+    Public WithEvents datFollowUpDate As ctlTFDate
+    Public WithEvents Label29 As Label
+    Public WithEvents datRateExpirationDate As ctlTFDate
+    Public WithEvents lblRateExpirationDate As Label
+    Public WithEvents cboCustomerOrderStatus As ComboBox
+    Public WithEvents lblOrderStatus As Label
+    Public WithEvents txtCustomerOrderStatusDescription As ctlTFTextBox
+    Public WithEvents txtAssignedToUser As ctlTFTextBox
+    Public WithEvents lnkAssign As LinkLabel
+End Class

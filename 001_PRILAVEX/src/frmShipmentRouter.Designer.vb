@@ -1,0 +1,61 @@
+Partial Class frmShipmentRouter
+    Inherits PRILAVEX.frmTFBase
+
+    Public WithEvents lblPickupRequestedDate As System.Windows.Forms.Label
+    Friend WithEvents fraHeader As System.Windows.Forms.GroupBox
+    Friend WithEvents lnkOpenParentObject As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkCreateQuote As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkHasRateProfileOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents txtRecommendationReason As ctlTFTextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtRecommendation As ctlTFTextBox
+    Public WithEvents cboEquipmentType As System.Windows.Forms.ComboBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents lblEquipmentTypeWarning As System.Windows.Forms.Label
+    Friend WithEvents chkShowServiceTimes As System.Windows.Forms.CheckBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents cboCustomerRateProfile As System.Windows.Forms.ComboBox
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents pagContactServices As System.Windows.Forms.TabPage
+    Friend WithEvents panContactServices As ctlTFGridPanel
+    Friend WithEvents pagNewBidRequest As System.Windows.Forms.TabPage
+    Friend WithEvents fraRecipients As System.Windows.Forms.GroupBox
+    Friend WithEvents ctlBidRecipients As ctlTFBidRecipients
+    Friend WithEvents pagOptions As System.Windows.Forms.TabPage
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboAgentContactGroup As System.Windows.Forms.ComboBox
+    Public WithEvents txtAgentContactName As ctlTFTextBox
+    Public WithEvents txtAgentContactCode As ctlTFTextBox
+    Public WithEvents lblContactName As System.Windows.Forms.Label
+    Public WithEvents lblContactCode As System.Windows.Forms.Label
+    Friend WithEvents chkGetCarrierRates As System.Windows.Forms.CheckBox
+    Friend WithEvents pagBids As System.Windows.Forms.TabPage
+    Friend WithEvents fraSearchOptions As System.Windows.Forms.GroupBox
+    Public WithEvents cboSearchEquipmentType As System.Windows.Forms.ComboBox
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lnkReRoute As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkBillableMileage As System.Windows.Forms.LinkLabel
+    Friend WithEvents tfdecBillableMileage As ctlTFDecimal
+    Public WithEvents txtLoadHistoryFromState As ctlTFTextBox
+    Public WithEvents lblAgentContactState As System.Windows.Forms.Label
+    Friend WithEvents ctlBids As ctlTFBidsNew
+    Friend WithEvents fraBids As System.Windows.Forms.GroupBox
+    Friend WithEvents lnkCreateLoad As System.Windows.Forms.LinkLabel
+    Friend WithEvents chkPerformWebRating As System.Windows.Forms.CheckBox
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents cboDistributionList As System.Windows.Forms.ComboBox
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents txtLoadHistoryToState As ctlTFTextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents fraAccessorials As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAPT As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAPD As System.Windows.Forms.CheckBox
+    Friend WithEvents chkRES As System.Windows.Forms.CheckBox
+    Friend WithEvents chkREP As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIDL As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIPU As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLFT As System.Windows.Forms.CheckBox
+    Friend WithEvents chkLGP As System.Windows.Forms.CheckBox
+
+End Class
