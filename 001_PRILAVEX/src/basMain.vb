@@ -595,7 +595,7 @@ Module basMain
         End Try
     End Function
 
-    Public Function Nz(ByVal objValue As Object, ByVal objAlt) As Object
+    Public Function Nz(ByVal objValue As Object, ByVal objAlt As Object) As Object
         If IsDBNull(objValue) Then
             Nz = objAlt
         Else

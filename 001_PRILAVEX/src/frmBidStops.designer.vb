@@ -23,10 +23,10 @@ Partial Class frmBidStops
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.lnkDistance = New System.Windows.Forms.LinkLabel()
-        Me.tflvwDropoffs = New TFControls.ctlTFListview()
-        Me.tfdecMileage = New TFControls.ctlTFDecimal()
+        Me.tflvwDropoffs = New ctlTFListview()
+        Me.tfdecMileage = New ctlTFDecimal()
         Me.fraDropoffs = New System.Windows.Forms.GroupBox()
-        Me.tflvwPickups = New TFControls.ctlTFListview()
+        Me.tflvwPickups = New ctlTFListview()
         Me.fraPickups = New System.Windows.Forms.GroupBox()
         Me.lnkCancel = New System.Windows.Forms.LinkLabel()
         Me.lnkOk = New System.Windows.Forms.LinkLabel()
@@ -155,10 +155,10 @@ Partial Class frmBidStops
 
     End Sub
     Friend WithEvents lnkDistance As System.Windows.Forms.LinkLabel
-    Friend WithEvents tflvwDropoffs As TFControls.ctlTFListview
-    Friend WithEvents tfdecMileage As TFControls.ctlTFDecimal
+    Friend WithEvents tflvwDropoffs As ctlTFListview
+    Friend WithEvents tfdecMileage As ctlTFDecimal
     Friend WithEvents fraDropoffs As System.Windows.Forms.GroupBox
-    Friend WithEvents tflvwPickups As TFControls.ctlTFListview
+    Friend WithEvents tflvwPickups As ctlTFListview
     Friend WithEvents fraPickups As System.Windows.Forms.GroupBox
     Friend WithEvents lnkCancel As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkOk As System.Windows.Forms.LinkLabel

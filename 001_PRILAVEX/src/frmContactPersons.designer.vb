@@ -20,7 +20,7 @@ Partial Class frmContactPersons
     Friend WithEvents lnkDelete As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkEdit As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkAdd As System.Windows.Forms.LinkLabel
-    Friend WithEvents tflvwNames As BridaLin.ctlTFListview
+    Friend WithEvents tflvwNames As ctlTFListview
     Friend WithEvents lnkOk As System.Windows.Forms.LinkLabel
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -29,7 +29,7 @@ Partial Class frmContactPersons
         Me.lnkDelete = New System.Windows.Forms.LinkLabel
         Me.lnkEdit = New System.Windows.Forms.LinkLabel
         Me.lnkAdd = New System.Windows.Forms.LinkLabel
-        Me.tflvwNames = New BridaLin.ctlTFListview
+        Me.tflvwNames = New ctlTFListview
         Me.lnkOk = New System.Windows.Forms.LinkLabel
         Me.fraCharges.SuspendLayout()
         Me.SuspendLayout()

@@ -12,7 +12,7 @@ Partial Class frmLoadRateManualEntry
     Friend WithEvents lnkCancel As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkOk As System.Windows.Forms.LinkLabel
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents tfdecFreightAmount As PRILAVEXUserControls.ctlTFDecimal
+    Friend WithEvents tfdecFreightAmount As ctlTFDecimal
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -22,7 +22,7 @@ Partial Class frmLoadRateManualEntry
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.tfdecFreightAmount = New PRILAVEXUserControls.ctlTFDecimal()
+        Me.tfdecFreightAmount = New ctlTFDecimal()
         Me.lnkCancel = New System.Windows.Forms.LinkLabel()
         Me.lnkOk = New System.Windows.Forms.LinkLabel()
         Me.Label1 = New System.Windows.Forms.Label()

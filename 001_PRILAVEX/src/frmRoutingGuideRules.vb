@@ -2,7 +2,7 @@ Option Compare Text
 Option Strict Off
 Option Explicit On
 
-Imports BridaLin.IRateProfiles
+Imports BridaLin
 
 ''' <summary>
 ''' Edits the rules of one routing guide. Rule, filter and detail changes stay in a local DataSet

@@ -1,4 +1,7 @@
 Public Class clsTFEnums
+    Enum Company
+        CompanySource = 4
+    End Enum
     Enum ContactAddressTypeID
         CarrierBillTo = 1
         CODRemitTo = 2

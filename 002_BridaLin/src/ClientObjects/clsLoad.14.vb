@@ -54,7 +54,7 @@ Namespace ClientObjects
                     intOrigMOP = True
                     ' Route-type loads default to PPD and all others to 3P. The same load type
                     ' test is repeated before the bill-to is taken from the load order.
-                    If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteOnly Then
+                    If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteOnly Then
                         strMethodOfPayment = "PPD"
                     Else
                         strMethodOfPayment = "3P"
@@ -172,7 +172,7 @@ Namespace ClientObjects
                 '============================================================
 
                 If intOrigMOP And intBillToContactID = 0 Then
-                    If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = Interfaces.clsTFEnums.LoadTypeID.RouteOnly Then
+                    If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteOnly Then
                         ' objDRCostLoadOrder is Nothing when no stops were passed or the stops
                         ' have no orders. The load order then never supplies the bill-to or method
                         ' of payment.

@@ -152,7 +152,7 @@ Namespace ClientObjects
 				objContacts = mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin"))
 				' The final flag is True only when the selected row had no CarrierName. The
 				' ContactServices table is read below only in that case.
-				dsCarrier = objContacts.GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intCarrierContactID, IIf(strCarrierAgentName = "", True, False))
+				dsCarrier = objContacts.GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intCarrierContactID, CBool(IIf(strCarrierAgentName = "", True, False)))
 				If dsCarrier.Tables(0).Rows.Count = 0 Then Throw New Exception("Could not find selected carrier in database.")
 
 				'Get some values from carrier row.

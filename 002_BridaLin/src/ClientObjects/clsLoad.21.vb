@@ -69,11 +69,11 @@ Partial Public Class clsLoad
             ' Only the last direct ID and the last global ID seen are kept. The counts decide
             ' below whether those IDs can be used.
             For Each drRateProfile In dsRateProfiles.Tables(0).Rows
-                If PRILAVEXControlData.Utilities.clsStringFunctions.Nz(drRateProfile.Item("IsGlobal"), False) Then
-                    intGlobalRateProfileID = PRILAVEXControlData.Utilities.clsStringFunctions.Nz(drRateProfile.Item("RateProfileID"), 0)
+                If clsStringFunctions.Nz(drRateProfile.Item("IsGlobal"), False) Then
+                    intGlobalRateProfileID = clsStringFunctions.Nz(drRateProfile.Item("RateProfileID"), 0)
                     intGlobalRateProfileCount += 1
                 Else
-                    intDirectRateProfileID = PRILAVEXControlData.Utilities.clsStringFunctions.Nz(drRateProfile.Item("RateProfileID"), 0)
+                    intDirectRateProfileID = clsStringFunctions.Nz(drRateProfile.Item("RateProfileID"), 0)
                     intDirectRateProfileCount += 1
                 End If
             Next
@@ -91,7 +91,7 @@ Partial Public Class clsLoad
                 ' profile. The first profile in table order that matches it is used. Without a
                 ' contract profile ID this always throws.
                 blnFoundMatchingProfileForContract = False
-                If PRILAVEXControlData.Utilities.clsStringFunctions.Nz(objDRAudit("ContractRateProfileID"), 0) > 0 Then
+                If clsStringFunctions.Nz(objDRAudit("ContractRateProfileID"), 0) > 0 Then
                     For Each drAdditionalRateProfilesToCheck In dsRateProfiles.Tables(0).Rows
                         If objRateProfiles.CheckCustomerRateProfileForCarrierRateProfile(mRequestSettings,
                         mobjUserInfo.CompanyID, mobjUserInfo.SubscriberID, CType(drAdditionalRateProfilesToCheck.Item("RateProfileID"), Integer), CType(objDRAudit("ContractRateProfileID"), Integer)) = True Then
@@ -118,7 +118,7 @@ Partial Public Class clsLoad
             drRateProfile = dsRateProfiles.Tables(0).Rows.Find(intDirectRateProfileID)
             strCustomerRateProfileDescription = drRateProfile.Item("RateProfileDescription")
 
-            blnIsDirect = PRILAVEXControlData.Utilities.clsStringFunctions.Nz(drRateProfile.Item("IsDirect"), False)
+            blnIsDirect = clsStringFunctions.Nz(drRateProfile.Item("IsDirect"), False)
 
             ' The rows are copied into a separate set so the agent columns added below do not
             ' change the LoadInvoiceCharges schema in mobjDSLoad. Clone copies schema only.
@@ -178,7 +178,7 @@ Partial Public Class clsLoad
             Else
                 ' A null contract profile ID is passed as 0.
                 dsRateProfiles = objRateProfiles.RateShipmentIndirect(
-                    mRequestSettings, mobjUserInfo.CompanyID, mobjUserInfo.SubscriberID, intDirectRateProfileID, Convert.ToInt32(PRILAVEXControlData.Utilities.clsStringFunctions.Nz(objDRAudit("ContractRateProfileID"), 0)),
+                    mRequestSettings, mobjUserInfo.CompanyID, mobjUserInfo.SubscriberID, intDirectRateProfileID, Convert.ToInt32(clsStringFunctions.Nz(objDRAudit("ContractRateProfileID"), 0)),
                     dsShipmentParameters, dsGetRatingDataSet, mobjUserInfo.UserName
                     )
                 For Each drRateProfile In dsRateProfiles.Tables(0).Rows

@@ -3,7 +3,7 @@ Imports BridaLin.DataObjects
 Namespace ClientObjects
 
     Partial Class clsLoad
-        Inherits ClientObjects.BaseClasses.clsClientObject
+        Inherits clsClientObject
 
         ''' <summary>
         ''' Returns True when the load may be saved. Returns False when warnings were raised and not
@@ -263,7 +263,7 @@ Namespace ClientObjects
 
                 ' Checked only for loads that are not new, using the stored LoadID to fetch
                 ' assignments.
-                If mbAddNew = False And (intLoadType <> CInt(clsTFEnums.LoadTypeID.DedicatedLoad) And intLoadType <> CInt(clsTFEnums.LoadTypeID.MixedLoad)) Then
+                If mbAddNew = False And (intLoadType <> CInt(clsTFEnums.LoadTypeID.Dedicated) And intLoadType <> CInt(clsTFEnums.LoadTypeID.Mixed)) Then
                     'Verify that no drivers or equipment have been assigned to this load
                     objDSDriversAndEquipment = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.ILoads,BridaLin")), ILoads).GetLoadDriversAndEquipment(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, CInt(LoadDataRow("LoadID")), mobjUserInfo.UserName)
 
@@ -273,7 +273,7 @@ Namespace ClientObjects
                 End If
 
                 Select Case intLoadType
-                    Case CInt(clsTFEnums.LoadTypeID.DedicatedLoad)
+                    Case CInt(clsTFEnums.LoadTypeID.Dedicated)
                         ' Select returns current rows only, so deleted Cost rows do not block a
                         ' Dedicated load.
                         astrLoadInvoices = mobjDSLoad.Tables("LoadInvoices").Select("LoadInvoiceType = 'Cost'")

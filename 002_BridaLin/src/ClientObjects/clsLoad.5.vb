@@ -304,7 +304,7 @@ Namespace ClientObjects
 
 				'1) Is order in workflow?
 				If Not mobjDSLoad.Tables("LoadOrders").Rows.Find(intScreenID) Is Nothing Then
-					strStatus = TFLBO.clsDataFunctions.GetRowReadOnlyStatus(mobjDSLoad, intScreenID, "LoadOrder", mobjUserInfo)
+					strStatus = clsDataFunctions.GetRowReadOnlyStatus(mobjDSLoad, intScreenID, "LoadOrder", mobjUserInfo)
 					If strStatus <> "" Then Throw (New Exception(strStatus))
 				End If
 

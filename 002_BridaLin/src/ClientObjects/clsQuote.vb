@@ -1346,7 +1346,7 @@ Namespace ClientObjects
                     intRateProfilePricingID = clsStringFunctions.Nz(.Item("CarrierRateProfilePricingID"), 0)
                 End With
 
-                objDSCarrier = CType(mobjObjectActivator.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mobjUserInfo.SubscriberID, intCarrierContactID, IIf(strCarrierName = "", True, False))
+                objDSCarrier = CType(mobjObjectActivator.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mobjUserInfo.SubscriberID, intCarrierContactID, CBool(IIf(strCarrierName = "", True, False)))
                 If objDSCarrier.Tables(0).Rows.Count = 0 Then
                     Throw New Exception("Could not find selected carrier in database.")
                 End If

@@ -1,0 +1,5 @@
+Namespace DataGridTextBoxCombo
+Public Class DataGridComboBoxColumn : Inherits DataGridTextBoxColumn
+Public ColumnComboBox As NoKeyUpCombo
+End Class
+End Namespace
