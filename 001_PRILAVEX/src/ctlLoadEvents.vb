@@ -250,7 +250,7 @@ Public Class ctlLoadEvents
 
             objEvent = New frmGenericEvent("Load")
             objEvent.ReturnForm = mfrmReturnForm
-            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.LoadNote
+            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.Note
             objEvent.EventTypeID = intEventTypeID
             ' The dialog is owned by ReturnForm.
             If objEvent.ShowDialog(mfrmReturnForm) = DialogResult.OK Then
@@ -281,7 +281,7 @@ Public Class ctlLoadEvents
             ' The dialog receives the LoadOrders table of this load's orders.
             objEvent = New frmLocationEvent(dsLoadOrders.Tables("LoadOrders"), "Load")
 
-            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.LoadTrack
+            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.Tracking
 
             objEvent.EventTypeID = intEventTypeID
             objEvent.ReturnForm = mfrmReturnForm
@@ -321,10 +321,10 @@ Public Class ctlLoadEvents
 
             ' Only LoadNote and LoadTrack events can be deleted. Any other type raises an
             ' exception that is shown as an error message.
-            If drCurrent("EventTypeID") = clsTFEnums.EventTypeID.LoadNote Then
+            If drCurrent("EventTypeID") = clsTFEnums.EventTypeID.Note Then
                 ' DefaultButton2 makes No the default answer.
                 enmAnswer = MsgBox("Are you sure you want to delete the selected note?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
-            ElseIf drCurrent("EventTypeID") = clsTFEnums.EventTypeID.LoadTrack Then
+            ElseIf drCurrent("EventTypeID") = clsTFEnums.EventTypeID.Tracking Then
                 enmAnswer = MsgBox("Are you sure you want to delete the selected tracking update?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
             Else
                 Throw New Exception("Events of type '" & drCurrent("EventTypeDescription") & "' cannot be deleted.")

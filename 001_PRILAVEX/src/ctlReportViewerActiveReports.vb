@@ -458,22 +458,22 @@ Public Class ctlReportViewerActiveReports
             ' it must be an object with a Text member.
             Select Case sender.text
                 Case "As Adobe PDF"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MicrosoftAdobePortableDocumentFormat
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.AdobePDF
                 Case "As Microsoft Excel"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MicrosoftExcelOpenXML
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MSExcel
                 Case "As Microsoft Word"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MicrosoftWordOpenXML
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Rtf
                 Case "As Rich Text"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MicrosoftWordOpenXML
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Rtf
                 Case "As HTML"
                     strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.HTML
                 Case "As TIFF"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.ImageTIFF
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Tif
                 Case "As Text"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.PlainText
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Txt
                 ' Any text not listed falls back to PDF.
                 Case Else
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MicrosoftAdobePortableDocumentFormat
+                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.AdobePDF
             End Select
             ' Now Email it...
             With New frmSendEmail

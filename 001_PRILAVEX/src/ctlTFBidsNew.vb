@@ -1082,7 +1082,7 @@ Public Class ctlTFBidsNew
                ofrmEmail.AddAttachment("Bid Request (As Adobe PDF)")
                ofrmEmail.ReportParameters = dsReportParameters
                ofrmEmail.ReportKey = "BidRequest"
-               ofrmEmail.ReportExportFormat = BridaLin.IReports.ReportExportFormat.PDF
+               ofrmEmail.ReportExportFormat = BridaLin.IReports.ReportExportFormat.AdobePDF
                ' Display the email form.
                eDialogResult = ofrmEmail.ShowDialog(pfrmMDIMain)
                ofrmEmail = Nothing

@@ -231,7 +231,7 @@ Public Class ctlTFListview
     ''' <remarks>This method also establishes the key for each listview
     ''' item, the Tag property.</remarks>
     Public Sub SetDataTable(ByVal objDT As DataTable, _
-        Optional ByVal strKeyColumnNames() As String = Nothing)
+        ByVal ParamArray strKeyColumnNames() As String)
 
         Dim i As Integer
         Dim column As DataColumn
@@ -305,7 +305,7 @@ Public Class ctlTFListview
     ''' item, the Tag property.
     ''' Passing nothing for the object is used to reset the listview</remarks>
     Public Sub SetDataTable(ByVal objDR() As DataRow, _
-        Optional ByVal strKeyColumnNames() As String = Nothing)
+        ByVal ParamArray strKeyColumnNames() As String)
 
         Try
 

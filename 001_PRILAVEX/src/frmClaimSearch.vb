@@ -57,7 +57,7 @@ Public Class frmClaimSearch
                     objListItem = tflvwFilters.Items.Add(.QueryFilterGroupName)
                     objListItem.SubItems.Add(.QueryFilterDescription + " - " + .ColumnDescription)
                     objListItem.SubItems.Add(.OperatorDescription)
-                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.DateTime Then
+                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         strValue = ""
                         ' A date that converts to Nothing is left out. Later dates are joined with
                         ' ", " only when there is already text.
@@ -475,20 +475,20 @@ Public Class frmClaimSearch
                             ' A blank box adds no filter, so an empty field is never sent as 0.
                             If CType(ctlControl, ctlTFDecimal).Text <> "" Then
                                 bAdd = True
-                                intDataType = BridaLin.clsQueryFilter.FilterDataType.Int
+                                intDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                                 objValue(0) = CType(ctlControl, ctlTFDecimal).Value
                             End If
                         ElseIf TypeOf ctlControl Is ctlTFDate Then
                             ' Dates are sent in their integer form (IntValue), not as DateTime.
                             If IsDate(CType(ctlControl, ctlTFDate).Value) Then
                                 bAdd = True
-                                intDataType = BridaLin.clsQueryFilter.FilterDataType.DateTime
+                                intDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate
                                 objValue(0) = CType(ctlControl, ctlTFDate).IntValue
                             End If
                         ElseIf TypeOf ctlControl Is TextBox Then
                             If Trim(ctlControl.Text) <> "" Then
                                 bAdd = True
-                                intDataType = BridaLin.clsQueryFilter.FilterDataType.Varchar
+                                intDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                 objValue(0) = ctlControl.Text
                             End If
                         ElseIf TypeOf ctlControl Is ComboBox Then
@@ -497,10 +497,10 @@ Public Class frmClaimSearch
                             If CType(ctlControl, ComboBox).SelectedIndex > 0 Then
                                 bAdd = True
                                 If TypeOf CType(ctlControl, ComboBox).SelectedItem Is ComboItem Then
-                                    intDataType = BridaLin.clsQueryFilter.FilterDataType.Int
+                                    intDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                                     objValue(0) = CType(CType(ctlControl, ComboBox).SelectedItem, ComboItem).ID
                                 Else
-                                    intDataType = BridaLin.clsQueryFilter.FilterDataType.Varchar
+                                    intDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                     objValue(0) = CStr(CType(ctlControl, ComboBox).SelectedItem.ToString)
                                 End If
                             End If

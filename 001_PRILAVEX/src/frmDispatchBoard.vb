@@ -310,7 +310,7 @@ Public Class frmDispatchBoard
                 objFilter.ColumnName = "OrderContactCode"
                 objFilter.Operator = "="
                 objFilter.Value = New Object() {txtLoadOrderContactCode.Text.Trim}
-                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.ftTextLike
+                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 arrFilters.Add(objFilter)
             End If
 
@@ -320,7 +320,7 @@ Public Class frmDispatchBoard
                 objFilter.ColumnName = "AgentContactCode"
                 objFilter.Operator = "="
                 objFilter.Value = New Object() {txtAgentContactCode.Text.Trim}
-                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.ftTextLike
+                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 arrFilters.Add(objFilter)
             End If
 
@@ -330,7 +330,7 @@ Public Class frmDispatchBoard
                 objFilter.ColumnName = "AssignedToSubscriberLoginID"
                 objFilter.Operator = "="
                 objFilter.Value = New Object() {pobjUser.SubscriberLoginID}
-                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.ftText
+                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 arrFilters.Add(objFilter)
             End If
 
@@ -340,7 +340,7 @@ Public Class frmDispatchBoard
                 objFilter.ColumnName = "LoadTypeID"
                 objFilter.Operator = "="
                 objFilter.Value = New Object() {BridaLin.clsTFEnums.LoadTypeID.Brokered}
-                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.ftText
+                objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 arrFilters.Add(objFilter)
             End If
 

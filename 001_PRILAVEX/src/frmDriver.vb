@@ -421,7 +421,7 @@ Public Class frmDriver
 		Try
 			frmEvent = New frmLocationEvent(Nothing, "Driver")
 			With frmEvent
-				.EventTypeID = clsTFEnums.EventTypeID.ChangeLocation
+				.EventTypeID = clsTFEnums.EventTypeID.LocationUpdate
 				.ReturnForm = Me
 				' The dialog starts from the currently shown location.
 				.LocationContactID = mintCurrentLocationContactID
@@ -437,7 +437,7 @@ Public Class frmDriver
 				' The event date, time, location and comments sent here are the fields that
 				' SetEventInfo and SetLocationEventInfo fill. They keep their values from earlier
 				' calls until overwritten.
-				CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IDrivers,BridaLin")), BridaLin.IDrivers).SaveDriverEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintDriverID, clsTFEnums.EventTypeID.ChangeLocation, mintEventDate, mstrEventTime, 0, 0, mintLocationContactID, mstrLocationDescription, mstrLocationCity, mstrLocationState, mstrLocationZip, mstrLocationCountry, mstrEventComments, 0, pobjUser.UserName)
+				CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IDrivers,BridaLin")), BridaLin.IDrivers).SaveDriverEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintDriverID, clsTFEnums.EventTypeID.LocationUpdate, mintEventDate, mstrEventTime, 0, 0, mintLocationContactID, mstrLocationDescription, mstrLocationCity, mstrLocationState, mstrLocationZip, mstrLocationCountry, mstrEventComments, 0, pobjUser.UserName)
 				DriverID = mintDriverID
 			End If
 

@@ -871,7 +871,7 @@ Partial Public Class frmEquipment
             ' The current location and contact are passed so the dialog starts from them.
             frmEvent = New frmLocationEvent(Nothing, "Equipment")
             With frmEvent
-                Dim intEventTypeID As Integer = BridaLin.clsTFEnums.EventTypeID.LocationChange
+                Dim intEventTypeID As Integer = BridaLin.clsTFEnums.EventTypeID.LocationUpdate
                 .EventTypeID = intEventTypeID
                 .ReturnForm = Me
                 .LocationContactID = mintCurrentLocationContactID
@@ -909,7 +909,7 @@ Partial Public Class frmEquipment
             frmEvent = New frmLocationEvent(Nothing, "Equipment")
             frmEvent.ReturnForm = Me
             With frmEvent
-                Dim intEventTypeID As Integer = BridaLin.clsTFEnums.EventTypeID.ConfirmDropDestination
+                Dim intEventTypeID As Integer = BridaLin.clsTFEnums.EventTypeID.EquipmentDropped
                 .EventTypeID = intEventTypeID
                 .LocationDescription = Me.txtLocationDescription.Text
                 .LocationCity = Me.txtLocationCity.Text

@@ -510,7 +510,7 @@ Partial Public Class frmLoad
             frmGeneric = New frmGenericEvent("Load")
             frmGeneric.ReturnForm = Me
 
-            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.NoteAsoc
+            Dim intEventTypeID As Integer = clsTFEnums.EventTypeID.Note
             frmGeneric.EventTypeID = CType(intEventTypeID, clsTFEnums.EventTypeID)
             If frmGeneric.ShowDialog(basMain.pfrmMDIMain) = Windows.Forms.DialogResult.OK Then
                 ' The note is saved through the remote ILoads service rather than the load
@@ -568,11 +568,11 @@ Partial Public Class frmLoad
             dr = tflvwEvents.GetItem(CStr(tflvwEvents.SelectedItems(0).Tag))
 			' Only notes, tracking updates and dispatches may be deleted; any other type is
 			' refused with an error.
-			If dr.Item("EventTypeID") = clsTFEnums.EventTypeID.NoteAsoc Then
+			If dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Note Then
 				result = MsgBox("Are you sure you want to delete the selected note?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, basMain.pstrMsgBoxTitle)
 			ElseIf dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Tracking Then
 				result = MsgBox("Are you sure you want to delete the selected tracking update?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, basMain.pstrMsgBoxTitle)
-			ElseIf dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Dispatch Then
+			ElseIf dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Dispatched Then
 				result = MsgBox("Are you sure you want to delete the dispatch?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, basMain.pstrMsgBoxTitle)
 			Else
 				Throw New Exception("Events of type '" & dr.Item("EventTypeDescription") & "' cannot be deleted.")
@@ -583,7 +583,7 @@ Partial Public Class frmLoad
             objLoad = CType(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin")), ILoads)
 
 			objLoad.DeleteLoadEvent(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, dr.Item("LoadEventID"), basMain.pobjUser.UserName)
-			If dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Dispatch Then
+			If dr.Item("EventTypeID") = clsTFEnums.EventTypeID.Dispatched Then
 				' Deleting a dispatch asks the server to recompute the load status; this screen is
 				' not updated.
 				objLoad.UpdateLoadStatus(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mobjLoad.LoadID, basMain.pobjUser.UserName)

@@ -117,9 +117,9 @@ Public Class frmLoadEvent
             mintEventTypeID = intValue
             'If this is Dispatch, make sure dialog title starts with Dispatch
             Select Case mintEventTypeID
-                Case clsTFEnums.EventTypeID.DispatchEvent
+                Case clsTFEnums.EventTypeID.Dispatched
                     Text = "Dispatch Event"
-                Case clsTFEnums.EventTypeID.CancelDispatchEvent
+                Case clsTFEnums.EventTypeID.DispatchCanceled
                     Text = "Cancel Dispatch Event"
                 Case Else
                     Text = "Load Event"

@@ -208,7 +208,7 @@ Friend Class frmLoadInvoiceSearch
 
                     ' Value is always an Object array with one entry per value. Several entries
                     ' are joined with ", ".
-                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDate Then
+                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         strFilterValue = ""
 
                         ' Dates that convert to Date.MinValue are left out, so a blank date shows
@@ -395,13 +395,13 @@ Friend Class frmLoadInvoiceSearch
                         If TypeOf objControl Is ctlTFDecimal Then
                             If CType(objControl, ctlTFDecimal).Text <> "" Then
                                 bUseField = True
-                                eDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                                eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                                 objFilterValue(0) = CType(objControl, ctlTFDecimal).Value
                             End If
                         ElseIf TypeOf objControl Is ctlTFDate Then
                             If IsDate(CType(objControl, ctlTFDate).Value) Then
                                 bUseField = True
-                                eDataType = BridaLin.clsQueryFilter.FilterDataType.eDate
+                                eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate
                                 ' Dates travel as IntValue, the integer form that
                                 ' PopulateFilterList turns back with ConvertIntegerToDate.
                                 objFilterValue(0) = CType(objControl, ctlTFDate).IntValue
@@ -409,7 +409,7 @@ Friend Class frmLoadInvoiceSearch
                         ElseIf TypeOf objControl Is TextBox Then
                             If Trim(objControl.Text) <> "" Then
                                 bUseField = True
-                                eDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                                eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                 objFilterValue(0) = objControl.Text
                             End If
                         ElseIf TypeOf objControl Is ComboBox Then
@@ -422,10 +422,10 @@ Friend Class frmLoadInvoiceSearch
                                 ' ComboItem entries send their numeric ID; any other item sends
                                 ' its display text.
                                 If TypeOf CType(objControl, ComboBox).SelectedItem Is basStringUtils.ComboItem Then
-                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                                     objFilterValue(0) = CType(CType(objControl, ComboBox).SelectedItem, basStringUtils.ComboItem).ID
                                 Else
-                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                     objFilterValue(0) = CType(objControl, ComboBox).SelectedItem.ToString()
                                 End If
                             End If
@@ -445,11 +445,11 @@ Friend Class frmLoadInvoiceSearch
                                     ' It swaps the single LIKE value for the whole stored list and
                                     ' uses the IN operator. The next ReDim makes a fresh array, so
                                     ' the stored list is not overwritten.
-                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                     objFilterValue = mstrPRONumberSearchList
                                     arr(2) = "IN"
                                 Else
-                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                                    eDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                                     ' Any other PRO text keeps the LIKE operator from the Tag.
                                     objFilterValue(0) = objControl.Text
                                 End If
@@ -493,7 +493,7 @@ Friend Class frmLoadInvoiceSearch
 
                 .Operator = "="
                 .Value = objFilterValue
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
 
             '--------------------------------------------------------------------------------
@@ -510,7 +510,7 @@ Friend Class frmLoadInvoiceSearch
                 .Operator = "<>"
                 objFilterValue(0) = "5"
                 .Value = objFilterValue
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
 
             '--------------------------------------------------------------------------------
@@ -541,7 +541,7 @@ Friend Class frmLoadInvoiceSearch
                         .Operator = "="
                         objFilterValue(0) = "Closed"
                         .Value = objFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                     End With
                     colFilters.Add(New BridaLin.clsQueryFilter)
                     With CType(colFilters.Item(colFilters.Count), BridaLin.clsQueryFilter)
@@ -552,7 +552,7 @@ Friend Class frmLoadInvoiceSearch
                         .Operator = "="
                         objFilterValue(0) = "1"
                         .Value = objFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                     End With
 
                 ElseIf optUnauditedBrokerageAP.Checked Then
@@ -566,7 +566,7 @@ Friend Class frmLoadInvoiceSearch
                         .Operator = "="
                         objFilterValue(0) = "Open"
                         .Value = objFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eString
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                     End With
                     colFilters.Add(New BridaLin.clsQueryFilter)
                     With CType(colFilters.Item(colFilters.Count), BridaLin.clsQueryFilter)
@@ -577,7 +577,7 @@ Friend Class frmLoadInvoiceSearch
                         .Operator = "="
                         objFilterValue(0) = "1"
                         .Value = objFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                     End With
                 ElseIf optUnauditedNonBrokerageAP.Checked Then
                     colFilters.Add(New BridaLin.clsQueryFilter)
@@ -589,7 +589,7 @@ Friend Class frmLoadInvoiceSearch
                         .Operator = "<>"
                         objFilterValue(0) = "1"
                         .Value = objFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.eDecimal
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                     End With
                 End If
             End If

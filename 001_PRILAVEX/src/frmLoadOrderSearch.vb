@@ -147,7 +147,7 @@ Public Class frmLoadOrderSearch
                 item.SubItems.Add(objQueryFilter.QueryFilterDescription & " - " & objQueryFilter.ColumnDescription)
                 item.SubItems.Add(objQueryFilter.OperatorDescription)
 
-                If objQueryFilter.ColumnDataType = clsQueryFilter.FilterDataType.DTdate Then
+                If objQueryFilter.ColumnDataType = clsQueryFilter.FilterDataType.fdtDate Then
 
                     l_strFilterValue = ""
                     ' Dates are stored as integers. A value that converts to the zero date
@@ -677,7 +677,7 @@ Public Class frmLoadOrderSearch
 
                         If CType(item, ctlTFDecimal).Text <> "" Then
                             l_blnFilterAdded = True
-                            l_objFilterData = clsQueryFilter.FilterDataType.DTdecimal
+                            l_objFilterData = clsQueryFilter.FilterDataType.fdtNumber
                             l_arrValue(0) = CType(item, ctlTFDecimal).Value
                         End If
 
@@ -686,7 +686,7 @@ Public Class frmLoadOrderSearch
                         ' The integer form of the date is sent, not the Date itself.
                         If IsDate(CType(item, ctlTFDate).Value) Then
                             l_blnFilterAdded = True
-                            l_objFilterData = clsQueryFilter.FilterDataType.DTdate
+                            l_objFilterData = clsQueryFilter.FilterDataType.fdtDate
                             l_arrValue(0) = CType(item, ctlTFDate).IntValue
                         End If
 
@@ -694,7 +694,7 @@ Public Class frmLoadOrderSearch
 
                         If Trim(item.Text) <> "" Then
                             l_blnFilterAdded = True
-                            l_objFilterData = clsQueryFilter.FilterDataType.DTstring
+                            l_objFilterData = clsQueryFilter.FilterDataType.fdtText
                             l_arrValue(0) = item.Text
                         End If
 
@@ -705,10 +705,10 @@ Public Class frmLoadOrderSearch
                         If CType(item, ComboBox).SelectedIndex > 0 Then
                             l_blnFilterAdded = True
                             If TypeOf CType(item, ComboBox).SelectedItem Is ComboItem Then
-                                l_objFilterData = clsQueryFilter.FilterDataType.DTdecimal
+                                l_objFilterData = clsQueryFilter.FilterDataType.fdtNumber
                                 l_arrValue(0) = CType(CType(item, ComboBox).SelectedItem, ComboItem).ID
                             Else
-                                l_objFilterData = clsQueryFilter.FilterDataType.DTstring
+                                l_objFilterData = clsQueryFilter.FilterDataType.fdtText
                                 l_arrValue(0) = CType(item, ComboBox).SelectedItem.ToString
                             End If
                         End If
@@ -747,7 +747,7 @@ Public Class frmLoadOrderSearch
                     l_arrValue(0) = 0
                     .Operator = "="
                     .Value = l_arrValue
-                    .ColumnDataType = clsQueryFilter.FilterDataType.DTdecimal
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
                 End With
             End If
 
@@ -761,7 +761,7 @@ Public Class frmLoadOrderSearch
                     .Operator = "<>"
                     l_arrValue(0) = "5"
                     .Value = l_arrValue
-                    .ColumnDataType = clsQueryFilter.FilterDataType.DTdecimal
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
                 End With
             End If
 
@@ -774,7 +774,7 @@ Public Class frmLoadOrderSearch
                 .Operator = "="
                 l_arrValue(0) = 1
                 .Value = l_arrValue
-                .ColumnDataType = clsQueryFilter.FilterDataType.DTdecimal
+                .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
             End With
 
             ' Run through the extra filters to add them in:

@@ -202,7 +202,7 @@ Public Class frmLoadRateComparison
                     ReDim aobjFilterValue(0)
                     aobjFilterValue(0) = mobjDRLoadInvoice("AgentContactCode").ToString
                     .Value = aobjFilterValue
-                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 End With
                 aobjLoadInvoiceFilters.Add(objLoadInvoiceFilterToIgnoreAccessorials)
 
@@ -219,7 +219,7 @@ Public Class frmLoadRateComparison
                         ReDim aobjFilterValue(0)
                         aobjFilterValue(0) = strMethodOfPayment
                         .Value = aobjFilterValue
-                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                        .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                     End With
                     aobjLoadInvoiceFilters.Add(objLoadInvoiceFilterToIgnoreAccessorials)
                 End If

@@ -72,7 +72,7 @@ Public Class frmLoadSearch
 
                     ' Date filter values are integer dates. Any value that converts to Nothing is
                     ' left out.
-                    If .ColumnDataType = clsQueryFilter.FilterDataType.WaspDate Then
+                    If .ColumnDataType = clsQueryFilter.FilterDataType.fdtDate Then
                         strValue = ""
                         If ConvertIntegerToDate(CInt(.Value(0))) <> Nothing Then
                             strValue = FormatDateTime(ConvertIntegerToDate(CInt(.Value(0))), DateFormat.ShortDate)
@@ -775,7 +775,7 @@ Public Class frmLoadSearch
                         If TypeOf (lctlTemp) Is ctlTFDecimal Then
                             If CType(lctlTemp, ctlTFDecimal).Text <> "" Then
                                 lbHasValue = True
-                                lfdtType = clsQueryFilter.FilterDataType.StandardNumber
+                                lfdtType = clsQueryFilter.FilterDataType.fdtNumber
                                 larrValues(0) = CType(lctlTemp, ctlTFDecimal).Value
                             End If
                         ElseIf TypeOf (lctlTemp) Is ctlTFDate Then
@@ -783,13 +783,13 @@ Public Class frmLoadSearch
                             ' how PopulateFilterList decodes them.
                             If IsDate(CType(lctlTemp, ctlTFDate).Value) Then
                                 lbHasValue = True
-                                lfdtType = clsQueryFilter.FilterDataType.WaspDate
+                                lfdtType = clsQueryFilter.FilterDataType.fdtDate
                                 larrValues(0) = CType(lctlTemp, ctlTFDate).IntValue
                             End If
                         ElseIf TypeOf (lctlTemp) Is TextBox Then
                             If Trim(lctlTemp.Text) <> "" Then
                                 lbHasValue = True
-                                lfdtType = clsQueryFilter.FilterDataType.Text
+                                lfdtType = clsQueryFilter.FilterDataType.fdtText
                                 larrValues(0) = lctlTemp.Text
                             End If
                         ElseIf TypeOf (lctlTemp) Is ComboBox Then
@@ -798,10 +798,10 @@ Public Class frmLoadSearch
                             If CType(lctlTemp, ComboBox).SelectedIndex > 0 Then
                                 lbHasValue = True
                                 If TypeOf (CType(lctlTemp, ComboBox).SelectedItem) Is ComboItem Then
-                                    lfdtType = clsQueryFilter.FilterDataType.StandardNumber
+                                    lfdtType = clsQueryFilter.FilterDataType.fdtNumber
                                     larrValues(0) = CType(CType(lctlTemp, ComboBox).SelectedItem, ComboItem).ID
                                 Else
-                                    lfdtType = clsQueryFilter.FilterDataType.Text
+                                    lfdtType = clsQueryFilter.FilterDataType.fdtText
                                     larrValues(0) = CType(lctlTemp, ComboBox).SelectedItem.ToString()
                                 End If
                             End If
@@ -839,7 +839,7 @@ Public Class frmLoadSearch
                 .Operator = "="
                 larrValues(0) = 1
                 .Value = larrValues
-                .ColumnDataType = clsQueryFilter.FilterDataType.StandardNumber
+                .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
             End With
 
             '*********** Add filter for status other than canceled or unless user is searching for a specific load id which can be canceled
@@ -856,7 +856,7 @@ Public Class frmLoadSearch
                     .Operator = "<>"
                     larrValues(0) = "5"
                     .Value = larrValues
-                    .ColumnDataType = clsQueryFilter.FilterDataType.StandardNumber
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
                 End With
             End If
 

@@ -546,7 +546,7 @@ Public Class frmLoadTracking
                     .ColumnName = "OrderContactCode"
                     .Operator = "="
                     .Value = New Object() {Me.txtLoadOrderContactCode.Text.Trim}
-                    .ColumnDataType = clsQueryFilter.FilterDataType.String
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtText
                 End With
                 alstFilters.Add(filQueryFilter)
             End If
@@ -558,7 +558,7 @@ Public Class frmLoadTracking
                     .ColumnName = "AssignedToSubscriberLoginID"
                     .Operator = "="
                     .Value = New Object() {pobjUser.SubscriberLoginID}
-                    .ColumnDataType = clsQueryFilter.FilterDataType.Number
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
                 End With
                 alstFilters.Add(filQueryFilter)
             End If
@@ -570,7 +570,7 @@ Public Class frmLoadTracking
                     .ColumnName = "LoadTypeID"
                     .Operator = "="
                     .Value = New Object() {clsTFEnums.LoadTypeID.Brokerage}
-                    .ColumnDataType = clsQueryFilter.FilterDataType.Number
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
                 End With
                 alstFilters.Add(filQueryFilter)
             End If

@@ -56,13 +56,13 @@ Public Class frmLocationEvent
             mintEventTypeID = Value
 
             Select Case mintEventTypeID
-                Case clsTFEnums.EventTypeID.ChangeLocationEvent
+                Case clsTFEnums.EventTypeID.LocationUpdate
                     Me.Text = "Change Location Event"
 
-                Case clsTFEnums.EventTypeID.DropEquipmentEvent
+                Case clsTFEnums.EventTypeID.EquipmentDropped
                     Me.Text = "Drop Equipment Event"
 
-                Case clsTFEnums.EventTypeID.TrackingEvent
+                Case clsTFEnums.EventTypeID.Tracking
                     Me.Text = "Tracking Event"
                 Case Else
                     ' Any other event type gets the generic title.

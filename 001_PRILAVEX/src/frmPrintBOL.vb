@@ -661,7 +661,7 @@ Public Class frmPrintBOL
             End If
 
             ' Add attachmentlink to email.
-            frmSend.AddAttachmentLink(dsReports.Tables(0).Rows(0).Item("ReportKey").ToString, dsParams, BridaLin.IReports.ReportExportFormat.PDF, "BOL " & Me.mobjLoad.LoadID.ToString & ".pdf")
+            frmSend.AddAttachmentLink(dsReports.Tables(0).Rows(0).Item("ReportKey").ToString, dsParams, BridaLin.IReports.ReportExportFormat.AdobePDF, "BOL " & Me.mobjLoad.LoadID.ToString & ".pdf")
 
             ' Show email.
             If frmSend.ShowDialog(basMain.pfrmMDIMain) = System.Windows.Forms.DialogResult.OK Then

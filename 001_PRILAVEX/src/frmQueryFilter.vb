@@ -314,11 +314,11 @@ Public Class frmQueryFilter
                 ' otherwise.
                 Select Case objQueryFilter.ColumnDataType
 
-                    Case BridaLin.clsQueryFilter.FilterDataType.fltDate
+                    Case BridaLin.clsQueryFilter.FilterDataType.fdtDate
                         mctlValue1 = .datValue1
                         mctlValue2 = .datValue2
 
-                    Case BridaLin.clsQueryFilter.FilterDataType.fltBoolean
+                    Case BridaLin.clsQueryFilter.FilterDataType.fdtBoolean
                         mctlValue1 = .cboValue1
                         mctlValue2 = .cboValue2
 
@@ -487,7 +487,7 @@ Public Class frmQueryFilter
 
                     ' This reads the data type just copied in from the chosen entry, because both
                     ' variables refer to the same object. The copy must stay ahead of validation.
-                    If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltDate Then
+                    If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         If Not (IsDate(DirectCast(Me.mctlValue1, ctlTFDate).Value) And IsDate(DirectCast(Me.mctlValue2, ctlTFDate).Value)) Then Throw New Exception("Please specify beginning and ending values for your range.")
 
                         ReDim objValues(1)
@@ -496,7 +496,7 @@ Public Class frmQueryFilter
                         objValues(0) = DirectCast(Me.mctlValue1, ctlTFDate).IntValue
                         objValues(1) = DirectCast(Me.mctlValue2, ctlTFDate).IntValue
 
-                    ElseIf mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltNumeric Then
+                    ElseIf mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber Then
 
                         ' IsNumeric checks the untrimmed text. The value is stored as a trimmed
                         ' string, not as a number.
@@ -526,7 +526,7 @@ Public Class frmQueryFilter
 
                     For i = 0 To Me.lstValues.Items.Count - 1
 
-                        If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltDate Then
+                        If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                             ' List entries hold short-date strings. They are converted back with
                             ' CDate in the current culture, the same culture FormatDateTime used
                             ' when adding them.
@@ -539,12 +539,12 @@ Public Class frmQueryFilter
 
                 Case Else
 
-                    If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltDate Then
+                    If mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         If Not IsDate(DirectCast(Me.mctlValue1, ctlTFDate).Value) Then Throw New Exception("Please specify filter value.")
 
                         ReDim objValues(0)
                         objValues(0) = DirectCast(Me.mctlValue1, ctlTFDate).IntValue
-                    ElseIf mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltNumeric Then
+                    ElseIf mobjQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber Then
 
                         If Not IsNumeric(Me.mctlValue1.Text) Then Throw New Exception("Please specify numeric filter value.")
 
@@ -630,7 +630,7 @@ Public Class frmQueryFilter
                     objQueryFilter = DirectCast(mcolQueryFilters.Item(intIndex + 1), BridaLin.clsQueryFilter)
                 End If
 
-                If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltBoolean Then
+                If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtBoolean Then
 
                     Me.cboValue1.Items.Add("Yes")
                     Me.cboValue1.Items.Add("No")
@@ -702,7 +702,7 @@ Public Class frmQueryFilter
             End If
 
             'Validate values
-            If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltDate Then
+            If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
 
                 If Not IsDate(DirectCast(Me.mctlValue1, ctlTFDate).Value) Then Throw New Exception("Please specify a valid date to add to your list.")
 
@@ -710,7 +710,7 @@ Public Class frmQueryFilter
                 Me.lstValues.Items.Add(FormatDateTime(DirectCast(Me.mctlValue1, ctlTFDate).Value, DateFormat.ShortDate))
                 ' Cleared so the next value can be entered straight away.
                 DirectCast(Me.mctlValue1, ctlTFDate).Value = Nothing
-            ElseIf objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fltNumeric Then
+            ElseIf objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber Then
                 If Not IsNumeric(Me.mctlValue1.Text) Then Throw New Exception("Please specify a numeric value to add to your list.")
 
                 Me.lstValues.Items.Add(Trim(Me.mctlValue1.Text))

@@ -48,7 +48,7 @@ Public Class frmQuoteSearch
 
                     'add filter value
                     'for each value in the column value array
-                    If .ColumnDataType = clsQueryFilter.FilterDataType.IntDate Then
+                    If .ColumnDataType = clsQueryFilter.FilterDataType.fdtDate Then
                         ' Dates that convert to Nothing are left out, and commas go only between
                         ' dates that are shown. Values of a valid date, then 0, then a valid date
                         ' show as two dates joined by ", ".
@@ -531,19 +531,19 @@ Public Class frmQuoteSearch
                             If CType(objControl, ctlTFDecimal).Text <> "" Then
                                 blnOK = True
                                 'int, string, datetime, decimal
-                                enmDataType = clsQueryFilter.FilterDataType.Int
+                                enmDataType = clsQueryFilter.FilterDataType.fdtNumber
                                 arrValue(0) = CType(objControl, ctlTFDecimal).Value
                             End If
                         ElseIf TypeOf objControl Is ctlTFDate Then
                             If IsDate(CType(objControl, ctlTFDate).Value) Then
                                 blnOK = True
-                                enmDataType = clsQueryFilter.FilterDataType.IntDate
+                                enmDataType = clsQueryFilter.FilterDataType.fdtDate
                                 arrValue(0) = CType(objControl, ctlTFDate).IntValue
                             End If
                         ElseIf TypeOf objControl Is TextBox Then
                             If Trim(objControl.Text) <> "" Then
                                 blnOK = True
-                                enmDataType = clsQueryFilter.FilterDataType.String
+                                enmDataType = clsQueryFilter.FilterDataType.fdtText
                                 arrValue(0) = objControl.Text
                             End If
                         ElseIf TypeOf objControl Is ComboBox Then
@@ -554,11 +554,11 @@ Public Class frmQuoteSearch
                                 blnOK = True
                                 If TypeOf CType(objControl, ComboBox).SelectedItem Is ComboItem Then
                                     'User selected an object
-                                    enmDataType = clsQueryFilter.FilterDataType.Int
+                                    enmDataType = clsQueryFilter.FilterDataType.fdtNumber
                                     arrValue(0) = CType(CType(objControl, ComboBox).SelectedItem, ComboItem).ID
                                 Else
                                     'User selected a string
-                                    enmDataType = clsQueryFilter.FilterDataType.String
+                                    enmDataType = clsQueryFilter.FilterDataType.fdtText
                                     arrValue(0) = CType(objControl, ComboBox).SelectedItem.ToString
                                 End If
                             End If
@@ -602,7 +602,7 @@ Public Class frmQuoteSearch
                     ReDim arrValue(0)
                     .QueryFilterCategory = "CustomerOrder"
                     .ColumnName = "FollowUpDate"
-                    .ColumnDataType = clsQueryFilter.FilterDataType.IntDate
+                    .ColumnDataType = clsQueryFilter.FilterDataType.fdtDate
                     .Operator = "<"
                     arrValue(0) = "20991231"
                     .Value = arrValue

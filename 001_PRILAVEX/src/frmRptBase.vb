@@ -229,7 +229,7 @@ Public Class frmRptBase
                     If Not blnFound Then
                         ' A missing or blank date default is stored as 0. Date values are later
                         ' converted to Integer with CType, and an empty string would throw there.
-                        If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                        If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                             If IsDBNull(objDR.Item("ParameterValue")) Then
                                 varValue(0) = 0
                             ElseIf objDR.Item("ParameterValue").ToString.Trim = "" Then
@@ -355,7 +355,7 @@ Public Class frmRptBase
                     ' Date values are stored as integers. Any entry that converts to Date.MinValue
                     ' is left out of the text, so a value holding one real date and one empty
                     ' entry shows just the one date.
-                    If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                    If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         strValue = ""
                         If ConvertIntegerToDate(CType(CType(objQueryFilter.Value, Object())(0), Integer)) <> Date.MinValue Then strValue = FormatDateTime(ConvertIntegerToDate(CType(CType(objQueryFilter.Value, Object())(0), Integer)), DateFormat.ShortDate)
                         If CType(objQueryFilter.Value, Object()).Length > 1 Then
@@ -389,7 +389,7 @@ Public Class frmRptBase
                 objListItem.SubItems.Add(objQueryFilter.QueryFilterGroupName)
                 objListItem.SubItems.Add(objQueryFilter.QueryFilterDescription & " - " & objQueryFilter.ColumnDescription)
                 objListItem.SubItems.Add(objQueryFilter.OperatorDescription)
-                If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                If objQueryFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                     strValue = ""
                     If ConvertIntegerToDate(CType(CType(objQueryFilter.Value, Object())(0), Integer)) <> Date.MinValue Then strValue = FormatDateTime(ConvertIntegerToDate(CType(CType(objQueryFilter.Value, Object())(0), Integer)), DateFormat.ShortDate)
                     If CType(objQueryFilter.Value, Object()).Length > 1 Then
@@ -710,7 +710,7 @@ Public Class frmRptBase
                     End If
 
                     If .IsRequired = True Then
-                        If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                        If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                             ' A failed conversion of the text to an integer date and a date equal
                             ' to Date.MinValue both end in the same message naming the parameter.
                             Try
@@ -781,7 +781,7 @@ Public Class frmRptBase
             For intCount = 1 To mcolReportParameters.Count
                 With CType(mcolReportParameters.Item(intCount), BridaLin.clsQueryFilter)
 
-                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         strValue = ""
                         If ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)) <> Date.MinValue Then
                             strValue = FormatDateTime(ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)), DateFormat.ShortDate)
@@ -813,7 +813,7 @@ Public Class frmRptBase
             For intCount = 1 To mcolMoreFilters.Count
                 With CType(mcolMoreFilters.Item(intCount), BridaLin.clsQueryFilter)
 
-                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         strValue = ""
                         If ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)) <> Date.MinValue Then
                             strValue = FormatDateTime(ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)), DateFormat.ShortDate)
@@ -851,7 +851,7 @@ Public Class frmRptBase
             ' Add all report parameters with their values
             For intCount = 1 To mcolReportParameters.Count
                 With CType(mcolReportParameters.Item(intCount), BridaLin.clsQueryFilter)
-                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Date Then
+                    If .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate Then
                         If ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)) <> Date.MinValue Then
                             colReportParams.Add(New BridaLin.clsReportParameter(.ColumnName, FormatDateTime(ConvertIntegerToDate(CType(CType(.Value, Object())(0), Integer)), DateFormat.ShortDate), "Date"))
                         Else
@@ -859,7 +859,7 @@ Public Class frmRptBase
                             ' so the report always receives every parameter.
                             colReportParams.Add(New BridaLin.clsReportParameter(.ColumnName, "", "Date"))
                         End If
-                    ElseIf .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.Number Then
+                    ElseIf .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber Then
                         colReportParams.Add(New BridaLin.clsReportParameter(.ColumnName, CStr(CType(.Value, Object())(0)), "Number"))
                     Else
                         colReportParams.Add(New BridaLin.clsReportParameter(.ColumnName, CStr(CType(.Value, Object())(0)), "Text"))

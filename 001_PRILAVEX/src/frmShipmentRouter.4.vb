@@ -111,7 +111,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "MethodOfPayment"
                 .Operator = "="
                 .Value = New Object() {mstrMethodOfPayment}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -121,7 +121,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "ServiceModeID"
                 .Operator = "="
                 .Value = New Object() {mintServiceModeID.ToString}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.IntegerType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
             arrStopIDs.Add(objFilter)
 
@@ -131,7 +131,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "HasProfileOnly"
                 .Operator = "="
                 .Value = New Object() {mintHasRateProfileOnly.ToString}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.IntegerType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
             arrStopIDs.Add(objFilter)
 
@@ -141,7 +141,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "ContactCode"
                 .Operator = "="
                 .Value = New Object() {txtAgentContactCode.Text.Trim}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -151,7 +151,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "ContactName"
                 .Operator = "LIKE"
                 .Value = New Object() {txtAgentContactName.Text.Trim}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -161,7 +161,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "LoadHistoryFromState"
                 .Operator = "LIKE"
                 .Value = New Object() {txtLoadHistoryFromState.Text.Trim}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -171,7 +171,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "LoadHistoryToState"
                 .Operator = "LIKE"
                 .Value = New Object() {txtLoadHistoryToState.Text.Trim}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -181,7 +181,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "DistributionListID"
                 .Operator = "="
                 .Value = New Object() {DistributionListID.ToString}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -191,7 +191,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "ContactState"
                 .Operator = "="
                 .Value = New Object() {txtLoadHistoryFromState.Text.Trim}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -202,7 +202,7 @@ Partial Public Class frmShipmentRouter
                 .Operator = "="
                 ' An agent contact group must be selected. Its ID is read without a Nothing check.
                 .Value = New Object() {CType(cboAgentContactGroup.SelectedItem, basStringUtils.ComboItem).ID}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.IntegerType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
             arrStopIDs.Add(objFilter)
 
@@ -212,7 +212,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "EquipmentTypeID"
                 .Operator = "="
                 .Value = New Object() {mintEquipmentTypeID.ToString}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.IntegerType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
             arrStopIDs.Add(objFilter)
 
@@ -225,7 +225,7 @@ Partial Public Class frmShipmentRouter
                     .ColumnName = "BidID"
                     .Operator = "="
                     .Value = New Object() {intBidID.ToString}
-                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.IntegerType
+                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                 End With
                 arrStopIDs.Add(objFilter)
             End If
@@ -236,7 +236,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "PerformWebRating"
                 .Operator = "="
                 .Value = New Object() {chkPerformWebRating.Checked}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -246,7 +246,7 @@ Partial Public Class frmShipmentRouter
                 .ColumnName = "IsExpedited"
                 .Operator = "="
                 .Value = New Object() {chkIsExpedited.Checked}
-                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
             arrStopIDs.Add(objFilter)
 
@@ -261,7 +261,7 @@ Partial Public Class frmShipmentRouter
                     .ColumnName = "AlternateRatesMethodOfPayment"
                     .Operator = "="
                     .Value = New Object() {strQuoteAlternateRatesMethodOfPayment}
-                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.StringType
+                    .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 End With
                 arrStopIDs.Add(objFilter)
             End If

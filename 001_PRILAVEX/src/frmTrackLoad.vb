@@ -267,7 +267,7 @@ Partial Public Class frmTrackLoad
 
     Try
       If optShowNotes.Checked = True Then
-        intEventTypeID = EventTypeID.LoadNote
+        intEventTypeID = EventTypeID.Note
       ElseIf optShowNotifications.Checked = True Then
         intEventTypeID = -10
       Else
@@ -487,7 +487,7 @@ Partial Public Class frmTrackLoad
     Try
       frmNewNote = New frmGenericEvent("Load")
       frmNewNote.ReturnForm = Me
-      Dim intEventTypeID As Integer = EventTypeID.LoadNote
+      Dim intEventTypeID As Integer = EventTypeID.Note
       frmNewNote.EventTypeID = intEventTypeID
 
       'Show the note dialog
@@ -546,9 +546,9 @@ Partial Public Class frmTrackLoad
       datRowSelected = Me.tflvwEvents.GetItem(CStr(Me.tflvwEvents.SelectedItems(0).Tag))
       ' Only notes and tracking updates may be deleted. Other types raise a message, and Finally
       ' still refreshes the UI. DefaultButton2 makes No the default.
-      If datRowSelected("EventTypeID") = BridaLin.clsTFEnums.EventTypeID.LoadNote Then
+      If datRowSelected("EventTypeID") = BridaLin.clsTFEnums.EventTypeID.Note Then
         intResponse = MsgBox("Are you sure you want to delete the selected note?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
-      ElseIf datRowSelected("EventTypeID") = BridaLin.clsTFEnums.EventTypeID.LoadTrackingUpdate Then
+      ElseIf datRowSelected("EventTypeID") = BridaLin.clsTFEnums.EventTypeID.Tracking Then
         intResponse = MsgBox("Are you sure you want to delete the selected tracking update?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
       Else
         Throw (New Exception("Events of type '" & datRowSelected("EventTypeDescription") & "' cannot be deleted."))
@@ -584,7 +584,7 @@ Partial Public Class frmTrackLoad
       End If
 
       frmNewTrackingUpdate = New frmLocationEvent(dsLoadToTrack.Tables.Item("LoadOrders"), "Load")
-      intEventTypeID = EventTypeID.LoadTrackingUpdate
+      intEventTypeID = EventTypeID.Tracking
       frmNewTrackingUpdate.EventTypeID = intEventTypeID
       frmNewTrackingUpdate.ReturnForm = Me
 

@@ -69,6 +69,7 @@ Public Class clsTFEnums
 
     Enum EventTypeID
         AllNotifications = -10      'This ID should NEVER be saved into the DB
+        Undefined = 0
         RecordCreated = 1
         RecordSaved = 2
         RecordDeleted = 3
