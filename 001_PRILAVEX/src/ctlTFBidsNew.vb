@@ -18,7 +18,7 @@ Public Class ctlTFBidsNew
 
    Private mbIsReadOnly As Boolean
    Private mstrSystemOfMeasurement As String
-   Private mfrmReturnForm As Form
+   Private mfrmReturnForm As Object
 
    Private mobjLoad As clsLoad
    Private mobjQuote As clsQuote
@@ -150,11 +150,11 @@ Public Class ctlTFBidsNew
    End Property
 
 
-   Public Property ReturnForm() As Form
+   Public Property ReturnForm() As Object
       Get
          Return mfrmReturnForm
       End Get
-      Set(ByVal Value As Form)
+      Set(ByVal Value As Object)
          mfrmReturnForm = Value
       End Set
    End Property

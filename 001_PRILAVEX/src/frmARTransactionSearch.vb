@@ -110,11 +110,11 @@ Public Class frmARTransactionSearch
         MyBase.UpdateUI()
 
     End Sub
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Public Overrides Property ReturnForm() As Object
         Get
             Return MyBase.ReturnForm
         End Get
-        Set(ByVal value As System.Windows.Forms.Form)
+        Set(ByVal value As Object)
             MyBase.ReturnForm = value
             ' Re-lays out the form because the results frame leaves room for the Ok/Cancel row
             ' only when ReturnForm is set.

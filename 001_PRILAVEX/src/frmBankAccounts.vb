@@ -39,8 +39,8 @@ Public Class frmBankAccounts
     ''' A non-Nothing return form switches to select mode; links, panel and layout all depend on it,
     ''' hence the UpdateUI and resize.
     ''' </summary>
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
-        Set(ByVal Value As System.Windows.Forms.Form)
+    Public Overrides Property ReturnForm() As Object
+        Set(ByVal Value As Object)
             MyBase.ReturnForm = Value
 
             If MyBase.ReturnForm Is Nothing Then

@@ -60,11 +60,11 @@ Friend Class frmContactSearch
 	''' A return form named "frmMessageTo" switches the screen into recipient mode: multi-select, no
 	''' Add link, and the Return Selected Recipients link instead. The name is the only test.
 	''' </summary>
-	Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+	Public Overrides Property ReturnForm() As Object
         Get
             Return MyBase.ReturnForm
         End Get
-        Set(ByVal value As System.Windows.Forms.Form)
+        Set(ByVal value As Object)
             MyBase.ReturnForm = value
             If MyBase.ReturnForm.Name = "frmMessageTo" Then
                 Me.tflvwContacts.MultiSelect = True

@@ -42,13 +42,13 @@ Partial Public Class frmEquipmentTypes
 #End Region
 
 #Region "   ReturnForm"
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Public Overrides Property ReturnForm() As Object
         Get
 
             Return MyBase.ReturnForm
 
         End Get
-        Set(ByVal Value As System.Windows.Forms.Form)
+        Set(ByVal Value As Object)
 
             MyBase.ReturnForm = Value
 

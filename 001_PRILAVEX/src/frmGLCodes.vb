@@ -37,9 +37,9 @@ Public Class frmGLCodes
         End Get
     End Property
 
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Public Overrides Property ReturnForm() As Object
 
-        Set(ByVal Value As System.Windows.Forms.Form)
+        Set(ByVal Value As Object)
             ' Panel, link visibility and the list height all depend on whether a ReturnForm is
             ' set, so refresh both the UI and the layout.
             MyBase.ReturnForm = Value

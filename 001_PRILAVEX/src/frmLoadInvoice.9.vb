@@ -490,11 +490,11 @@ Partial Public Class frmLoadInvoice : Inherits frmTFBase
 
 #Region "  Misc  "
 
-    Public Overrides Property ReturnForm() As Form
+    Public Overrides Property ReturnForm() As Object
         Get
             Return MyBase.ReturnForm
         End Get
-        Set(ByVal Value As Form)
+        Set(ByVal Value As Object)
             MyBase.ReturnForm() = Value
             ' Only a frmLoad return form is kept in mfrmLoadForm. Any other form leaves it
             ' unchanged.

@@ -116,11 +116,11 @@ Public Class frmLoadOrderDownload
         End Try
     End Sub
 
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Public Overrides Property ReturnForm() As Object
         Get
             Return MyBase.ReturnForm
         End Get
-        Set(ByVal Value As System.Windows.Forms.Form)
+        Set(ByVal Value As Object)
             ' This refreshes the link texts, which depend on whether a return form is set.
             MyBase.ReturnForm = Value
             UpdateUI()

@@ -102,11 +102,11 @@ Public Class frmMessageRequestShipment
     ''' Setting the caller also refreshes the UI. Send casts this value to frmLoad, so callers must
     ''' pass one.
     ''' </summary>
-    Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Overrides Property ReturnForm() As Object
         Get
             ReturnForm = MyBase.ReturnForm
         End Get
-        Set(ByVal Value As System.Windows.Forms.Form)
+        Set(ByVal Value As Object)
             MyBase.ReturnForm = Value
             UpdateUI()
         End Set

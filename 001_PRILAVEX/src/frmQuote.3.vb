@@ -134,11 +134,11 @@ Partial Public Class frmQuote
 
 #End Region
 
-    Public Overrides Property ReturnForm() As System.Windows.Forms.Form
+    Public Overrides Property ReturnForm() As Object
         Get
             Return MyBase.ReturnForm
         End Get
-        Set(ByVal Value As System.Windows.Forms.Form)
+        Set(ByVal Value As Object)
             MyBase.ReturnForm = Value
             UpdateUI()
         End Set

@@ -37,15 +37,15 @@ Partial Public Class frmTFBase
     Private mbIsReadOnly As Boolean
     Private mintResizeFormWidth As Integer
     Private mintResizeFormHeight As Integer
-    Private mfrmReturnForm As Form
+    Private mfrmReturnForm As Object
 
     Private mbHasBeenShown As Boolean
 
-    Public Overridable Property ReturnForm() As Windows.Forms.Form
+    Public Overridable Property ReturnForm() As Object
         Get
             Return mfrmReturnForm
         End Get
-        Set(ByVal Value As Windows.Forms.Form)
+        Set(ByVal Value As Object)
             mfrmReturnForm = Value
         End Set
     End Property
