@@ -1,0 +1,20 @@
+Imports System.Runtime.Remoting
+Imports BridaLin
+Imports BridaLin.ClientObjects
+
+Public Class ObjectActivatorTests
+
+    <Fact>
+    Public Sub GetObjectNamesEachServiceAfterItsContract()
+        Dim objActivator As New clsObjectActivator()
+        objActivator.ApplicationURL = "http://127.0.0.1:8085/"
+
+        Dim objLoads As Object = objActivator.GetObject(GetType(ILoads))
+        Dim objZipCodes As Object = objActivator.GetObject(GetType(IZipCodes))
+
+        Assert.True(RemotingServices.IsTransparentProxy(objLoads))
+        Assert.Equal("http://127.0.0.1:8085/clsLoads.rem", RemotingServices.GetObjectUri(CType(objLoads, MarshalByRefObject)))
+        Assert.Equal("http://127.0.0.1:8085/clsZipCodes.rem", RemotingServices.GetObjectUri(CType(objZipCodes, MarshalByRefObject)))
+    End Sub
+
+End Class
