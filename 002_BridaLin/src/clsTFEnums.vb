@@ -147,6 +147,7 @@ Public Class clsTFEnums
         RouteOnly = 4
         RouteAndPayBill = 5
         RouteAndPayQuote = 6
+        Audit = 7
     End Enum
 
     Enum NotificationEventTypeID
@@ -171,6 +172,7 @@ Public Class clsTFEnums
     End Enum
 
     Enum PaymentStatus
+        None = 0
         Approved = 1
         Hold = 2
         Rejected = 3
