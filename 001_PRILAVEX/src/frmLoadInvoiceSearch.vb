@@ -1108,7 +1108,7 @@ Friend Class frmLoadInvoiceSearch
                         drLoadInvoice("PaymentStatusID") = BridaLin.clsTFEnums.PaymentStatus.Approved
                     Else
                         intHeldAudits += 1
-                        drLoadInvoice("PaymentStatusID") = BridaLin.clsTFEnums.PaymentStatus.OnHold
+                        drLoadInvoice("PaymentStatusID") = BridaLin.clsTFEnums.PaymentStatus.Hold
                     End If
                 End If
 
