@@ -121,7 +121,7 @@ Public Class ctlTFInvoiceAdjustment
             ' Populating suppresses the description change handler while values are loaded.
             ' Finally clears it and refreshes the UI even if reading the row fails.
             Populating = True
-            With MemberDataRow()
+            With MemberDataRow
                 txtChargeCode.Text = Nz(.Item("ChargeCode"))
                 cboChargeDescription.Text = Nz(.Item("ChargeDescription"))
                 ' A null amount is shown as 0.
@@ -301,7 +301,7 @@ Public Class ctlTFInvoiceAdjustment
                 Throw New Exception("Could not find selected charge code in underlying charge codes table.")
             End If
 
-            With MemberDataRow()
+            With MemberDataRow
                 .Item("ChargeID") = drFilter(0).Item("ChargeID")
                 .Item("ChargeCode") = drFilter(0).Item("ChargeCode")
                 .Item("ChargeType") = drFilter(0).Item("ChargeType")
