@@ -302,7 +302,7 @@ Public Class frmARTransactionSearch
             bCreatedForm = False
 
             If ReturnForm Is Nothing Then
-                Dim lvwItem As ListViewItem = tflvwResults.GetItem(tflvwResults.SelectedItems(0).Tag)
+                Dim lvwItem As DataRow = tflvwResults.GetItem(tflvwResults.SelectedItems(0).Tag)
                 frmARTransaction = New frmARTransaction
                 frmARTransaction.MdiParent = pfrmMDIMain
                 frmARTransaction.ARTransactionID = tflvwResults.SelectedItems(0).Tag
