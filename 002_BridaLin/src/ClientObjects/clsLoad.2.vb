@@ -13,7 +13,7 @@ Partial Public Class clsLoad
     ''' when validation or the unlinked-stop check stops the save. Returns True once everything is
     ''' stored.
     ''' </summary>
-    Public Function SaveLoad(ByVal bOverrideValidationWarnings As Boolean, ByVal bOverrideUnlinkedOrdersWarning As Boolean, ByVal bOverrideMissingPODWarning As Boolean, ByRef strWarnings As String, ByRef strWarningType As String, ByVal bIgnoreBillToErrors As Boolean) As Boolean
+    Public Function SaveLoad(ByVal bOverrideValidationWarnings As Boolean, ByVal bOverrideUnlinkedOrdersWarning As Boolean, ByVal bOverrideMissingPODWarning As Boolean, ByRef strWarnings As String, ByRef strWarningType As String, Optional ByVal bIgnoreBillToErrors As Boolean = False) As Boolean
         Dim objLoads As ILoads
         Dim lngLoadID As Int32
         Dim lngPosition As Int16
