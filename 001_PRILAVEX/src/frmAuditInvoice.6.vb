@@ -41,7 +41,7 @@ Partial Public Class frmAuditInvoice
             Else
 
                 UpdateDataSetValues()
-                frmInvoice = New frmLoadInvoice(drInvoice.Item("LoadInvoiceType").ToString(), False)
+                frmInvoice = New frmLoadInvoice(drInvoice.Item("LoadInvoiceType").ToString())
 
                 ' A read-only audit form always opens the linked bill read-only, without checking
                 ' the row's own lock.
