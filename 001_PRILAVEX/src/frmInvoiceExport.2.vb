@@ -57,7 +57,7 @@ Partial Public Class frmInvoiceExport
                     Next
                 End If
                 objInvoices = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-                dsInvoice = objInvoices.GetInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, True, Me.pobjUser.UserName)
+                dsInvoice = objInvoices.GetInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, True, pobjUser.UserName)
                 If dsInvoice.Tables("InvoiceExports").Rows.Count = 0 Then
                     Throw New Exception("Invoice export not found.")
                 End If
@@ -140,7 +140,7 @@ Partial Public Class frmInvoiceExport
 
             ' Delete it
             objInvoices = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-            bResult = objInvoices.DeleteInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintInvoiceExportID, Me.pobjUser.UserName)
+            bResult = objInvoices.DeleteInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintInvoiceExportID, pobjUser.UserName)
             ' The form closes only when the server reports the delete succeeded. A False result
             ' leaves it open with no message.
             If bResult Then
@@ -331,7 +331,7 @@ Partial Public Class frmInvoiceExport
 
             ' Get the invoices.
             objInvoices = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-            ds = objInvoices.GetInvoiceExport(pRequestSettings, pobjUser.CompanyID, Me.pobjUser.SubscriberID, intInvoiceExportID, True, pobjUser.UserName)
+            ds = objInvoices.GetInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intInvoiceExportID, True, pobjUser.UserName)
 
             ' An empty or all-blank folder makes Substring throw here, so a folder is required. A
             ' trailing backslash is added when missing.
@@ -482,11 +482,11 @@ Partial Public Class frmInvoiceExport
                 ' The status becomes "File Created" only after the writer returns, and two file
                 ' names are stored joined by ", ". If the server returns False, an exception is
                 ' thrown, but the file is already on disk.
-                If Not objInvoices.UpdateInvoiceExport(pRequestSettings, pobjUser.CompanyID, Me.pobjUser.SubscriberID, intInvoiceExportID, "File Created", strFileName & ", " & strFileName2, pobjUser.UserName) Then
+                If Not objInvoices.UpdateInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intInvoiceExportID, "File Created", strFileName & ", " & strFileName2, pobjUser.UserName) Then
                     Throw New Exception("An error occured updating the invoice export.")
                 End If
             Else
-                If Not objInvoices.UpdateInvoiceExport(pRequestSettings, pobjUser.CompanyID, Me.pobjUser.SubscriberID, intInvoiceExportID, "File Created", strFileName, pobjUser.UserName) Then
+                If Not objInvoices.UpdateInvoiceExport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intInvoiceExportID, "File Created", strFileName, pobjUser.UserName) Then
                     Throw New Exception("An error occured updating the invoice export.")
                 End If
             End If
