@@ -91,7 +91,7 @@ Public Class frmInvoiceExportSearch
 
         Dim lobjDataTable As DataTable
         Try
-            Dim lintDateInterval As Integer = DateInterval.Hour
+            Dim lintDateInterval As DateInterval = DateInterval.Hour
             Dim lintIncludeInSearchSinceMinutes As Integer
 
             ' The count is in whole hours, because DateInterval.Hour is passed, and is positive

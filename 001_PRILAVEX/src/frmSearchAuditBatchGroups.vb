@@ -244,7 +244,7 @@ Public Class frmSearchAuditBatchGroups
 
         Try
 
-            Dim intDateDiffInterval As Integer = DateInterval.Hour
+            Dim intDateDiffInterval As DateInterval = DateInterval.Hour
 
             Dim LocalTime As Date = Now
             Dim intDateDiff As Integer
