@@ -273,10 +273,10 @@ Public Class frmLoadInvoices
 
                 ' A missing default only warns. The cost row is still created with BillToContactID
                 ' 0.
-                If pobjUser.DefaultFenvaLixor = "" Then
+                If pobjUser.DefaultTFConnector = "" Then
                     MsgBox("You have not specified a default FenvaLixor for you user account." & vbCrLf & defaultBillToContactText, MsgBoxStyle.Exclamation, basMain.pstrMsgBoxTitle)
                 Else
-                    tblPRO = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IFenvaLixors,BridaLin")), BridaLin.IFenvaLixors).GetFenvaLixorContact(basMain.pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, pobjUser.DefaultFenvaLixor).Tables(0)
+                    tblPRO = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ITFConnectors,BridaLin")), BridaLin.ITFConnectors).GetTFConnectorContact(basMain.pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, pobjUser.DefaultTFConnector).Tables(0)
 
                     If tblPRO.Rows.Count = 0 Then
                         MsgBox("No contact record could be found for the default FenvaLixor specified in your user preferences." & vbCrLf & defaultBillToContactText, MsgBoxStyle.Exclamation, basMain.pstrMsgBoxTitle)
