@@ -31,6 +31,15 @@ Public Class clsTFEnums
         MarkUpAuditProfileBillingMethodByPercentage = 8
         MarkUpNetFreightByPercentagePlusMinimumMarkup = 9
         MarkUpFreightFuelDiscountByPercentage = 10
+        CostPlusFlatFactor = 11
+        PercentOfCurrentCustomerTotal = 12
+        PercentOfCurrentGrossMargin = 13
+        PercentOfDiscountedPublishedTotal = 14
+        PercentOfGrossWhenCostPlus = 15
+        FlatFactor = 16
+        AsBilled = 17
+        AsBilledDiscounted = 18
+        TF = 19
     End Enum
 
     Enum DataImportID
