@@ -74,6 +74,8 @@ Public Class clsTFEnums
         InTransit = 3
         Dropped = 4
         OutOfService = 5
+        Loaded = 7
+        Reserved = 8
     End Enum
 
     Enum EventTypeID
