@@ -247,6 +247,9 @@ Public Class clsTFEnums
         NoServiceGuideAvailable = 30
         OriginPointNotServiced = 40
         DestinationPointNotServiced = 50
+        IneralLawBasedCodeProblem = 60
+        NoServeDayFound = 70
+        NoDayAfterCutoff = 80
         AnErrorOccurred = 1000
     End Enum
     Enum ServiceModeID
