@@ -221,7 +221,7 @@ Public Class frmRateProfile
                 ' The six IDs in this list must be the same set as in the Select Case blocks in
                 ' SaveRateProfile. These factors are stored as fractions and edited as
                 ' percentages. For example, a stored 0.125 is shown as 12.500.
-                If objValue = CustomerPricingMethodID.CostPlusFlatFactor OrElse objValue = CustomerPricingMethodID.PercentOfCurrentCustomerTotal OrElse objValue = CustomerPricingMethodID.PercentOfCurrentGrossMargin OrElse objValue = CustomerPricingMethodID.PercentMarkup OrElse objValue = CustomerPricingMethodID.PercentOfDiscountedPublishedTotal OrElse objValue = CustomerPricingMethodID.PercentOfGrossWhenCostPlus Then
+                If objValue = CustomerPricingMethodID.CostPlusFlatFactor OrElse objValue = CustomerPricingMethodID.PercentOfCurrentCustomerTotal OrElse objValue = CustomerPricingMethodID.PercentOfCurrentGrossMargin OrElse objValue = CustomerPricingMethodID.MarkUpNetFreightByPercentage OrElse objValue = CustomerPricingMethodID.PercentOfDiscountedPublishedTotal OrElse objValue = CustomerPricingMethodID.PercentOfGrossWhenCostPlus Then
                     tfdecCustomerPricingMethodFactor.Value = 100.0 * Nz(.Item("CustomerPricingMethodFactor"), 0)
                 Else
                     tfdecCustomerPricingMethodFactor.Value = Nz(.Item("CustomerPricingMethodFactor"), 0)
@@ -242,7 +242,7 @@ Public Class frmRateProfile
 
                 objValue = Nz(.Item("MinimumShipmentCustomerPricingMethodID"), 0)
                 ' Uses the same percentage rule and the same six IDs as the default method above.
-                If objValue = CustomerPricingMethodID.CostPlusFlatFactor OrElse objValue = CustomerPricingMethodID.PercentOfCurrentCustomerTotal OrElse objValue = CustomerPricingMethodID.PercentOfCurrentGrossMargin OrElse objValue = CustomerPricingMethodID.PercentMarkup OrElse objValue = CustomerPricingMethodID.PercentOfDiscountedPublishedTotal OrElse objValue = CustomerPricingMethodID.PercentOfGrossWhenCostPlus Then
+                If objValue = CustomerPricingMethodID.CostPlusFlatFactor OrElse objValue = CustomerPricingMethodID.PercentOfCurrentCustomerTotal OrElse objValue = CustomerPricingMethodID.PercentOfCurrentGrossMargin OrElse objValue = CustomerPricingMethodID.MarkUpNetFreightByPercentage OrElse objValue = CustomerPricingMethodID.PercentOfDiscountedPublishedTotal OrElse objValue = CustomerPricingMethodID.PercentOfGrossWhenCostPlus Then
                     tfdecMinimumShipmentCustomerPricingMethodFactor.Value = 100.0 * Nz(.Item("MinimumShipmentCustomerPricingMethodFactor"), 0)
                 Else
                     tfdecMinimumShipmentCustomerPricingMethodFactor.Value = Nz(.Item("MinimumShipmentCustomerPricingMethodFactor"), 0)
@@ -456,7 +456,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
             objDR.Item("ValidFromDateInt") = ConvertDateToInteger(Today)
             objDR.Item("RateProfileType") = "Carrier"
             objDR.Item("IsDirect") = True
-            objDR.Item("CustomerPricingMethodID") = CustomerPricingMethodID.CostPlus
+            objDR.Item("CustomerPricingMethodID") = CustomerPricingMethodID.UseCarrierRate
             objDR.Item("CustomerPricingMethodFactor") = 0
             objDS.Tables("RateProfiles").Rows.Add(objDR)
             SetRateProfileDataSet(objDS)
@@ -535,7 +535,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                         Select Case CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID
                             Case CustomerPricingMethodID.CostPlusFlatFactor, _
                             CustomerPricingMethodID.PercentOfCurrentCustomerTotal, _
-                            CustomerPricingMethodID.PercentMarkup, _
+                            CustomerPricingMethodID.MarkUpNetFreightByPercentage, _
                             CustomerPricingMethodID.PercentOfDiscountedPublishedTotal, _
                             CustomerPricingMethodID.PercentOfCurrentGrossMargin, _
                             CustomerPricingMethodID.PercentOfGrossWhenCostPlus
@@ -551,7 +551,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                                 .Item("MinimumMarkup") = 0
                                 .Item("MaximumMarkup") = 0
                                 .Item("CustomerPricingMethodFactor") = tfdecCustomerPricingMethodFactor.Value
-                            Case CustomerPricingMethodID.CostPlus
+                            Case CustomerPricingMethodID.UseCarrierRate
                                 .Item("MinimumMarkup") = 0
                                 .Item("MaximumMarkup") = 0
                                 .Item("CustomerPricingMethodFactor") = 0
@@ -568,7 +568,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                             Select Case CType(cboMinimumShipmentCustomerPricingMethod.SelectedItem, ComboItem).ID
                                 Case CustomerPricingMethodID.CostPlusFlatFactor, _
                                 CustomerPricingMethodID.PercentOfCurrentCustomerTotal, _
-                                CustomerPricingMethodID.PercentMarkup, _
+                                CustomerPricingMethodID.MarkUpNetFreightByPercentage, _
                                 CustomerPricingMethodID.PercentOfDiscountedPublishedTotal, _
                                 CustomerPricingMethodID.PercentOfCurrentGrossMargin, _
                                 CustomerPricingMethodID.PercentOfGrossWhenCostPlus
@@ -577,7 +577,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                                     .Item("MinimumShipmentCustomerPricingMethodFactor") = CDbl(tfdecMinimumShipmentCustomerPricingMethodFactor.Value) / 100
                                 Case CustomerPricingMethodID.FlatFactor
                                     .Item("MinimumShipmentCustomerPricingMethodFactor") = tfdecMinimumShipmentCustomerPricingMethodFactor.Value
-                                Case CustomerPricingMethodID.CostPlus
+                                Case CustomerPricingMethodID.UseCarrierRate
                                     .Item("MinimumShipmentCustomerPricingMethodFactor") = 0
                                 Case Else
                                     .Item("MinimumShipmentCustomerPricingMethodFactor") = 0
@@ -587,12 +587,12 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                         End If
 
                     Else
-                        .Item("CustomerPricingMethodID") = CustomerPricingMethodID.CostPlus 'might seem weird, but in this case, the customer pricing method is identical with the carrier pricing method
+                        .Item("CustomerPricingMethodID") = CustomerPricingMethodID.UseCarrierRate 'might seem weird, but in this case, the customer pricing method is identical with the carrier pricing method
                         .Item("CustomerPricingMethodFactor") = 0
                         .Item("MinimumMarkup") = tfdecMinimumMarkup.Value
                         .Item("MaximumMarkup") = tfdecMaximumMarkup.Value
                         .Item("MinimumCharge") = 0
-                        .Item("MinimumShipmentCustomerPricingMethodID") = CustomerPricingMethodID.CostPlus
+                        .Item("MinimumShipmentCustomerPricingMethodID") = CustomerPricingMethodID.UseCarrierRate
                         .Item("MinimumShipmentCustomerPricingMethodFactor") = 0
                         .Item("MinimumShipmentFreightChargeLimit") = 0
 
@@ -601,12 +601,12 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                     ' Carrier profiles store neutral customer pricing: direct, CostPlus and every
                     ' factor and bound set to 0.
                     .Item("IsDirect") = True
-                    .Item("CustomerPricingMethodID") = CustomerPricingMethodID.CostPlus 'might seem weird, but in this case, the customer pricing method is identical with the carrier pricing method
+                    .Item("CustomerPricingMethodID") = CustomerPricingMethodID.UseCarrierRate 'might seem weird, but in this case, the customer pricing method is identical with the carrier pricing method
                     .Item("CustomerPricingMethodFactor") = 0
                     .Item("MinimumMarkup") = 0
                     .Item("MaximumMarkup") = 0
                     .Item("MinimumCharge") = 0
-                    .Item("MinimumShipmentCustomerPricingMethodID") = CustomerPricingMethodID.CostPlus 'might seem weird, but in this case, the min shipment customer pricing method is identical with the carrier pricing method
+                    .Item("MinimumShipmentCustomerPricingMethodID") = CustomerPricingMethodID.UseCarrierRate 'might seem weird, but in this case, the min shipment customer pricing method is identical with the carrier pricing method
                     .Item("MinimumShipmentCustomerPricingMethodFactor") = 0
                     .Item("MinimumShipmentFreightChargeLimit") = 0
 
@@ -780,8 +780,8 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
                     Else
                         ' No factor is entered for CostPlus, AsBilled or AsBilledDiscounted. No
                         ' markup bounds or minimum charge apply for CostPlus or FlatFactor.
-                        tfdecCustomerPricingMethodFactor.Enabled = Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.CostPlus And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.AsBilled And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.AsBilledDiscounted
-                        tfdecMinimumMarkup.Enabled = Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.CostPlus And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.FlatFactor
+                        tfdecCustomerPricingMethodFactor.Enabled = Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.UseCarrierRate And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.AsBilled And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.AsBilledDiscounted
+                        tfdecMinimumMarkup.Enabled = Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.UseCarrierRate And Not CType(cboCustomerPricingMethod.SelectedItem, ComboItem).ID = CustomerPricingMethodID.FlatFactor
                         tfdecMaximumMarkup.Enabled = tfdecMinimumMarkup.Enabled
                         tfdecMinimumCharge.Enabled = tfdecMinimumMarkup.Enabled
                     End If
@@ -1303,7 +1303,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
 
                 ' Only the first BillTo address is used.
                 For Each objDR In objDSContact.Tables("ContactAddresses").Rows
-                    If objDR("ContactAddressTypeID") = ContactAddressTypeID.BillTo Then
+                    If objDR("ContactAddressTypeID") = ContactAddressTypeID.CarrierBillTo Then
                         mobjDRRateProfileCustomer("BillToName") = objDR("Name")
                         mobjDRRateProfileCustomer("BillToStreet") = objDR("Street")
                         mobjDRRateProfileCustomer("BillToCity") = objDR("City")

@@ -56,10 +56,10 @@ Public Class frmRateProfileCustomerPricingEdit
                 Next
 
                 Select Case Nz(.Item("CustomerPricingMethodID"), 0)
-                    Case clsTFEnums.CustomerPricingMethodID.CostPercent,
-                         clsTFEnums.CustomerPricingMethodID.RevenuePercent,
-                         clsTFEnums.CustomerPricingMethodID.GrossMargin,
-                         clsTFEnums.CustomerPricingMethodID.CMGM
+                    Case clsTFEnums.CustomerPricingMethodID.CostPlusFlatFactor,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentCustomerTotal,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfGrossWhenCostPlus
                         ' Percentage methods keep the factor as a fraction in the row but show it
                         ' as a percent, so a stored 0.125 appears as 12.500.
                         Me.tfdecCustomerPricingMethodFactor.Value = 100.0 * Nz(.Item("CustomerPricingMethodFactor"), 0)
@@ -81,10 +81,10 @@ Public Class frmRateProfileCustomerPricingEdit
                 Next
 
                 Select Case Nz(.Item("MinimumShipmentCustomerPricingMethodID"), 0)
-                    Case clsTFEnums.CustomerPricingMethodID.CostPercent,
-                         clsTFEnums.CustomerPricingMethodID.RevenuePercent,
-                         clsTFEnums.CustomerPricingMethodID.GrossMargin,
-                         clsTFEnums.CustomerPricingMethodID.CMGM
+                    Case clsTFEnums.CustomerPricingMethodID.CostPlusFlatFactor,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentCustomerTotal,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfGrossWhenCostPlus
                         Me.tfdecMinimumShipmentCustomerPricingMethodFactor.Value = 100.0 * Nz(.Item("MinimumShipmentCustomerPricingMethodFactor"), 0)
                     Case Else
                         Me.tfdecMinimumShipmentCustomerPricingMethodFactor.Value = Nz(.Item("MinimumShipmentCustomerPricingMethodFactor"), 0)
@@ -210,15 +210,15 @@ Public Class frmRateProfileCustomerPricingEdit
                 .Item("CustomerPricingMethod") = CType(Me.cboCustomerPricingMethod.SelectedItem, ComboItem).Value
 
                 Select Case CType(Me.cboCustomerPricingMethod.SelectedItem, ComboItem).ID
-                    Case clsTFEnums.CustomerPricingMethodID.CostPercent,
-                         clsTFEnums.CustomerPricingMethodID.RevenuePercent,
-                         clsTFEnums.CustomerPricingMethodID.GrossMargin,
-                         clsTFEnums.CustomerPricingMethodID.CMGM
+                    Case clsTFEnums.CustomerPricingMethodID.CostPlusFlatFactor,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentCustomerTotal,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin,
+                         clsTFEnums.CustomerPricingMethodID.PercentOfGrossWhenCostPlus
                         ' Reverses the load scaling, so an entered 12.5 is stored as 0.125. The
                         ' value goes through Double before dividing, so the stored value is a
                         ' Double.
                         .Item("CustomerPricingMethodFactor") = CType(Me.tfdecCustomerPricingMethodFactor.Value, Double) / 100
-                    Case clsTFEnums.CustomerPricingMethodID.FlatRate
+                    Case clsTFEnums.CustomerPricingMethodID.FlatFactor
                         .Item("CustomerPricingMethodFactor") = Me.tfdecCustomerPricingMethodFactor.Value
                     ' Methods other than the percentage ones and FlatRate always store a factor of
                     ' 0, whatever the load step showed in the box.
@@ -240,12 +240,12 @@ Public Class frmRateProfileCustomerPricingEdit
                     .Item("MinimumShipmentCustomerPricingMethodID") = CType(Me.cboMinimumShipmentCustomerPricingMethod.SelectedItem, ComboItem).ID
                     .Item("MinimumShipmentCustomerPricingMethod") = CType(Me.cboMinimumShipmentCustomerPricingMethod.SelectedItem, ComboItem).Value
                     Select Case CType(Me.cboMinimumShipmentCustomerPricingMethod.SelectedItem, ComboItem).ID
-                        Case clsTFEnums.CustomerPricingMethodID.CostPercent,
-                             clsTFEnums.CustomerPricingMethodID.RevenuePercent,
-                             clsTFEnums.CustomerPricingMethodID.GrossMargin,
-                             clsTFEnums.CustomerPricingMethodID.CMGM
+                        Case clsTFEnums.CustomerPricingMethodID.CostPlusFlatFactor,
+                             clsTFEnums.CustomerPricingMethodID.PercentOfCurrentCustomerTotal,
+                             clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin,
+                             clsTFEnums.CustomerPricingMethodID.PercentOfGrossWhenCostPlus
                             .Item("MinimumShipmentCustomerPricingMethodFactor") = CType(Me.tfdecMinimumShipmentCustomerPricingMethodFactor.Value, Double) / 100
-                        Case clsTFEnums.CustomerPricingMethodID.FlatRate
+                        Case clsTFEnums.CustomerPricingMethodID.FlatFactor
                             .Item("MinimumShipmentCustomerPricingMethodFactor") = Me.tfdecMinimumShipmentCustomerPricingMethodFactor.Value
                         Case Else
                             .Item("MinimumShipmentCustomerPricingMethodFactor") = 0
