@@ -361,11 +361,11 @@ Public Class ctlTFContactService
 
                         If intRow = BridaLin.clsTFEnums.ServiceGuideResult.IneralLawBasedCodeProblem Then
                             txtServiceGuideTransitDays.Text = "?"
-                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.TimeOutOfBounds Then
+                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.ServiceGuideOutOfDate Then
                             txtServiceGuideTransitDays.Text = "?Date?"
                         ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.NoServeDayFound Or intRow = BridaLin.clsTFEnums.ServiceGuideResult.NoDayAfterCutoff Then
                             txtServiceGuideTransitDays.Text = "No Svc!"
-                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.Success Then
+                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.TransitTimeFound Then
                             ' On success, the cell shows the transit days, a dash, then the
                             ' direct/indirect value. Missing days show as 0.
                             txtServiceGuideTransitDays.Text = Nz(.Item("ServiceGuideTransitDays"), 0) & "-" & Nz(.Item("ServiceGuideDirectOrIndirect"))
