@@ -194,7 +194,7 @@ Public Class frmWebUser
                     chkHideCarrierNames.Checked = Nz(.Item("HideCarrierNames"), False)
                     chkAutoCalculateFreightClass.Checked = Nz(.Item("AutoCalculateFreightClass"), False)
 
-                    If CInt(Nz(.Item("PickupRequestTypeID"), 0)) = BridaLin.clsTFEnums.PickupRequestTypeID.EMailOnly Then
+                    If CInt(Nz(.Item("PickupRequestTypeID"), 0)) = BridaLin.clsTFEnums.PickupRequestTypeID.EmailToSubscriber Then
                         optPickupRequestEmail.Checked = True
                     Else
                         optPickupRequestCarrierDirect.Checked = True
@@ -504,9 +504,9 @@ Public Class frmWebUser
                 .Item("AutoCalculateFreightClass") = chkAutoCalculateFreightClass.Checked
 
                 If optPickupRequestEmail.Checked Then
-                    .Item("PickupRequestTypeID") = BridaLin.clsTFEnums.PickupRequestTypeID.EMailOnly
+                    .Item("PickupRequestTypeID") = BridaLin.clsTFEnums.PickupRequestTypeID.EmailToSubscriber
                 Else
-                    .Item("PickupRequestTypeID") = BridaLin.clsTFEnums.PickupRequestTypeID.CarrierDirect
+                    .Item("PickupRequestTypeID") = BridaLin.clsTFEnums.PickupRequestTypeID.EDispatchOrEmail
                 End If
 
                 .Item("PickupRequestEmailAddress") = txtPickupRequestEmailAddress.Text
