@@ -33,19 +33,17 @@ Public Class frmContactAgents
 
             Try
 
-                With basMain
 
-                    objContacts = DirectCast(.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
+                    objContacts = DirectCast(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
 
                     ' The ID is stored before the fetch, so it is kept even if the fetch throws.
                     mintContactID = Value
 
-                    dsContact = objContacts.GetContactAgents(.pRequestSettings, .pobjUser.CompanyID, .pobjUser.SubscriberID, 0, Value, .pobjUser.UserName)
+                    dsContact = objContacts.GetContactAgents(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, Value, basMain.pobjUser.UserName)
                     ' Rows are keyed on ContactAgentID; the Edit and Delete handlers read it back
                     ' through the item Tag.
                     tflvwContactAgents.SetDataTable(dsContact.Tables("ContactAgents"), New String() {"ContactAgentID"})
 
-                End With
 
             Catch exp As Exception
 
@@ -175,14 +173,12 @@ Public Class frmContactAgents
             If MsgBox("Are you sure you want to delete these carrier accounts?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, _
                 basMain.pstrMsgBoxTitle) = MsgBoxResult.Yes Then
 
-                With basMain
-                    objContacts = DirectCast(.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
+                    objContacts = DirectCast(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
                     ' The list reloads only when the service reports success.
-                    If objContacts.DeleteContactAgent(.pRequestSettings, .pobjUser.CompanyID, .pobjUser.SubscriberID, _
-                        intContactAgentID, .pobjUser.UserName) Then
+                    If objContacts.DeleteContactAgent(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, _
+                        intContactAgentID, basMain.pobjUser.UserName) Then
                         Me.ContactID = mintContactID
                     End If
-                End With
             End If
         Catch exp As Exception
 
