@@ -257,7 +257,7 @@ Public Class frmRateProfileCustomer
 
     End Sub
 
-    Protected Sub txtZip_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Protected Sub txtZip_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtZip.TextChanged
 
         If Populating Then
             Exit Sub
@@ -267,14 +267,14 @@ Public Class frmRateProfileCustomer
 
     End Sub
 
-    Private Sub txtZip_Enter(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtZip_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles txtZip.Enter
 
         ' Resetting on entry means only edits made during this visit trigger a lookup on leave.
         mbZipModified = False
 
     End Sub
 
-    Private Sub txtZip_Leave(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub txtZip_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtZip.Leave
 
         Dim dtbZipCodes As DataTable
 
