@@ -39,7 +39,7 @@ Public Class frmRoutingGuideRuleDetail
                 mintAgentContactID = Nz(.Item("AgentContactID"), 0)
                 ' Must run before the service match below, because this setter is what fills
                 ' cboContactService for the carrier.
-                AgentContactID = mintAgentContactID
+                ContactID = mintAgentContactID
 
                 ' Uses the field as left by the setter above, which resets it to 0 when the
                 ' contact no longer exists, so a stale carrier skips the service match.
@@ -81,7 +81,7 @@ Public Class frmRoutingGuideRuleDetail
 
     End Sub
 
-    Public Property AgentContactID() As Integer
+    Public Property ContactID() As Integer
         Get
             Return mintAgentContactID
         End Get
@@ -195,7 +195,7 @@ Public Class frmRoutingGuideRuleDetail
 
                 If Trim(txtAgentCode.Text) = "" Then
 
-                    AgentContactID = 0
+                    ContactID = 0
 
                 Else
 
@@ -216,7 +216,7 @@ Public Class frmRoutingGuideRuleDetail
 
                         ' Goes through the property so the name and service list are reloaded for
                         ' the found ID.
-                        AgentContactID = dt.Rows(0).Item("ContactID")
+                        ContactID = dt.Rows(0).Item("ContactID")
 
                     End If
 
