@@ -31,6 +31,15 @@ Public Class clsTFEnums
         MarkUpAuditProfileBillingMethodByPercentage = 8
         MarkUpNetFreightByPercentagePlusMinimumMarkup = 9
         MarkUpFreightFuelDiscountByPercentage = 10
+        CostPlusFlatFactor = 11
+        PercentOfCurrentCustomerTotal = 12
+        PercentOfCurrentGrossMargin = 13
+        PercentOfDiscountedPublishedTotal = 14
+        PercentOfGrossWhenCostPlus = 15
+        FlatFactor = 16
+        AsBilled = 17
+        AsBilledDiscounted = 18
+        TF = 19
     End Enum
 
     Enum DataImportID
@@ -65,6 +74,8 @@ Public Class clsTFEnums
         InTransit = 3
         Dropped = 4
         OutOfService = 5
+        Loaded = 7
+        Reserved = 8
     End Enum
 
     Enum EventTypeID
@@ -238,6 +249,9 @@ Public Class clsTFEnums
         NoServiceGuideAvailable = 30
         OriginPointNotServiced = 40
         DestinationPointNotServiced = 50
+        IneralLawBasedCodeProblem = 60
+        NoServeDayFound = 70
+        NoDayAfterCutoff = 80
         AnErrorOccurred = 1000
     End Enum
     Enum ServiceModeID
