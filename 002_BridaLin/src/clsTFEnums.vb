@@ -159,6 +159,7 @@ Public Class clsTFEnums
         RouteAndPayBill = 5
         RouteAndPayQuote = 6
         Audit = 7
+        Hold = 8
     End Enum
 
     Enum NotificationEventTypeID
@@ -255,6 +256,7 @@ Public Class clsTFEnums
         AnErrorOccurred = 1000
     End Enum
     Enum ServiceModeID
+        None = 0
         Air = 1
         Local = 2
         LTL = 3
