@@ -183,7 +183,7 @@ Public Class ctlTFListview
     Public Overloads Sub TFAddColumn(ByVal strColumnName As String, _
         ByVal strHeaderText As String, _
         ByVal intWidth As Integer, _
-        ByVal textalign As HorizontalAlignment, _
+        Optional ByVal textalign As HorizontalAlignment = HorizontalAlignment.Left, _
         Optional ByVal strFormat As String = "")
 
         '  Adds a column to the listview.
