@@ -262,11 +262,11 @@ Public Class ctlNewLoadWizard_Carrier
                         'Create the assign carrier cost invoice if necessary
                         If mobjDRInvoice Is Nothing Then
                             Dim strMethodOfPayment As String
-                            ' The method of payment is passed only for single shipments from port.
+                            ' The method of payment is passed only for route-type loads (as CreateCostInvoice does).
                             ' All other load types get an empty string.
-                            If mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.SingleShipmentFromPort _
-                            Or mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.SingleShipmentFromPort _
-                            Or mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.SingleShipmentFromPort Then
+                            If mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.RouteAndPayBill _
+                            Or mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.RouteAndPayQuote _
+                            Or mobjLoad.LoadDataRow("LoadTypeID") = LoadTypeID.RouteOnly Then
                                 strMethodOfPayment = mstrMethodOfPayment
                             Else
                                 strMethodOfPayment = ""
@@ -383,12 +383,12 @@ Public Class ctlNewLoadWizard_Carrier
                 .Item("DefaultAgentContactID") = intAgentContactID
                 .Item("DefaultAgentContactCode") = strAgentCode
                 .Item("DefaultAgentContactName") = strAgentName
-                ' The load status follows the saved carrier: Assigned when one is set, Assembled
+                ' The load status follows the saved carrier: Assigned when one is set, Available
                 ' when none is.
                 If intAgentContactID > 0 Then
                     .Item("LoadStatusID") = LoadStatusID.Assigned
                 Else
-                    .Item("LoadStatusID") = LoadStatusID.Assembled
+                    .Item("LoadStatusID") = LoadStatusID.Available
                 End If
             End With
 

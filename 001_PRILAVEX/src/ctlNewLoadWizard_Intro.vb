@@ -75,7 +75,7 @@ Public Class ctlNewLoadWizard_Intro
             If radDedicated.Checked Then Return BridaLin.clsTFEnums.LoadTypeID.Dedicated
             If radMixed.Checked Then Return BridaLin.clsTFEnums.LoadTypeID.Mixed
             If radRouteOnly.Checked Then Return BridaLin.clsTFEnums.LoadTypeID.RouteOnly
-            If radRouteAndPay.Checked Then Return BridaLin.clsTFEnums.LoadTypeID.RouteAndPay
+            If radRouteAndPay.Checked Then Return BridaLin.clsTFEnums.LoadTypeID.RouteAndPayBill
             ' Reached only if no button in the panel is checked.
             Throw New Exception("Selected load type not supported.")
 
@@ -97,7 +97,7 @@ Public Class ctlNewLoadWizard_Intro
                 radRouteOnly.Checked = True
                 Exit Property
             End If
-            If Value = BridaLin.clsTFEnums.LoadTypeID.RouteAndPay Then
+            If Value = BridaLin.clsTFEnums.LoadTypeID.RouteAndPayBill Then
                 radRouteAndPay.Checked = True
                 Exit Property
             End If

@@ -212,9 +212,9 @@ Public Class frmNewLoadWizard
             mstrCurrentControl <> "ctlNewLoadWizard_Finish" Then
 
                 'make sure that we can save the values for the visible control
-                If Not panControl.Controls(0).Valid Then Exit Sub
+                If Not CObj(panControl.Controls(0)).Valid Then Exit Sub
                 'save the values of the current control
-                panControl.Controls(0).SaveValues()
+                CObj(panControl.Controls(0)).SaveValues()
 
             End If
 
@@ -313,7 +313,7 @@ Public Class frmNewLoadWizard
                             If Not .Valid Then Exit Sub
                             .SaveValues()
                             'If no carrier then bypass carrier invoice screen
-                            If (mintLoadType = clsTFEnums.LoadTypeID.Internal) Or (Nz(mobjLoad.LoadDataRow("DefaultAgentContactID"), 0) = 0) Then
+                            If (mintLoadType = clsTFEnums.LoadTypeID.Dedicated) Or (Nz(mobjLoad.LoadDataRow("DefaultAgentContactID"), 0) = 0) Then
                                 strNextControl = "ctlNewLoadWizard_CustomerInvoice"
                             Else
                                 strNextControl = "ctlNewLoadWizard_CarrierInvoice"
@@ -376,13 +376,13 @@ Public Class frmNewLoadWizard
         Set(ByVal Value As Object)
             ' These forwarders are late bound to whichever step is shown. They fail if that step
             ' lacks the member.
-            panControl.Controls(0).ContactID = Value
+            CObj(panControl.Controls(0)).ContactID = Value
         End Set
     End Property
 
     Public WriteOnly Property ContactPersonID() As Object
         Set(ByVal Value As Object)
-            panControl.Controls(0).ContactPersonID = Value
+            CObj(panControl.Controls(0)).ContactPersonID = Value
         End Set
     End Property
 
@@ -424,7 +424,7 @@ Public Class frmNewLoadWizard
 
     Public WriteOnly Property Mileage() As Object
         Set(ByVal Value As Object)
-            panControl.Controls(0).Mileage = Value
+            CObj(panControl.Controls(0)).Mileage = Value
         End Set
     End Property
 
@@ -436,9 +436,9 @@ Public Class frmNewLoadWizard
             mstrCurrentControl <> "ctlNewLoadWizard_Finish" Then
 
                 'make sure that we can save the values for the visible control
-                If Not panControl.Controls(0).Valid Then Exit Sub
+                If Not CObj(panControl.Controls(0)).Valid Then Exit Sub
                 'save the values of the current control
-                panControl.Controls(0).SaveValues()
+                CObj(panControl.Controls(0)).SaveValues()
             End If
 
             'close this form and tell form to create classic load screen
