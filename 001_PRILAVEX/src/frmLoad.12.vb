@@ -93,7 +93,7 @@ Partial Public Class frmLoad
     ''' Removes one order-to-stop link. It first confirms the link exists through the stop's child
     ''' rows, then deletes it through the order's child rows.
     ''' </summary>
-    Private Sub tflvwOrderStops_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tflvwOrderStops.KeyUp
+    Private Sub tflvwOrderStops_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim intLoadOrderScreenID As Integer
         Dim intLoadStopScreenID As Integer
         Dim bFound As Boolean

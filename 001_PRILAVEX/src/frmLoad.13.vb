@@ -35,7 +35,7 @@ Partial Public Class frmLoad
             ' The description is set only when the ID matches a WorkflowStatusID value; otherwise
             ' the row keeps its old description.
             Select Case int
-                Case clsTFEnums.WorkflowStatusID.Nothing
+                Case clsTFEnums.WorkflowStatusID.None
                     mobjLoad.LoadDataRow("WorkflowStatusDescription") = ""
                 Case clsTFEnums.WorkflowStatusID.NeedsReview
                     mobjLoad.LoadDataRow("WorkflowStatusDescription") = "Needs Review"
@@ -66,7 +66,7 @@ Partial Public Class frmLoad
             Populating = True
             ' A DBNull status counts as no workflow status. Otherwise both parts are shown joined,
             ' such as "On Hold - " followed by the load status description.
-            If Nz(mobjLoad.LoadDataRow("WorkflowStatusID"), 0) = clsTFEnums.WorkflowStatusID.Nothing Then
+            If Nz(mobjLoad.LoadDataRow("WorkflowStatusID"), 0) = clsTFEnums.WorkflowStatusID.None Then
                 txtLoadStatus.Text = mobjLoad.LoadDataRow("LoadStatusDescription").ToString
             Else
                 txtLoadStatus.Text = mobjLoad.LoadDataRow("WorkflowStatusDescription").ToString & " - " & mobjLoad.LoadDataRow("LoadStatusDescription").ToString

@@ -670,10 +670,10 @@ Partial Public Class frmLoad : Inherits frmTFBase
 
         Try
             If optShowNotes.Checked Then
-                nEventCode = clsTFEnums.LoadEventType.NotesEnteredManually
+                nEventCode = clsTFEnums.EventTypeID.Note
             Else
                 'Get all events: manual and automatic
-                nEventCode = clsTFEnums.LoadEventType.NotSet
+                nEventCode = clsTFEnums.EventTypeID.Undefined
             End If
 
             objLoads = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin")), ILoads)

@@ -194,7 +194,7 @@ Partial Public Class frmLoad
             Me.LoadID = 0
 
             '--Default the BillToContactID for this brokerage load if applicable
-            If mobjLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.ltIntermodal Then
+            If mobjLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.Brokerage Then
                 If Me.iBillToContactID = 0 Then
                     Dim intBillToContactID As Integer
                     Try

@@ -383,11 +383,11 @@ Partial Public Class frmLoad
             If mobjLoad Is Nothing Then
                 lnkDispatch.Enabled = False
             Else
-                ' can always delete a dummy load 
-                If Nz(mobjLoad.LoadDataRow("LoadStatusID"), 0) = LoadStatusID.DummyLoad Then bCancel = True
-                ' Only Planning and Dispatched loads can change dispatch state. The same link
+                ' can always delete a canceled load
+                If Nz(mobjLoad.LoadDataRow("LoadStatusID"), 0) = LoadStatusID.Canceled Then bCancel = True
+                ' Only Assigned and Dispatched loads can change dispatch state. The same link
                 ' toggles between the two.
-                If Nz(mobjLoad.LoadDataRow("LoadStatusID"), 0) = LoadStatusID.Planning Then
+                If Nz(mobjLoad.LoadDataRow("LoadStatusID"), 0) = LoadStatusID.Assigned Then
                     lnkDispatch.Enabled = True
                     lnkDispatch.Text = "Dispatch"
                 ElseIf Nz(mobjLoad.LoadDataRow("LoadStatusID"), 0) = LoadStatusID.Dispatched Then
@@ -406,7 +406,7 @@ Partial Public Class frmLoad
                 .SetApplicationFunction("File.Save", Me.Modified And Not Me.IsReadOnly)
                 .SetApplicationFunction("File.Print", Not Me.AddNew)
                 .SetApplicationFunction("File.Undo", Me.Modified)
-                ' Delete needs a saved load, plus either write access or a dummy load.
+                ' Delete needs a saved load, plus either write access or a canceled load.
                 .SetApplicationFunction("File.Delete", Not Me.AddNew And (Not Me.IsReadOnly Or bCancel))
             End With
 

@@ -254,10 +254,10 @@ Partial Public Class frmLoad
 
             ''attach the re-bill notice and the weight certificate (if present)
             For Each lobjImageDR In lobjLoadData.Tables("Images").Rows
-                If Convert.ToInt32(lobjImageDR("ImageTypeID")) = BridaLin.clsTFEnums.ImageTypeID.Rebill_Notice Then
+                If Convert.ToInt32(lobjImageDR("ImageTypeID")) = BridaLin.clsTFEnums.ImageTypes.RebillNotice Then
                     lblnFoundRebillNotice = True
                     lfrmSendEmail.AddAttachmentImage(Convert.ToInt32(lobjImageDR("ImageID")), "Re-bill Notice")
-                ElseIf Convert.ToInt32(lobjImageDR("ImageTypeID")) = BridaLin.clsTFEnums.ImageTypeID.Weight_Certificate Then
+                ElseIf Convert.ToInt32(lobjImageDR("ImageTypeID")) = BridaLin.clsTFEnums.ImageTypes.WeightCertificate Then
                     lfrmSendEmail.AddAttachmentImage(Convert.ToInt32(lobjImageDR("ImageID")), "Weight Certificate")
                 End If
             Next
@@ -466,17 +466,17 @@ Partial Public Class frmLoad
                     End If
                 End With
 
-                ''set open Charge Invoice statuses to "Quote" if this is a re-Bill
+                ''set open Charge Invoice statuses to "Quote" if this is a Route and Pay/Quote load
                 lblnChanged = False
                 For Each lobjInvoiceDR In mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows
                     If lobjInvoiceDR("LoadInvoiceType") = "Charge" Then
-                        ' The rule works both ways. On a re-bill load, open Charge invoices become
+                        ' The rule works both ways. On a Route and Pay/Quote load, open Charge invoices become
                         ' Quote. On any other load type, Charge invoices in Quote go back to Open,
                         ' even ones that were Quote before the type changed.
-                        If Nz(mobjLoad.LoadDataRow("LoadTypeID"), 0) = BridaLin.clsTFEnums.LoadTypeID.RebillNotice And Nz(lobjInvoiceDR("InvoiceStatus")) = "Open" Then
+                        If Nz(mobjLoad.LoadDataRow("LoadTypeID"), 0) = BridaLin.clsTFEnums.LoadTypeID.RouteAndPayQuote And Nz(lobjInvoiceDR("InvoiceStatus")) = "Open" Then
                             lblnChanged = True
                             lobjInvoiceDR("InvoiceStatus") = "Quote"
-                        ElseIf Nz(mobjLoad.LoadDataRow("LoadTypeID"), 0) <> BridaLin.clsTFEnums.LoadTypeID.RebillNotice And Nz(lobjInvoiceDR("InvoiceStatus")) = "Quote" Then
+                        ElseIf Nz(mobjLoad.LoadDataRow("LoadTypeID"), 0) <> BridaLin.clsTFEnums.LoadTypeID.RouteAndPayQuote And Nz(lobjInvoiceDR("InvoiceStatus")) = "Quote" Then
                             lblnChanged = True
                             lobjInvoiceDR("InvoiceStatus") = "Open"
                         End If

@@ -82,6 +82,7 @@ Partial Public Class frmLoad
     Private mintLoadInvoiceScreenID As Integer
     ' 120712
     Private mbShowRouterForm As Boolean
+    Private iBillToContactID As Integer
     ''' <summary>
     ''' These are public fields, not properties, so setting one from outside runs no code on this
     ''' form. Each starts False until a caller assigns it.

@@ -416,10 +416,7 @@ Public Class frmLoadAssign
             strStatus = Nz(drDriver("DriverStatusDescription"))
 
             'check status
-            If intStatusID = BridaLin.clsTFEnums.DriverStatusID.LimitedDrive Or
-                intStatusID = BridaLin.clsTFEnums.DriverStatusID.Suspended Or
-                intStatusID = BridaLin.clsTFEnums.DriverStatusID.Rehab Or
-                intStatusID = BridaLin.clsTFEnums.DriverStatusID.TimeOff Then
+            If intStatusID = BridaLin.clsTFEnums.DriverStatusID.Unavailable Then
                 ' DefaultButton2 makes No the default, so pressing Enter does not confirm.
                 ' Answering No leaves without assigning.
                 If MsgBox("Driver's status is currently '" & strStatus & "'. Are you sure you want to continue?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
@@ -454,7 +451,7 @@ Public Class frmLoadAssign
             If tflvwLoadStops.CheckedItems.Count = 0 Then Throw New Exception("Please check at least one stop to assign a driver.")
 
             frmTemp = New frmDriverSearch
-            frmTemp.SetStatus(BridaLin.clsTFEnums.DriverStatusID.Active)
+            frmTemp.SetStatus(BridaLin.clsTFEnums.DriverStatusID.Available)
 
             ' Set only when a quick-add driver number matched nothing. The typed text is then
             ' reused as the search's last name and the box is cleared.
@@ -562,10 +559,7 @@ Public Class frmLoadAssign
             strStatus = Nz(dr("EquipmentStatusDescription"))
 
             'check status
-            If intStatusID = BridaLin.clsTFEnums.EquipmentStatusID.Maintenance Or
-                intStatusID = BridaLin.clsTFEnums.EquipmentStatusID.InRepair Or
-                intStatusID = BridaLin.clsTFEnums.EquipmentStatusID.RedTagged Or
-                intStatusID = BridaLin.clsTFEnums.EquipmentStatusID.Stolen Then
+            If intStatusID = BridaLin.clsTFEnums.EquipmentStatusID.OutOfService Then
                 If MsgBox("Equipment's status is currently '" & strStatus & "'. Are you sure you want to continue?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
             End If
 
@@ -611,7 +605,7 @@ Public Class frmLoadAssign
             If tflvwLoadStops.CheckedItems.Count = 0 Then Throw New Exception("Please check at least one stop to assign equipment.")
 
             frmTemp = New frmEquipmentSearch
-            frmTemp.SetStatus(BridaLin.clsTFEnums.EquipmentStatusID.Active)
+            frmTemp.SetStatus(BridaLin.clsTFEnums.EquipmentStatusID.Available)
             frmTemp.Search()
             frmTemp.ReturnForm = Me
             If frmTemp.ShowDialog(Me) = DialogResult.OK Then

@@ -299,7 +299,6 @@ Public Class frmLoadRateComparison
 
     Private Sub DisplayContactServiceCharges()
 
-        Dim objListViewSorter As clsListViewSorter
         Dim drContactService As DataRow
         Dim drContactServiceCharges() As DataRow
 
@@ -337,7 +336,6 @@ Public Class frmLoadRateComparison
 
     Private Sub SetupColumnHeaders(ByVal strListview As String)
 
-        Dim objListViewSorter As clsListViewSorter
 
         Select Case strListview
 

@@ -540,7 +540,7 @@ Public Class frmPrintBOL
 
                 ' Tender bol.
                 objBillOfLadingTenderResult = objBillOfLading.TenderBillOfLading( _
-                    BridaLin.ClientObjects.clsBillOfLading.BillOfLadingTenderMethod.EDispatch, _
+                    BridaLin.ClientObjects.clsBillOfLading.BillOfLadingTenderMethod.WebService, _
                     "", basMain.pobjUser.EmailAddress, "", boolVoid)
 
                 ' Check for error.
@@ -590,7 +590,7 @@ Public Class frmPrintBOL
 
                 ' Send request to remote server. 
                 objBillOfLadingTenderResult = objBillOfLading.TenderBillOfLading( _
-                    BridaLin.ClientObjects.clsBillOfLading.BillOfLadingTenderMethod.LTL, _
+                    BridaLin.ClientObjects.clsBillOfLading.BillOfLadingTenderMethod.Email, _
                     strNotificationEmailAddress, basMain.pobjUser.EmailAddress, "", boolVoid)
                 ' The LTL result is not checked here.
                 MsgBox("Thank you. Your pickup request has been sent.")
