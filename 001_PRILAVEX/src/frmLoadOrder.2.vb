@@ -522,7 +522,7 @@ Partial Public Class frmLoadOrder
                 ' source.
                 If Me.AddNew Then
                     With mobjDRLoadOrder
-                        .Item("OrderSourceTypeID") = OrderSourceTypeID.ManualEntry
+                        .Item("OrderSourceTypeID") = OrderSourceTypeID.SystemIntegration
                         .Item("OrderSourceDescription") = "Manual entry"
                     End With
                 End If

@@ -240,10 +240,10 @@ Partial Public Class frmLoadOrder
             mobjLoad.GetDeletedRecords()
             mobjLoad.LoadDataSet.AcceptChanges()
 
-            If mobjLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.LoadTypeID_ThirdParty Then
+            If mobjLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.Brokerage Then
                 strMethodOfPayment = "3P"
                 ' For third-party loads, billing uses the user's preference for that load type,
-                ' keyed as "K" plus the ID, e.g. "K3". The order's own contacts are not used.
+                ' keyed as "K" plus the ID, e.g. "K1". The order's own contacts are not used.
                 intBillAsContactID = CType(pobjUser.LoadTypePreferences("K" & mobjLoad.LoadDataRow("LoadTypeID")), BridaLin.ClientObjects.clsUserLoadTypePreference).BillAsContactID
             Else
                 strMethodOfPayment = Nz(mobjDRLoadOrder("MethodOfPayment"))
@@ -336,9 +336,9 @@ Partial Public Class frmLoadOrder
 
             ' Exactly one side of the toggle must be Canceled. Any other pair of statuses is
             ' refused.
-            If intOldLoadOrderStatusID = BridaLin.clsTFEnums.LoadOrderStatus.LoadOrderStatus_Canceled Then
+            If intOldLoadOrderStatusID = BridaLin.clsTFEnums.LoadOrderStatusID.Canceled Then
                 bNewCanceled = True
-            ElseIf intNewLoadOrderStatusID = BridaLin.clsTFEnums.LoadOrderStatus.LoadOrderStatus_Canceled Then
+            ElseIf intNewLoadOrderStatusID = BridaLin.clsTFEnums.LoadOrderStatusID.Canceled Then
                 bNewCanceled = False
             Else
                 Throw New System.Exception("Old or new status must be canceled to toggle canceled status.")

@@ -339,12 +339,12 @@ Partial Public Class frmLoadOrder
         End Try
     End Sub
     Private Sub lnkToggleLoadOrderCanceled_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkToggleLoadOrderCanceled.LinkClicked
-        ' A cancelled order goes back to Unrouted, and any other status goes to Cancelled. The
+        ' A canceled order goes back to Available, and any other status goes to Canceled. The
         ' screen reloads only when the toggle reports success.
-        If CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)) = ENLoadOrderStatus.Cancelled Then
-            If ToggleLoadOrderCanceled(CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)), ENLoadOrderStatus.Unrouted) Then SetLoadOrder(mintLoadOrderID, False)
+        If CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)) = BridaLin.clsTFEnums.LoadOrderStatusID.Canceled Then
+            If ToggleLoadOrderCanceled(CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)), BridaLin.clsTFEnums.LoadOrderStatusID.Available) Then SetLoadOrder(mintLoadOrderID, False)
         Else
-            If ToggleLoadOrderCanceled(CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)), ENLoadOrderStatus.Cancelled) Then SetLoadOrder(mintLoadOrderID, False)
+            If ToggleLoadOrderCanceled(CInt(Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0)), BridaLin.clsTFEnums.LoadOrderStatusID.Canceled) Then SetLoadOrder(mintLoadOrderID, False)
         End If
     End Sub
     Private Sub tabItems_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabItems.SelectedIndexChanged

@@ -760,7 +760,7 @@ Public Class frmLoadOrderDownload
                 intLoadOrderScreenID = .Item("LoadOrderScreenID")
                 .Item("LoadID") = objDRLoad("LoadID")
                 .Item("LoadOrderID") = 0
-                .Item("OrderSourceTypeID") = clsTFEnums.OrderSourceTypeID.Downloaded
+                .Item("OrderSourceTypeID") = clsTFEnums.OrderSourceTypeID.SystemIntegration
                 .Item("OrderSourceDescription") = "Downloaded Order " & Nz(mobjDROrderShipping("OrderNumber"))
                 .Item("EquipmentTypeID") = pobjUser.DefaultEquipmentTypeID
                 .Item("OrderContactID") = mintShipperContactID

@@ -98,7 +98,7 @@ Public Class frmLoadOrderImport
 
             'OK, now assign Order values from the info from FreightMaster
             drOrder("SystemOfMeasurement") = "English"
-            drOrder("OrderSourceTypeID") = clsTFEnums.OrderSourceTypeID.FromFreightMaster
+            drOrder("OrderSourceTypeID") = clsTFEnums.OrderSourceTypeID.SystemIntegration
             drOrder("OrderSourceDescription") = "From FreightMaster"
 
             drOrder("OrderContactID") = dtContact.Rows(0).Item("ContactID")
