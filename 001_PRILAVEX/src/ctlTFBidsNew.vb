@@ -1118,7 +1118,7 @@ Public Class ctlTFBidsNew
                      dsBidItems.Tables("LoadOrderItems").Rows.Add(mobjLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Find(intScreenID).ItemArray)
                   Next intScreenID
                End If
-               Dim dsReturned As DataSet = objBO.SendConnectBids(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, dsBids, dsBidItems, mbShowDetailedAddressInfo, mbAllowOnlineBidSubmission, pobjUser.UserName)
+               objBO.SendConnectBids(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, dsBids, dsBidItems, mbShowDetailedAddressInfo, mbAllowOnlineBidSubmission, pobjUser.UserName)
             End If
          Catch objEx As Exception
             Call ShowErrorMsg(objEx, False)

@@ -194,7 +194,7 @@ Partial Public Class frmQuote
                                 Case "CustomerOrderStatusID"
                                     ' The copy always starts in New status, whatever the
                                     ' original's status was.
-                                    drCopy(dcCopy.ColumnName) = BridaLin.clsTFEnums.CustomerOrderStatusID.NewStatus
+                                    drCopy(dcCopy.ColumnName) = BridaLin.clsTFEnums.CustomerOrderStatusID.New
                             End Select
                         Next
                     Next

@@ -98,7 +98,7 @@ Partial Public Class frmQuote
 
                     ' Truckload is preselected only if the lookup returns it. Otherwise no service
                     ' mode is selected.
-                    If drwResult("ServiceModeID") = BridaLin.clsTFEnums.ServiceModeID.TRUCKLOAD Then
+                    If drwResult("ServiceModeID") = BridaLin.clsTFEnums.ServiceModeID.FTL Then
                         cboRequestedServiceMode.SelectedItem = cmbiSM
                     End If
                 Next

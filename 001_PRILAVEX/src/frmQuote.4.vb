@@ -423,9 +423,9 @@ Partial Public Class frmQuote
                 .Item("FollowUpNotes") = Me.txtFollowUpNotes.Text
                 .Item("RateComments") = Trim(Me.txtRateComments.Text)
 
-                ' No service mode selection is stored as smidNone.
+                ' No service mode selection is stored as None.
                 If Me.cboRequestedServiceMode.SelectedItem Is Nothing Then
-                    .Item("RequestedServiceModeID") = ServiceModeID.smidNone
+                    .Item("RequestedServiceModeID") = ServiceModeID.None
                 Else
                     .Item("RequestedServiceModeID") = DirectCast(Me.cboRequestedServiceMode.SelectedItem, ComboItem).ID
                 End If

@@ -355,7 +355,7 @@ Partial Public Class frmQuote
 
         Try
             If Populating Then Exit Sub
-            If mobjQuote IsNot Nothing AndAlso Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.MASent Then
+            If mobjQuote IsNot Nothing AndAlso Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Canceled Then
                 bIsMA = True
             End If
 

@@ -132,7 +132,7 @@ Partial Public Class frmQuote
             'customerorderstatus 3 (Assigned) should only be editable by the system when quote is applied to a load
             'customerorderstatus 5 (Canceled) can be set with the Cancel launchpad
             'so if quote status is 3 or 5 disable the user from editing
-            If CInt(Nz(drQuote("CustomerOrderStatusID"), 0)) = clsTFEnums.CustomerOrderStatusID.Assigned Or CInt(Nz(drQuote("CustomerOrderStatusID"), 0)) = clsTFEnums.CustomerOrderStatusID.Cancelled Then
+            If CInt(Nz(drQuote("CustomerOrderStatusID"), 0)) = clsTFEnums.CustomerOrderStatusID.Load Or CInt(Nz(drQuote("CustomerOrderStatusID"), 0)) = clsTFEnums.CustomerOrderStatusID.Canceled Then
                 mbCanEditCustomerOrderStatus = False
                 txtCustomerOrderStatusDescription.Visible = True
                 txtCustomerOrderStatusDescription.Text = drQuote("CustomerOrderStatusDescription").ToString
@@ -360,7 +360,7 @@ Partial Public Class frmQuote
             datRateExpirationDate.IntValue = Nz(drQuote("RateExpirationDateTimeInt"), 0)
 
             'change label and display the followupnotes or cancel reason depending on quote status
-            If Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Cancelled Then
+            If Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Canceled Then
                 lblFollowUpNotes.Text = "Cancel Reason:"
                 txtFollowUpNotes.Text = drQuote("CancelReason").ToString
             Else
@@ -371,7 +371,7 @@ Partial Public Class frmQuote
             txtRateComments.Text = Nz(drQuote("RateComments"))
 
             'instructions, notes
-            If Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Cancelled Then
+            If Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Canceled Then
                 lnkCancelOrder.Text = "Re-Open Quote"
             ElseIf Nz(mobjQuote.QuoteDataRow("LoadID"), 0) = 0 Then
                 lnkCancelOrder.Text = "Cancel Quote"

@@ -494,7 +494,7 @@ Public Class frmQuoteSearch
         Dim iDateDiff As Integer
         Try
             ' hours between local time and UTC
-            Dim iInterval As Integer = DateInterval.Hour
+            Dim iInterval As DateInterval = DateInterval.Hour
             ' Hours from local time to UTC, passed to ApplyFilters as the last argument. At UTC-5
             ' this is 5; east of UTC it is negative.
             iDateDiff = CInt(DateDiff(iInterval, Now, Now.ToUniversalTime))
@@ -582,10 +582,10 @@ Public Class frmQuoteSearch
                                     ' A fresh four-element array, so the one-element array read
                                     ' from the combo is left untouched.
                                     ReDim arrValue(3)
-                                    arrValue(0) = clsTFEnums.CustomerOrderStatusID.Ordered
-                                    arrValue(1) = clsTFEnums.CustomerOrderStatusID.Dispatched
-                                    arrValue(2) = clsTFEnums.CustomerOrderStatusID.Delivered
-                                    arrValue(3) = clsTFEnums.CustomerOrderStatusID.Invoiced
+                                    arrValue(0) = clsTFEnums.CustomerOrderStatusID.New
+                                    arrValue(1) = clsTFEnums.CustomerOrderStatusID.Open
+                                    arrValue(2) = clsTFEnums.CustomerOrderStatusID.Submitted
+                                    arrValue(3) = clsTFEnums.CustomerOrderStatusID.Hold
 
                                     .Value = arrValue
                                 End If
