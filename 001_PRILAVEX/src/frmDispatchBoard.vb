@@ -339,7 +339,7 @@ Public Class frmDispatchBoard
                 objFilter.QueryFilterCategory = ""
                 objFilter.ColumnName = "LoadTypeID"
                 objFilter.Operator = "="
-                objFilter.Value = New Object() {BridaLin.clsTFEnums.LoadTypeID.Brokered}
+                objFilter.Value = New Object() {BridaLin.clsTFEnums.LoadTypeID.Brokerage}
                 objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 arrFilters.Add(objFilter)
             End If
@@ -1274,7 +1274,7 @@ Public Class frmDispatchBoard
             End If
 
             intLoadID = mtflvwActiveListView.GetItem(CStr(mtflvwActiveListView.SelectedItems(0).Tag)).Item("LoadID")
-            objLoad = New BridaLin.ClientObjects.clsLoad(pRequestSettings, pobjRemotingHelper.ObjectActivator, pobjUser.UserInfo)
+            objLoad = New BridaLin.ClientObjects.clsLoad(pRequestSettings, pobjRemotingHelper.ObjectActivator, pobjUser.UserInfo, False, False)
             objLoad.LoadID = intLoadID
 
             ' The stop kind comes from the menu caption. Any caption other than the two below
@@ -1306,7 +1306,7 @@ Public Class frmDispatchBoard
                 Dim strInformationMsg As String = ""
                 ' The dialog edits objLoad, and nothing is stored until SaveLoad succeeds. Only
                 ' then is the row refreshed.
-                If objLoad.SaveLoad(, , , strErrorMsg, strInformationMsg) Then
+                If objLoad.SaveLoad(True, True, True, strErrorMsg, strInformationMsg, True) Then
                     Call RefreshLoadRow(mtflvwActiveListView.SelectedItems(0))
                 End If
             End If
@@ -1338,7 +1338,7 @@ Public Class frmDispatchBoard
             End If
 
             intLoadID = mtflvwActiveListView.GetItem(CStr(mtflvwActiveListView.SelectedItems(0).Tag)).Item("LoadID")
-            objLoad = New BridaLin.ClientObjects.clsLoad(pRequestSettings, pobjRemotingHelper.ObjectActivator, pobjUser.UserInfo)
+            objLoad = New BridaLin.ClientObjects.clsLoad(pRequestSettings, pobjRemotingHelper.ObjectActivator, pobjUser.UserInfo, False, False)
             objLoad.LoadID = intLoadID
 
             ' A BOL is produced against the single carrier freight bill. Zero or several stop
@@ -1359,7 +1359,7 @@ Public Class frmDispatchBoard
                 Dim strErrorMsg As String = ""
                 Dim strInformationMsg As String = ""
                 ' Changes made through objLoad are persisted only by this SaveLoad call.
-                If objLoad.SaveLoad(, , , strErrorMsg, strInformationMsg) Then
+                If objLoad.SaveLoad(True, True, True, strErrorMsg, strInformationMsg, True) Then
                     Call RefreshLoadRow(mtflvwActiveListView.SelectedItems(0))
                 End If
             End If

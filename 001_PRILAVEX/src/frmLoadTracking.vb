@@ -361,7 +361,7 @@ Public Class frmLoadTracking
             objData = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILookups,BridaLin")), BridaLin.ILookups).GetLoadStatuses(pRequestSettings)
             For Each objRow In objData.Tables(0).Rows
                 ' Canceled and Deleted statuses get no button. A missing LoadStatusID counts as 0.
-                If Nz(objRow("LoadStatusID"), 0) <> clsTFEnums.LoadStatusID.Canceled And Nz(objRow("LoadStatusID"), 0) <> clsTFEnums.LoadStatusID.Deleted Then
+                If Nz(objRow("LoadStatusID"), 0) <> clsTFEnums.LoadStatusID.Canceled And Nz(objRow("LoadStatusID"), 0) <> clsTFEnums.LoadStatusID.LostOrReturned Then
                     objButtonRadioButton = New RadioButton
                     objButtonRadioButton.BackColor = SystemColors.Window
                     objButtonRadioButton.Location = New Point(intTop, 0)
@@ -1218,20 +1218,20 @@ Public Class frmLoadTracking
             If mmnuPrintDeliveryNotification IsNot Nothing Then mmnuPrintDeliveryNotification.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And intStatusID = clsTFEnums.LoadStatusID.Delivered)
             If mmnuMarkAsDelivered IsNot Nothing Then mmnuMarkAsDelivered.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And intStatusID <> clsTFEnums.LoadStatusID.Available And intStatusID <> clsTFEnums.LoadStatusID.Canceled And intStatusID <> clsTFEnums.LoadStatusID.Delivered)
             If mmnuDispatchLoad IsNot Nothing Then
-                ' Dispatch is offered for Assigned or OnHold loads. The caption changes to
-                ' "Un-Dispatch" for OnHold, but DispatchLoad does not read it.
-                mmnuDispatchLoad.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.OnHold))
-                If intStatusID = clsTFEnums.LoadStatusID.OnHold Then
+                ' Dispatch is offered for Assigned or Dispatched loads. The caption changes to
+                ' "Un-Dispatch" for Dispatched, but DispatchLoad does not read it.
+                mmnuDispatchLoad.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.Dispatched))
+                If intStatusID = clsTFEnums.LoadStatusID.Dispatched Then
                     mmnuDispatchLoad.Text = "Un-Dispatch"
                 Else
                     mmnuDispatchLoad.Text = "Dispatch"
                 End If
             End If
-            If mmnuPickupLoad IsNot Nothing Then mmnuPickupLoad.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.OnHold))
+            If mmnuPickupLoad IsNot Nothing Then mmnuPickupLoad.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.Dispatched))
             If mmnuEditPickupOrDropoff IsNot Nothing Then
-                mmnuEditPickupOrDropoff.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.OnHold Or intStatusID = clsTFEnums.LoadStatusID.Dispatched))
+                mmnuEditPickupOrDropoff.Visible = (mtypItemType = basFormUtilities.ListviewItemType.Load And CanEditLoad And (intStatusID = clsTFEnums.LoadStatusID.Assigned Or intStatusID = clsTFEnums.LoadStatusID.Dispatched))
                 ' This caption decides which stop EditPickupOrDropoff edits. Assigned gives the
-                ' pickup stop, and OnHold or Dispatched gives the delivery stop.
+                ' pickup stop, and Dispatched gives the delivery stop.
                 If intStatusID = clsTFEnums.LoadStatusID.Assigned Then
                     mmnuEditPickupOrDropoff.Text = "Edit/Schedule Pickup"
                 Else
