@@ -315,7 +315,7 @@ Partial Public Class frmShipmentRouter
 
             chkGetCarrierRates.Checked = bShowCarrierRates
             ' Service loads always start with customer rates off, whatever the saved setting says.
-            If mobjLoad.LoadDataSet.Tables(0).Rows(0)("LoadTypeID") = clsTFEnums.LoadTypeID.Service Then  ' 4 = loadtypeid.service
+            If mobjLoad.LoadDataSet.Tables(0).Rows(0)("LoadTypeID") = clsTFEnums.LoadTypeID.RouteOnly Then  ' 4 = loadtypeid.service
                 chkGetCustomerRates.Checked = False
             Else
                 chkGetCustomerRates.Checked = bShowCustomerRates

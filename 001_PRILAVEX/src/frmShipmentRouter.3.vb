@@ -450,7 +450,7 @@ Partial Public Class frmShipmentRouter
                 ' Without a load, only the profile combo follows the checkbox, and the other
                 ' customer-rate controls keep their current state.
                 cboCustomerRateProfile.Enabled = chkGetCustomerRates.Checked
-            ElseIf mobjLoad.LoadDataSet.Tables(0).Rows(0)("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.Warehouse Then
+            ElseIf mobjLoad.LoadDataSet.Tables(0).Rows(0)("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.RouteOnly Then
                 chkGetCustomerRates.Enabled = False
                 cboCustomerRateProfile.Enabled = False
                 txtCustomerContactCode.Enabled = False

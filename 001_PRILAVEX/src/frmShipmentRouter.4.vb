@@ -528,14 +528,14 @@ Partial Public Class frmShipmentRouter
                 drCurrentStopDataRow("EquipmentTypeDescription") = strSelectedEquipmentTypeDescription
             Next iIndex
 
-            If mtypRouteScreenMode = RouteScreenMode.CreateQuoteFromLE Then
+            If mtypRouteScreenMode = RouteScreenMode.Quote Then
                 Me.mobjQuote.QuoteDataRow("EquipmentTypeID") = intSelectedEquipmentTypeID
                 Me.mobjQuote.QuoteDataRow("EquipmentTypeDescription") = strSelectedEquipmentTypeDescription
             End If
 
             Me.mobjDRCostLoadInvoice("BillableMileage") = Me.tfdecBillableMileage.Value
 
-            If mtypRouteScreenMode = RouteScreenMode.CreateQuoteFromLE Then
+            If mtypRouteScreenMode = RouteScreenMode.Quote Then
 
                 Me.mobjQuote.QuoteDataRow("Mileage") = Me.tfdecBillableMileage.Value
 
