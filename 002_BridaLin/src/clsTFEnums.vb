@@ -90,6 +90,7 @@ Public Class clsTFEnums
         DeliveryNotificationSent = 18
         RateShopPerformed = 19
         DispatchCanceled = 20
+        BillOfLadingFaxedOrEmailed = 21
     End Enum
 
     Enum ImageResourceType
@@ -100,6 +101,7 @@ Public Class clsTFEnums
         TFConnectUserUpload = 1
         WebPortalUserUpload = 2
         AutomatedJob = 3
+        ImageServer = 4
     End Enum
     Enum ImageTypes
         BillOfLading = 1
