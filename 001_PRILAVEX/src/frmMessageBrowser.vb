@@ -389,7 +389,7 @@ Public Class frmMessageBrowser
             objMessage.MarkMessageAsRead(pRequestSettings, pobjUser.SubscriberID, pobjUser.CompanyID, pobjUser.UserName, intMessageID)
 
             Select Case intPayloadTypeID
-                Case ptTFMessagePayloadType.Bids
+                Case IMessageServer.PayloadType.BIDREQUEST
 
                     dtsContext = objBidServer.GetBid(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, -1)
                     dtsContext = MergeMessagePayloadIntoBlankDataset(dtsMessage, dtsContext)
@@ -401,7 +401,7 @@ Public Class frmMessageBrowser
                         .SetBidDataSet(dtsContext)
                         .ShowDialog(pfrmMDIMain)
                     End With
-                Case ptTFMessagePayloadType.Contacts
+                Case IMessageServer.PayloadType.CONTACT
 
                     dtsContext = objContactServer.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, -1, True)
 
@@ -417,7 +417,7 @@ Public Class frmMessageBrowser
                         .ShowDialog(pfrmMDIMain)
                     End With
 
-                Case ptTFMessagePayloadType.Notes
+                Case IMessageServer.PayloadType.SYSTEMNOTIFICATION
 
                     frmCurrent = New frmMessageNote
                     With DirectCast(frmCurrent, frmMessageNote)
@@ -605,7 +605,7 @@ Public Class frmMessageBrowser
             Next
 
             Select Case intMessagePayloadType
-                Case ptTFMessagePayloadType.Bids
+                Case IMessageServer.PayloadType.BIDREQUEST
                     Dim frmBid As Form
                     'Make sure that the contact exists.
 
@@ -670,7 +670,7 @@ Public Class frmMessageBrowser
                         Next
                     End If
 
-                    objBid.SaveQuote(True)
+                    objBid.SaveQuote(True, "", "", False, False)
                     frmBid = New frmQuote
                     With DirectCast(frmBid, frmQuote)
                         .MdiParent = pfrmMDIMain
@@ -682,7 +682,7 @@ Public Class frmMessageBrowser
                         End If
                     End With
 
-                Case ptTFMessagePayloadType.Contacts
+                Case IMessageServer.PayloadType.CONTACT
                     Dim frmCurrent As Form
                     Dim dtsContext As DataSet
 
@@ -697,7 +697,7 @@ Public Class frmMessageBrowser
                         .Show()
                     End With
 
-                Case ptTFMessagePayloadType.Notes
+                Case IMessageServer.PayloadType.SYSTEMNOTIFICATION
 
                 Case Else
                     Throw New Exception("There is not a message acceptor configured for this message type.")

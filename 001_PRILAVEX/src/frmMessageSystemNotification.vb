@@ -205,7 +205,7 @@ Public Class frmMessageSystemNotification
                                     pobjUser.CompanyID, _
                                     pobjUser.SubscriberID, _
                                     dsRecipients, _
-                                    BridaLin.IMessageServer.eMessageType.SystemMessaging, _
+                                    BridaLin.IMessageServer.PayloadType.SYSTEMNOTIFICATION, _
                                     dsDataToSend, _
                                     "This is a system notification message", _
                                     pobjUser.UserName)
