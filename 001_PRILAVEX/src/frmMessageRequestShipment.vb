@@ -26,7 +26,7 @@ Public Class frmMessageRequestShipment
 
             MyBase.TFInitializeForm()
 
-            txtFrom.Text = pobjUser.DefaultFenvaLixor & "\" & pobjUser.UserName
+            txtFrom.Text = pobjUser.DefaultTFConnector & "\" & pobjUser.UserName
 
             mobjDTAgents = New DataTable
             Dim objDCPK(0) As DataColumn
@@ -261,14 +261,14 @@ Public Class frmMessageRequestShipment
 
             Dim objIMessageServer As BridaLin.IMessageServer
             Dim objIContacts As BridaLin.IContacts
-            Dim objIFenvaLixors As BridaLin.IFenvaLixors
+            Dim objIFenvaLixors As BridaLin.ITFConnectors
             Dim objISystemUtilities As BridaLin.ISystemUtilities
             Dim objILoads As BridaLin.ILoads
             Dim objDR As DataRow
 
             objIMessageServer = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IMessageServer,BridaLin"))
             objIContacts = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin"))
-            objIFenvaLixors = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IFenvaLixors,BridaLin"))
+            objIFenvaLixors = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ITFConnectors,BridaLin"))
             objILoads = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin"))
             objISystemUtilities = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin"))
 
@@ -324,7 +324,7 @@ Public Class frmMessageRequestShipment
                 strAgentCode = Trim(Mid(strFenvaLixor, 1, InStr(strFenvaLixor, "\") - 1))
                 strGroup = Trim(Mid(strFenvaLixor, InStr(strFenvaLixor, "\") + 1))
 
-                objDTNew = objIFenvaLixors.GetFenvaLixor(pRequestSettings, strAgentCode).Tables(0)
+                objDTNew = objIFenvaLixors.GetTFConnector(pRequestSettings, strAgentCode).Tables(0)
                 ' A throw here stops the whole send before SaveLoad. Note events already added for
                 ' earlier recipients remain.
                 If objDTNew.Rows.Count = 0 Then
@@ -333,7 +333,7 @@ Public Class frmMessageRequestShipment
                 intCompanyID = objDTNew.Rows(0)("CompanyID")
                 intSubscriberID = objDTNew.Rows(0)("SubscriberID")
 
-                objDTNew = objIFenvaLixors.GetFenvaLixorContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, strAgentCode).Tables(0)
+                objDTNew = objIFenvaLixors.GetTFConnectorContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, strAgentCode).Tables(0)
                 ' Rows(0) throws if the agent has no contact under the user's company.
                 intContactID = objDTNew.Rows(0)("ContactID")
 
@@ -484,10 +484,10 @@ Public Class frmMessageRequestShipment
 
                     ' The bill-to is filled only when the user has a default FenvaLixor whose
                     ' contact ID is not 0. Rows(0) throws if that FenvaLixor has no contact.
-                    If pobjUser.DefaultFenvaLixor <> "" Then
+                    If pobjUser.DefaultTFConnector <> "" Then
                         Dim intToContactID As Integer
 
-                        intToContactID = objIFenvaLixors.GetFenvaLixorContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, pobjUser.DefaultFenvaLixor).Tables(0).Rows(0)("ContactID")
+                        intToContactID = objIFenvaLixors.GetTFConnectorContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, pobjUser.DefaultTFConnector).Tables(0).Rows(0)("ContactID")
                         If intToContactID <> 0 Then
                             objDR = objIContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intToContactID, False).Tables(0).Rows(0)
                             With objDR

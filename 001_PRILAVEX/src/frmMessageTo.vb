@@ -182,7 +182,7 @@ Partial Public Class frmMessageTo : Inherits frmTFBase
 			objRecipient.ContactCode = strContactCode
 			objRecipient.ContactName = strContactName
 			objRecipient.ContactID = intContactID
-			objRecipient.TFConnector = CStr(dr("TFConnector"))
+			objRecipient.FenvaLixor = CStr(dr("TFConnector"))
 			objRecipient.CompanyID = CInt(dr("CompanyID"))
 			objRecipient.SubscriberID = CInt(dr("SubscriberID"))
 			objRecipient.SubscriberUserName = ""
