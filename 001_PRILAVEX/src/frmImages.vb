@@ -614,7 +614,7 @@ Public Class frmImages
 
 			Cursor.Current = Cursors.WaitCursor
 
-			If DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), BridaLin.ISystemUtilities).CheckWebForNewImages(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Me.mstrObjectType, Me.mintObjectID, ImageSourceType.ImageServer, pobjUser.UserName) Then
+			If DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), BridaLin.ISystemUtilities).CheckWebForNewImages(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Me.mstrObjectType, Me.mintObjectID, clsTFEnums.ImageSourceTypes.ImageServer, pobjUser.UserName) Then
 				SetObject(mstrObjectType, mintObjectID)
 
 			End If
@@ -639,7 +639,7 @@ Public Class frmImages
 
         Else
 
-            If DirectCast(cboImageType.SelectedItem, ComboItem).ID = ImageTypes.ShipperPacket Then
+            If DirectCast(cboImageType.SelectedItem, ComboItem).ID = clsTFEnums.ImageTypes.CarrierPacket Then
                 Me.mlngMaxFileSize = MAXFILESIZE_CARRIERPACKET
             Else
                 Me.mlngMaxFileSize = MAXFILESIZE

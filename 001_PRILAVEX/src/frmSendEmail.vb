@@ -696,11 +696,11 @@ Public Class frmSendEmail
                     objLoads.SaveLoadEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintLoadID, 0, 0, 17, ConvertDateToInteger(Now), Now.ToShortTimeString, 0, "", "", "", "", "", Trim(txtEmailTo.Text) & ": " & mstrEventComments, pobjUser.UserName)
                 End If
             ElseIf EmailMethod = eEmailMethod.BillOfLadingEmail Then
-                objLoads.SaveLoadEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintLoadID, 0, 0, LoadEventTypeEnum.BillOfLadingFaxedOrEmailed, ConvertDateToInteger(Date.Today), Date.Now.ToShortTimeString, 0, "", "", "", "", "", "BOL sent to " & txtEmailTo.Text, pobjUser.UserName)
+                objLoads.SaveLoadEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintLoadID, 0, 0, clsTFEnums.EventTypeID.BillOfLadingFaxedOrEmailed, ConvertDateToInteger(Date.Today), Date.Now.ToShortTimeString, 0, "", "", "", "", "", "BOL sent to " & txtEmailTo.Text, pobjUser.UserName)
             ElseIf EmailMethod = eEmailMethod.RebillNotificationEmail Then
                 ' Re-bill notices are saved with the same event type as a bill of lading and are
                 ' told apart only by the comment text.
-                objLoads.SaveLoadEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintLoadID, 0, 0, LoadEventTypeEnum.BillOfLadingFaxedOrEmailed, ConvertDateToInteger(Date.Today), Date.Now.ToShortTimeString, 0, "", "", "", "", "", "Re-bill notice sent to " & txtEmailTo.Text, pobjUser.UserName)
+                objLoads.SaveLoadEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintLoadID, 0, 0, clsTFEnums.EventTypeID.BillOfLadingFaxedOrEmailed, ConvertDateToInteger(Date.Today), Date.Now.ToShortTimeString, 0, "", "", "", "", "", "Re-bill notice sent to " & txtEmailTo.Text, pobjUser.UserName)
             End If
 
             ' Reached only when the send, the log and any load event all succeeded. Setting
