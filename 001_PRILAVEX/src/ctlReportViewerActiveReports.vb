@@ -208,7 +208,7 @@ Public Class ctlReportViewerActiveReports
                 If Not frmParent Is Nothing Then
                     ' frmParent is typed as Form, so ARViewer is resolved late at run time. A form
                     ' without that member throws here.
-                    Dim v As Viewer = frmParent.ARViewer
+                    Dim v As Viewer = CObj(frmParent).ARViewer
                     v.Document = DocReport
                     v.ReportViewer.Zoom = -1  'Sets the AutoFit Zoom, since this is a new report
                 Else
