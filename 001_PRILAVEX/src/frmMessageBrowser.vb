@@ -334,7 +334,7 @@ Public Class frmMessageBrowser
 
         Try
             objMessage = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IMessageServer,BridaLin"))
-            dtsMessage = objMessage.GetMessage(pRequestSettings, pobjUser.SubscriberLoginID, pobjUser.CompanyID, intMessageID)
+            dtsMessage = objMessage.GetMessage(pRequestSettings, pobjUser.SubscriberID, pobjUser.CompanyID, intMessageID)
             strPayload = dtsMessage.Tables("MessagePayload").Rows(0).Item("Payload")
 
             sr = New System.IO.StringReader(strPayload)
