@@ -265,7 +265,7 @@ Partial Public Class frmMileageCalculator
                     End If
                 Next objItem
             End If
-            ReDim arrZips(alZips.Count)
+            ReDim arrZips(alZips.Count - 1)
             intIndex = 0
             For Each strZip In alZips
                 arrZips(intIndex) = strZip
