@@ -1,0 +1,804 @@
+' Stand-in for the product's business-object server: its answers. Every contract alike, a call is
+' answered from the store by the method's name and its parameters' names (see README.md):
+' Get/Find/Search... return the rows that match the arguments, Save... merges or stores and returns
+' the ID, Delete... removes; login and sessions (IConnection) and filter sessions have their own.
+Imports System.Reflection
+Imports System.Text.RegularExpressions
+
+Public Class clsAnswers
+
+    ''' <summary>An argument of a call: its parameter's name, that name less its type prefix, and its value.</summary>
+    Private Class clsArg
+        Public ParamName As String
+        Public Name As String
+        Public Value As Object
+    End Class
+
+    ''' <summary>What a method works on: its verb, the rest of its name, its tables, and the fixed
+    ''' column values and argument renames of its map line.</summary>
+    Private Class clsPlan
+        Public Verb As String = ""
+        Public Noun As String = ""
+        Public Tables As New List(Of DataTable)
+        Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+    End Class
+
+    Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
+        {"Get", "Get"}, {"Find", "Get"}, {"Search", "Get"}, {"List", "Get"}, {"Lookup", "Get"}, {"Check", "Get"}, {"Is", "Get"}, {"Return", "Get"},
+        {"Save", "Save"}, {"Update", "Save"}, {"Insert", "Save"}, {"Add", "Save"}, {"Create", "Save"}, {"Set", "Save"}, {"Store", "Save"},
+        {"Mark", "Save"}, {"Assign", "Save"}, {"Change", "Save"}, {"Toggle", "Save"}, {"Record", "Save"}, {"Log", "Save"},
+        {"Delete", "Delete"}, {"Remove", "Delete"}}
+
+    Private ReadOnly mobjStore As clsStore
+    Private ReadOnly mstrURL As String
+
+    Public Sub New(ByVal objStore As clsStore, ByVal strURL As String)
+        mobjStore = objStore
+        mstrURL = strURL
+    End Sub
+
+    Public Function Answer(ByVal objMethod As MethodInfo, ByVal objValues() As Object) As Object
+        SyncLock mobjStore
+            Try
+                Return AnswerCall(objMethod, ArgsOf(objMethod, objValues))
+            Catch
+                mobjStore.Data.RejectChanges()
+                Throw
+            End Try
+        End SyncLock
+    End Function
+
+    Private Function AnswerCall(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Select Case objMethod.DeclaringType.Name & "." & objMethod.Name
+            Case "IConnection.Login" : Return Login(objArgs)
+            Case "IConnection.GetSubscriberApplicationSettings" : Return SubscriberApplicationSettings(objArgs)
+            Case "IConnection.CheckServer" : Return 1
+            Case "IConnection.CheckSession" : Return CheckSession(objArgs)
+            Case "IConnection.Logout" : Return Logout(objArgs)
+            Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
+        End Select
+        Dim objPlan As clsPlan = PlanOf(objMethod)
+        For Each objArg As clsArg In objArgs
+            If objPlan.Renames.ContainsKey(objArg.Name) Then objArg.Name = objPlan.Renames(objArg.Name)
+        Next
+        Select Case objPlan.Verb
+            Case "Get" : Return Shape(objMethod, objPlan, Query(objPlan, objArgs, objMethod.Name.StartsWith("Find") OrElse objMethod.Name.StartsWith("Search")))
+            Case "Save" : Return Save(objMethod, objPlan, objArgs)
+            Case "Delete" : Return Delete(objMethod, objPlan, objArgs)
+        End Select
+        Return Shape(objMethod, objPlan, Nothing)
+    End Function
+
+#Region "Names"
+
+    Private Shared Function ArgsOf(ByVal objMethod As MethodInfo, ByVal objValues() As Object) As List(Of clsArg)
+        Dim objArgs As New List(Of clsArg)
+        Dim objParams() As ParameterInfo = objMethod.GetParameters
+        For intIndex As Integer = 0 To objParams.Length - 1
+            Dim strName As String = objParams(intIndex).Name
+            Dim intAt As Integer = 0
+            Do While intAt < strName.Length - 1 AndAlso Char.IsLower(strName(intAt))
+                intAt += 1
+            Loop
+            objArgs.Add(New clsArg With {.ParamName = strName, .Name = strName.Substring(intAt), .Value = If(intIndex < objValues.Length, objValues(intIndex), Nothing)})
+        Next
+        Return objArgs
+    End Function
+
+    Private Shared Function Arg(ByVal objArgs As List(Of clsArg), ByVal strName As String) As Object
+        For Each objArg As clsArg In objArgs
+            If objArg.Name = strName Then Return objArg.Value
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The verb and tables of a method: from its map line "Contract.Method = [Verb:] Table1,Table2
+    ''' [; Column=Value, Argument>Column]", else from its name (GetUserRolesByID: UserRoles; a Get
+    ''' may also use the last words of its name, GetUnreadMessages: Messages).
+    ''' </summary>
+    Private Function PlanOf(ByVal objMethod As MethodInfo) As clsPlan
+        Dim objPlan As New clsPlan
+        Dim strName As String = objMethod.Name
+        For Each objVerb As KeyValuePair(Of String, String) In mstrVerbs
+            If strName.StartsWith(objVerb.Key, StringComparison.Ordinal) AndAlso (strName.Length = objVerb.Key.Length OrElse Char.IsUpper(strName(objVerb.Key.Length)) OrElse strName(objVerb.Key.Length) = "_"c) Then
+                objPlan.Verb = objVerb.Value
+                objPlan.Noun = strName.Substring(objVerb.Key.Length).TrimStart("_"c)
+                Exit For
+            End If
+        Next
+        Dim strLine As String = mobjStore.MapEntry(objMethod.DeclaringType.Name & "." & strName)
+        If strLine IsNot Nothing Then
+            Dim strParts() As String = strLine.Split(";"c)
+            Dim strTables As String = strParts(0)
+            If strTables.Contains(":") Then
+                objPlan.Verb = strTables.Split(":"c)(0).Trim
+                strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
+            End If
+            For Each strTable As String In strTables.Split(","c)
+                If mobjStore.Data.Tables.Contains(strTable.Trim) Then objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+            Next
+            For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
+                If strPair.Contains(">") Then
+                    objPlan.Renames(strPair.Split(">"c)(0).Trim) = strPair.Split(">"c)(1).Trim
+                ElseIf strPair.Contains("=") Then
+                    objPlan.Fixed(strPair.Split("="c)(0).Trim) = strPair.Split("="c)(1).Trim
+                End If
+            Next
+            Return objPlan
+        End If
+        Dim strNoun As String = Regex.Replace(objPlan.Noun, "_.*$", "")
+        strNoun = Regex.Replace(strNoun, "^(.+?)(By|For|To|From|With)(?=[A-Z]|$).*$", "$1")
+        Dim objWords As MatchCollection = Regex.Matches(strNoun, "[A-Z]+(?=[A-Z][a-z])|[A-Z]*[a-z]+[0-9]*|[A-Z]+[0-9]*|[0-9]+")
+        For Each objWord As Match In objWords
+            Dim objTable As DataTable = mobjStore.FindTable(strNoun.Substring(objWord.Index))
+            If objTable IsNot Nothing Then
+                objPlan.Tables.Add(objTable)
+                Exit For
+            End If
+            If objPlan.Verb <> "Get" Then Exit For
+        Next
+        Return objPlan
+    End Function
+
+#End Region
+
+#Region "Values"
+
+    Private Shared Function IsScalar(ByVal objValue As Object) As Boolean
+        Return objValue IsNot Nothing AndAlso (TypeOf objValue Is String OrElse TypeOf objValue Is Decimal OrElse TypeOf objValue Is Date OrElse objValue.GetType.IsPrimitive)
+    End Function
+
+    Private Shared Function IsNumber(ByVal objValue As Object) As Boolean
+        Select Case Type.GetTypeCode(If(objValue Is Nothing, GetType(Object), objValue.GetType))
+            Case TypeCode.Byte, TypeCode.Int16, TypeCode.Int32, TypeCode.Int64, TypeCode.Decimal, TypeCode.Double, TypeCode.Single
+                Return True
+        End Select
+        Return False
+    End Function
+
+    ''' <summary>An argument that asks for nothing: Nothing, "", 0, -1, False, no date, an empty array.</summary>
+    Private Shared Function IsEmpty(ByVal objValue As Object) As Boolean
+        If objValue Is Nothing OrElse IsDBNull(objValue) Then Return True
+        If TypeOf objValue Is String Then Return CStr(objValue).Trim = ""
+        If TypeOf objValue Is Boolean Then Return Not CBool(objValue)
+        If TypeOf objValue Is Date Then Return CDate(objValue) = Date.MinValue
+        If IsNumber(objValue) Then Return CDec(objValue) = 0 OrElse CDec(objValue) = -1
+        If TypeOf objValue Is Array Then Return CType(objValue, Array).Length = 0
+        Return False
+    End Function
+
+    ''' <summary>A key that asks for a new record: none, 0 or below.</summary>
+    Private Shared Function IsNewID(ByVal objValue As Object) As Boolean
+        Return objValue Is Nothing OrElse IsDBNull(objValue) OrElse (IsNumber(objValue) AndAlso CDec(objValue) <= 0)
+    End Function
+
+    ''' <summary>Compares a cell (empty read as its type's default) with a value, as numbers, dates,
+    ''' true/false or text, whichever both can be.</summary>
+    Private Shared Function CompareCell(ByVal objCell As Object, ByVal objValue As Object, ByVal objType As Type) As Integer
+        If objCell Is Nothing OrElse IsDBNull(objCell) Then objCell = If(objType Is GetType(String) OrElse Not objType.IsValueType, "", Activator.CreateInstance(objType))
+        Try
+            If TypeOf objCell Is Date OrElse TypeOf objValue Is Date Then Return Date.Compare(CDate(objCell), CDate(objValue))
+            If TypeOf objCell Is Boolean OrElse TypeOf objValue Is Boolean Then Return CBool(objCell).CompareTo(CBool(objValue))
+            If IsNumber(objCell) OrElse IsNumber(objValue) Then Return Decimal.Compare(Convert.ToDecimal(objCell), Convert.ToDecimal(objValue))
+        Catch
+        End Try
+        Return String.Compare(Convert.ToString(objCell).Trim, Convert.ToString(objValue).Trim, True)
+    End Function
+
+    ''' <summary>Text as a search asks for it: from its start, or as a pattern where it has * or %.</summary>
+    Private Shared Function TextMatches(ByVal objCell As Object, ByVal strValue As String) As Boolean
+        Dim strCell As String = If(IsDBNull(objCell), "", CStr(objCell)).ToLower
+        strValue = strValue.Trim.ToLower.Replace("%", "*")
+        If strValue.Contains("*") Then Return strCell Like strValue
+        Return strCell.StartsWith(strValue)
+    End Function
+
+    Private Shared Function FilterMatches(ByVal objCell As Object, ByVal objType As Type, ByVal objFilter As BridaLin.clsQueryFilter) As Boolean
+        Dim objValues() As Object = If(objFilter.Value, New Object() {})
+        If objValues.Length = 0 Then Return True
+        Select Case UCase(Trim(objFilter.Operator))
+            Case "", "=", "IN" : Return objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
+            Case "!=", "<>", "NOT IN" : Return Not objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
+            Case ">" : Return CompareCell(objCell, objValues(0), objType) > 0
+            Case ">=" : Return CompareCell(objCell, objValues(0), objType) >= 0
+            Case "<" : Return CompareCell(objCell, objValues(0), objType) < 0
+            Case "<=" : Return CompareCell(objCell, objValues(0), objType) <= 0
+            Case "BETWEEN" : Return CompareCell(objCell, objValues(0), objType) >= 0 AndAlso CompareCell(objCell, objValues(objValues.Length - 1), objType) <= 0
+            Case "LIKE" : Return TextMatches(objCell, Convert.ToString(objValues(0)))
+            Case "NOT LIKE" : Return Not TextMatches(objCell, Convert.ToString(objValues(0)))
+        End Select
+        Return True
+    End Function
+
+    Private Shared Sub SetValue(ByVal objRow As DataRow, ByVal strColumn As String, ByVal objValue As Object)
+        Try
+            Dim objColumn As DataColumn = objRow.Table.Columns(strColumn)
+            If objColumn.Expression <> "" Then Exit Sub
+            objRow(objColumn) = If(objValue Is Nothing OrElse IsDBNull(objValue), DBNull.Value, Convert.ChangeType(objValue, objColumn.DataType))
+        Catch
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Get"
+
+    ''' <summary>
+    ''' The tests a row of objTable must pass for these arguments: equal to each non-empty argument
+    ''' whose name is a column (from the start, for a search), XOnly = True, XFrom/XTo ranges, lists,
+    ''' an argument that is a column of the table a key column points at, the filters of a filter
+    ''' session, and the fixed values of the map line.
+    ''' </summary>
+    Private Function Filters(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg), ByVal objFixed As Dictionary(Of String, String), ByVal bSearch As Boolean) As List(Of Func(Of DataRow, Boolean))
+        Dim objFilters As New List(Of Func(Of DataRow, Boolean))
+        For Each objArg As clsArg In objArgs
+            Dim objValue As Object = objArg.Value
+            Dim strName As String = objArg.Name
+            If IsEmpty(objValue) OrElse Not (IsScalar(objValue) OrElse TypeOf objValue Is Array) OrElse TypeOf objValue Is Byte() Then Continue For
+            If strName = "FilterSessionID" Then
+                objFilters.AddRange(SessionFilters(objTable, objValue))
+            ElseIf TypeOf objValue Is Array Then
+                Dim strColumn As String = If(strName.EndsWith("s"), strName.Substring(0, strName.Length - 1), strName)
+                Dim objList() As Object = CType(objValue, Array).Cast(Of Object).ToArray
+                If objTable.Columns.Contains(strColumn) Then
+                    Dim objType As Type = objTable.Columns(strColumn).DataType
+                    objFilters.Add(Function(r) objList.Any(Function(v) CompareCell(r(strColumn), v, objType) = 0))
+                End If
+            ElseIf objTable.Columns.Contains(strName) Then
+                Dim objType As Type = objTable.Columns(strName).DataType
+                If bSearch AndAlso TypeOf objValue Is String Then
+                    objFilters.Add(Function(r) TextMatches(r(strName), CStr(objValue)))
+                Else
+                    objFilters.Add(Function(r) CompareCell(r(strName), objValue, objType) = 0)
+                End If
+            ElseIf strName.EndsWith("Only") AndAlso objTable.Columns.Contains(strName.Substring(0, strName.Length - 4)) Then
+                Dim strColumn As String = strName.Substring(0, strName.Length - 4)
+                objFilters.Add(Function(r) CompareCell(r(strColumn), True, GetType(Boolean)) = 0)
+            ElseIf strName.EndsWith("From") AndAlso objTable.Columns.Contains(strName.Substring(0, strName.Length - 4)) Then
+                Dim strColumn As String = strName.Substring(0, strName.Length - 4)
+                Dim objType As Type = objTable.Columns(strColumn).DataType
+                objFilters.Add(Function(r) CompareCell(r(strColumn), objValue, objType) >= 0)
+            ElseIf strName.EndsWith("To") AndAlso objTable.Columns.Contains(strName.Substring(0, strName.Length - 2)) Then
+                Dim strColumn As String = strName.Substring(0, strName.Length - 2)
+                Dim objType As Type = objTable.Columns(strColumn).DataType
+                objFilters.Add(Function(r) CompareCell(r(strColumn), objValue, objType) <= 0)
+            Else
+                For Each objKey As DataColumn In objTable.Columns
+                    Dim objParent As DataTable = If(objKey.ColumnName.EndsWith("ID"), mobjStore.TableWithKey(objKey.ColumnName), Nothing)
+                    If objParent Is Nothing OrElse objParent Is objTable OrElse Not objParent.Columns.Contains(strName) Then Continue For
+                    Dim strKey As String = objKey.ColumnName
+                    Dim objType As Type = objParent.Columns(strName).DataType
+                    objFilters.Add(Function(r)
+                                       Dim objFound As DataRow = If(IsDBNull(r(strKey)), Nothing, objParent.Rows.Find(r(strKey)))
+                                       Return objFound IsNot Nothing AndAlso CompareCell(objFound(strName), objValue, objType) = 0
+                                   End Function)
+                    Exit For
+                Next
+            End If
+        Next
+        If objFixed IsNot Nothing Then
+            For Each objPair As KeyValuePair(Of String, String) In objFixed
+                If Not objTable.Columns.Contains(objPair.Key) Then Continue For
+                Dim strColumn As String = objPair.Key
+                Dim strValue As String = objPair.Value
+                Dim objType As Type = objTable.Columns(strColumn).DataType
+                objFilters.Add(Function(r) CompareCell(r(strColumn), strValue, objType) = 0)
+            Next
+        End If
+        Return objFilters
+    End Function
+
+    ''' <summary>The company, subscriber and clsQueryFilter tests kept by IFilterSessions.ApplyFilters.</summary>
+    Private Function SessionFilters(ByVal objTable As DataTable, ByVal objSessionID As Object) As List(Of Func(Of DataRow, Boolean))
+        Dim objFilters As New List(Of Func(Of DataRow, Boolean))
+        Dim objSession As DataRow = mobjStore.Data.Tables("FilterSessions").Rows.Find(objSessionID)
+        If objSession Is Nothing Then Return objFilters
+        For Each strColumn As String In {"CompanyID", "SubscriberID"}
+            Dim objValue As Object = objSession(strColumn)
+            If IsEmpty(objValue) OrElse Not objTable.Columns.Contains(strColumn) Then Continue For
+            Dim strName As String = strColumn
+            objFilters.Add(Function(r) CompareCell(r(strName), objValue, GetType(Integer)) = 0)
+        Next
+        For Each objRow As DataRow In mobjStore.Data.Tables("FilterSessionFilters").Select("FilterSessionID = " & CLng(objSessionID), "Sequence")
+            Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(CStr(objRow("FilterXML")))
+            Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
+            If Not objTable.Columns.Contains(strColumn) Then Continue For
+            Dim objType As Type = objTable.Columns(strColumn).DataType
+            objFilters.Add(Function(r) FilterMatches(r(strColumn), objType, objFilter))
+        Next
+        Return objFilters
+    End Function
+
+    ''' <summary>
+    ''' The rows of the plan's tables that pass the filters. A later table keeps only the rows that
+    ''' carry the ID of a row chosen in an earlier one. A key argument of 0 or -1 of the first table
+    ''' asks for a new record: every table comes back empty.
+    ''' </summary>
+    Private Function Query(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal bSearch As Boolean) As DataSet
+        Dim objResult As New DataSet
+        Dim bNew As Boolean = False
+        If objPlan.Tables.Count > 0 AndAlso clsStore.IDColumn(objPlan.Tables(0)) IsNot Nothing Then
+            Dim objKey As Object = Arg(objArgs, clsStore.IDColumn(objPlan.Tables(0)).ColumnName)
+            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1)
+        End If
+        Dim objChosen As New Dictionary(Of String, HashSet(Of String))
+        For Each objTable As DataTable In objPlan.Tables
+            Dim objOut As DataTable = objTable.Clone
+            Dim objID As DataColumn = clsStore.IDColumn(objTable)
+            If Not bNew Then
+                Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, bSearch)
+                For Each objPair As KeyValuePair(Of String, HashSet(Of String)) In objChosen
+                    If Not objTable.Columns.Contains(objPair.Key) OrElse (objID IsNot Nothing AndAlso objID.ColumnName = objPair.Key) Then Continue For
+                    Dim strColumn As String = objPair.Key
+                    Dim objKeys As HashSet(Of String) = objPair.Value
+                    objFilters.Add(Function(r) objKeys.Contains(r(strColumn).ToString))
+                Next
+                For Each objRow As DataRow In objTable.Rows
+                    If objFilters.All(Function(f) f(objRow)) Then objOut.ImportRow(objRow)
+                Next
+            End If
+            If objID IsNot Nothing AndAlso Not objChosen.ContainsKey(objID.ColumnName) Then
+                objChosen(objID.ColumnName) = New HashSet(Of String)(objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objID.ColumnName).ToString))
+            End If
+            If Not objResult.Tables.Contains(objOut.TableName) Then objResult.Tables.Add(objOut)
+        Next
+        Present(objResult)
+        Return objResult
+    End Function
+
+    ''' <summary>
+    ''' Readies rows for the client: an empty column named like a key column's table's column is
+    ''' filled from that table (CompanyID gives CompanyName, BillToContactID gives BillToContactCode
+    ''' from Contacts.ContactCode); XScreenID takes the value of XID and becomes the key where the
+    ''' table has one; the store's relations between the tables come along.
+    ''' </summary>
+    Private Sub Present(ByVal objDS As DataSet)
+        For Each objOut As DataTable In objDS.Tables
+            For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).ToArray
+                If Not objColumn.ColumnName.EndsWith("ID") Then Continue For
+                For Each objParent As DataTable In mobjStore.Data.Tables
+                    If objParent.PrimaryKey.Length <> 1 Then Continue For
+                    Dim strKey As String = objParent.PrimaryKey(0).ColumnName
+                    If strKey.Length < 4 OrElse Not objColumn.ColumnName.EndsWith(strKey) Then Continue For
+                    Dim strPrefix As String = objColumn.ColumnName.Substring(0, objColumn.ColumnName.Length - strKey.Length)
+                    If objParent.TableName = objOut.TableName AndAlso strPrefix = "" Then Continue For
+                    For Each objParentColumn As DataColumn In objParent.Columns
+                        Dim strTarget As String = strPrefix & objParentColumn.ColumnName
+                        If objParentColumn.ColumnName = strKey OrElse Not objParentColumn.ColumnName.StartsWith(strKey.Substring(0, strKey.Length - 2)) OrElse Not objOut.Columns.Contains(strTarget) Then Continue For
+                        For Each objRow As DataRow In objOut.Rows
+                            If Not IsDBNull(objRow(strTarget)) OrElse IsDBNull(objRow(objColumn)) Then Continue For
+                            Dim objFound As DataRow = Nothing
+                            Try
+                                objFound = objParent.Rows.Find(objRow(objColumn))
+                            Catch
+                            End Try
+                            If objFound IsNot Nothing Then SetValue(objRow, strTarget, objFound(objParentColumn))
+                        Next
+                    Next
+                Next
+            Next
+            For Each objColumn As DataColumn In objOut.Columns
+                Dim strID As String = Regex.Replace(objColumn.ColumnName, "ScreenID$", "ID")
+                If strID = objColumn.ColumnName OrElse Not objOut.Columns.Contains(strID) Then Continue For
+                For Each objRow As DataRow In objOut.Rows
+                    If Not IsDBNull(objRow(strID)) Then SetValue(objRow, objColumn.ColumnName, objRow(strID))
+                Next
+            Next
+            Dim objID As DataColumn = clsStore.IDColumn(objOut)
+            If objID IsNot Nothing AndAlso objOut.Columns.Contains(Regex.Replace(objID.ColumnName, "ID$", "ScreenID")) Then
+                Try
+                    objOut.PrimaryKey = {objOut.Columns(Regex.Replace(objID.ColumnName, "ID$", "ScreenID"))}
+                    objID.AllowDBNull = True
+                Catch
+                End Try
+            End If
+        Next
+        For Each objRelation As DataRelation In mobjStore.Data.Relations
+            If Not (objDS.Tables.Contains(objRelation.ParentTable.TableName) AndAlso objDS.Tables.Contains(objRelation.ChildTable.TableName)) Then Continue For
+            Try
+                objDS.Relations.Add(objRelation.RelationName,
+                    objRelation.ParentColumns.Select(Function(c) objDS.Tables(objRelation.ParentTable.TableName).Columns(c.ColumnName)).ToArray,
+                    objRelation.ChildColumns.Select(Function(c) objDS.Tables(objRelation.ChildTable.TableName).Columns(c.ColumnName)).ToArray, False)
+            Catch
+            End Try
+        Next
+        objDS.AcceptChanges()
+    End Sub
+
+    ''' <summary>
+    ''' The answer in the form of the method's return type: the DataSet, its first table, whether it
+    ''' has rows, the value of the column the method names (GetNextCheckNumber: NextCheckNumber) or
+    ''' the row's ID, a list; GetNew/GetUnique...ID gives the next ID of the table keyed by it.
+    ''' </summary>
+    Private Function Shape(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objDS As DataSet) As Object
+        Dim objType As Type = objMethod.ReturnType
+        Dim bRows As Boolean = objDS IsNot Nothing
+        If objDS Is Nothing Then
+            objDS = New DataSet
+            For Each objTable As DataTable In objPlan.Tables
+                objDS.Tables.Add(objTable.Clone)
+            Next
+            Present(objDS)
+        End If
+        If objDS.Tables.Count = 0 Then objDS.Tables.Add(If(objPlan.Noun = "", objMethod.Name, objPlan.Noun))
+        Dim objFirst As DataTable = objDS.Tables(0)
+        Dim objRow As DataRow = If(objFirst.Rows.Count > 0, objFirst.Rows(0), Nothing)
+        Dim objID As DataColumn = clsStore.IDColumn(objFirst)
+        If objType Is GetType(Void) Then Return Nothing
+        If objType Is GetType(DataSet) Then Return objDS
+        If objType Is GetType(DataTable) Then Return objFirst
+        If objType Is GetType(Boolean) Then Return If(bRows, objRow IsNot Nothing Xor objMethod.Name.Contains("Unique"), True)
+        If objType Is GetType(Byte()) Then
+            Dim objBytes As DataColumn = objFirst.Columns.Cast(Of DataColumn).FirstOrDefault(Function(c) c.DataType Is GetType(Byte()))
+            Return If(objRow Is Nothing OrElse objBytes Is Nothing OrElse IsDBNull(objRow(objBytes)), New Byte() {}, objRow(objBytes))
+        End If
+        If objType.IsArray Then
+            Dim strColumn As String = If(objFirst.Columns.Contains(objPlan.Noun), objPlan.Noun, If(objID IsNot Nothing, objID.ColumnName, ""))
+            Dim objList As New ArrayList
+            If strColumn <> "" AndAlso GetType(IConvertible).IsAssignableFrom(objType.GetElementType) Then
+                For Each objListRow As DataRow In objFirst.Rows
+                    If Not IsDBNull(objListRow(strColumn)) Then objList.Add(Convert.ChangeType(objListRow(strColumn), objType.GetElementType))
+                Next
+            End If
+            Return objList.ToArray(objType.GetElementType)
+        End If
+        Dim objValue As Object = Nothing
+        Dim objNew As Match = Regex.Match(objPlan.Noun, "^(New|Next|Unique)(\w+ID)$")
+        If objNew.Success AndAlso IsNumber(Activator.CreateInstance(objType)) Then
+            Dim objKeyed As DataTable = mobjStore.TableWithKey(objNew.Groups(2).Value)
+            objValue = If(objKeyed Is Nothing, 0, mobjStore.NextID(objKeyed))
+        ElseIf objRow IsNot Nothing AndAlso objFirst.Columns.Contains(objPlan.Noun) Then
+            objValue = objRow(objPlan.Noun)
+        ElseIf objRow IsNot Nothing AndAlso objID IsNot Nothing AndAlso objType IsNot GetType(String) Then
+            objValue = objRow(objID)
+        End If
+        If objType Is GetType(String) Then Return If(objValue Is Nothing OrElse IsDBNull(objValue), "", CStr(objValue))
+        If objType.IsValueType Then
+            If objValue Is Nothing OrElse IsDBNull(objValue) Then Return Activator.CreateInstance(objType)
+            Return Convert.ChangeType(objValue, objType)
+        End If
+        Return Nothing
+    End Function
+
+#End Region
+
+#Region "Save and Delete"
+
+    ''' <summary>
+    ''' Merges the DataSet arguments, or, with fixed values in the map line, sets them on the rows
+    ''' the arguments select, or stores one row of the first table from the scalar arguments; removes
+    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID.
+    ''' </summary>
+    Private Function Save(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Object
+        Dim lngID As Long = 0
+        Dim objSaved As DataSet = Nothing
+        For Each objArg As clsArg In objArgs
+            If TypeOf objArg.Value Is DataSet Then
+                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan)
+                If objSaved Is Nothing Then
+                    objSaved = CType(objArg.Value, DataSet)
+                    lngID = lngSavedID
+                End If
+            End If
+        Next
+        If objSaved Is Nothing AndAlso objPlan.Tables.Count > 0 Then
+            If objPlan.Fixed.Count > 0 Then
+                Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objPlan.Tables(0), objArgs, Nothing, False)
+                If objFilters.Count > 0 Then
+                    For Each objRow As DataRow In objPlan.Tables(0).Rows
+                        If Not objFilters.All(Function(f) f(objRow)) Then Continue For
+                        For Each objPair As KeyValuePair(Of String, String) In objPlan.Fixed
+                            If objRow.Table.Columns.Contains(objPair.Key) Then SetValue(objRow, objPair.Key, objPair.Value)
+                        Next
+                    Next
+                End If
+            Else
+                lngID = SaveRow(objPlan.Tables(0), objArgs)
+            End If
+        End If
+        For Each objArg As clsArg In objArgs
+            If objArg.Name.StartsWith("Delete") AndAlso TypeOf objArg.Value Is Array Then DeleteIDs(objMethod, objArg)
+        Next
+        mobjStore.Persist()
+        Dim objType As Type = objMethod.ReturnType
+        If objType Is GetType(DataSet) Then Return objSaved
+        If objType Is GetType(Boolean) Then Return True
+        If objType Is GetType(String) Then Return lngID.ToString
+        If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
+    ''' CreatedBy/ModifiedBy only): the row with the given key, or a new one with the next ID.
+    ''' </summary>
+    Private Function SaveRow(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg)) As Long
+        Dim objValues As New Dictionary(Of String, Object)
+        For Each objArg As clsArg In objArgs
+            If IsScalar(objArg.Value) AndAlso objArg.Name <> "UserName" AndAlso objTable.Columns.Contains(objArg.Name) Then objValues(objArg.Name) = objArg.Value
+        Next
+        Dim objID As DataColumn = clsStore.IDColumn(objTable)
+        Dim objRow As DataRow = Nothing
+        If objID IsNot Nothing AndAlso objValues.ContainsKey(objID.ColumnName) AndAlso IsNewID(objValues(objID.ColumnName)) Then
+            objValues.Remove(objID.ColumnName)
+        ElseIf objTable.PrimaryKey.Length > 0 AndAlso objTable.PrimaryKey.All(Function(c) objValues.ContainsKey(c.ColumnName)) Then
+            objRow = objTable.Rows.Find(objTable.PrimaryKey.Select(Function(c) objValues(c.ColumnName)).ToArray)
+        End If
+        Dim bNew As Boolean = objRow Is Nothing
+        If bNew Then
+            objRow = objTable.NewRow
+            If objID IsNot Nothing AndAlso Not objValues.ContainsKey(objID.ColumnName) Then SetValue(objRow, objID.ColumnName, mobjStore.NextID(objTable))
+        End If
+        For Each objPair As KeyValuePair(Of String, Object) In objValues
+            SetValue(objRow, objPair.Key, objPair.Value)
+        Next
+        Dim objUser As Object = Arg(objArgs, "UserName")
+        For Each strColumn As String In {"ModifiedBy", "LastModifiedBy", "UpdatedBy", If(bNew, "CreatedBy", "")}
+            If objUser IsNot Nothing AndAlso objTable.Columns.Contains(strColumn) Then SetValue(objRow, strColumn, objUser)
+        Next
+        If bNew Then objTable.Rows.Add(objRow)
+        Return If(objID Is Nothing OrElse IsDBNull(objRow(objID)), 0, CLng(objRow(objID)))
+    End Function
+
+    ''' <summary>
+    ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
+    ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
+    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed.
+    ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
+    ''' </summary>
+    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan) As Long
+        objDS.EnforceConstraints = False
+        For Each objTable As DataTable In objDS.Tables
+            If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
+                Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
+                For Each objColumn As DataColumn In objTable.Columns
+                    objNew.Columns.Add(objColumn.ColumnName, objColumn.DataType)
+                Next
+                objNew.PrimaryKey = objTable.PrimaryKey.Select(Function(c) objNew.Columns(If(objNew.Columns.Contains(Regex.Replace(c.ColumnName, "ScreenID$", "ID")), Regex.Replace(c.ColumnName, "ScreenID$", "ID"), c.ColumnName))).ToArray
+            End If
+            Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
+            For Each objColumn As DataColumn In objTable.Columns
+                If Not objStored.Columns.Contains(objColumn.ColumnName) Then objStored.Columns.Add(objColumn.ColumnName, objColumn.DataType)
+            Next
+        Next
+        For Each objTable As DataTable In objDS.Tables
+            Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
+            Dim objID As DataColumn = clsStore.IDColumn(objStored)
+            If objID Is Nothing OrElse Not objTable.Columns.Contains(objID.ColumnName) Then Continue For
+            For Each objRow As DataRow In objTable.Rows
+                If objRow.RowState = DataRowState.Deleted OrElse Not IsNewID(objRow(objID.ColumnName)) Then Continue For
+                Dim objFollowers As List(Of DataRow) = Followers(objDS, objRow, objID.ColumnName, objTable.Rows.Cast(Of DataRow).Count(Function(r) r.RowState <> DataRowState.Deleted AndAlso IsNewID(r(objID.ColumnName))) = 1)
+                Dim lngNext As Long = mobjStore.NextID(objStored)
+                SetValue(objRow, objID.ColumnName, lngNext)
+                For Each objFollower As DataRow In objFollowers
+                    SetValue(objFollower, objID.ColumnName, lngNext)
+                Next
+            Next
+        Next
+        For Each objTable As DataTable In objDS.Tables
+            Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
+            Dim objKey() As DataColumn = objStored.PrimaryKey
+            If objKey.Length = 0 Then
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState = DataRowState.Added Then objStored.Rows.Add(objTable.Columns.Cast(Of DataColumn).Where(Function(c) objStored.Columns.Contains(c.ColumnName)).Select(Function(c) objRow(c)).ToArray)
+                Next
+                Continue For
+            End If
+            If Not objKey.All(Function(c) objTable.Columns.Contains(c.ColumnName)) Then Continue For
+            For Each objRow As DataRow In objTable.Rows
+                Dim objVersion As DataRowVersion = If(objRow.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current)
+                Dim objKeyValues() As Object = objKey.Select(Function(c) objRow(c.ColumnName, objVersion)).ToArray
+                If objKeyValues.Any(Function(v) IsDBNull(v)) Then Continue For
+                Dim objFound As DataRow = objStored.Rows.Find(objKeyValues)
+                If objRow.RowState = DataRowState.Deleted Then
+                    If objFound IsNot Nothing Then objFound.Delete()
+                    Continue For
+                End If
+                If objFound Is Nothing Then objFound = objStored.NewRow
+                For Each objColumn As DataColumn In objTable.Columns
+                    If objStored.Columns.Contains(objColumn.ColumnName) Then SetValue(objFound, objColumn.ColumnName, objRow(objColumn))
+                Next
+                If objFound.RowState = DataRowState.Detached Then objStored.Rows.Add(objFound)
+            Next
+        Next
+        Dim strMain As String = If(objPlan.Tables.Count > 0 AndAlso objDS.Tables.Contains(objPlan.Tables(0).TableName), objPlan.Tables(0).TableName, If(objDS.Tables.Count > 0, objDS.Tables(0).TableName, ""))
+        Dim lngID As Long = 0
+        If strMain <> "" Then
+            Dim objMainID As DataColumn = clsStore.IDColumn(mobjStore.Data.Tables(strMain))
+            Dim objMain As DataRow = objDS.Tables(strMain).Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r.RowState <> DataRowState.Deleted)
+            If objMainID IsNot Nothing AndAlso objMain IsNot Nothing AndAlso Not IsDBNull(objMain(objMainID.ColumnName)) Then lngID = CLng(objMain(objMainID.ColumnName))
+        End If
+        objDS.AcceptChanges()
+        Return lngID
+    End Function
+
+    ''' <summary>The rows of the other tables that carry a new row's key: by its old key (when below 0;
+    ''' or any empty key, when it is its table's only new row), by its XScreenID, or as its children
+    ''' through the DataSet's relations.</summary>
+    Private Shared Function Followers(ByVal objDS As DataSet, ByVal objParent As DataRow, ByVal strKey As String, ByVal bOnlyNew As Boolean) As List(Of DataRow)
+        Dim objFollowers As New List(Of DataRow)
+        Dim strScreen As String = Regex.Replace(strKey, "ID$", "ScreenID")
+        Dim objOld As Object = objParent(strKey)
+        Dim objScreen As Object = If(objParent.Table.Columns.Contains(strScreen), objParent(strScreen), DBNull.Value)
+        For Each objTable As DataTable In objDS.Tables
+            If objTable Is objParent.Table OrElse Not objTable.Columns.Contains(strKey) Then Continue For
+            For Each objRow As DataRow In objTable.Rows
+                If objRow.RowState = DataRowState.Deleted Then Continue For
+                If (Not IsDBNull(objScreen) AndAlso objTable.Columns.Contains(strScreen) AndAlso objScreen.Equals(objRow(strScreen))) OrElse
+                   (Not IsEmpty(objOld) AndAlso objOld.Equals(objRow(strKey))) OrElse (bOnlyNew AndAlso IsNewID(objRow(strKey))) Then objFollowers.Add(objRow)
+            Next
+        Next
+        For Each objRelation As DataRelation In objParent.Table.ChildRelations
+            If Not objRelation.ChildTable.Columns.Contains(strKey) Then Continue For
+            For Each objChild As DataRow In objParent.GetChildRows(objRelation)
+                If Not objFollowers.Contains(objChild) Then objFollowers.Add(objChild)
+            Next
+        Next
+        Return objFollowers
+    End Function
+
+    ''' <summary>Removes the IDs of an integer array argument named Delete...: from the table its map
+    ''' line "Contract.Method.parameter = Table" names, else the one keyed by the name (DeleteContactPersonIDs: ContactPersonID).</summary>
+    Private Sub DeleteIDs(ByVal objMethod As MethodInfo, ByVal objArg As clsArg)
+        Dim strTable As String = mobjStore.MapEntry(objMethod.DeclaringType.Name & "." & objMethod.Name & "." & objArg.ParamName)
+        Dim objTable As DataTable = Nothing
+        If strTable IsNot Nothing AndAlso mobjStore.Data.Tables.Contains(strTable) Then
+            objTable = mobjStore.Data.Tables(strTable)
+        Else
+            Dim strNoun As String = Regex.Replace(objArg.Name.Substring(6), "(IDs|ID|s)$", "")
+            objTable = If(mobjStore.TableWithKey(strNoun & "ID"), mobjStore.FindTable(strNoun))
+        End If
+        If objTable Is Nothing OrElse clsStore.IDColumn(objTable) Is Nothing Then Exit Sub
+        For Each objValue As Object In CType(objArg.Value, Array)
+            Dim objRow As DataRow = objTable.Rows.Find(objValue)
+            If objRow IsNot Nothing Then objRow.Delete()
+        Next
+    End Sub
+
+    ''' <summary>Removes the rows of the first table that the arguments select (none when no argument
+    ''' applies), and the rows of the plan's later tables that carry their IDs.</summary>
+    Private Function Delete(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objDeleted As New List(Of DataRow)
+        Dim objChosen As New Dictionary(Of String, HashSet(Of String))
+        For Each objTable As DataTable In objPlan.Tables
+            Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, False)
+            Dim objID As DataColumn = clsStore.IDColumn(objTable)
+            For Each objPair As KeyValuePair(Of String, HashSet(Of String)) In objChosen
+                If Not objTable.Columns.Contains(objPair.Key) OrElse (objID IsNot Nothing AndAlso objID.ColumnName = objPair.Key) Then Continue For
+                Dim strColumn As String = objPair.Key
+                Dim objKeys As HashSet(Of String) = objPair.Value
+                objFilters.Add(Function(r) objKeys.Contains(r(strColumn).ToString))
+            Next
+            If objFilters.Count = 0 Then Continue For
+            Dim objRows As List(Of DataRow) = objTable.Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso objFilters.All(Function(f) f(r))).ToList
+            If objID IsNot Nothing AndAlso Not objChosen.ContainsKey(objID.ColumnName) Then objChosen(objID.ColumnName) = New HashSet(Of String)(objRows.Select(Function(r) r(objID).ToString))
+            objDeleted.AddRange(objRows)
+        Next
+        For Each objRow As DataRow In objDeleted.Distinct
+            objRow.Delete()
+        Next
+        If objDeleted.Count > 0 Then mobjStore.Persist()
+        If objMethod.ReturnType Is GetType(Boolean) Then Return True
+        If IsNumber(If(objMethod.ReturnType.IsValueType, Activator.CreateInstance(objMethod.ReturnType), Nothing)) Then Return Convert.ChangeType(objDeleted.Distinct.Count, objMethod.ReturnType)
+        Return Nothing
+    End Function
+
+#End Region
+
+#Region "Login, sessions and filter sessions"
+
+    ''' <summary>IConnection.Login: the user's subscriber logins, none when the name or password is wrong.</summary>
+    Private Function Login(ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objUsers As DataTable = mobjStore.Data.Tables("Users")
+        Dim objOut As DataTable = objUsers.Clone
+        Dim strUserName As String = CStr(If(Arg(objArgs, "UserName"), ""))
+        Dim strPassword As String = CStr(If(Arg(objArgs, "Password"), ""))
+        For Each objRow As DataRow In objUsers.Rows
+            If String.Equals(objRow("UserName").ToString, strUserName, StringComparison.OrdinalIgnoreCase) AndAlso objRow("Password").ToString = strPassword AndAlso
+               Not (objUsers.Columns.Contains("Active") AndAlso CompareCell(objRow("Active"), False, GetType(Boolean)) = 0) Then objOut.ImportRow(objRow)
+        Next
+        Dim objDS As New DataSet
+        objDS.Tables.Add(objOut)
+        Present(objDS)
+        Return objDS
+    End Function
+
+    ''' <summary>
+    ''' IConnection.GetSubscriberApplicationSettings: the user's row with its subscriber's and
+    ''' company's columns, a new SessionID, and BOServerURL/BackupBOServerURL pointing here.
+    ''' </summary>
+    Private Function SubscriberApplicationSettings(ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objUsers As DataTable = mobjStore.Data.Tables("Users")
+        Dim objLoginID As Object = Arg(objArgs, "SubscriberLoginID")
+        Dim objUser As DataRow = Nothing
+        For Each objRow As DataRow In objUsers.Rows
+            If Not String.Equals(objRow("UserName").ToString, CStr(If(Arg(objArgs, "UserName"), "")), StringComparison.OrdinalIgnoreCase) Then Continue For
+            If If(objLoginID Is Nothing, CompareCell(objRow("CompanyID"), Arg(objArgs, "CompanyID"), GetType(Integer)) = 0 AndAlso CompareCell(objRow("SubscriberID"), Arg(objArgs, "SubscriberID"), GetType(Integer)) = 0,
+                  CompareCell(objRow("SubscriberLoginID"), objLoginID, GetType(Integer)) = 0) Then objUser = objRow
+        Next
+        Dim objOut As New DataTable("SubscriberApplicationSettings")
+        Dim objSources As New List(Of DataRow)
+        If objUser IsNot Nothing Then objSources.AddRange({objUser, mobjStore.Data.Tables("Subscribers").Rows.Find(objUser("SubscriberID")), mobjStore.Data.Tables("Companies").Rows.Find(objUser("CompanyID"))})
+        For Each objTable As DataTable In {objUsers, mobjStore.Data.Tables("Subscribers"), mobjStore.Data.Tables("Companies")}
+            For Each objColumn As DataColumn In objTable.Columns
+                If Not objOut.Columns.Contains(objColumn.ColumnName) Then objOut.Columns.Add(objColumn.ColumnName, objColumn.DataType)
+            Next
+        Next
+        objOut.Columns.Add("SessionID", GetType(Long))
+        objOut.Columns.Add("BOServerURL", GetType(String))
+        objOut.Columns.Add("BackupBOServerURL", GetType(String))
+        If objUser IsNot Nothing Then
+            Dim objRow As DataRow = objOut.NewRow
+            For Each objSource As DataRow In objSources.Where(Function(r) r IsNot Nothing).Reverse
+                For Each objColumn As DataColumn In objSource.Table.Columns
+                    SetValue(objRow, objColumn.ColumnName, objSource(objColumn))
+                Next
+            Next
+            Dim objSessions As DataTable = mobjStore.Data.Tables("Sessions")
+            Dim objSession As DataRow = objSessions.NewRow
+            objSession("SessionID") = mobjStore.NextID(objSessions)
+            For Each strColumn As String In {"SubscriberLoginID", "UserName", "CompanyID", "SubscriberID"}
+                objSession(strColumn) = objUser(strColumn)
+            Next
+            For Each objArg As clsArg In objArgs
+                If IsScalar(objArg.Value) AndAlso objArg.Name <> "UserName" AndAlso objSessions.Columns.Contains(objArg.Name) Then SetValue(objSession, objArg.Name, objArg.Value)
+            Next
+            objSession("StartDate") = Now
+            objSessions.Rows.Add(objSession)
+            mobjStore.Persist()
+            objRow("SessionID") = objSession("SessionID")
+            objRow("BOServerURL") = mstrURL
+            objRow("BackupBOServerURL") = mstrURL
+            objOut.Rows.Add(objRow)
+        End If
+        Dim objDS As New DataSet
+        objDS.Tables.Add(objOut)
+        Present(objDS)
+        Return objDS
+    End Function
+
+    Private Function OpenSession(ByVal objArgs As List(Of clsArg)) As DataRow
+        Dim objSession As DataRow = mobjStore.Data.Tables("Sessions").Rows.Find(If(Arg(objArgs, "SessionID"), 0L))
+        If objSession Is Nothing OrElse Not IsDBNull(objSession("EndDate")) Then Return Nothing
+        If Not IsEmpty(Arg(objArgs, "SubscriberLoginID")) AndAlso CompareCell(objSession("SubscriberLoginID"), Arg(objArgs, "SubscriberLoginID"), GetType(Integer)) <> 0 Then Return Nothing
+        Return objSession
+    End Function
+
+    ''' <summary>IConnection.CheckSession: {"0", ""} while the session is open, else a status and the message to show.</summary>
+    Private Function CheckSession(ByVal objArgs As List(Of clsArg)) As String()
+        If OpenSession(objArgs) IsNot Nothing Then Return {"0", ""}
+        Return {"1", "Your session has ended. Please log in again."}
+    End Function
+
+    ''' <summary>IConnection.Logout: ends the session.</summary>
+    Private Function Logout(ByVal objArgs As List(Of clsArg)) As Boolean
+        Dim objSession As DataRow = OpenSession(objArgs)
+        If objSession Is Nothing Then Return False
+        objSession("EndDate") = Now
+        SetValue(objSession, "SessionEndedCode", Arg(objArgs, "SessionEndedCode"))
+        mobjStore.Persist()
+        Return True
+    End Function
+
+    ''' <summary>IFilterSessions.ApplyFilters: keeps the filters (clsQueryFilter XML) under a filter
+    ''' session ID that GetFiltered... calls then pass.</summary>
+    Private Function ApplyFilters(ByVal objArgs As List(Of clsArg)) As Long
+        Dim objSessions As DataTable = mobjStore.Data.Tables("FilterSessions")
+        Dim objFilters As DataTable = mobjStore.Data.Tables("FilterSessionFilters")
+        Dim lngID As Long = SaveRow(objSessions, objArgs)
+        For Each objRow As DataRow In objFilters.Select("FilterSessionID = " & lngID)
+            objRow.Delete()
+        Next
+        Dim strFilters() As String = If(CType(Arg(objArgs, "Filters"), String()), New String() {})
+        For intIndex As Integer = 0 To strFilters.Length - 1
+            objFilters.Rows.Add(lngID, intIndex, strFilters(intIndex))
+        Next
+        mobjStore.Persist()
+        Return lngID
+    End Function
+
+#End Region
+
+End Class
