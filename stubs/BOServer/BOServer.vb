@@ -1,6 +1,6 @@
 ' Stand-in for the product's business-object server (the real one and its database can't be had).
 ' It publishes every contract of BridaLin at cls<Name less its I>.rem on an HTTP remoting channel
-' bound to 127.0.0.1, all through one generic RealProxy, and answers from the DataSet in clsStore.
+' ("BOServer") bound to 127.0.0.1, all through one generic RealProxy, and answers from clsStore.
 Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.Remoting
@@ -45,8 +45,9 @@ Public Module BOServer
         objProperties("machineName") = "127.0.0.1"
         Dim objFormatter As New BinaryServerFormatterSinkProvider
         objFormatter.TypeFilterLevel = Runtime.Serialization.Formatters.TypeFilterLevel.Full
+        ' It listens and dispatches without being registered, and so survives basMain.Main, which
+        ' unregisters every registered channel when the client is hosted in this process.
         mobjChannel = New HttpServerChannel(objProperties, objFormatter)
-        ChannelServices.RegisterChannel(mobjChannel, False)
 
         ' Published once per process (Mono can't withdraw a proxy); a later Start only swaps Answers.
         If Not mbPublished Then
@@ -65,7 +66,6 @@ Public Module BOServer
         Answers = Nothing
         If mobjChannel IsNot Nothing Then
             mobjChannel.StopListening(Nothing)
-            If ChannelServices.GetChannel(mobjChannel.ChannelName) IsNot Nothing Then ChannelServices.UnregisterChannel(mobjChannel)
             mobjChannel = Nothing
         End If
     End Sub
