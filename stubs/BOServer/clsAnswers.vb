@@ -88,7 +88,7 @@ Public Class clsAnswers
 
     Private Shared Function Arg(ByVal objArgs As List(Of clsArg), ByVal strName As String) As Object
         For Each objArg As clsArg In objArgs
-            If objArg.Name = strName Then Return objArg.Value
+            If String.Equals(objArg.Name, strName, StringComparison.OrdinalIgnoreCase) Then Return objArg.Value
         Next
         Return Nothing
     End Function
@@ -446,7 +446,7 @@ Public Class clsAnswers
         End If
         Dim objValue As Object = Nothing
         Dim objNew As Match = Regex.Match(objPlan.Noun, "^(New|Next|Unique)(\w+ID)$")
-        If objNew.Success AndAlso IsNumber(Activator.CreateInstance(objType)) Then
+        If objNew.Success AndAlso objType.IsValueType Then
             Dim objKeyed As DataTable = mobjStore.TableWithKey(objNew.Groups(2).Value)
             objValue = If(objKeyed Is Nothing, 0, mobjStore.NextID(objKeyed))
         ElseIf objRow IsNot Nothing AndAlso objFirst.Columns.Contains(objPlan.Noun) Then
@@ -503,6 +503,7 @@ Public Class clsAnswers
         Next
         mobjStore.Persist()
         Dim objType As Type = objMethod.ReturnType
+        If objType Is GetType(Void) Then Return Nothing
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
         If objType Is GetType(String) Then Return lngID.ToString
@@ -517,7 +518,7 @@ Public Class clsAnswers
     Private Function SaveRow(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg)) As Long
         Dim objValues As New Dictionary(Of String, Object)
         For Each objArg As clsArg In objArgs
-            If IsScalar(objArg.Value) AndAlso objArg.Name <> "UserName" AndAlso objTable.Columns.Contains(objArg.Name) Then objValues(objArg.Name) = objArg.Value
+            If IsScalar(objArg.Value) AndAlso Not String.Equals(objArg.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(objArg.Name) Then objValues(objTable.Columns(objArg.Name).ColumnName) = objArg.Value
         Next
         Dim objID As DataColumn = clsStore.IDColumn(objTable)
         Dim objRow As DataRow = Nothing
@@ -681,7 +682,7 @@ Public Class clsAnswers
         Next
         If objDeleted.Count > 0 Then mobjStore.Persist()
         If objMethod.ReturnType Is GetType(Boolean) Then Return True
-        If IsNumber(If(objMethod.ReturnType.IsValueType, Activator.CreateInstance(objMethod.ReturnType), Nothing)) Then Return Convert.ChangeType(objDeleted.Distinct.Count, objMethod.ReturnType)
+        If IsNumber(If(objMethod.ReturnType.IsValueType AndAlso objMethod.ReturnType IsNot GetType(Void), Activator.CreateInstance(objMethod.ReturnType), Nothing)) Then Return Convert.ChangeType(objDeleted.Distinct.Count, objMethod.ReturnType)
         Return Nothing
     End Function
 
@@ -743,7 +744,7 @@ Public Class clsAnswers
                 objSession(strColumn) = objUser(strColumn)
             Next
             For Each objArg As clsArg In objArgs
-                If IsScalar(objArg.Value) AndAlso objArg.Name <> "UserName" AndAlso objSessions.Columns.Contains(objArg.Name) Then SetValue(objSession, objArg.Name, objArg.Value)
+                If IsScalar(objArg.Value) AndAlso Not String.Equals(objArg.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objSessions.Columns.Contains(objArg.Name) Then SetValue(objSession, objArg.Name, objArg.Value)
             Next
             objSession("StartDate") = Now
             objSessions.Rows.Add(objSession)
