@@ -42,7 +42,6 @@ Public Module BOServer
         objProperties("name") = "BOServer"
         objProperties("port") = intPort
         objProperties("bindTo") = "127.0.0.1"
-        objProperties("machineName") = "127.0.0.1"
         Dim objFormatter As New BinaryServerFormatterSinkProvider
         objFormatter.TypeFilterLevel = Runtime.Serialization.Formatters.TypeFilterLevel.Full
         ' It listens and dispatches without being registered, and so survives basMain.Main, which

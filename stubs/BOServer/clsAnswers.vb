@@ -615,20 +615,21 @@ Public Class clsAnswers
         Return lngID
     End Function
 
-    ''' <summary>The rows of the other tables that carry a new row's key: by its old key (when below 0;
-    ''' or any empty key, when it is its table's only new row), by its XScreenID, or as its children
+    ''' <summary>The rows of the other tables that carry a new row's key: by its old key (below 0, or
+    ''' also empty or 0 when it is its table's only new row), by its XScreenID, or as its children
     ''' through the DataSet's relations.</summary>
     Private Shared Function Followers(ByVal objDS As DataSet, ByVal objParent As DataRow, ByVal strKey As String, ByVal bOnlyNew As Boolean) As List(Of DataRow)
         Dim objFollowers As New List(Of DataRow)
         Dim strScreen As String = Regex.Replace(strKey, "ID$", "ScreenID")
         Dim objOld As Object = objParent(strKey)
         Dim objScreen As Object = If(objParent.Table.Columns.Contains(strScreen), objParent(strScreen), DBNull.Value)
+        Dim bByOldKey As Boolean = bOnlyNew OrElse (IsNumber(objOld) AndAlso CDec(objOld) < 0)
         For Each objTable As DataTable In objDS.Tables
             If objTable Is objParent.Table OrElse Not objTable.Columns.Contains(strKey) Then Continue For
             For Each objRow As DataRow In objTable.Rows
                 If objRow.RowState = DataRowState.Deleted Then Continue For
                 If (Not IsDBNull(objScreen) AndAlso objTable.Columns.Contains(strScreen) AndAlso objScreen.Equals(objRow(strScreen))) OrElse
-                   (Not IsEmpty(objOld) AndAlso objOld.Equals(objRow(strKey))) OrElse (bOnlyNew AndAlso IsNewID(objRow(strKey))) Then objFollowers.Add(objRow)
+                   (bByOldKey AndAlso objOld.Equals(objRow(strKey))) Then objFollowers.Add(objRow)
             Next
         Next
         For Each objRelation As DataRelation In objParent.Table.ChildRelations
