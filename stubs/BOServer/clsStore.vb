@@ -1,6 +1,7 @@
 ' Stand-in for the product's business-object server: its store. One DataSet, its schema read from
 ' every Data/<Area>.xsd (Main first, then by name), its rows from the data file when that exists,
-' else from the seeds Data/<Area>.xml; written back to the data file after each change.
+' and from the seeds Data/<Area>.xml for the tables the data file lacks; written back to the data
+' file after each change.
 ' Data/<Area>.map lines name the tables of methods whose names don't say them (see README.md).
 Imports System.IO
 
@@ -16,16 +17,17 @@ Public Class clsStore
         For Each strFile As String In AreaFiles(strDataDir, "*.xsd")
             Data.ReadXmlSchema(strFile)
         Next
-        If File.Exists(strDataFile) Then
-            Dim objSaved As New DataSet
-            objSaved.EnforceConstraints = False
-            objSaved.ReadXml(strDataFile, XmlReadMode.ReadSchema)
-            Data.Merge(objSaved, False, MissingSchemaAction.Add)
-        Else
-            For Each strFile As String In AreaFiles(strDataDir, "*.xml")
-                Data.ReadXml(strFile, XmlReadMode.IgnoreSchema)
-            Next
-        End If
+        Dim objSeed As DataSet = Data.Clone
+        For Each strFile As String In AreaFiles(strDataDir, "*.xml")
+            objSeed.ReadXml(strFile, XmlReadMode.IgnoreSchema)
+        Next
+        Dim objSaved As New DataSet
+        objSaved.EnforceConstraints = False
+        If File.Exists(strDataFile) Then objSaved.ReadXml(strDataFile, XmlReadMode.ReadSchema)
+        Data.Merge(objSaved, False, MissingSchemaAction.Add)
+        For Each objTable As DataTable In objSeed.Tables
+            If Not objSaved.Tables.Contains(objTable.TableName) Then Data.Tables(objTable.TableName).Merge(objTable)
+        Next
         Data.AcceptChanges()
         For Each strFile As String In AreaFiles(strDataDir, "*.map")
             For Each strLine As String In File.ReadAllLines(strFile)
