@@ -53,7 +53,7 @@ Public Class ctlTFGridPanel
     Private mstrMemberSort As String
     Private mintHeaderRowDisplay As tfHeaderRowDisplay
     Private mbIsValid As Boolean
-    Private mfrmParentForm As Form
+    Private mfrmParentForm As Object
 
     Private mstrSystemOfMeasurement As String = "English"
     Private mbIsUS As Boolean = True
@@ -191,7 +191,7 @@ Public Class ctlTFGridPanel
     ''' </summary>
     Public Function IsGridMemberValid(ByVal ctl As ctlTFGridMember) As Boolean
 
-        Dim objMember As ctlTFGridMember
+        Dim objMember As Object
         objMember = ctl
 
         If ctl.IsValid Then
