@@ -405,10 +405,10 @@ Public Class frmAddress
     Private Sub cboContactAddressTypes_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboContactAddressTypes.SelectedIndexChanged
         Select Case CType(Me.cboContactAddressTypes.SelectedItem, ComboItem).ID
 
-            Case CInt(clsTFEnums.ContactAddressTypeID.CarrierInvoices)
+            Case CInt(clsTFEnums.ContactAddressTypeID.CarrierBillTo)
                 lblContactAddressTypeDescription.Text = "This is the address you want your carrier invoices to be billed to."
 
-            Case CInt(clsTFEnums.ContactAddressTypeID.BLRemitTo)
+            Case CInt(clsTFEnums.ContactAddressTypeID.CODRemitTo)
                 lblContactAddressTypeDescription.Text = "This address appears in the 'Remit To' area of a bill of lading."
 
             Case Else
