@@ -110,7 +110,7 @@ Partial Friend Class frmMDIMain
                                 ByVal colParams As Collection, _
                                 ByVal bPrintPreview As Boolean, _
                                 ByVal strReportKey As String, _
-                                ByRef ctlViewer As ctlReportViewerActiveReports, _
+                                Optional ByRef ctlViewer As ctlReportViewerActiveReports = Nothing, _
                                 Optional ByVal bForceContainData As Boolean = False, _
                                 Optional ByVal strDefaultEmailTo As String = "", _
                                 Optional ByVal strDefaultExportFileName As String = "") As Boolean
