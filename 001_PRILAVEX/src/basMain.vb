@@ -353,7 +353,7 @@ Module basMain
                 .EmailAddress = Nz(drGetUser("EmailAddress"))
                 .DefaultCountry = Nz(drGetUser("DefaultCountry"))
                 .DefaultSystemOfMeasurement = Nz(drGetUser("DefaultSystemOfMeasurement"))
-                .DefaultFenvaLixor = Nz(drGetUser("DefaultFenvaLixor"))
+                .DefaultTFConnector = Nz(drGetUser("DefaultFenvaLixor"))
                 .DefaultEquipmentTypeID = Nz(drGetUser("DefaultEquipmentTypeID"), 0)
                 .DefaultLoadTypeID = Nz(drGetUser("DefaultLoadTypeID"), 0)
                 .InternetTruckstopAccountNumber = Nz(drGetUser("InternetTruckstopAccountNumber"))
