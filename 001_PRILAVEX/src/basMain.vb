@@ -68,6 +68,9 @@ Module basMain
 
             Application.EnableVisualStyles()
 
+            pobjDSTFLSettings = New DataSet
+            pobjDSTFLSettings.ReadXml(System.IO.Path.Combine(Application.StartupPath, "TFLSettings.xml"))
+
             frmLogin = New frmAbout
             frmLogin.ControlBox = False
             frmLogin.FormBorderStyle = FormBorderStyle.None
