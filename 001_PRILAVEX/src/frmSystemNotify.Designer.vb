@@ -15,12 +15,13 @@ Partial Class frmSystemNotify
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents lblMessage As System.Windows.Forms.Label
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.lblMessage = New System.Windows.Forms.Label()
+        Me.lblMessage = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
         'lblMessage
@@ -34,11 +35,10 @@ Partial Class frmSystemNotify
         'frmSystemNotify
         '
         Me.BackColor = System.Drawing.Color.Yellow
-        Me.ClientSize = New System.Drawing.Size(100, 40)
+        Me.ClientSize = New System.Drawing.Size(120, 40)
         Me.Controls.Add(Me.lblMessage)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmSystemNotify"
-        Me.ShowInTaskbar = False
         Me.Text = "New message"
         Me.ResumeLayout(False)
 

@@ -1,6 +1,7 @@
 ''' <summary>
-''' The yellow square the main window shows in its bottom right corner when a new message comes
-''' in. The main window keeps one and shows it again; a click hides it.
+''' The new-message indicator that frmMDIMain.ShowNewMessageIndicator places in the bottom right
+''' corner: a small yellow square. A click hides it; the main window shows the same instance again
+''' when more unread messages arrive.
 ''' </summary>
 Public Class frmSystemNotify
     Inherits frmTFBase
@@ -12,8 +13,8 @@ Public Class frmSystemNotify
         InitializeComponent()
     End Sub
 
-    Private Sub lblMessage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblMessage.Click
-        Me.Hide()
+    Private Sub lblMessage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles lblMessage.Click
+        Hide()
     End Sub
 
 End Class
