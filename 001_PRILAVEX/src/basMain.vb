@@ -61,6 +61,7 @@ Module basMain
             Dim objChannelProperties As System.Collections.IDictionary = New System.Collections.Hashtable
             objChannelProperties.Item("name") = "Remoting Channel"
             objSinkProvider = New System.Runtime.Remoting.Channels.BinaryClientFormatterSinkProvider
+            objSinkProvider.Next = New clsReplyBufferSinkProvider
             System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(New System.Runtime.Remoting.Channels.Http.HttpChannel(objChannelProperties, objSinkProvider, Nothing))
 
             pstrApplicationName = "FenvaLix"
