@@ -533,8 +533,8 @@ Partial Friend Class frmMDIMain
 
             'create the timer to check for messages
             mtmrCheckMessages = New Windows.Forms.Timer
-            ' The message timer is given its interval but is not started in this method.
             mtmrCheckMessages.Interval = 1000
+            mtmrCheckMessages.Start()
         Catch Except As Exception
             ShowErrorMsg(Except)
         End Try
