@@ -273,6 +273,8 @@ Partial Friend Class frmMDIMain
             ToolStrip.Items.Add(tbs2QuickFindLabel)
 
             Dim tbc2QuickFind As New ToolStripTextBox()
+            ' Mono sizes a tool strip text box to its text, which left the empty box 0 pixels wide.
+            tbc2QuickFind.TextBox.MinimumSize = New Size(100, 0)
 
             AddHandler tbc2QuickFind.KeyUp, AddressOf QuickFind_KeyUp
             AddHandler tbc2QuickFind.Enter, AddressOf QuickFind_Enter
