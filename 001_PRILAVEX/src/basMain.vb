@@ -61,12 +61,16 @@ Module basMain
             Dim objChannelProperties As System.Collections.IDictionary = New System.Collections.Hashtable
             objChannelProperties.Item("name") = "Remoting Channel"
             objSinkProvider = New System.Runtime.Remoting.Channels.BinaryClientFormatterSinkProvider
+            objSinkProvider.Next = New clsReplyBufferSinkProvider
             System.Runtime.Remoting.Channels.ChannelServices.RegisterChannel(New System.Runtime.Remoting.Channels.Http.HttpChannel(objChannelProperties, objSinkProvider, Nothing))
 
             pstrApplicationName = "FenvaLix"
             pstrMsgBoxTitle = "FenvaLix"
 
             Application.EnableVisualStyles()
+
+            pobjDSTFLSettings = New DataSet
+            pobjDSTFLSettings.ReadXml(System.IO.Path.Combine(Application.StartupPath, "TFLSettings.xml"))
 
             frmLogin = New frmAbout
             frmLogin.ControlBox = False
@@ -353,7 +357,7 @@ Module basMain
                 .EmailAddress = Nz(drGetUser("EmailAddress"))
                 .DefaultCountry = Nz(drGetUser("DefaultCountry"))
                 .DefaultSystemOfMeasurement = Nz(drGetUser("DefaultSystemOfMeasurement"))
-                .DefaultFenvaLixor = Nz(drGetUser("DefaultFenvaLixor"))
+                .DefaultTFConnector = Nz(drGetUser("DefaultFenvaLixor"))
                 .DefaultEquipmentTypeID = Nz(drGetUser("DefaultEquipmentTypeID"), 0)
                 .DefaultLoadTypeID = Nz(drGetUser("DefaultLoadTypeID"), 0)
                 .InternetTruckstopAccountNumber = Nz(drGetUser("InternetTruckstopAccountNumber"))
