@@ -1,0 +1,134 @@
+Imports System.Threading
+Imports System.Windows.Forms
+Imports System.Runtime.Remoting.Channels
+Imports PRILAVEX
+
+''' <summary>
+''' The program as Main joins it, for the tests: the stand-in server in this process on the port the
+''' shipped TFLSettings.xml names (with a fresh data file), the client's remoting channel, the settings,
+''' the login through frmAbout and the main window, all on one UI thread. Message boxes the program
+''' shows are recorded in Messages and closed, so that a test can read them instead of hanging.
+''' </summary>
+Public NotInheritable Class ClientSession
+
+    Public Shared ReadOnly Messages As New List(Of String)
+    Private Shared mobjUI As Control
+    Private Shared mobjUIThread As Thread
+    Private Shared mbStarted As Boolean
+
+    ''' <summary>Starts the server, the settings and the channel once, the UI thread when none runs, and logs in when nobody is.</summary>
+    Public Shared Sub Start()
+        If Not mbStarted Then
+            basMain.pobjUser = New clsUser
+            basMain.pstrApplicationName = "FenvaLix"
+            basMain.pstrMsgBoxTitle = "FenvaLix"
+            basMain.pobjDSTFLSettings = New DataSet
+            basMain.pobjDSTFLSettings.ReadXml(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ClientSession).Assembly.Location), "TFLSettings.xml"))
+            ' TEST_PORT (when set) moves the tests' server and settings to another port, so that two runs can share a machine.
+            Dim strPort As String = Environment.GetEnvironmentVariable("TEST_PORT")
+            If strPort <> "" Then
+                For Each objRow As DataRow In basMain.pobjDSTFLSettings.Tables("Setting").Rows
+                    objRow("Value") = CStr(objRow("Value")).Replace(":" & New Uri(CStr(objRow("Value"))).Port & "/", ":" & strPort & "/")
+                Next
+            End If
+            For Each objChannel As IChannel In ChannelServices.RegisteredChannels
+                ChannelServices.UnregisterChannel(objChannel)
+            Next
+            Dim objProperties As IDictionary = New Hashtable
+            objProperties("name") = "Remoting Channel"
+            Dim objSinkProvider As New BinaryClientFormatterSinkProvider
+            objSinkProvider.Next = New clsReplyBufferSinkProvider
+            ChannelServices.RegisterChannel(New Http.HttpChannel(objProperties, objSinkProvider, Nothing), False)
+            Dim objServer As New Uri(Setting("BOLoginServerLocation"))
+            BOServer.BOServer.Start(objServer.Port, IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests." & Process.GetCurrentProcess.Id & ".xml"))
+            mbStarted = True
+        End If
+        If mobjUIThread Is Nothing OrElse Not mobjUIThread.IsAlive Then
+            Dim objReady As New ManualResetEvent(False)
+            mobjUIThread = New Thread(Sub()
+                                          mobjUI = New Control()
+                                          mobjUI.CreateControl()
+                                          Dim objWatch As New Windows.Forms.Timer With {.Interval = 100}
+                                          AddHandler objWatch.Tick, AddressOf CloseMessageBoxes
+                                          objWatch.Start()
+                                          objReady.Set()
+                                          Application.Run()
+                                      End Sub)
+            mobjUIThread.SetApartmentState(ApartmentState.STA)
+            mobjUIThread.IsBackground = True
+            mobjUIThread.Start()
+            objReady.WaitOne()
+        End If
+        If basMain.pfrmMDIMain Is Nothing Then
+            Assert.True(Login("admin", "admin"), String.Join(vbLf, Messages))
+            OnUI(Sub()
+                     basMain.pfrmMDIMain = New frmMDIMain
+                     basMain.pfrmMDIMain.StartForm()
+                     basMain.pfrmMDIMain.SetMDIPosition()
+                     basMain.pfrmMDIMain.Show()
+                 End Sub)
+        End If
+    End Sub
+
+    Public Shared Function Setting(ByVal strKey As String) As String
+        Return CStr(basMain.pobjDSTFLSettings.Tables("Setting").Rows.Find(strKey)("Value"))
+    End Function
+
+    ''' <summary>Logs in through the login dialog as Main shows it; True when it closes with OK.</summary>
+    Public Shared Function Login(ByVal strUserName As String, ByVal strPassword As String) As Boolean
+        Return OnUI(Function()
+                        Using frmLogin As New frmAbout
+                            frmLogin.ShowLogin = True
+                            frmLogin.Show()
+                            frmLogin.txtUserName.Text = strUserName
+                            frmLogin.txtPassword.Text = strPassword
+                            frmLogin.cmdOK.PerformClick()
+                            If frmLogin.lblStatus.Text <> "" Then Messages.Add(frmLogin.lblStatus.Text)
+                            Return frmLogin.DialogResult = DialogResult.OK
+                        End Using
+                    End Function)
+    End Function
+
+    ''' <summary>Runs an application function the way the main window's menu does and returns the window it opened.</summary>
+    Public Shared Function RunFunction(ByVal strTag As String) As Form
+        Start()
+        Messages.Clear()
+        Return OnUI(Function()
+                        Dim objBefore As Form() = Application.OpenForms.Cast(Of Form).ToArray
+                        basMain.pfrmMDIMain.RunApplicationFunction(strTag)
+                        Return Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not objBefore.Contains(f))
+                    End Function)
+    End Function
+
+    Public Shared Sub OnUI(ByVal objAction As Action)
+        OnUI(Function()
+                 objAction()
+                 Return True
+             End Function)
+    End Sub
+
+    Public Shared Function OnUI(Of T)(ByVal objFunction As Func(Of T)) As T
+        Dim objResult As T
+        Dim objError As Exception = Nothing
+        mobjUI.Invoke(New MethodInvoker(Sub()
+                                            Try
+                                                objResult = objFunction()
+                                            Catch ex As Exception
+                                                objError = ex
+                                            End Try
+                                        End Sub))
+        If objError IsNot Nothing Then Throw New Exception(objError.Message, objError)
+        Return objResult
+    End Function
+
+    Private Shared Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
+        For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
+            If objForm.GetType.Name = "MessageBoxForm" Then
+                Dim objText = objForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Messages.Add(If(objText Is Nothing, objForm.Text, CStr(objText.GetValue(objForm))))
+                objForm.Close()
+            End If
+        Next
+    End Sub
+
+End Class
