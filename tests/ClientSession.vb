@@ -12,6 +12,8 @@ Imports PRILAVEX
 Public NotInheritable Class ClientSession
 
     Public Shared ReadOnly Messages As New List(Of String)
+    ''' <summary>Called for each other modal window that is open (a test sets it to answer that window); cleared once it returns True.</summary>
+    Public Shared OnDialog As Func(Of Form, Boolean)
     Private Shared mobjUI As Control
     Private Shared mobjUIThread As Thread
     Private Shared mbStarted As Boolean
@@ -127,6 +129,8 @@ Public NotInheritable Class ClientSession
                 Dim objText = objForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messages.Add(If(objText Is Nothing, objForm.Text, CStr(objText.GetValue(objForm))))
                 objForm.Close()
+            ElseIf objForm.Modal AndAlso OnDialog IsNot Nothing Then
+                If OnDialog(objForm) Then OnDialog = Nothing
             End If
         Next
     End Sub
