@@ -15,6 +15,8 @@ Public Module BOServer
     Private mbPublished As Boolean
     ''' <summary>What the published proxies answer from; Nothing while stopped.</summary>
     Friend Answers As clsAnswers
+    ''' <summary>The report documents RunReport makes, served at the base URL's Reports/.</summary>
+    Friend Reports As clsReportDocuments
 
     ''' <summary>Usage: BOServer.exe port [dataFile]. Serves until the process is ended.</summary>
     Public Function Main(ByVal strArgs() As String) As Integer
@@ -47,6 +49,7 @@ Public Module BOServer
         ' It listens and dispatches without being registered, and so survives basMain.Main, which
         ' unregisters every registered channel when the client is hosted in this process.
         mobjChannel = New HttpServerChannel(objProperties, objFormatter)
+        Reports = New clsReportDocuments(strURL)
 
         ' Published once per process (Mono can't withdraw a proxy); a later Start only swaps Answers.
         If Not mbPublished Then
@@ -63,6 +66,10 @@ Public Module BOServer
     ''' <summary>Closes the channel; calls then fail until the next Start (the data file is already written).</summary>
     Public Sub [Stop]()
         Answers = Nothing
+        If Reports IsNot Nothing Then
+            Reports.Close()
+            Reports = Nothing
+        End If
         If mobjChannel IsNot Nothing Then
             mobjChannel.StopListening(Nothing)
             mobjChannel = Nothing

@@ -57,6 +57,7 @@ Public Class clsAnswers
             Case "IConnection.CheckSession" : Return CheckSession(objArgs)
             Case "IConnection.Logout" : Return Logout(objArgs)
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
+            Case "IReports.RunReport" : Return RunReport(objMethod, objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -96,11 +97,12 @@ Public Class clsAnswers
     ''' <summary>
     ''' The verb and tables of a method: from its map line "Contract.Method = [Verb:] Table1,Table2
     ''' [; Column=Value, Argument>Column]", else from its name (GetUserRolesByID: UserRoles; a Get
-    ''' may also use the last words of its name, GetUnreadMessages: Messages).
+    ''' may also use the last words of its name, GetUnreadMessages: Messages). strName and strMapKey
+    ''' stand in for the method's name and map key where given.
     ''' </summary>
-    Private Function PlanOf(ByVal objMethod As MethodInfo) As clsPlan
+    Private Function PlanOf(ByVal objMethod As MethodInfo, Optional ByVal strName As String = Nothing, Optional ByVal strMapKey As String = Nothing) As clsPlan
         Dim objPlan As New clsPlan
-        Dim strName As String = objMethod.Name
+        If strName Is Nothing Then strName = objMethod.Name
         For Each objVerb As KeyValuePair(Of String, String) In mstrVerbs
             If strName.StartsWith(objVerb.Key, StringComparison.Ordinal) AndAlso (strName.Length = objVerb.Key.Length OrElse Char.IsUpper(strName(objVerb.Key.Length)) OrElse strName(objVerb.Key.Length) = "_"c) Then
                 objPlan.Verb = objVerb.Value
@@ -108,7 +110,7 @@ Public Class clsAnswers
                 Exit For
             End If
         Next
-        Dim strLine As String = mobjStore.MapEntry(objMethod.DeclaringType.Name & "." & strName)
+        Dim strLine As String = mobjStore.MapEntry(If(strMapKey, objMethod.DeclaringType.Name & "." & strName))
         If strLine IsNot Nothing Then
             Dim strParts() As String = strLine.Split(";"c)
             Dim strTables As String = strParts(0)
@@ -685,6 +687,54 @@ Public Class clsAnswers
         If objMethod.ReturnType Is GetType(Boolean) Then Return True
         If IsNumber(If(objMethod.ReturnType.IsValueType AndAlso objMethod.ReturnType IsNot GetType(Void), Activator.CreateInstance(objMethod.ReturnType), Nothing)) Then Return Convert.ChangeType(objDeleted.Distinct.Count, objMethod.ReturnType)
         Return Nothing
+    End Function
+
+#End Region
+
+#Region "Report documents"
+
+    ''' <summary>
+    ''' IReports.RunReport: makes the report's document and returns the URL it is served at. Its
+    ''' tables come from the map line "IReports.RunReport.ReportKey", else from the key's name
+    ''' (OpenInvoices: Invoices); its parameters (@LoadID...) select their rows as a Get's arguments
+    ''' do. The document: one page (form feeds between) per row of the first table, headed by the
+    ''' report's title and parameters, with that row's columns and the rows of the later tables that
+    ''' carry its ID, one line each.
+    ''' </summary>
+    Private Function RunReport(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As String
+        Dim strKey As String = CStr(If(Arg(objArgs, "ReportKey"), ""))
+        Dim objPlan As clsPlan = PlanOf(objMethod, "Get" & strKey, "IReports.RunReport." & strKey)
+        Dim objTitle As DataRow = mobjStore.Data.Tables("Reports").Rows.Cast(Of DataRow).Concat(mobjStore.Data.Tables("ReportGroupingLevels").Rows.Cast(Of DataRow)).FirstOrDefault(Function(r) r("ReportKey").ToString = strKey)
+        Dim strHead As String = If(objTitle Is Nothing, strKey, objTitle("ReportTitle").ToString) & vbCrLf
+        Dim objParams As New List(Of clsArg)
+        For Each objRow As DataRow In CType(Arg(objArgs, "DSReportInfo"), DataSet).Tables(0).Rows
+            Dim objValue As Object = objRow("Value").ToString
+            If objRow("Type").ToString = "Number" AndAlso IsNumeric(objValue) Then objValue = CDec(objValue)
+            If objRow("Type").ToString = "Date" AndAlso IsDate(objValue) Then objValue = CDate(objValue)
+            If IsEmpty(objValue) Then Continue For
+            objParams.Add(New clsArg With {.ParamName = objRow("Name").ToString, .Name = objRow("Name").ToString.TrimStart("@"c), .Value = objValue})
+            strHead &= objParams.Last.Name & ": " & objRow("Value").ToString & vbCrLf
+        Next
+        Dim objDS As DataSet = Query(objPlan, objParams, False)
+        Dim objPages As New List(Of String)
+        For Each objRow As DataRow In If(objDS.Tables.Count = 0, New DataRow() {}, objDS.Tables(0).Select())
+            Dim objPage As New Text.StringBuilder(strHead & vbCrLf & RowText(objRow, vbCrLf) & vbCrLf)
+            Dim objID As DataColumn = clsStore.IDColumn(objPlan.Tables(0))
+            For Each objTable As DataTable In objDS.Tables.Cast(Of DataTable).Skip(1)
+                If objID Is Nothing OrElse Not objTable.Columns.Contains(objID.ColumnName) Then Continue For
+                For Each objChild As DataRow In objTable.Rows
+                    If objChild(objID.ColumnName).Equals(objRow(objID.ColumnName)) Then objPage.AppendLine(objTable.TableName & ": " & RowText(objChild, ", "))
+                Next
+            Next
+            objPages.Add(objPage.ToString)
+        Next
+        If objPages.Count = 0 Then objPages.Add(strHead & vbCrLf & "No records." & vbCrLf)
+        Return BOServer.Reports.Add(String.Join(ChrW(12), objPages))
+    End Function
+
+    ''' <summary>A row's non-empty columns as "Column: value", joined by strSeparator.</summary>
+    Private Shared Function RowText(ByVal objRow As DataRow, ByVal strSeparator As String) As String
+        Return String.Join(strSeparator, objRow.Table.Columns.Cast(Of DataColumn).Where(Function(c) Not c.ColumnName.EndsWith("ScreenID") AndAlso objRow(c).ToString.Trim <> "").Select(Function(c) c.ColumnName & ": " & objRow(c).ToString))
     End Function
 
 #End Region
