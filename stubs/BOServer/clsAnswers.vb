@@ -22,6 +22,7 @@ Public Class clsAnswers
         Public Tables As New List(Of DataTable)
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Public GroupBy As New List(Of String)
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -67,6 +68,7 @@ Public Class clsAnswers
             Case "Get" : Return Shape(objMethod, objPlan, Query(objPlan, objArgs, objMethod.Name.StartsWith("Find") OrElse objMethod.Name.StartsWith("Search")))
             Case "Save" : Return Save(objMethod, objPlan, objArgs)
             Case "Delete" : Return Delete(objMethod, objPlan, objArgs)
+            Case "Count" : Return Shape(objMethod, objPlan, Count(objPlan, Query(objPlan, objArgs, False)))
         End Select
         Return Shape(objMethod, objPlan, Nothing)
     End Function
@@ -126,6 +128,8 @@ Public Class clsAnswers
                     objPlan.Renames(strPair.Split(">"c)(0).Trim) = strPair.Split(">"c)(1).Trim
                 ElseIf strPair.Contains("=") Then
                     objPlan.Fixed(strPair.Split("="c)(0).Trim) = strPair.Split("="c)(1).Trim
+                ElseIf strPair.Trim <> "" Then
+                    objPlan.GroupBy.Add(strPair.Trim)
                 End If
             Next
             Return objPlan
@@ -347,6 +351,26 @@ Public Class clsAnswers
             If Not objResult.Tables.Contains(objOut.TableName) Then objResult.Tables.Add(objOut)
         Next
         Present(objResult)
+        Return objResult
+    End Function
+
+    ''' <summary>
+    ''' A Count (map line "Count: Table; Column1, Column2"): the rows chosen, one per distinct value
+    ''' of the columns named (in their order), each with XCount (X: the table's name less its final s),
+    ''' the number of rows of that value.
+    ''' </summary>
+    Private Function Count(ByVal objPlan As clsPlan, ByVal objDS As DataSet) As DataSet
+        Dim objRows As DataTable = objDS.Tables(0)
+        Dim objOut As New DataTable(objRows.TableName)
+        For Each strColumn As String In objPlan.GroupBy
+            objOut.Columns.Add(strColumn, objRows.Columns(strColumn).DataType)
+        Next
+        objOut.Columns.Add(Regex.Replace(objRows.TableName, "s$", "") & "Count", GetType(Integer))
+        For Each objGroup In objRows.Rows.Cast(Of DataRow).GroupBy(Function(r) String.Join(vbTab, objPlan.GroupBy.Select(Function(c) r(c).ToString))).OrderBy(Function(g) g.Key, StringComparer.Ordinal)
+            objOut.Rows.Add(objPlan.GroupBy.Select(Function(c) objGroup.First()(c)).Concat({CObj(objGroup.Count)}).ToArray)
+        Next
+        Dim objResult As New DataSet
+        objResult.Tables.Add(objOut)
         Return objResult
     End Function
 
