@@ -1,0 +1,66 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+<Collection("Client")>
+Public Class ToolsTests
+
+    ''' <summary>Answers the password dialog with the two entries and OK; True once it has closed.</summary>
+    Private Shared Function AnswerPassword(ByVal strNew As String, ByVal strConfirm As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim frmPassword As frmPasswd = CType(f, frmPasswd)
+                   frmPassword.txtNewPassword.Text = strNew
+                   frmPassword.txtConfirmPassword.Text = strConfirm
+                   ' Clicked after this answer returns, so that a message box it shows is closed too.
+                   frmPassword.BeginInvoke(New MethodInvoker(Sub()
+                                                                 ReportTests.ClickLink(frmPassword.lnkOk)
+                                                                 If frmPassword.DialogResult = DialogResult.None Then ReportTests.ClickLink(frmPassword.lnkCancel)
+                                                             End Sub))
+                   Return True
+               End Function
+    End Function
+
+    Private Shared Function PasswordWorks(ByVal strUserName As String, ByVal strPassword As String) As Boolean
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IConnection)), BridaLin.IConnection).Login(basMain.pRequestSettings, strUserName, strPassword).Tables(0).Rows.Count = 1
+    End Function
+
+    <Fact>
+    Public Sub ChangePasswordSavesTheNewPasswordForTheNextLogin()
+        ClientSession.Start()
+        Try
+            ClientSession.OnDialog = AnswerPassword("s3cret", "s3cret")
+            ClientSession.RunFunction("File.ChangePassword")
+            Assert.True(PasswordWorks("admin", "s3cret"))
+            Assert.False(PasswordWorks("admin", "admin"))
+        Finally
+            CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ISystemUtilities)), BridaLin.ISystemUtilities).SaveSubscriberLoginPassword(basMain.pRequestSettings, basMain.pobjUser.SubscriberLoginID, "admin")
+        End Try
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordsThatDoNotMatchAreNotSaved()
+        ClientSession.OnDialog = AnswerPassword("one", "two")
+        ClientSession.RunFunction("File.ChangePassword")
+        Assert.Equal({"The two passwords do not match."}, ClientSession.Messages)
+        Assert.True(PasswordWorks("admin", "admin"))
+    End Sub
+
+    <Fact>
+    Public Sub AUserToldToChangeThePasswordDoesSoAtLoginOrIsNotLoggedIn()
+        ClientSession.Start()
+        Try
+            ClientSession.OnDialog = Function(f)
+                                         ReportTests.ClickLink(CType(f, frmPasswd).lnkCancel)
+                                         Return True
+                                     End Function
+            Assert.False(ClientSession.Login("newhire", "welcome"))
+            ClientSession.OnDialog = AnswerPassword("mine", "mine")
+            Assert.True(ClientSession.Login("newhire", "welcome"), String.Join(vbLf, ClientSession.Messages))
+            Assert.True(PasswordWorks("newhire", "mine"))
+        Finally
+            ClientSession.OnDialog = Nothing
+            Assert.True(ClientSession.Login("admin", "admin"))
+        End Try
+    End Sub
+
+End Class
