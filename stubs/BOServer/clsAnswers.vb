@@ -59,6 +59,7 @@ Public Class clsAnswers
             Case "IConnection.Logout" : Return Logout(objArgs)
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
             Case "IReports.RunReport" : Return RunReport(objMethod, objArgs)
+            Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -754,6 +755,34 @@ Public Class clsAnswers
         Next
         If objPages.Count = 0 Then objPages.Add(strHead & vbCrLf & "No records." & vbCrLf)
         Return BOServer.Reports.Add(String.Join(ChrW(12), objPages))
+    End Function
+
+    ''' <summary>
+    ''' ISystemUtilities.CalculateMileage, in place of the mileage engine: the route through the zips
+    ''' in turn, each leg's distance from the table Mileages (FromZip, ToZip, Distance, Route; either
+    ''' way round), as MileageCalculation (Mileage, MapImage) and MileageCalculationLegs.
+    ''' </summary>
+    Private Function CalculateMileage(ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim strZips() As String = CType(Arg(objArgs, "ZipCodes"), String())
+        Dim objDS As New DataSet
+        Dim objTotal As DataTable = objDS.Tables.Add("MileageCalculation")
+        objTotal.Columns.Add("Mileage", GetType(Decimal))
+        objTotal.Columns.Add("MapImage", GetType(Byte()))
+        Dim objLegs As DataTable = objDS.Tables.Add("MileageCalculationLegs")
+        For Each strColumn As String In {"LegNumber", "Direction", "Distance", "State", "Route", "TripTo", "TripDistance", "TripTime"}
+            objLegs.Columns.Add(strColumn, If(strColumn.Contains("Distance"), GetType(Decimal), If(strColumn = "LegNumber", GetType(Integer), GetType(String))))
+        Next
+        Dim decTrip As Decimal = 0
+        For intLeg As Integer = 1 To strZips.Length - 1
+            Dim strFrom As String = strZips(intLeg - 1).Trim
+            Dim strTo As String = strZips(intLeg).Trim
+            Dim objLeg As DataRow = mobjStore.Data.Tables("Mileages").Rows.Cast(Of DataRow).FirstOrDefault(Function(r) (r("FromZip").ToString = strFrom AndAlso r("ToZip").ToString = strTo) OrElse (r("FromZip").ToString = strTo AndAlso r("ToZip").ToString = strFrom))
+            If objLeg Is Nothing Then Throw New Exception("No mileage is known from " & strFrom & " to " & strTo & ".")
+            decTrip += CDec(objLeg("Distance"))
+            objLegs.Rows.Add(intLeg, strFrom & " - " & strTo, objLeg("Distance"), "", objLeg("Route"), strTo, decTrip, "")
+        Next
+        objTotal.Rows.Add(decTrip, DBNull.Value)
+        Return objDS
     End Function
 
     ''' <summary>A row's non-empty columns as "Column: value", joined by strSeparator.</summary>
