@@ -63,4 +63,33 @@ Public Class ToolsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheMileageCalculatorAddsUpTheLegsOfTheRoute()
+        Dim frmMileage As frmMileageCalculator = ClientSession.RunFunction("Tools.MileageCalculator")
+
+        Dim strResult As String = ClientSession.OnUI(Function()
+                                                         frmMileage.txtStop1.Text = "60601"
+                                                         frmMileage.txtStop2.Text = "46204"
+                                                         frmMileage.txtStop4.Text = "43215"
+                                                         ReportTests.ClickLink(frmMileage.lnkCalculate)
+                                                         Dim strLegs As String = String.Join(";", frmMileage.tflvwLegs.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(6).Text))
+                                                         frmMileage.Close()
+                                                         Return frmMileage.lblResults.Text & " " & strLegs
+                                                     End Function)
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("Total Mileage: 359.0 183.4;359.0", strResult)
+    End Sub
+
+    <Fact>
+    Public Sub TheMileageCalculatorWantsTwoZips()
+        Dim frmMileage As frmMileageCalculator = ClientSession.RunFunction("Tools.MileageCalculator")
+
+        ClientSession.OnUI(Sub()
+                               frmMileage.txtStop3.Text = "60601"
+                               ReportTests.ClickLink(frmMileage.lnkCalculate)
+                               frmMileage.Close()
+                           End Sub)
+        Assert.Equal({"You must enter at least two zip codes for mileage calculation."}, ClientSession.Messages)
+    End Sub
+
 End Class
