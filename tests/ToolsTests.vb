@@ -92,4 +92,74 @@ Public Class ToolsTests
         Assert.Equal({"You must enter at least two zip codes for mileage calculation."}, ClientSession.Messages)
     End Sub
 
+    ''' <summary>Answers an input box with the text and OK.</summary>
+    Private Shared Function AnswerInputBox(ByVal strText As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim objControls As New List(Of Control) From {f}
+                   For intAt As Integer = 0 To Integer.MaxValue
+                       If intAt >= objControls.Count Then Exit For
+                       objControls.AddRange(objControls(intAt).Controls.Cast(Of Control))
+                   Next
+                   objControls.OfType(Of TextBox).First.Text = strText
+                   f.BeginInvoke(New MethodInvoker(Sub() objControls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = "OK").PerformClick()))
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub ContactMappingSavesTheContactOfAnImportedAddress()
+        Dim frmMapping As frmSystemIntegrationContactMapping = ClientSession.RunFunction("Tools.SystemIntegration.ContactMapping")
+        Dim strCodes As String = ClientSession.OnUI(Function()
+                                                        Dim objRows As DataTable = CType(frmMapping.grdMapping.DataSource, DataView).Table
+                                                        objRows.Rows(0)("ContactID") = 7
+                                                        Return String.Join(",", objRows.Rows.Cast(Of DataRow).Select(Function(r) r("Code")))
+                                                    End Function)
+        Assert.Equal("ACME01,BLUE02", strCodes)
+
+        ClientSession.OnDialog = AnswerInputBox("Orders")
+        ClientSession.RunFunction("File.Save")
+        Dim strLeft As String = ClientSession.OnUI(Function() String.Join(",", CType(frmMapping.grdMapping.DataSource, DataView).Table.Rows.Cast(Of DataRow).Select(Function(r) r("Code"))))
+        Assert.Equal("BLUE02", strLeft)
+        Dim strSaved As String = ClientSession.OnUI(Function()
+                                                        frmMapping.chkOnlyShowUnmapped.Checked = False
+                                                        Dim strRows As String = String.Join(",", CType(frmMapping.grdMapping.DataSource, DataView).Table.Rows.Cast(Of DataRow).Select(Function(r) r("Code") & "=" & r("ContactID")))
+                                                        frmMapping.Close()
+                                                        Return strRows
+                                                    End Function)
+        Assert.Equal("ACME01=7,BLUE02=0", strSaved)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ImportDataListsTheImportsAndWantsOnePickedBeforeAFile()
+        Dim frmImport As frmImportData = ClientSession.RunFunction("Tools.SystemIntegration.ImportData")
+        Dim strImports As String = ClientSession.OnUI(Function()
+                                                          frmImport.btnBrowse.PerformClick()
+                                                          Dim strRows As String = String.Join(",", frmImport.tflvwImportData.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
+                                                          frmImport.Close()
+                                                          Return strRows
+                                                      End Function)
+        Assert.Equal("Customer order file,Carrier status file", strImports)
+        Assert.Equal({"You must pick a data import type to upload a file"}, ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub SearchPaymentsFindsAPaymentByItsCheckNumber()
+        ClientSession.Start()
+        Dim intToday As Integer = basMain.ConvertDateToInteger(Today)
+        CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).SaveAPTransaction(basMain.pRequestSettings, 1, 1, 0, 0, intToday, "Check", "10077", "", intToday, 250D, 0, 0, 0, "admin")
+        Dim frmSearch As frmAPTransactionSearch = ClientSession.RunFunction("Manage.Payables.SearchPayments")
+
+        Dim strFound As String = ClientSession.OnUI(Function()
+                                                        frmSearch.txtPaymentNumberFrom.Text = "10077"
+                                                        frmSearch.txtPaymentNumberTo.Text = "10077"
+                                                        ReportTests.ClickLink(frmSearch.lnkSearch)
+                                                        Dim strRows As String = String.Join(",", frmSearch.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & " " & i.SubItems(4).Text))
+                                                        frmSearch.Close()
+                                                        Return strRows
+                                                    End Function)
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("10077 " & FormatCurrency(250), strFound)
+    End Sub
+
 End Class
