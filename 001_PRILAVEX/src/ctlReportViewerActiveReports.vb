@@ -402,6 +402,10 @@ Public Class ctlReportViewerActiveReports
 
             End While
 
+            ' The response holds its connection to the server (shared with the remoting calls)
+            ' until it is closed.
+            objResponse.Close()
+
             ' Once all the bytes have been parsed from the report datastream
             ' Dump it to an array...
             DownloadReportFile = msgStream.ToArray()
