@@ -57,4 +57,85 @@ Public Class ReportTests
         Assert.Contains(strPages, Function(p) p.Contains("LoadNumber: RPT-4711"))
     End Sub
 
+    ''' <summary>Stores the DataSet's rows through a save of the server (its tables merge by name); returns the first row's new ID.</summary>
+    Private Shared Function Store(ByVal objDS As DataSet) As Integer
+        ClientSession.Start()
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).SaveLoad(basMain.pRequestSettings, 1, 1, True, objDS, 0, "admin")
+    End Function
+
+    Private Shared Function Table(ByVal objDS As DataSet, ByVal strName As String, ByVal ParamArray strColumns() As String) As DataTable
+        Dim objTable As DataTable = objDS.Tables.Add(strName)
+        For Each strColumn As String In strColumns
+            objTable.Columns.Add(strColumn, If(strColumn.EndsWith("ID"), GetType(Integer), GetType(String)))
+        Next
+        Return objTable
+    End Function
+
+    <Fact>
+    Public Sub ARecordsReportFormPrintsTheRecordWithItsLines()
+        ClientSession.Start()
+        Dim objDS As New DataSet
+        Table(objDS, "Claims", "ClaimID", "ClaimNumber").Rows.Add(-1, "CLM-3001")
+        Table(objDS, "ClaimLineItems", "ClaimLineItemID", "ClaimID", "ItemDescription").Rows.Add(-1, -1, "Crushed pallet")
+        Dim intClaimID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IClaims)), BridaLin.IClaims).SaveClaim(basMain.pRequestSettings, 1, 1, True, objDS, "admin", New Integer() {})
+        ClientSession.Messages.Clear()
+
+        ' As frmClaim.PrintClaim (and the other record forms' Print) opens it.
+        Dim frmReport As frmRptBase = ClientSession.OnUI(Function()
+                                                             Dim colParameters As New Collection
+                                                             colParameters.Add(New BridaLin.clsReportParameter("@ClaimID", CStr(intClaimID), "Number"))
+                                                             Dim frmNew As New frmRptBase
+                                                             frmNew.Parameters = colParameters
+                                                             frmNew.CategoryDescription = "Claims"
+                                                             frmNew.MdiParent = basMain.pfrmMDIMain
+                                                             frmNew.Show()
+                                                             Return frmNew
+                                                         End Function)
+        ClientSession.OnUI(Sub() ClickLink(frmReport.lnkPrint))
+
+        Dim strPages As String() = Pages(Viewers.Single.ctlViewer)
+        CloseAll()
+        Assert.Empty(ClientSession.Messages)
+        Dim strPage As String = Assert.Single(strPages)
+        Assert.Contains("ClaimNumber: CLM-3001", strPage)
+        Assert.Contains("ClaimLineItems: ClaimLineItemID: ", strPage)
+        Assert.Contains("ItemDescription: Crushed pallet", strPage)
+    End Sub
+
+    <Fact>
+    Public Sub ACarrierFreightBillPrintsThroughTheCarrierInvoiceReport()
+        Dim objDS As New DataSet
+        Table(objDS, "LoadInvoices", "LoadInvoiceID", "LoadInvoiceType", "InvoiceNumber").Rows.Add(-1, "Cost", "CI-5521")
+        Dim intLoadInvoiceID As Integer = Store(objDS)
+        ClientSession.Messages.Clear()
+
+        Assert.True(ClientSession.OnUI(Function() basMain.pfrmMDIMain.PrintLoadInvoices(intLoadInvoiceID, "Cost", True)))
+
+        Dim strPages As String() = Pages(Viewers.Single.ctlViewer)
+        CloseAll()
+        Assert.Empty(ClientSession.Messages)
+        Assert.StartsWith("Carrier Invoice", Assert.Single(strPages))
+        Assert.Contains("InvoiceNumber: CI-5521", strPages(0))
+    End Sub
+
+    <Fact>
+    Public Sub AnInvoicePrintBatchPreviewShowsAPagePerFreightBill()
+        Dim objDS As New DataSet
+        With Table(objDS, "LoadInvoices", "LoadInvoiceID", "InvoicePrintBatchID", "InvoiceNumber")
+            .Rows.Add(-1, 9041, "FB-1001")
+            .Rows.Add(-2, 9041, "FB-1002")
+        End With
+        Store(objDS)
+        ClientSession.Messages.Clear()
+
+        Assert.True(ClientSession.OnUI(Function() basMain.pfrmMDIMain.PrintInvoicePrintBatch(9041, False, True, True, False)))
+
+        Dim strPages As String() = Pages(Viewers.Single.ctlViewer)
+        CloseAll()
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("InvoiceNumber: FB-1001", strPages(0))
+        Assert.Contains("InvoiceNumber: FB-1002", strPages(1))
+    End Sub
+
 End Class
