@@ -58,7 +58,7 @@ Public Class clsAnswers
             Case "IConnection.CheckSession" : Return CheckSession(objArgs)
             Case "IConnection.Logout" : Return Logout(objArgs)
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
-            Case "IReports.RunReport" : Return RunReport(objMethod, objArgs)
+            Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
@@ -724,7 +724,8 @@ Public Class clsAnswers
     ''' (OpenInvoices: Invoices); its parameters (@LoadID...) select their rows as a Get's arguments
     ''' do. The document: one page (form feeds between) per row of the first table, headed by the
     ''' report's title and parameters, with that row's columns and the rows of the later tables that
-    ''' carry its ID, one line each.
+    ''' carry its ID, one line each. A data extract (RunDataExtract) is the first table's rows as
+    ''' comma-separated values under a line of the column names.
     ''' </summary>
     Private Function RunReport(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As String
         Dim strKey As String = CStr(If(Arg(objArgs, "ReportKey"), ""))
@@ -732,7 +733,7 @@ Public Class clsAnswers
         Dim objTitle As DataRow = mobjStore.Data.Tables("Reports").Rows.Cast(Of DataRow).Concat(mobjStore.Data.Tables("ReportGroupingLevels").Rows.Cast(Of DataRow)).FirstOrDefault(Function(r) r("ReportKey").ToString = strKey)
         Dim strHead As String = If(objTitle Is Nothing, strKey, objTitle("ReportTitle").ToString) & vbCrLf
         Dim objParams As New List(Of clsArg)
-        For Each objRow As DataRow In CType(Arg(objArgs, "DSReportInfo"), DataSet).Tables(0).Rows
+        For Each objRow As DataRow In CType(If(Arg(objArgs, "DSReportInfo"), Arg(objArgs, "DSParameters")), DataSet).Tables(0).Rows
             Dim objValue As Object = objRow("Value").ToString
             If objRow("Type").ToString = "Number" AndAlso IsNumeric(objValue) Then objValue = CDec(objValue)
             If objRow("Type").ToString = "Date" AndAlso IsDate(objValue) Then objValue = CDate(objValue)
@@ -741,6 +742,11 @@ Public Class clsAnswers
             strHead &= objParams.Last.Name & ": " & objRow("Value").ToString & vbCrLf
         Next
         Dim objDS As DataSet = Query(objPlan, objParams, False)
+        If objMethod.Name = "RunDataExtract" Then
+            Dim objRows As DataTable = If(objDS.Tables.Count = 0, New DataTable, objDS.Tables(0))
+            Return BOServer.Reports.Add(String.Join(vbCrLf, {String.Join(",", objRows.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName))}.Concat(
+                objRows.Rows.Cast(Of DataRow).Select(Function(r) String.Join(",", r.ItemArray.Select(Function(v) ChrW(34) & v.ToString.Replace(ChrW(34), ChrW(34) & ChrW(34)) & ChrW(34)))))) & vbCrLf)
+        End If
         Dim objPages As New List(Of String)
         For Each objRow As DataRow In If(objDS.Tables.Count = 0, New DataRow() {}, objDS.Tables(0).Select())
             Dim objPage As New Text.StringBuilder(strHead & vbCrLf & RowText(objRow, vbCrLf) & vbCrLf)
