@@ -518,7 +518,7 @@ Public Class clsAnswers
     Private Function SaveRow(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg)) As Long
         Dim objValues As New Dictionary(Of String, Object)
         For Each objArg As clsArg In objArgs
-            If IsScalar(objArg.Value) AndAlso Not String.Equals(objArg.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(objArg.Name) Then objValues(objTable.Columns(objArg.Name).ColumnName) = objArg.Value
+            If (IsScalar(objArg.Value) OrElse TypeOf objArg.Value Is Byte()) AndAlso Not String.Equals(objArg.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(objArg.Name) Then objValues(objTable.Columns(objArg.Name).ColumnName) = objArg.Value
         Next
         Dim objID As DataColumn = clsStore.IDColumn(objTable)
         Dim objRow As DataRow = Nothing
