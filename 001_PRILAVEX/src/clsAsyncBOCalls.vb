@@ -68,6 +68,7 @@ Public Class clsAsyncBOCalls
             ' The merge does not fill this column; it is set after filtering.
             dt.Columns.Add(New System.Data.DataColumn("DataSource", System.Type.GetType("System.String")))
 
+            dt.Columns.Add(New System.Data.DataColumn("OrderContactCode", System.Type.GetType("System.String")))
             dt.Columns.Add(New System.Data.DataColumn("OrderNumber", System.Type.GetType("System.String")))
             dt.Columns.Add(New System.Data.DataColumn("Age", System.Type.GetType("System.String")))
             dt.Columns.Add(New System.Data.DataColumn("StatusID", System.Type.GetType("System.Int32")))
