@@ -629,6 +629,7 @@ Partial Class frmUserOptions
         '
         'lnkOk
         '
+        Me.lnkOk.AutoSize = True
         Me.lnkOk.Location = New System.Drawing.Point(536, 450)
         Me.lnkOk.Name = "lnkOk"
         Me.lnkOk.Size = New System.Drawing.Size(40, 13)
@@ -639,6 +640,7 @@ Partial Class frmUserOptions
         '
         'lnkCancel
         '
+        Me.lnkCancel.AutoSize = True
         Me.lnkCancel.Location = New System.Drawing.Point(582, 450)
         Me.lnkCancel.Name = "lnkCancel"
         Me.lnkCancel.Size = New System.Drawing.Size(40, 13)
