@@ -344,9 +344,9 @@ Protected Overridable Sub SetControlReadOnly(ByVal ctl As Control, ByVal bReadOn
 
   Try
     If bReadOnly Then
-      clrBack = ColorTranslator.FromOle(&H80000016)
+      clrBack = SystemColors.ControlLight
     Else
-      clrBack = ColorTranslator.FromOle(&H80000005)
+      clrBack = SystemColors.Window
     End If
 
     ' A field with AlwaysReadOnly set is left unchanged by both settings, including its back
