@@ -45,7 +45,7 @@ Public Class MainWindowTests
         Dim strShown As String = ""
         ClientSession.OnDialog = Function(f)
                                      Dim frm As frmUserOptions = CType(f, frmUserOptions)
-                                     strShown = frm.cboEquipmentType.Text & "|" & frm.txtDATUserName.Text & "|" & frm.txtInternetTruckstopAccountNumber.Text & "|" & frm.cboSystemOfMeasurement.Text
+                                     strShown = frm.cboEquipmentType.Text & "|" & frm.txtDATUserName.Text & "|" & frm.txtInternetTruckstopAccountNumber.Text & "|" & frm.cboSystemOfMeasurement.Text & "|" & frm.tfcouDefaultCountry.Text
                                      ClickLink(frm.lnkCancel)
                                      Return True
                                  End Function
@@ -54,7 +54,7 @@ Public Class MainWindowTests
         Assert.Empty(strSaveMessages)
         Assert.Empty(ClientSession.Messages)
         Assert.Equal(intEquipmentTypeID, basMain.pobjUser.DefaultEquipmentTypeID)
-        Assert.Equal("Dry Van 53|dispatch7|ITS-42|English", strShown)
+        Assert.Equal("Dry Van 53|dispatch7|ITS-42|English|US-United States", strShown)
     End Sub
 
     <Fact>
@@ -182,6 +182,7 @@ Public Class MainWindowTests
             ClientSession.OnUI(Sub() frm.txtEquipmentTypeDescription.Text = "Tanker")
             ClientSession.RunFunction("Edit.Cut")
 
+            Assert.Equal(Drawing.SystemColors.Window, ClientSession.OnUI(Function() frm.txtEquipmentTypeDescription.BackColor))
             Assert.Equal("", strDeleted)
             Assert.Equal("Reefer", strPasted)
             Assert.Equal("", ClientSession.OnUI(Function() frm.txtEquipmentTypeDescription.Text))
