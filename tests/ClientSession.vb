@@ -21,6 +21,7 @@ Public NotInheritable Class ClientSession
     ''' <summary>Starts the server, the settings and the channel once, the UI thread when none runs, and logs in when nobody is.</summary>
     Public Shared Sub Start()
         If Not mbStarted Then
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() ExitProcess(Environment.ExitCode)
             basMain.pobjUser = New clsUser
             basMain.pstrApplicationName = "FenvaLix"
             basMain.pstrMsgBoxTitle = "FenvaLix"
@@ -62,6 +63,7 @@ Public NotInheritable Class ClientSession
             objReady.WaitOne()
         End If
         If basMain.pfrmMDIMain Is Nothing Then
+            basMain.pbShuttingDown = False
             Assert.True(Login("admin", "admin"), String.Join(vbLf, Messages))
             OnUI(Sub()
                      basMain.pfrmMDIMain = New frmMDIMain
@@ -85,8 +87,9 @@ Public NotInheritable Class ClientSession
                             frmLogin.txtUserName.Text = strUserName
                             frmLogin.txtPassword.Text = strPassword
                             frmLogin.cmdOK.PerformClick()
+                            If frmLogin.DialogResult = DialogResult.OK Then Return True
                             If frmLogin.lblStatus.Text <> "" Then Messages.Add(frmLogin.lblStatus.Text)
-                            Return frmLogin.DialogResult = DialogResult.OK
+                            Return False
                         End Using
                     End Function)
     End Function
@@ -122,6 +125,14 @@ Public NotInheritable Class ClientSession
         If objError IsNot Nothing Then Throw New Exception(objError.Message, objError)
         Return objResult
     End Function
+
+    ''' <summary>
+    ''' Ends the test process once the runner is done, with the runner's exit code, before Mono finalizes
+    ''' the windows the tests left (their finalizers fail in GDI+ and hold the exit for a minute).
+    ''' </summary>
+    <Runtime.InteropServices.DllImport("libc", EntryPoint:="_exit")>
+    Private Shared Sub ExitProcess(ByVal intCode As Integer)
+    End Sub
 
     Private Shared Sub CloseMessageBoxes(ByVal sender As Object, ByVal e As EventArgs)
         For Each objForm As Form In Application.OpenForms.Cast(Of Form).ToArray
