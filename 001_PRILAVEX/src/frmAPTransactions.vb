@@ -640,7 +640,7 @@ Public Class frmAPTransactions
 				Call GetOpenAPTransactions()
 
 				'Find and select the transaction
-				Me.tflvwTransactions.PickItem(intTransactionID)
+				Me.tflvwTransactions.PickItem(CStr(intTransactionID))
 				Me.tflvwTransactions.SelectedItems(0).EnsureVisible()
 			Else
 				' Enters add mode. The next click on the same link, now labelled Save, stores the
@@ -751,7 +751,7 @@ Public Class frmAPTransactions
 					' If the applied transaction is not in the refreshed list, the first row is
 					' selected instead. With an empty list, PickTransaction clears the fields.
 					' Only the first of the applied invoices is reselected.
-					If Me.tflvwTransactions.PickItem(intTransactionID) = False Then
+					If Me.tflvwTransactions.PickItem(CStr(intTransactionID)) = False Then
 						If tflvwTransactions.Items.Count > 0 Then
 							Me.tflvwTransactions.Items(0).Selected = True
 						Else
@@ -759,7 +759,7 @@ Public Class frmAPTransactions
 						End If
 					End If
 
-					If Me.tflvwInvoices.PickItem(aintInvoiceIDs(0)) = False Then
+					If Me.tflvwInvoices.PickItem(CStr(aintInvoiceIDs(0))) = False Then
 						If tflvwInvoices.Items.Count > 0 Then
 							Me.tflvwInvoices.Items(0).Selected = True
 						End If

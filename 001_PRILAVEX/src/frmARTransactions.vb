@@ -515,7 +515,7 @@ Public Class frmARTransactions
 
                 ' If the saved row isn't in the reloaded list, PickTransaction runs directly so
                 ' the edit state is still reset.
-                If tflvwTransactions.PickItem(lngTransactionID) Then
+                If tflvwTransactions.PickItem(CStr(lngTransactionID)) Then
                     tflvwTransactions.SelectedItems(0).EnsureVisible()
                 Else
                     PickTransaction()
@@ -606,7 +606,7 @@ Public Class frmARTransactions
                     ' instead. An empty list clears the fields.
                     GetOpenARTransactions()
                     GetOpenInvoices()
-                    If Not tflvwTransactions.PickItem(lngARTransactionID) Then
+                    If Not tflvwTransactions.PickItem(CStr(lngARTransactionID)) Then
                         If tflvwTransactions.Items.Count > 0 Then
                             tflvwTransactions.Items(0).Selected = True
                         Else
@@ -614,7 +614,7 @@ Public Class frmARTransactions
                         End If
                     End If
                     ' Reselects the first invoice that was applied to, if it is still open.
-                    If Not tflvwInvoices.PickItem(arrIDs(0)) Then
+                    If Not tflvwInvoices.PickItem(CStr(arrIDs(0))) Then
                         If tflvwInvoices.Items.Count > 0 Then
                             tflvwInvoices.Items(0).Selected = True
                         End If

@@ -197,7 +197,7 @@ Public Class frmClaimLineItems
                 Dim id As Integer = objDRClaimLineItem.Item("ClaimLineItemScreenID")
                 Call DisplayClaimLineItems()
                 tflvwClaimLineItems.PickItem(
-                    id
+                    CStr(id)
                 )
             End If
 
@@ -249,7 +249,7 @@ Public Class frmClaimLineItems
 
                 'Update the listview record
                 Call DisplayClaimLineItems()
-                tflvwClaimLineItems.PickItem(intClaimLineItemScreenID)
+                tflvwClaimLineItems.PickItem(CStr(intClaimLineItemScreenID))
             End If
 
         Catch exc As Exception
