@@ -1,0 +1,64 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+<Collection("Client")>
+Public Class ClaimTests
+
+    ''' <summary>Clicks a link label as the user does (its LinkClicked handlers run).</summary>
+    Friend Shared Sub ClickLink(ByVal lnk As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+    End Sub
+
+    <Fact>
+    Public Sub AClaimWithLineItemsIsSavedThroughFileSaveAndComesBackOnReopening()
+        Dim f As frmClaim = CType(ClientSession.RunFunction("Manage.Claims.New"), frmClaim)
+        Dim intStep As Integer = 0
+        ClientSession.OnDialog = Function(dlg As Form)
+                                     If TypeOf dlg Is frmClaimLineItem AndAlso intStep = 1 Then
+                                         Dim frmItem As frmClaimLineItem = CType(dlg, frmClaimLineItem)
+                                         frmItem.txtOrderNumber.Text = "ORD-7"
+                                         frmItem.txtItemDescription.Text = "Chairs"
+                                         frmItem.tfdecPieces.Value = 10
+                                         intStep = 2
+                                         frmItem.BeginInvoke(New MethodInvoker(Sub() ClickLink(frmItem.lnkOK)))
+                                     ElseIf TypeOf dlg Is frmClaimLineItems Then
+                                         Dim frmItems As frmClaimLineItems = CType(dlg, frmClaimLineItems)
+                                         If intStep = 0 Then
+                                             intStep = 1
+                                             frmItems.BeginInvoke(New MethodInvoker(Sub() ClickLink(frmItems.lnkAdd)))
+                                         ElseIf intStep = 2 AndAlso frmItems.tflvwClaimLineItems.Items.Count = 1 Then
+                                             frmItems.tfdecDamagedAmount.Value = 120
+                                             frmItems.tfdecShortAmount.Value = 30.5D
+                                             frmItems.BeginInvoke(New MethodInvoker(Sub() ClickLink(frmItems.lnkClose)))
+                                             Return True
+                                         End If
+                                     End If
+                                     Return False
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               f.txtClaimNumber.Text = "CLM-100"
+                               f.cboClaimStatus.SelectedIndex = 1
+                               f.txtSpecialInstructions.Text = "Crushed in transit"
+                               ClickLink(f.lnkLineItems)
+                           End Sub)
+        Dim strTotal As String = ClientSession.OnUI(Function() f.lblTotalClaimAmount.Text)
+        ClientSession.OnUI(Sub() basMain.pfrmMDIMain.RunApplicationFunction("File.Save"))
+        Dim intClaimID As Integer = ClientSession.OnUI(Function() f.ClaimID)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim g As frmClaim = ClientSession.OnUI(Function()
+                                                    Dim frmOpen As New frmClaim With {.MdiParent = basMain.pfrmMDIMain}
+                                                    frmOpen.ClaimID = intClaimID
+                                                    frmOpen.Show()
+                                                    Return frmOpen
+                                                End Function)
+        Assert.Empty(ClientSession.Messages)
+        Assert.Contains("150.50", strTotal)
+        Assert.Equal("CLM-100", ClientSession.OnUI(Function() g.txtClaimNumber.Text))
+        Assert.Equal("Filed", ClientSession.OnUI(Function() g.cboClaimStatus.Text))
+        Assert.Equal("Crushed in transit", ClientSession.OnUI(Function() g.txtSpecialInstructions.Text))
+        Assert.Contains("150.50", ClientSession.OnUI(Function() g.lblTotalClaimAmount.Text))
+        ClientSession.OnUI(Sub() g.Close())
+    End Sub
+
+End Class
