@@ -61,4 +61,43 @@ Public Class ClaimTests
         ClientSession.OnUI(Sub() g.Close())
     End Sub
 
+    <Fact>
+    Public Sub TheClaimSearchFindsAClaimByItsNumberAndOpensIt()
+        ClientSession.Start()
+        Dim objClaims As BridaLin.IClaims = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IClaims)), BridaLin.IClaims)
+        Dim objDS As DataSet = objClaims.GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0)
+        Dim objRow As DataRow = objDS.Tables("Claims").NewRow
+        With objRow
+            .Item("ClaimID") = objClaims.GetNewClaimID(basMain.pRequestSettings)
+            .Item("CompanyID") = basMain.pobjUser.CompanyID
+            .Item("SubscriberID") = basMain.pobjUser.SubscriberID
+            .Item("ClaimStatusID") = 2
+            .Item("ClaimNumber") = "SRCH-42"
+            .Item("ClaimTotalAmount") = 75D
+        End With
+        objDS.Tables("Claims").Rows.Add(objRow)
+        Dim intClaimID As Integer = objClaims.SaveClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, True, objDS, "admin", New Integer() {})
+
+        Dim f As frmClaimSearch = CType(ClientSession.RunFunction("Manage.Claims.Search"), frmClaimSearch)
+        ClientSession.OnUI(Sub()
+                               f.txtClaimNumber.Text = "SRCH"
+                               f.tabMain.SelectedTab = f.tabResults
+                           End Sub)
+        Dim strRow As String() = ClientSession.OnUI(Function() f.tflvwClaims.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(3).Text).ToArray)
+        Dim g As frmClaim = ClientSession.OnUI(Function()
+                                                    f.tflvwClaims.Items(0).Selected = True
+                                                    GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tflvwClaims, {EventArgs.Empty})
+                                                    Return Application.OpenForms.OfType(Of frmClaim).Single
+                                                End Function)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"SRCH-42/Filed"}, strRow)
+        Assert.Equal(intClaimID, ClientSession.OnUI(Function() g.ClaimID))
+        Assert.Equal("SRCH-42", ClientSession.OnUI(Function() g.txtClaimNumber.Text))
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+    End Sub
+
 End Class
