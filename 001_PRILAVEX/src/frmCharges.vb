@@ -364,6 +364,8 @@ Public Class frmCharges
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
         Try
             MyBase.OnResize(e)
+            ' Under Mono the base form's designer size raises Resize before this form's controls exist.
+            If tflvwCharges Is Nothing Then Exit Sub
             'Do not allow to size smaller than the minimum
             'Height: 336
             'Width: 504
