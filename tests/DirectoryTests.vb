@@ -6,18 +6,19 @@ Imports PRILAVEX
 Public Class DirectoryTests
 
     ''' <summary>Runs a main-window function on the active window (File.New, File.Save, ...).</summary>
-    Private Shared Sub Run(ByVal strFunction As String)
+    Friend Shared Sub Run(ByVal strFunction As String)
         ClientSession.OnUI(Sub() basMain.pfrmMDIMain.RunApplicationFunction(strFunction))
     End Sub
 
-    ''' <summary>Closes the window and opens the function's window again.</summary>
-    Private Shared Function Reopen(Of T As Form)(ByVal objForm As Form, ByVal strFunction As String) As T
+    ''' <summary>Closes the window (no message shown so far) and opens the function's window again.</summary>
+    Friend Shared Function Reopen(Of T As Form)(ByVal objForm As Form, ByVal strFunction As String) As T
+        Assert.Empty(ClientSession.Messages)
         ClientSession.OnUI(Sub() objForm.Close())
         Return CType(ClientSession.RunFunction(strFunction), T)
     End Function
 
     ''' <summary>Selects the list row whose column shows the text; False when none does.</summary>
-    Private Shared Function Pick(ByVal objList As ListView, ByVal intColumn As Integer, ByVal strText As String) As Boolean
+    Friend Shared Function Pick(ByVal objList As ListView, ByVal intColumn As Integer, ByVal strText As String) As Boolean
         Return ClientSession.OnUI(Function()
                                       Dim objItem As ListViewItem = objList.Items.Cast(Of ListViewItem).FirstOrDefault(Function(i) i.SubItems(intColumn).Text = strText)
                                       If objItem Is Nothing Then Return False
@@ -26,6 +27,16 @@ Public Class DirectoryTests
                                       Return True
                                   End Function)
     End Function
+
+    ''' <summary>Clicks a link label as the user does.</summary>
+    Friend Shared Sub Click(ByVal objLink As LinkLabel)
+        ClientSession.OnUI(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objLink, {New LinkLabelLinkClickedEventArgs(objLink.Links(0))}))
+    End Sub
+
+    ''' <summary>Opens the selected list row as a double click does.</summary>
+    Friend Shared Sub Activate(ByVal objList As ListView)
+        ClientSession.OnUI(Sub() GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objList, {EventArgs.Empty}))
+    End Sub
 
     <Theory>
     <InlineData(True)>
@@ -51,6 +62,125 @@ Public Class DirectoryTests
                                Assert.Equal("Account " & strCode, f.txtAccountName.Text)
                                Assert.Equal("Category " & strCode, f.txtSubAccountName.Text)
                                f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub BankAccountsSavesAnAccountWithItsCheckReport()
+        Dim f As frmBankAccounts = CType(ClientSession.RunFunction("Directory.BankAccounts"), frmBankAccounts)
+        Run("File.New")
+        ClientSession.OnUI(Sub()
+                               f.txtBankName.Text = "First Bank"
+                               f.txtAccountName.Text = "Operating"
+                               f.txtAccountNumber.Text = "123456"
+                               f.tfdecNextCheckNumber.Value = 1001
+                               f.cboAPCheckReport.SelectedIndex = f.cboAPCheckReport.FindStringExact("A/P Check")
+                           End Sub)
+        Run("File.Save")
+
+        f = Reopen(Of frmBankAccounts)(f, "Directory.BankAccounts")
+        Assert.True(Pick(f.tflvwBankAccounts, 1, "Operating"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("First Bank", f.txtBankName.Text)
+                               Assert.Equal("123456", f.txtAccountNumber.Text)
+                               Assert.Equal(1001D, f.tfdecNextCheckNumber.Value)
+                               Assert.Equal("A/P Check", f.cboAPCheckReport.Text)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ChargesSavesAChargeWithItsType()
+        Dim f As frmCharges = CType(ClientSession.RunFunction("Directory.Charges"), frmCharges)
+        Run("File.New")
+        ClientSession.OnUI(Sub()
+                               f.txtChargeCode.Text = "LUM"
+                               f.txtChargeDescription.Text = "Lumper"
+                               f.txtExportChargeCode.Text = "4100"
+                               f.cboChargeType.Text = "Accessorial"
+                           End Sub)
+        Run("File.Save")
+
+        f = Reopen(Of frmCharges)(f, "Directory.Charges")
+        Assert.True(Pick(f.tflvwCharges, 1, "LUM"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("Lumper", f.txtChargeDescription.Text)
+                               Assert.Equal("4100", f.txtExportChargeCode.Text)
+                               Assert.Equal("Accessorial", f.cboChargeType.Text)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub EquipmentTypesSavesATypeWithItsSpace()
+        Dim f As frmEquipmentTypes = CType(ClientSession.RunFunction("Directory.EquipmentTypes"), frmEquipmentTypes)
+        Run("File.New")
+        ClientSession.OnUI(Sub()
+                               f.cboSystemOfMeasurement.Text = "Metric"
+                               f.txtEquipmentTypeDescription.Text = "Box 12m"
+                               f.tfdecAvailableLength.Value = 12
+                               f.tfdecAvailableWeight.Value = 20000
+                           End Sub)
+        Run("File.Save")
+
+        f = Reopen(Of frmEquipmentTypes)(f, "Directory.EquipmentTypes")
+        Assert.True(Pick(f.tflvwEquipmentTypes, 1, "Box 12m"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("Metric", f.cboSystemOfMeasurement.Text)
+                               Assert.Equal(12D, f.tfdecAvailableLength.Value)
+                               Assert.Equal(20000D, f.tfdecAvailableWeight.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentTermsSavesTermsWithTheirDays()
+        Dim f As frmPaymentTerms = CType(ClientSession.RunFunction("Directory.PaymentTerms"), frmPaymentTerms)
+        Run("File.New")
+        ClientSession.OnUI(Sub()
+                               f.txtPaymentTermsDescription.Text = "Net 45"
+                               f.tfdecNumberOfDays.Value = 45
+                           End Sub)
+        Run("File.Save")
+
+        f = Reopen(Of frmPaymentTerms)(f, "Directory.PaymentTerms")
+        Assert.True(Pick(f.tflvwPaymentTerms, 0, "Net 45"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal(45D, f.tfdecNumberOfDays.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub AnAirportSavedFromNewIsFoundBySearchAndOpens()
+        Dim f As frmAirport = CType(ClientSession.RunFunction("Directory.Airports.New"), frmAirport)
+        ClientSession.OnUI(Sub()
+                               f.txtAirportCode.Text = "mke"
+                               f.txtAirportName.Text = "Mitchell International"
+                               f.txtCity.Text = "Milwaukee"
+                               f.txtState.Text = "WI"
+                           End Sub)
+        Run("File.Save")
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmAirportSearch = CType(ClientSession.RunFunction("Directory.Airports.Search"), frmAirportSearch)
+        ClientSession.OnUI(Sub() s.txtAirportCode.Text = "MK")
+        Click(s.lnkFind)
+        Assert.True(Pick(s.tflvwAirports, 0, "MKE"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Activate(s.tflvwAirports)
+        ClientSession.OnUI(Sub()
+                               Dim a As frmAirport = Application.OpenForms.OfType(Of frmAirport).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Mitchell International", a.txtAirportName.Text)
+                               Assert.Equal("Milwaukee", a.txtCity.Text)
+                               Assert.Equal("WI", a.txtState.Text)
+                               a.Close()
+                               s.Close()
                            End Sub)
         Assert.Empty(ClientSession.Messages)
     End Sub
