@@ -470,7 +470,8 @@ Public Class clsAnswers
     ''' <summary>
     ''' Merges the DataSet arguments, or, with fixed values in the map line, sets them on the rows
     ''' the arguments select, or stores one row of the first table from the scalar arguments; removes
-    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID.
+    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID (as text, the
+    ''' argument the method names where it has one: SaveZipCode gives strZipCode).
     ''' </summary>
     Private Function Save(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Object
         Dim lngID As Long = 0
@@ -507,7 +508,7 @@ Public Class clsAnswers
         If objType Is GetType(Void) Then Return Nothing
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
-        If objType Is GetType(String) Then Return lngID.ToString
+        If objType Is GetType(String) Then Return If(TypeOf Arg(objArgs, objPlan.Noun) Is String, CStr(Arg(objArgs, objPlan.Noun)), lngID.ToString)
         If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
         Return Nothing
     End Function
