@@ -185,4 +185,35 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub AZipCodeSavedFromNewIsFoundBySearchAndOpens()
+        Dim f As frmZipCodes = CType(ClientSession.RunFunction("Directory.ZipsPostCodes.New"), frmZipCodes)
+        ClientSession.OnUI(Sub()
+                               f.tfcouCountry.Value = "US"
+                               f.txtZipCode.Text = "53703"
+                               f.txtCity.Text = "Madison"
+                               f.txtState.Text = "WI"
+                           End Sub)
+        Run("File.Save")
+        Assert.Equal("53703", ClientSession.OnUI(Function() f("US")))
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmZipCodesSearch = CType(ClientSession.RunFunction("Directory.ZipsPostCodes.Search"), frmZipCodesSearch)
+        ClientSession.OnUI(Sub() s.txtZipCode.Text = "537")
+        Click(s.lnkFind)
+        Assert.True(Pick(s.tflvwZipCodes, 0, "53703"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Activate(s.tflvwZipCodes)
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub()
+                               Dim z As frmZipCodes = Application.OpenForms.OfType(Of frmZipCodes).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Madison", z.txtCity.Text)
+                               Assert.Equal("WI", z.txtState.Text)
+                               z.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
