@@ -478,7 +478,7 @@ Public Class clsAnswers
         Dim objSaved As DataSet = Nothing
         For Each objArg As clsArg In objArgs
             If TypeOf objArg.Value Is DataSet Then
-                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan)
+                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan, objArgs)
                 If objSaved Is Nothing Then
                     objSaved = CType(objArg.Value, DataSet)
                     lngID = lngSavedID
@@ -548,11 +548,19 @@ Public Class clsAnswers
     ''' <summary>
     ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
-    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed.
+    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed; the
+    ''' call's other arguments named as columns (intCompanyID) fill the rows' empty cells of that name.
     ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
-    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan) As Long
+    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Long
         objDS.EnforceConstraints = False
+        For Each objTable As DataTable In objDS.Tables
+            For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objArg.Name)) Then SetValue(objRow, objArg.Name, objArg.Value)
+                Next
+            Next
+        Next
         For Each objTable As DataTable In objDS.Tables
             If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
                 Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
