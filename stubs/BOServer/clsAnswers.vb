@@ -227,12 +227,14 @@ Public Class clsAnswers
 
     ''' <summary>
     ''' The tests a row of objTable must pass for these arguments: equal to each non-empty argument
-    ''' whose name is a column (from the start, for a search), XOnly = True, XFrom/XTo ranges, lists,
+    ''' whose name is a column (from the start, for a search; a search's true IsX arguments are
+    ''' alternatives: IsShipper or IsBillTo), XOnly = True, XFrom/XTo ranges, lists,
     ''' an argument that is a column of the table a key column points at, the filters of a filter
     ''' session, and the fixed values of the map line.
     ''' </summary>
     Private Function Filters(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg), ByVal objFixed As Dictionary(Of String, String), ByVal bSearch As Boolean) As List(Of Func(Of DataRow, Boolean))
         Dim objFilters As New List(Of Func(Of DataRow, Boolean))
+        Dim objAnyOf As New List(Of String)
         For Each objArg As clsArg In objArgs
             Dim objValue As Object = objArg.Value
             Dim strName As String = objArg.Name
@@ -248,7 +250,9 @@ Public Class clsAnswers
                 End If
             ElseIf objTable.Columns.Contains(strName) Then
                 Dim objType As Type = objTable.Columns(strName).DataType
-                If bSearch AndAlso TypeOf objValue Is String Then
+                If bSearch AndAlso TypeOf objValue Is Boolean AndAlso strName.StartsWith("Is") Then
+                    objAnyOf.Add(strName)
+                ElseIf bSearch AndAlso TypeOf objValue Is String Then
                     objFilters.Add(Function(r) TextMatches(r(strName), CStr(objValue)))
                 Else
                     objFilters.Add(Function(r) CompareCell(r(strName), objValue, objType) = 0)
@@ -278,6 +282,7 @@ Public Class clsAnswers
                 Next
             End If
         Next
+        If objAnyOf.Count > 0 Then objFilters.Add(Function(r) objAnyOf.Any(Function(c) CompareCell(r(c), True, GetType(Boolean)) = 0))
         If objFixed IsNot Nothing Then
             For Each objPair As KeyValuePair(Of String, String) In objFixed
                 If Not objTable.Columns.Contains(objPair.Key) Then Continue For
