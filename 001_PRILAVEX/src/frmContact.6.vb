@@ -244,6 +244,10 @@ Partial Friend Class frmContact
 			pagBillAs.SuspendLayout()
 			pagNotifications.SuspendLayout()
 			SuspendLayout()
+			' Under Mono, removing the page that holds the focused control makes the emptied tab
+			' control read its selected page, which it no longer has; none is selected while the
+			' pages change.
+			tabMain.SelectedIndex = -1
 			tabMain.TabPages.Clear()
 			tabMain.TabPages.Add(pagGeneral)
 			tabMain.TabPages.Add(pagAddresses)
