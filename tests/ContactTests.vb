@@ -1,0 +1,51 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups.</summary>
+<Collection("Client")>
+Public Class ContactTests
+
+    <Fact>
+    Public Sub ANewContactWithAPersonIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmContact = CType(ClientSession.RunFunction("Directory.Contacts.New"), frmContact)
+        ClientSession.OnUI(Sub()
+                               f.txtCode.Text = "GLOBEX"
+                               f.txtName.Text = "Globex Corporation"
+                               f.chkIsShipper.Checked = True
+                               f.chkIsBillTo.Checked = True
+                               f.txtComments.Text = "Dock 4"
+                           End Sub)
+        ClientSession.OnDialog = Function(d)
+                                     Dim p As frmContactPerson = TryCast(d, frmContactPerson)
+                                     If p Is Nothing Then Return False
+                                     p.txtName.Text = "Hank Scorpio"
+                                     p.txtEmail.Text = "hank@example.com"
+                                     DirectoryTests.Click(p.lnkOk)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkAddContactPerson)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmContactSearch = CType(ClientSession.RunFunction("Directory.Contacts.Search"), frmContactSearch)
+        ClientSession.OnUI(Sub() s.txtCode.Text = "GLOB")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwContacts)
+        ClientSession.OnUI(Sub()
+                               Dim c As frmContact = Application.OpenForms.OfType(Of frmContact).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Globex Corporation", c.txtName.Text)
+                               Assert.True(c.chkIsShipper.Checked)
+                               Assert.True(c.chkIsBillTo.Checked)
+                               Assert.False(c.chkIsConsignee.Checked)
+                               Assert.Equal("Dock 4", c.txtComments.Text)
+                               Assert.Equal({"Hank Scorpio"}, c.tflvwNames.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+                               c.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+End Class
