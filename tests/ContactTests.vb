@@ -48,4 +48,20 @@ Public Class ContactTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ContactGroupsSavesAGroupThatComesBackOnReopening()
+        Dim f As frmContactGroups = CType(ClientSession.RunFunction("Directory.Contacts.Groups"), frmContactGroups)
+        DirectoryTests.Run("File.New")
+        ClientSession.OnUI(Sub() f.txtContactGroupName.Text = "Key accounts")
+        DirectoryTests.Run("File.Save")
+
+        f = DirectoryTests.Reopen(Of frmContactGroups)(f, "Directory.Contacts.Groups")
+        Assert.True(DirectoryTests.Pick(f.tflvwContactGroups, 0, "Key accounts"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("Key accounts", f.txtContactGroupName.Text)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
