@@ -553,7 +553,9 @@ Public Class clsAnswers
     ''' <summary>
     ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
-    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed; the
+    ''' its XScreenID or hang under it by a relation take the new one; rows of the other tables with an
+    ''' empty key of the record saved (the one row of the plan's first table) take its key; deleted
+    ''' rows are removed; the
     ''' call's other arguments named as columns (intCompanyID) fill the rows' empty cells of that name.
     ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
@@ -593,6 +595,17 @@ Public Class clsAnswers
                 Next
             Next
         Next
+        Dim objRecord As DataTable = If(objPlan.Tables.Count > 0 AndAlso objDS.Tables.Contains(objPlan.Tables(0).TableName), objDS.Tables(objPlan.Tables(0).TableName), Nothing)
+        Dim objRecordID As DataColumn = If(objRecord Is Nothing, Nothing, clsStore.IDColumn(objPlan.Tables(0)))
+        If objRecordID IsNot Nothing AndAlso objRecord.Columns.Contains(objRecordID.ColumnName) AndAlso objRecord.Rows.Cast(Of DataRow).Count(Function(r) r.RowState <> DataRowState.Deleted) = 1 Then
+            Dim objRecordRow As DataRow = objRecord.Rows.Cast(Of DataRow).First(Function(r) r.RowState <> DataRowState.Deleted)
+            For Each objTable As DataTable In objDS.Tables
+                If objTable Is objRecord OrElse Not objTable.Columns.Contains(objRecordID.ColumnName) Then Continue For
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objRecordID.ColumnName)) Then SetValue(objRow, objRecordID.ColumnName, objRecordRow(objRecordID.ColumnName))
+                Next
+            Next
+        End If
         For Each objTable As DataTable In objDS.Tables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objKey() As DataColumn = objStored.PrimaryKey
