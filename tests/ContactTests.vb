@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports PRILAVEX
 
-''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups.</summary>
+''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists.</summary>
 <Collection("Client")>
 Public Class ContactTests
 
@@ -60,6 +60,40 @@ Public Class ContactTests
         ClientSession.OnUI(Sub()
                                Assert.Equal("Key accounts", f.txtContactGroupName.Text)
                                f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ANewDistributionListWithARecipientIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmDistributionList = CType(ClientSession.RunFunction("Directory.DistributionLists.New"), frmDistributionList)
+        ClientSession.OnUI(Sub() f.txtListName.Text = "Dispatch alerts")
+        ClientSession.OnDialog = Function(d)
+                                     Dim r As frmBidRecipient = TryCast(d, frmBidRecipient)
+                                     If r Is Nothing Then Return False
+                                     r.cboDeliveryMethod.Text = "Email"
+                                     r.txtName.Text = "Night desk"
+                                     r.txtEmail.Text = "night@example.com"
+                                     DirectoryTests.Click(r.lnkOk)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkAddManual)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmDistributionListSearch = CType(ClientSession.RunFunction("Directory.DistributionLists.Search"), frmDistributionListSearch)
+        ClientSession.OnUI(Sub() s.txtListName.Text = "Dispatch")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim l As frmDistributionList = Application.OpenForms.OfType(Of frmDistributionList).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Dispatch alerts", l.txtListName.Text)
+                               Assert.Equal({"Email|Night desk|night@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
+                               l.Close()
+                               s.Close()
                            End Sub)
         Assert.Empty(ClientSession.Messages)
     End Sub
