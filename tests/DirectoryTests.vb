@@ -216,4 +216,42 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ANewEmployeeIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
+        ClientSession.OnUI(Sub()
+                               f.txtFirstName.Text = "Dana"
+                               f.txtLastName.Text = "Whitfield"
+                               f.txtTaxIDNumber.Text = "123-45-6789"
+                               f.cboSex.Text = "Female"
+                               f.cboRace.SelectedIndex = f.cboRace.FindStringExact("Other")
+                               f.datHireDate.Value = #3/1/2020#
+                               f.txtEmployeeCity.Text = "Gary"
+                               f.txtEmployeeState.Text = "IN"
+                               f.chkIsActive.Checked = True
+                           End Sub)
+        Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmEmployeeSearch = CType(ClientSession.RunFunction("Directory.Employees.Search"), frmEmployeeSearch)
+        ClientSession.OnUI(Sub() s.txtLastName.Text = "Whit")
+        Click(s.lnkFind)
+        Assert.True(Pick(s.tflvwEmployees, 1, "Whitfield"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Activate(s.tflvwEmployees)
+        ClientSession.OnUI(Sub()
+                               Dim e As frmEmployee = Application.OpenForms.OfType(Of frmEmployee).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Dana", e.txtFirstName.Text)
+                               Assert.Equal("Female", e.cboSex.Text)
+                               Assert.Equal("Other", e.cboRace.Text)
+                               Assert.Equal(#3/1/2020#, e.datHireDate.Value)
+                               Assert.Equal("Gary", e.txtEmployeeCity.Text)
+                               Assert.True(e.chkIsActive.Checked)
+                               e.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
