@@ -254,4 +254,39 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub NewFleetEquipmentIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmEquipment = CType(ClientSession.RunFunction("Directory.Fleet.New"), frmEquipment)
+        ClientSession.OnUI(Sub()
+                               f.txtEquipmentNumber.Text = "T-101"
+                               f.txtEquipmentDescription.Text = "Day cab"
+                               f.cboEquipmentCategory1.SelectedIndex = f.cboEquipmentCategory1.FindStringExact("Tractor")
+                               f.txtEquipmentMake.Text = "Kenworth"
+                               f.txtEquipmentModel.Text = "T680"
+                               f.tfdecEquipmentYear.Value = 2019
+                               f.txtVIN.Text = "1XKYD49X0KJ000001"
+                           End Sub)
+        Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmEquipmentSearch = CType(ClientSession.RunFunction("Directory.Fleet.Search"), frmEquipmentSearch)
+        ClientSession.OnUI(Sub() s.txtEquipmentNumber.Text = "T-1")
+        Click(s.lnkFind)
+        Assert.True(Pick(s.tflvwResults, 0, "T-101"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim e As frmEquipment = Application.OpenForms.OfType(Of frmEquipment).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Day cab", e.txtEquipmentDescription.Text)
+                               Assert.Equal("Tractor", e.cboEquipmentCategory1.Text)
+                               Assert.Equal("Kenworth", e.txtEquipmentMake.Text)
+                               Assert.Equal(2019D, e.tfdecEquipmentYear.Value)
+                               Assert.Equal("1XKYD49X0KJ000001", e.txtVIN.Text)
+                               e.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
