@@ -15,13 +15,15 @@ Public Class clsAnswers
     End Class
 
     ''' <summary>What a method works on: its verb, the rest of its name, its tables, and the fixed
-    ''' column values and argument renames of its map line.</summary>
+    ''' column values, argument renames and table aliases (index in Tables: name, column of the first
+    ''' table pointing at the row) of its map line.</summary>
     Private Class clsPlan
         Public Verb As String = ""
         Public Noun As String = ""
         Public Tables As New List(Of DataTable)
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Public Aliases As New Dictionary(Of Integer, String())
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -117,7 +119,13 @@ Public Class clsAnswers
                 strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
             End If
             For Each strTable As String In strTables.Split(","c)
-                If mobjStore.Data.Tables.Contains(strTable.Trim) Then objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+                Dim objAlias As Match = Regex.Match(strTable, "^\s*(\w+)\s*=\s*(\w+)\s*/\s*(\w+)\s*$")
+                If objAlias.Success AndAlso mobjStore.Data.Tables.Contains(objAlias.Groups(2).Value) Then
+                    objPlan.Aliases(objPlan.Tables.Count) = {objAlias.Groups(1).Value, objAlias.Groups(3).Value}
+                    objPlan.Tables.Add(mobjStore.Data.Tables(objAlias.Groups(2).Value))
+                ElseIf mobjStore.Data.Tables.Contains(strTable.Trim) Then
+                    objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+                End If
             Next
             For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
                 If strPair.Contains(">") Then
@@ -330,9 +338,23 @@ Public Class clsAnswers
             bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not objPlan.Noun.StartsWith(objPlan.Tables(0).TableName)
         End If
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
-        For Each objTable As DataTable In objPlan.Tables
+        For intTable As Integer = 0 To objPlan.Tables.Count - 1
+            Dim objTable As DataTable = objPlan.Tables(intTable)
             Dim objOut As DataTable = objTable.Clone
             Dim objID As DataColumn = clsStore.IDColumn(objTable)
+            If objPlan.Aliases.ContainsKey(intTable) Then
+                ' Alias=Table/Column: the rows of Table whose key the first table's Column holds.
+                objOut.TableName = objPlan.Aliases(intTable)(0)
+                Dim strColumn As String = objPlan.Aliases(intTable)(1)
+                If objResult.Tables.Count > 0 AndAlso objResult.Tables(0).Columns.Contains(strColumn) AndAlso objID IsNot Nothing Then
+                    For Each objRow As DataRow In objResult.Tables(0).Rows
+                        Dim objFound As DataRow = If(IsDBNull(objRow(strColumn)), Nothing, objTable.Rows.Find(objRow(strColumn)))
+                        If objFound IsNot Nothing Then objOut.ImportRow(objFound)
+                    Next
+                End If
+                objResult.Tables.Add(objOut)
+                Continue For
+            End If
             If Not bNew Then
                 Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, bSearch)
                 For Each objPair As KeyValuePair(Of String, HashSet(Of String)) In objChosen
@@ -555,12 +577,15 @@ Public Class clsAnswers
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
     ''' its XScreenID or hang under it by a relation take the new one; rows of the other tables with an
     ''' empty key of the record saved (the one row of the plan's first table) take its key; deleted
-    ''' rows are removed; the
+    ''' rows are removed; tables a map line names as aliases are not stored; the
     ''' call's other arguments named as columns (intCompanyID) fill the rows' empty cells of that name.
     ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
     Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Long
         objDS.EnforceConstraints = False
+        For Each objTable As DataTable In objDS.Tables.Cast(Of DataTable).Where(Function(t) Not mobjStore.Data.Tables.Contains(t.TableName) AndAlso mobjStore.IsAlias(t.TableName)).ToArray
+            objDS.Tables.Remove(objTable)
+        Next
         For Each objTable As DataTable In objDS.Tables
             For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
                 For Each objRow As DataRow In objTable.Rows

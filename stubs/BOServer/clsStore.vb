@@ -59,6 +59,11 @@ Public Class clsStore
         Return strValue
     End Function
 
+    ''' <summary>True when a map line names strTable as an alias (Alias=Table/Column).</summary>
+    Public Function IsAlias(ByVal strTable As String) As Boolean
+        Return mdicMap.Values.Any(Function(v) Text.RegularExpressions.Regex.IsMatch(v.Split(";"c)(0), "(^|[:,])\s*" & Text.RegularExpressions.Regex.Escape(strTable) & "\s*=", Text.RegularExpressions.RegexOptions.IgnoreCase))
+    End Function
+
     ''' <summary>The table of that name, or of its plural or singular form, or Nothing.</summary>
     Public Function FindTable(ByVal strName As String) As DataTable
         If strName = "" Then Return Nothing
