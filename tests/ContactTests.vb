@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports PRILAVEX
 
-''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists.</summary>
+''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists; web users.</summary>
 <Collection("Client")>
 Public Class ContactTests
 
@@ -93,6 +93,56 @@ Public Class ContactTests
                                Assert.Equal("Dispatch alerts", l.txtListName.Text)
                                Assert.Equal({"Email|Night desk|night@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
                                l.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>Answers the contact search the link opens by finding the code and opening the contact.</summary>
+    Private Shared Sub PickContact(ByVal objLink As LinkLabel, ByVal strCode As String)
+        ClientSession.OnDialog = Function(d)
+                                     Dim s As frmContactSearch = TryCast(d, frmContactSearch)
+                                     If s Is Nothing Then Return False
+                                     s.txtCode.Text = strCode
+                                     DirectoryTests.Click(s.lnkFind)
+                                     DirectoryTests.Pick(s.tflvwContacts, 0, strCode)
+                                     DirectoryTests.Activate(s.tflvwContacts)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(objLink)
+    End Sub
+
+    <Fact>
+    Public Sub ANewWebUserIsFoundBySearchAndOpensWithItsDefaultContacts()
+        Dim f As frmWebUser = CType(ClientSession.RunFunction("Directory.WebUsers.New"), frmWebUser)
+        ClientSession.OnUI(Sub()
+                               f.txtFirstName.Text = "Wanda"
+                               f.txtLastName.Text = "Webb"
+                               f.txtEmailAddress.Text = "wanda@example.com"
+                               f.cboBillAsContacts.SelectedIndex = f.cboBillAsContacts.FindStringExact("STANDIN")
+                               f.chkShowCarrierRate.Checked = True
+                           End Sub)
+        PickContact(f.lnkDefaultBillToContact, "ACME")
+        PickContact(f.lnkDefaultOrderedByContact, "BREWCO")
+        DirectoryTests.Run("File.Save")
+        Assert.Equal({"Password set to user name."}, ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmWebUserSearch = CType(ClientSession.RunFunction("Directory.WebUsers.Search"), frmWebUserSearch)
+        ClientSession.OnUI(Sub() s.txtLastName.Text = "Web")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 3, "Webb"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim w As frmWebUser = Application.OpenForms.OfType(Of frmWebUser).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Wanda", w.txtFirstName.Text)
+                               Assert.Equal("wanda@example.com", w.txtEmailAddress.Text)
+                               Assert.Equal("ACME", w.txtDefaultBillToContactCode.Text)
+                               Assert.Equal("BREWCO", w.txtDefaultOrderedByContactCode.Text)
+                               Assert.Equal("STANDIN", w.cboBillAsContacts.Text)
+                               Assert.True(w.chkShowCarrierRate.Checked)
+                               w.Close()
                                s.Close()
                            End Sub)
         Assert.Empty(ClientSession.Messages)
