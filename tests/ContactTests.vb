@@ -1,0 +1,151 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists; web users.</summary>
+<Collection("Client")>
+Public Class ContactTests
+
+    <Fact>
+    Public Sub ANewContactWithAPersonIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmContact = CType(ClientSession.RunFunction("Directory.Contacts.New"), frmContact)
+        ClientSession.OnUI(Sub()
+                               f.txtCode.Text = "GLOBEX"
+                               f.txtName.Text = "Globex Corporation"
+                               f.chkIsShipper.Checked = True
+                               f.chkIsBillTo.Checked = True
+                               f.txtComments.Text = "Dock 4"
+                           End Sub)
+        ClientSession.OnDialog = Function(d)
+                                     Dim p As frmContactPerson = TryCast(d, frmContactPerson)
+                                     If p Is Nothing Then Return False
+                                     p.txtName.Text = "Hank Scorpio"
+                                     p.txtEmail.Text = "hank@example.com"
+                                     DirectoryTests.Click(p.lnkOk)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkAddContactPerson)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmContactSearch = CType(ClientSession.RunFunction("Directory.Contacts.Search"), frmContactSearch)
+        ClientSession.OnUI(Sub() s.txtCode.Text = "GLOB")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwContacts)
+        ClientSession.OnUI(Sub()
+                               Dim c As frmContact = Application.OpenForms.OfType(Of frmContact).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Globex Corporation", c.txtName.Text)
+                               Assert.True(c.chkIsShipper.Checked)
+                               Assert.True(c.chkIsBillTo.Checked)
+                               Assert.False(c.chkIsConsignee.Checked)
+                               Assert.Equal("Dock 4", c.txtComments.Text)
+                               Assert.Equal({"Hank Scorpio"}, c.tflvwNames.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+                               c.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ContactGroupsSavesAGroupThatComesBackOnReopening()
+        Dim f As frmContactGroups = CType(ClientSession.RunFunction("Directory.Contacts.Groups"), frmContactGroups)
+        DirectoryTests.Run("File.New")
+        ClientSession.OnUI(Sub() f.txtContactGroupName.Text = "Key accounts")
+        DirectoryTests.Run("File.Save")
+
+        f = DirectoryTests.Reopen(Of frmContactGroups)(f, "Directory.Contacts.Groups")
+        Assert.True(DirectoryTests.Pick(f.tflvwContactGroups, 0, "Key accounts"))
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("Key accounts", f.txtContactGroupName.Text)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ANewDistributionListWithARecipientIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmDistributionList = CType(ClientSession.RunFunction("Directory.DistributionLists.New"), frmDistributionList)
+        ClientSession.OnUI(Sub() f.txtListName.Text = "Dispatch alerts")
+        ClientSession.OnDialog = Function(d)
+                                     Dim r As frmBidRecipient = TryCast(d, frmBidRecipient)
+                                     If r Is Nothing Then Return False
+                                     r.cboDeliveryMethod.Text = "Email"
+                                     r.txtName.Text = "Night desk"
+                                     r.txtEmail.Text = "night@example.com"
+                                     DirectoryTests.Click(r.lnkOk)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkAddManual)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmDistributionListSearch = CType(ClientSession.RunFunction("Directory.DistributionLists.Search"), frmDistributionListSearch)
+        ClientSession.OnUI(Sub() s.txtListName.Text = "Dispatch")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim l As frmDistributionList = Application.OpenForms.OfType(Of frmDistributionList).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Dispatch alerts", l.txtListName.Text)
+                               Assert.Equal({"Email|Night desk|night@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
+                               l.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>Answers the contact search the link opens by finding the code and opening the contact.</summary>
+    Private Shared Sub PickContact(ByVal objLink As LinkLabel, ByVal strCode As String)
+        ClientSession.OnDialog = Function(d)
+                                     Dim s As frmContactSearch = TryCast(d, frmContactSearch)
+                                     If s Is Nothing Then Return False
+                                     s.txtCode.Text = strCode
+                                     DirectoryTests.Click(s.lnkFind)
+                                     DirectoryTests.Pick(s.tflvwContacts, 0, strCode)
+                                     DirectoryTests.Activate(s.tflvwContacts)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(objLink)
+    End Sub
+
+    <Fact>
+    Public Sub ANewWebUserIsFoundBySearchAndOpensWithItsDefaultContacts()
+        Dim f As frmWebUser = CType(ClientSession.RunFunction("Directory.WebUsers.New"), frmWebUser)
+        ClientSession.OnUI(Sub()
+                               f.txtFirstName.Text = "Wanda"
+                               f.txtLastName.Text = "Webb"
+                               f.txtEmailAddress.Text = "wanda@example.com"
+                               f.cboBillAsContacts.SelectedIndex = f.cboBillAsContacts.FindStringExact("STANDIN")
+                               f.chkShowCarrierRate.Checked = True
+                           End Sub)
+        PickContact(f.lnkDefaultBillToContact, "ACME")
+        PickContact(f.lnkDefaultOrderedByContact, "BREWCO")
+        DirectoryTests.Run("File.Save")
+        Assert.Equal({"Password set to user name."}, ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmWebUserSearch = CType(ClientSession.RunFunction("Directory.WebUsers.Search"), frmWebUserSearch)
+        ClientSession.OnUI(Sub() s.txtLastName.Text = "Web")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 3, "Webb"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim w As frmWebUser = Application.OpenForms.OfType(Of frmWebUser).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Wanda", w.txtFirstName.Text)
+                               Assert.Equal("wanda@example.com", w.txtEmailAddress.Text)
+                               Assert.Equal("ACME", w.txtDefaultBillToContactCode.Text)
+                               Assert.Equal("BREWCO", w.txtDefaultOrderedByContactCode.Text)
+                               Assert.Equal("STANDIN", w.cboBillAsContacts.Text)
+                               Assert.True(w.chkShowCarrierRate.Checked)
+                               w.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+End Class
