@@ -533,6 +533,7 @@ Public Class clsAnswers
         mobjStore.Persist()
         Dim objType As Type = objMethod.ReturnType
         If objType Is GetType(Void) Then Return Nothing
+        If objType Is GetType(DataSet) AndAlso objSaved Is Nothing AndAlso lngID <> 0 Then Return Query(New clsPlan With {.Tables = {objPlan.Tables(0)}.ToList}, New List(Of clsArg) From {New clsArg With {.Name = clsStore.IDColumn(objPlan.Tables(0)).ColumnName, .Value = lngID}}, False)
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
         If objType Is GetType(String) Then Return If(TypeOf Arg(objArgs, objPlan.Noun) Is String, CStr(Arg(objArgs, objPlan.Noun)), lngID.ToString)
