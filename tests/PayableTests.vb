@@ -1,0 +1,66 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+<Collection("Client")>
+Public Class PayableTests
+
+    ''' <summary>Stores a contact on the server (as the contact screen's save does) and gives its ID.</summary>
+    Friend Shared Function NewContact(ByVal strCode As String, ByVal strName As String) As Integer
+        ClientSession.Start()
+        Dim objDS As New DataSet
+        Dim objDT As DataTable = objDS.Tables.Add("Contacts")
+        For Each strColumn As String In {"ContactID", "CompanyID", "SubscriberID"}
+            objDT.Columns.Add(strColumn, GetType(Integer))
+        Next
+        For Each strColumn As String In {"ContactCode", "ContactName", "ContactStreet", "ContactCity", "ContactState", "ContactZip", "ContactCountry"}
+            objDT.Columns.Add(strColumn, GetType(String))
+        Next
+        objDT.PrimaryKey = {objDT.Columns("ContactID")}
+        objDT.Rows.Add(-1, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, strCode, strName, "1 Main St", "Springfield", "IL", "62701", "USA")
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IContacts)), BridaLin.IContacts).SaveContact(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, objDS, 0, 0, 0, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, "admin")
+    End Function
+
+    ''' <summary>Stores a bank account on the server (as the bank account screen does) and gives its ID.</summary>
+    Friend Shared Function NewBankAccount(ByVal strAccountName As String) As Integer
+        ClientSession.Start()
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IGLCodes)), BridaLin.IGLCodes).SaveBankAccount(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "First Bank", "071000013", strAccountName, "123456", 1001, False, 0, "admin")
+    End Function
+
+    ''' <summary>Types a code into a box and presses Enter.</summary>
+    Friend Shared Sub EnterCode(ByVal txt As Control, ByVal strCode As String)
+        txt.Text = strCode
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txt, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    <Fact>
+    Public Sub APaymentEnteredForACarrierIsSavedAndListedOnReopening()
+        NewContact("CARPAY", "Pay Me Trucking")
+        NewBankAccount("Operating")
+
+        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        ClientSession.OnUI(Sub()
+                               EnterCode(f.txtAgentCode, "CARPAY")
+                               ClaimTests.ClickLink(f.lnkAddTransaction)
+                               f.cboPaymentType.Text = "Check"
+                               f.txtPaymentNumber.Text = "1001"
+                               f.datPaymentDate.Value = #3/4/2024#
+                               f.tfdecPaymentAmount.Value = 250
+                               f.cboBankAccount.SelectedIndex = 1
+                               ClaimTests.ClickLink(f.lnkAddTransaction)
+                               f.Close()
+                           End Sub)
+
+        Dim g As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        ClientSession.OnUI(Sub() EnterCode(g.txtAgentCode, "CARPAY"))
+        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text & "/" & i.SubItems(4).Text).ToArray)
+        Dim strAccount As String = ClientSession.OnUI(Function() g.cboBankAccount.Text)
+        ClientSession.OnUI(Sub() g.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal(1, strRows.Length)
+        Assert.StartsWith("Check/1001/", strRows(0))
+        Assert.Contains("250.00", strRows(0))
+        Assert.Equal("Operating", strAccount)
+    End Sub
+
+End Class
