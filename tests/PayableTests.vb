@@ -63,4 +63,17 @@ Public Class PayableTests
         Assert.Equal("Operating", strAccount)
     End Sub
 
+    <Fact>
+    Public Sub PrintChecksListsTheChecksEnteredForCarriers()
+        Dim intContactID As Integer = NewContact("CARPRT", "Print Check Lines")
+        CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).SaveAPTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "5150", "", 20240708, 75.25D, 0, 0, 1, "admin")
+
+        Dim f As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(4).Text & "/" & i.SubItems(5).Text).ToArray)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
+    End Sub
+
 End Class
