@@ -314,14 +314,14 @@ Public Class clsAnswers
     ''' <summary>
     ''' The rows of the plan's tables that pass the filters. A later table keeps only the rows that
     ''' carry the ID of a row chosen in an earlier one. A key argument of 0 or -1 of the first table
-    ''' asks for a new record: every table comes back empty.
+    ''' asks a method named for one record (GetLoad, not GetFollowupLoads) for a new one: every table comes back empty.
     ''' </summary>
     Private Function Query(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal bSearch As Boolean) As DataSet
         Dim objResult As New DataSet
         Dim bNew As Boolean = False
         If objPlan.Tables.Count > 0 AndAlso clsStore.IDColumn(objPlan.Tables(0)) IsNot Nothing Then
             Dim objKey As Object = Arg(objArgs, clsStore.IDColumn(objPlan.Tables(0)).ColumnName)
-            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1)
+            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not Regex.Replace(objPlan.Noun, "(By|For|To|From|With)[A-Z].*$", "").EndsWith(objPlan.Tables(0).TableName)
         End If
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
         For Each objTable As DataTable In objPlan.Tables
