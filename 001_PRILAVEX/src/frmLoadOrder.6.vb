@@ -290,7 +290,7 @@ Partial Public Class frmLoadOrder
             dataGridTextBoxColumn1.DataPropertyName = "LoadOrderItemScreenID"
             dataGridTextBoxColumn1.HeaderText = "LoadOrderItemScreenID"
             dataGridTextBoxColumn1.Name = "LoadOrderItemScreenID"
-            dataGridTextBoxColumn1.Width = 0
+            dataGridTextBoxColumn1.Width = dataGridTextBoxColumn1.MinimumWidth
             dgvItems.Columns.Add(dataGridTextBoxColumn1)
 
             dataGridComboBoxColumn3 = New DataGridViewComboBoxColumn
