@@ -22,6 +22,7 @@ Public Class clsAnswers
         Public Tables As New List(Of DataTable)
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Public Mapped As Boolean
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -110,6 +111,7 @@ Public Class clsAnswers
         Next
         Dim strLine As String = mobjStore.MapEntry(objMethod.DeclaringType.Name & "." & strName)
         If strLine IsNot Nothing Then
+            objPlan.Mapped = True
             Dim strParts() As String = strLine.Split(";"c)
             Dim strTables As String = strParts(0)
             If strTables.Contains(":") Then
@@ -544,14 +546,16 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
+    ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
+    ''' it has one; a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
     ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed.
     ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
     Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan) As Long
         objDS.EnforceConstraints = False
-        For Each objTable As DataTable In objDS.Tables
+        Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
+        For Each objTable As DataTable In objTables
             If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
                 Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
                 For Each objColumn As DataColumn In objTable.Columns
@@ -564,7 +568,7 @@ Public Class clsAnswers
                 If Not objStored.Columns.Contains(objColumn.ColumnName) Then objStored.Columns.Add(objColumn.ColumnName, objColumn.DataType)
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objID As DataColumn = clsStore.IDColumn(objStored)
             If objID Is Nothing OrElse Not objTable.Columns.Contains(objID.ColumnName) Then Continue For
@@ -578,7 +582,7 @@ Public Class clsAnswers
                 Next
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objKey() As DataColumn = objStored.PrimaryKey
             If objKey.Length = 0 Then
