@@ -58,6 +58,7 @@ Public Class clsAnswers
             Case "IConnection.CheckSession" : Return CheckSession(objArgs)
             Case "IConnection.Logout" : Return Logout(objArgs)
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
+            Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -351,13 +352,22 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Readies rows for the client: an empty column named like a key column's table's column is
+    ''' Readies rows for the client: a computed column (its schema's expression) goes out as plain
+    ''' values the client may change; an empty column named like a key column's table's column is
     ''' filled from that table (CompanyID gives CompanyName, BillToContactID gives BillToContactCode
     ''' from Contacts.ContactCode); XScreenID takes the value of XID and becomes the key where the
     ''' table has one; the store's relations between the tables come along.
     ''' </summary>
     Private Sub Present(ByVal objDS As DataSet)
         For Each objOut As DataTable In objDS.Tables
+            For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).Where(Function(c) c.Expression <> "").ToArray
+                Dim objValues() As Object = objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objColumn)).ToArray
+                objColumn.Expression = ""
+                objColumn.ReadOnly = False
+                For intRow As Integer = 0 To objValues.Length - 1
+                    objOut.Rows(intRow)(objColumn) = objValues(intRow)
+                Next
+            Next
             For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).ToArray
                 If Not objColumn.ColumnName.EndsWith("ID") Then Continue For
                 For Each objParent As DataTable In mobjStore.Data.Tables
@@ -478,7 +488,7 @@ Public Class clsAnswers
         Dim objSaved As DataSet = Nothing
         For Each objArg As clsArg In objArgs
             If TypeOf objArg.Value Is DataSet Then
-                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan)
+                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan, objArgs)
                 If objSaved Is Nothing Then
                     objSaved = CType(objArg.Value, DataSet)
                     lngID = lngSavedID
@@ -549,10 +559,10 @@ Public Class clsAnswers
     ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
     ''' it has one; a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
-    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed.
-    ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
+    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed; a
+    ''' row without a CompanyID/SubscriberID takes the call's. Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
-    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan) As Long
+    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Long
         objDS.EnforceConstraints = False
         Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
         For Each objTable As DataTable In objTables
@@ -604,6 +614,9 @@ Public Class clsAnswers
                 If objFound Is Nothing Then objFound = objStored.NewRow
                 For Each objColumn As DataColumn In objTable.Columns
                     If objStored.Columns.Contains(objColumn.ColumnName) Then SetValue(objFound, objColumn.ColumnName, objRow(objColumn))
+                Next
+                For Each strColumn As String In {"CompanyID", "SubscriberID"}
+                    If objStored.Columns.Contains(strColumn) AndAlso IsEmpty(objFound(strColumn)) AndAlso Not IsEmpty(Arg(objArgs, strColumn)) Then SetValue(objFound, strColumn, Arg(objArgs, strColumn))
                 Next
                 If objFound.RowState = DataRowState.Detached Then objStored.Rows.Add(objFound)
             Next
@@ -803,6 +816,17 @@ Public Class clsAnswers
         Next
         mobjStore.Persist()
         Return lngID
+    End Function
+
+    ''' <summary>ISystemUtilities.GetFormattedAddress(WithContactPerson): the address in lines (name,
+    ''' attention, street, "City, State Zip", the country when asked for, the contact person with
+    ''' phone and fax), empty parts left out.</summary>
+    Private Function FormattedAddress(ByVal objArgs As List(Of clsArg)) As String
+        Dim strText As Func(Of String, String) = Function(n) CStr(If(Arg(objArgs, n), "")).Trim
+        Dim strCityLine As String = strText("City") & If(strText("City") <> "" AndAlso strText("State") & strText("Zip") <> "", ", ", "") & (strText("State") & " " & strText("Zip")).Trim
+        Dim strLines As New List(Of String) From {strText("Name"), strText("Attention"), strText("Street"), strCityLine, If(CBool(If(Arg(objArgs, "ShowCountry"), False)), strText("Country"), "")}
+        strLines.Add(String.Join(" ", {strText("ContactPersonName"), strText("ContactPersonPhone"), strText("ContactPersonFax")}.Where(Function(s) s <> "")))
+        Return String.Join(vbCrLf, strLines.Where(Function(s) s <> ""))
     End Function
 
 #End Region
