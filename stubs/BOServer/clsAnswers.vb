@@ -200,7 +200,8 @@ Public Class clsAnswers
 
     Private Shared Function FilterMatches(ByVal objCell As Object, ByVal objType As Type, ByVal objFilter As BridaLin.clsQueryFilter) As Boolean
         Dim objValues() As Object = If(objFilter.Value, New Object() {})
-        If objValues.Length = 0 Then Return True
+        ' A blank date box gives the date 0: no test.
+        If objValues.Length = 0 OrElse (objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate AndAlso objValues.All(Function(v) IsEmpty(v))) Then Return True
         Select Case UCase(Trim(objFilter.Operator))
             Case "", "=", "IN" : Return objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
             Case "!=", "<>", "NOT IN" : Return Not objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
