@@ -23,6 +23,7 @@ Public Class clsAnswers
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Mapped As Boolean
+        Public Aliases As New Dictionary(Of DataTable, String)
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -120,7 +121,10 @@ Public Class clsAnswers
                 strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
             End If
             For Each strTable As String In strTables.Split(","c)
-                If mobjStore.Data.Tables.Contains(strTable.Trim) Then objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+                Dim strNames() As String = Regex.Split(strTable.Trim, "\s+as\s+")
+                If Not mobjStore.Data.Tables.Contains(strNames(0)) Then Continue For
+                objPlan.Tables.Add(mobjStore.Data.Tables(strNames(0)))
+                If strNames.Length > 1 Then objPlan.Aliases(mobjStore.Data.Tables(strNames(0))) = strNames(1)
             Next
             For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
                 If strPair.Contains(">") Then
@@ -330,6 +334,7 @@ Public Class clsAnswers
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
         For Each objTable As DataTable In objPlan.Tables
             Dim objOut As DataTable = objTable.Clone
+            If objPlan.Aliases.ContainsKey(objTable) Then objOut.TableName = objPlan.Aliases(objTable)
             Dim objID As DataColumn = clsStore.IDColumn(objTable)
             If Not bNew Then
                 Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, bSearch)
@@ -509,6 +514,7 @@ Public Class clsAnswers
                 End If
             Else
                 lngID = SaveRow(objPlan.Tables(0), objArgs)
+                SaveListRows(objPlan, objArgs, lngID)
             End If
         End If
         For Each objArg As clsArg In objArgs
@@ -523,6 +529,26 @@ Public Class clsAnswers
         If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' For an integer array argument named for a column of a later table of the plan (intLoadIDs:
+    ''' LoadID), stores a row of that table for each value, carrying the saved row's ID and the
+    ''' other arguments that are its columns (CreateLoadGroup, AddLoadsToLoadGroup).
+    ''' </summary>
+    Private Sub SaveListRows(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal lngID As Long)
+        Dim objMainID As DataColumn = clsStore.IDColumn(objPlan.Tables(0))
+        For Each objArg As clsArg In objArgs.Where(Function(a) TypeOf a.Value Is Integer() AndAlso Not a.Name.StartsWith("Delete")).ToList
+            Dim strColumn As String = Regex.Replace(objArg.Name, "s$", "")
+            For Each objTable As DataTable In objPlan.Tables.Skip(1).Where(Function(t) t.Columns.Contains(strColumn))
+                For Each objValue As Object In CType(objArg.Value, Array)
+                    Dim objRowArgs As List(Of clsArg) = objArgs.Where(Function(a) a IsNot objArg).ToList
+                    objRowArgs.Add(New clsArg With {.Name = strColumn, .Value = objValue})
+                    If objMainID IsNot Nothing Then objRowArgs.Add(New clsArg With {.Name = objMainID.ColumnName, .Value = lngID})
+                    SaveRow(objTable, objRowArgs)
+                Next
+            Next
+        Next
+    End Sub
 
     ''' <summary>
     ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
