@@ -15,7 +15,8 @@ Public Class clsAnswers
     End Class
 
     ''' <summary>What a method works on: its verb, the rest of its name, its tables, and the fixed
-    ''' column values and argument renames of its map line.</summary>
+    ''' column values, argument renames and table aliases (index in Tables: name, column of the first
+    ''' table pointing at the row) of its map line.</summary>
     Private Class clsPlan
         Public Verb As String = ""
         Public Noun As String = ""
@@ -23,7 +24,8 @@ Public Class clsAnswers
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Mapped As Boolean
-        Public Aliases As New Dictionary(Of DataTable, String)
+        Public TableNames As New Dictionary(Of DataTable, String)
+        Public Aliases As New Dictionary(Of Integer, String())
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -121,10 +123,15 @@ Public Class clsAnswers
                 strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
             End If
             For Each strTable As String In strTables.Split(","c)
+                Dim objAlias As Match = Regex.Match(strTable, "^\s*(\w+)\s*=\s*(\w+)\s*/\s*(\w+)\s*$")
                 Dim strNames() As String = Regex.Split(strTable.Trim, "\s+as\s+")
-                If Not mobjStore.Data.Tables.Contains(strNames(0)) Then Continue For
-                objPlan.Tables.Add(mobjStore.Data.Tables(strNames(0)))
-                If strNames.Length > 1 Then objPlan.Aliases(mobjStore.Data.Tables(strNames(0))) = strNames(1)
+                If objAlias.Success AndAlso mobjStore.Data.Tables.Contains(objAlias.Groups(2).Value) Then
+                    objPlan.Aliases(objPlan.Tables.Count) = {objAlias.Groups(1).Value, objAlias.Groups(3).Value}
+                    objPlan.Tables.Add(mobjStore.Data.Tables(objAlias.Groups(2).Value))
+                ElseIf mobjStore.Data.Tables.Contains(strNames(0)) Then
+                    objPlan.Tables.Add(mobjStore.Data.Tables(strNames(0)))
+                    If strNames.Length > 1 Then objPlan.TableNames(mobjStore.Data.Tables(strNames(0))) = strNames(1)
+                End If
             Next
             For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
                 If strPair.Contains(">") Then
@@ -235,12 +242,14 @@ Public Class clsAnswers
 
     ''' <summary>
     ''' The tests a row of objTable must pass for these arguments: equal to each non-empty argument
-    ''' whose name is a column (from the start, for a search), XOnly = True, XFrom/XTo ranges, lists,
+    ''' whose name is a column (from the start, for a search; a search's true IsX arguments are
+    ''' alternatives: IsShipper or IsBillTo), XOnly = True, XFrom/XTo ranges, lists,
     ''' an argument that is a column of the table a key column points at, the filters of a filter
     ''' session, and the fixed values of the map line.
     ''' </summary>
     Private Function Filters(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg), ByVal objFixed As Dictionary(Of String, String), ByVal bSearch As Boolean) As List(Of Func(Of DataRow, Boolean))
         Dim objFilters As New List(Of Func(Of DataRow, Boolean))
+        Dim objAnyOf As New List(Of String)
         For Each objArg As clsArg In objArgs
             Dim objValue As Object = objArg.Value
             Dim strName As String = objArg.Name
@@ -256,7 +265,9 @@ Public Class clsAnswers
                 End If
             ElseIf objTable.Columns.Contains(strName) Then
                 Dim objType As Type = objTable.Columns(strName).DataType
-                If bSearch AndAlso TypeOf objValue Is String Then
+                If bSearch AndAlso TypeOf objValue Is Boolean AndAlso strName.StartsWith("Is") Then
+                    objAnyOf.Add(strName)
+                ElseIf bSearch AndAlso TypeOf objValue Is String Then
                     objFilters.Add(Function(r) TextMatches(r(strName), CStr(objValue)))
                 Else
                     objFilters.Add(Function(r) CompareCell(r(strName), objValue, objType) = 0)
@@ -286,6 +297,7 @@ Public Class clsAnswers
                 Next
             End If
         Next
+        If objAnyOf.Count > 0 Then objFilters.Add(Function(r) objAnyOf.Any(Function(c) CompareCell(r(c), True, GetType(Boolean)) = 0))
         If objFixed IsNot Nothing Then
             For Each objPair As KeyValuePair(Of String, String) In objFixed
                 If Not objTable.Columns.Contains(objPair.Key) Then Continue For
@@ -322,20 +334,36 @@ Public Class clsAnswers
     ''' <summary>
     ''' The rows of the plan's tables that pass the filters. A later table keeps only the rows that
     ''' carry the ID of a row chosen in an earlier one. A key argument of 0 or -1 of the first table
-    ''' asks a method named for one record (GetLoad, not GetFollowupLoads) for a new one: every table comes back empty.
+    ''' asks a method named for one record (GetContact, GetLoad) for a new record: every table comes
+    ''' back empty; a method named for the table (GetBankAccounts, GetFollowupLoads) lists every row.
     ''' </summary>
     Private Function Query(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal bSearch As Boolean) As DataSet
         Dim objResult As New DataSet
         Dim bNew As Boolean = False
         If objPlan.Tables.Count > 0 AndAlso clsStore.IDColumn(objPlan.Tables(0)) IsNot Nothing Then
             Dim objKey As Object = Arg(objArgs, clsStore.IDColumn(objPlan.Tables(0)).ColumnName)
-            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not Regex.Replace(objPlan.Noun, "(By|For|To|From|With)[A-Z].*$", "").EndsWith(objPlan.Tables(0).TableName)
+            Dim strNoun As String = Regex.Replace(objPlan.Noun, "(By|For|To|From|With)[A-Z].*$", "")
+            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not (objPlan.Noun.StartsWith(objPlan.Tables(0).TableName) OrElse strNoun.EndsWith(objPlan.Tables(0).TableName))
         End If
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
-        For Each objTable As DataTable In objPlan.Tables
+        For intTable As Integer = 0 To objPlan.Tables.Count - 1
+            Dim objTable As DataTable = objPlan.Tables(intTable)
             Dim objOut As DataTable = objTable.Clone
-            If objPlan.Aliases.ContainsKey(objTable) Then objOut.TableName = objPlan.Aliases(objTable)
+            If objPlan.TableNames.ContainsKey(objTable) Then objOut.TableName = objPlan.TableNames(objTable)
             Dim objID As DataColumn = clsStore.IDColumn(objTable)
+            If objPlan.Aliases.ContainsKey(intTable) Then
+                ' Alias=Table/Column: the rows of Table whose key the first table's Column holds.
+                objOut.TableName = objPlan.Aliases(intTable)(0)
+                Dim strColumn As String = objPlan.Aliases(intTable)(1)
+                If objResult.Tables.Count > 0 AndAlso objResult.Tables(0).Columns.Contains(strColumn) AndAlso objID IsNot Nothing Then
+                    For Each objRow As DataRow In objResult.Tables(0).Rows
+                        Dim objFound As DataRow = If(IsDBNull(objRow(strColumn)), Nothing, objTable.Rows.Find(objRow(strColumn)))
+                        If objFound IsNot Nothing Then objOut.ImportRow(objFound)
+                    Next
+                End If
+                objResult.Tables.Add(objOut)
+                Continue For
+            End If
             If Not bNew Then
                 Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, bSearch)
                 For Each objPair As KeyValuePair(Of String, HashSet(Of String)) In objChosen
@@ -487,7 +515,8 @@ Public Class clsAnswers
     ''' <summary>
     ''' Merges the DataSet arguments, or, with fixed values in the map line, sets them on the rows
     ''' the arguments select, or stores one row of the first table from the scalar arguments; removes
-    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID.
+    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID (as text, the
+    ''' argument the method names where it has one: SaveZipCode gives strZipCode).
     ''' </summary>
     Private Function Save(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Object
         Dim lngID As Long = 0
@@ -525,7 +554,7 @@ Public Class clsAnswers
         If objType Is GetType(Void) Then Return Nothing
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
-        If objType Is GetType(String) Then Return lngID.ToString
+        If objType Is GetType(String) Then Return If(TypeOf Arg(objArgs, objPlan.Noun) Is String, CStr(Arg(objArgs, objPlan.Noun)), lngID.ToString)
         If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
         Return Nothing
     End Function
@@ -586,12 +615,25 @@ Public Class clsAnswers
     ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
     ''' it has one; a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
-    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed; a
-    ''' row without a CompanyID/SubscriberID takes the call's. Returns the ID of the first row of the plan's first table (else of the DataSet's first).
+    ''' its XScreenID or hang under it by a relation take the new one; rows of the other tables with an
+    ''' empty key of the record saved (the one row of the plan's first table) take its key; deleted
+    ''' rows are removed; tables a map line names as aliases are not stored; the
+    ''' call's other arguments named as columns (intCompanyID) fill the rows' empty cells of that name.
+    ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
     Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Long
         objDS.EnforceConstraints = False
+        For Each objTable As DataTable In objDS.Tables.Cast(Of DataTable).Where(Function(t) Not mobjStore.Data.Tables.Contains(t.TableName) AndAlso mobjStore.IsAlias(t.TableName)).ToArray
+            objDS.Tables.Remove(objTable)
+        Next
         Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
+        For Each objTable As DataTable In objTables
+            For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objArg.Name)) Then SetValue(objRow, objArg.Name, objArg.Value)
+                Next
+            Next
+        Next
         For Each objTable As DataTable In objTables
             If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
                 Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
@@ -619,6 +661,17 @@ Public Class clsAnswers
                 Next
             Next
         Next
+        Dim objRecord As DataTable = If(objPlan.Tables.Count > 0 AndAlso objDS.Tables.Contains(objPlan.Tables(0).TableName), objDS.Tables(objPlan.Tables(0).TableName), Nothing)
+        Dim objRecordID As DataColumn = If(objRecord Is Nothing, Nothing, clsStore.IDColumn(objPlan.Tables(0)))
+        If objRecordID IsNot Nothing AndAlso objRecord.Columns.Contains(objRecordID.ColumnName) AndAlso objRecord.Rows.Cast(Of DataRow).Count(Function(r) r.RowState <> DataRowState.Deleted) = 1 Then
+            Dim objRecordRow As DataRow = objRecord.Rows.Cast(Of DataRow).First(Function(r) r.RowState <> DataRowState.Deleted)
+            For Each objTable As DataTable In objTables
+                If objTable Is objRecord OrElse Not objTable.Columns.Contains(objRecordID.ColumnName) Then Continue For
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objRecordID.ColumnName)) Then SetValue(objRow, objRecordID.ColumnName, objRecordRow(objRecordID.ColumnName))
+                Next
+            Next
+        End If
         For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objKey() As DataColumn = objStored.PrimaryKey
@@ -641,9 +694,6 @@ Public Class clsAnswers
                 If objFound Is Nothing Then objFound = objStored.NewRow
                 For Each objColumn As DataColumn In objTable.Columns
                     If objStored.Columns.Contains(objColumn.ColumnName) Then SetValue(objFound, objColumn.ColumnName, objRow(objColumn))
-                Next
-                For Each strColumn As String In {"CompanyID", "SubscriberID"}
-                    If objStored.Columns.Contains(strColumn) AndAlso IsEmpty(objFound(strColumn)) AndAlso Not IsEmpty(Arg(objArgs, strColumn)) Then SetValue(objFound, strColumn, Arg(objArgs, strColumn))
                 Next
                 If objFound.RowState = DataRowState.Detached Then objStored.Rows.Add(objFound)
             Next
