@@ -23,6 +23,8 @@ Public Class clsAnswers
         Public Tables As New List(Of DataTable)
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        Public Mapped As Boolean
+        Public TableNames As New Dictionary(Of DataTable, String)
         Public Aliases As New Dictionary(Of Integer, String())
     End Class
 
@@ -59,6 +61,7 @@ Public Class clsAnswers
             Case "IConnection.CheckSession" : Return CheckSession(objArgs)
             Case "IConnection.Logout" : Return Logout(objArgs)
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
+            Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -112,6 +115,7 @@ Public Class clsAnswers
         Next
         Dim strLine As String = mobjStore.MapEntry(objMethod.DeclaringType.Name & "." & strName)
         If strLine IsNot Nothing Then
+            objPlan.Mapped = True
             Dim strParts() As String = strLine.Split(";"c)
             Dim strTables As String = strParts(0)
             If strTables.Contains(":") Then
@@ -120,11 +124,13 @@ Public Class clsAnswers
             End If
             For Each strTable As String In strTables.Split(","c)
                 Dim objAlias As Match = Regex.Match(strTable, "^\s*(\w+)\s*=\s*(\w+)\s*/\s*(\w+)\s*$")
+                Dim strNames() As String = Regex.Split(strTable.Trim, "\s+as\s+")
                 If objAlias.Success AndAlso mobjStore.Data.Tables.Contains(objAlias.Groups(2).Value) Then
                     objPlan.Aliases(objPlan.Tables.Count) = {objAlias.Groups(1).Value, objAlias.Groups(3).Value}
                     objPlan.Tables.Add(mobjStore.Data.Tables(objAlias.Groups(2).Value))
-                ElseIf mobjStore.Data.Tables.Contains(strTable.Trim) Then
-                    objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+                ElseIf mobjStore.Data.Tables.Contains(strNames(0)) Then
+                    objPlan.Tables.Add(mobjStore.Data.Tables(strNames(0)))
+                    If strNames.Length > 1 Then objPlan.TableNames(mobjStore.Data.Tables(strNames(0))) = strNames(1)
                 End If
             Next
             For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
@@ -205,7 +211,8 @@ Public Class clsAnswers
 
     Private Shared Function FilterMatches(ByVal objCell As Object, ByVal objType As Type, ByVal objFilter As BridaLin.clsQueryFilter) As Boolean
         Dim objValues() As Object = If(objFilter.Value, New Object() {})
-        If objValues.Length = 0 OrElse (objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate AndAlso objValues.All(AddressOf IsEmpty)) Then Return True
+        ' A blank date box gives the date 0: no test.
+        If objValues.Length = 0 OrElse (objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate AndAlso objValues.All(Function(v) IsEmpty(v))) Then Return True
         Select Case UCase(Trim(objFilter.Operator))
             Case "", "=", "IN" : Return objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
             Case "!=", "<>", "NOT IN" : Return Not objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
@@ -327,20 +334,22 @@ Public Class clsAnswers
     ''' <summary>
     ''' The rows of the plan's tables that pass the filters. A later table keeps only the rows that
     ''' carry the ID of a row chosen in an earlier one. A key argument of 0 or -1 of the first table
-    ''' asks a method named for one record (GetContact) for a new record: every table comes back
-    ''' empty; a method named for the table (GetBankAccounts) lists every row.
+    ''' asks a method named for one record (GetContact, GetLoad) for a new record: every table comes
+    ''' back empty; a method named for the table (GetBankAccounts, GetFollowupLoads) lists every row.
     ''' </summary>
     Private Function Query(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal bSearch As Boolean) As DataSet
         Dim objResult As New DataSet
         Dim bNew As Boolean = False
         If objPlan.Tables.Count > 0 AndAlso clsStore.IDColumn(objPlan.Tables(0)) IsNot Nothing Then
             Dim objKey As Object = Arg(objArgs, clsStore.IDColumn(objPlan.Tables(0)).ColumnName)
-            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not objPlan.Noun.StartsWith(objPlan.Tables(0).TableName)
+            Dim strNoun As String = Regex.Replace(objPlan.Noun, "(By|For|To|From|With)[A-Z].*$", "")
+            bNew = IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not (objPlan.Noun.StartsWith(objPlan.Tables(0).TableName) OrElse strNoun.EndsWith(objPlan.Tables(0).TableName))
         End If
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
         For intTable As Integer = 0 To objPlan.Tables.Count - 1
             Dim objTable As DataTable = objPlan.Tables(intTable)
             Dim objOut As DataTable = objTable.Clone
+            If objPlan.TableNames.ContainsKey(objTable) Then objOut.TableName = objPlan.TableNames(objTable)
             Dim objID As DataColumn = clsStore.IDColumn(objTable)
             If objPlan.Aliases.ContainsKey(intTable) Then
                 ' Alias=Table/Column: the rows of Table whose key the first table's Column holds.
@@ -377,13 +386,22 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Readies rows for the client: an empty column named like a key column's table's column is
+    ''' Readies rows for the client: a computed column (its schema's expression) goes out as plain
+    ''' values the client may change; an empty column named like a key column's table's column is
     ''' filled from that table (CompanyID gives CompanyName, BillToContactID gives BillToContactCode
     ''' from Contacts.ContactCode); XScreenID takes the value of XID and becomes the key where the
     ''' table has one; the store's relations between the tables come along.
     ''' </summary>
     Private Sub Present(ByVal objDS As DataSet)
         For Each objOut As DataTable In objDS.Tables
+            For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).Where(Function(c) c.Expression <> "").ToArray
+                Dim objValues() As Object = objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objColumn)).ToArray
+                objColumn.Expression = ""
+                objColumn.ReadOnly = False
+                For intRow As Integer = 0 To objValues.Length - 1
+                    objOut.Rows(intRow)(objColumn) = objValues(intRow)
+                Next
+            Next
             For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).ToArray
                 If Not objColumn.ColumnName.EndsWith("ID") Then Continue For
                 For Each objParent As DataTable In mobjStore.Data.Tables
@@ -525,6 +543,7 @@ Public Class clsAnswers
                 End If
             Else
                 lngID = SaveRow(objPlan.Tables(0), objArgs)
+                SaveListRows(objPlan, objArgs, lngID)
             End If
         End If
         For Each objArg As clsArg In objArgs
@@ -540,6 +559,26 @@ Public Class clsAnswers
         If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' For an integer array argument named for a column of a later table of the plan (intLoadIDs:
+    ''' LoadID), stores a row of that table for each value, carrying the saved row's ID and the
+    ''' other arguments that are its columns (CreateLoadGroup, AddLoadsToLoadGroup).
+    ''' </summary>
+    Private Sub SaveListRows(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal lngID As Long)
+        Dim objMainID As DataColumn = clsStore.IDColumn(objPlan.Tables(0))
+        For Each objArg As clsArg In objArgs.Where(Function(a) TypeOf a.Value Is Integer() AndAlso Not a.Name.StartsWith("Delete")).ToList
+            Dim strColumn As String = Regex.Replace(objArg.Name, "s$", "")
+            For Each objTable As DataTable In objPlan.Tables.Skip(1).Where(Function(t) t.Columns.Contains(strColumn))
+                For Each objValue As Object In CType(objArg.Value, Array)
+                    Dim objRowArgs As List(Of clsArg) = objArgs.Where(Function(a) a IsNot objArg).ToList
+                    objRowArgs.Add(New clsArg With {.Name = strColumn, .Value = objValue})
+                    If objMainID IsNot Nothing Then objRowArgs.Add(New clsArg With {.Name = objMainID.ColumnName, .Value = lngID})
+                    SaveRow(objTable, objRowArgs)
+                Next
+            Next
+        Next
+    End Sub
 
     ''' <summary>
     ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
@@ -574,7 +613,8 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
+    ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
+    ''' it has one; a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
     ''' its XScreenID or hang under it by a relation take the new one; rows of the other tables with an
     ''' empty key of the record saved (the one row of the plan's first table) take its key; deleted
@@ -587,14 +627,15 @@ Public Class clsAnswers
         For Each objTable As DataTable In objDS.Tables.Cast(Of DataTable).Where(Function(t) Not mobjStore.Data.Tables.Contains(t.TableName) AndAlso mobjStore.IsAlias(t.TableName)).ToArray
             objDS.Tables.Remove(objTable)
         Next
-        For Each objTable As DataTable In objDS.Tables
+        Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
+        For Each objTable As DataTable In objTables
             For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
                 For Each objRow As DataRow In objTable.Rows
                     If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objArg.Name)) Then SetValue(objRow, objArg.Name, objArg.Value)
                 Next
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
                 Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
                 For Each objColumn As DataColumn In objTable.Columns
@@ -607,7 +648,7 @@ Public Class clsAnswers
                 If Not objStored.Columns.Contains(objColumn.ColumnName) Then objStored.Columns.Add(objColumn.ColumnName, objColumn.DataType)
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objID As DataColumn = clsStore.IDColumn(objStored)
             If objID Is Nothing OrElse Not objTable.Columns.Contains(objID.ColumnName) Then Continue For
@@ -625,14 +666,14 @@ Public Class clsAnswers
         Dim objRecordID As DataColumn = If(objRecord Is Nothing, Nothing, clsStore.IDColumn(objPlan.Tables(0)))
         If objRecordID IsNot Nothing AndAlso objRecord.Columns.Contains(objRecordID.ColumnName) AndAlso objRecord.Rows.Cast(Of DataRow).Count(Function(r) r.RowState <> DataRowState.Deleted) = 1 Then
             Dim objRecordRow As DataRow = objRecord.Rows.Cast(Of DataRow).First(Function(r) r.RowState <> DataRowState.Deleted)
-            For Each objTable As DataTable In objDS.Tables
+            For Each objTable As DataTable In objTables
                 If objTable Is objRecord OrElse Not objTable.Columns.Contains(objRecordID.ColumnName) Then Continue For
                 For Each objRow As DataRow In objTable.Rows
                     If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objRecordID.ColumnName)) Then SetValue(objRow, objRecordID.ColumnName, objRecordRow(objRecordID.ColumnName))
                 Next
             Next
         End If
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objKey() As DataColumn = objStored.PrimaryKey
             If objKey.Length = 0 Then
@@ -853,6 +894,17 @@ Public Class clsAnswers
         Next
         mobjStore.Persist()
         Return lngID
+    End Function
+
+    ''' <summary>ISystemUtilities.GetFormattedAddress(WithContactPerson): the address in lines (name,
+    ''' attention, street, "City, State Zip", the country when asked for, the contact person with
+    ''' phone and fax), empty parts left out.</summary>
+    Private Function FormattedAddress(ByVal objArgs As List(Of clsArg)) As String
+        Dim strText As Func(Of String, String) = Function(n) CStr(If(Arg(objArgs, n), "")).Trim
+        Dim strCityLine As String = strText("City") & If(strText("City") <> "" AndAlso strText("State") & strText("Zip") <> "", ", ", "") & (strText("State") & " " & strText("Zip")).Trim
+        Dim strLines As New List(Of String) From {strText("Name"), strText("Attention"), strText("Street"), strCityLine, If(CBool(If(Arg(objArgs, "ShowCountry"), False)), strText("Country"), "")}
+        strLines.Add(String.Join(" ", {strText("ContactPersonName"), strText("ContactPersonPhone"), strText("ContactPersonFax")}.Where(Function(s) s <> "")))
+        Return String.Join(vbCrLf, strLines.Where(Function(s) s <> ""))
     End Function
 
 #End Region
