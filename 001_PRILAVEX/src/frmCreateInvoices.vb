@@ -12,7 +12,7 @@ Inherits frmTFBase
 	''' with it.
 	''' </summary>
 	Private Const SUBITEM_LOADID As Integer = 2
-	Private Const SUBITEM_CLOSEOUTAMOUNT As Integer = 8
+	Private Const SUBITEM_CLOSEOUTAMOUNT As Integer = 11
 	Private Const SUBITEM_INVOICEREPORTKEY As Integer = 15
 	Private Const SUBITEM_BILLTOCONTACTID As Integer = 16
 	Private Const SUBITEM_AGENTCONTACTID As Integer = 17
