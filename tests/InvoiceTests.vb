@@ -63,4 +63,78 @@ Public Class InvoiceTests
         Assert.Matches("^[1-9][0-9]*\|" & strTypeDescription & "$", strBatch)
     End Sub
 
+    ''' <summary>Activates (double-clicks) the first row of a list.</summary>
+    Friend Shared Sub OpenFirstRow(ByVal lvw As ListView)
+        lvw.Items(0).Selected = True
+        GetType(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(lvw, {EventArgs.Empty})
+    End Sub
+
+    <Theory>
+    <InlineData("Manage.Payables.SearchInvoices", "Cost")>
+    <InlineData("Manage.Receivables.SearchInvoices", "Charge")>
+    Public Sub TheInvoiceSearchFindsAnInvoiceByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+        AddServerRow("Invoices", "InvoiceID", 91000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
+                     "BillToContactID", 1, "InvoiceAmount", 812.4D, "InvoiceBalance", 812.4D)
+
+        Dim f As frmInvoiceSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceSearch)
+        ClientSession.OnUI(Sub()
+                               f.txtInvoiceNumber.Text = "SI-" & strType
+                               ClaimTests.ClickLink(f.lnkFind)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim g As frmInvoice = ClientSession.OnUI(Function()
+                                                      OpenFirstRow(f.tflvwResults)
+                                                      Return Application.OpenForms.OfType(Of frmInvoice).Single
+                                                  End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceNumber.Text & "|" & g.txtBillTo.Text & "|" & g.txtInvoiceAmount.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"SI-" & strType & "|" & If(strType = "Cost", "A/P Invoice", "A/R Invoice") & "|Acme Manufacturing"}, strRows)
+        Assert.Equal("SI-" & strType & "|ACME - Acme Manufacturing|" & Format(812.4D, "Currency"), strOpened)
+    End Sub
+
+    <Theory>
+    <InlineData("Manage.Payables.SearchInvoiceBatches", "Cost")>
+    <InlineData("Manage.Receivables.SearchInvoiceBatches", "Charge")>
+    Public Sub TheInvoiceBatchSearchFindsABatchByItsIDAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+        Dim intBatchID As Integer = 92000 + strType.Length
+        AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID, "InvoiceType", strType, "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 3)
+
+        Dim f As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceBatchSearch)
+        ClientSession.OnUI(Sub()
+                               f.tfdecInvoiceBatchID.Value = intBatchID
+                               ClaimTests.ClickLink(f.lnkSearch)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
+                                                           OpenFirstRow(f.tflvwResults)
+                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
+                                                       End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text & "|" & g.txtFirstInvoiceNumber.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({intBatchID & "|3"}, strRows)
+        Assert.Equal(intBatchID & "|" & If(strType = "Cost", "A/P Invoice", "A/R Invoice") & "|B-" & strType, strOpened)
+    End Sub
+
+    <Fact>
+    Public Sub PrintInvoicesListsTheCustomerInvoices()
+        AddServerRow("Invoices", "InvoiceID", 93001, "InvoiceType", "Charge", "InvoiceNumber", "PI-1", "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D)
+
+        Dim f As frmInvoiceFollowUp = CType(ClientSession.RunFunction("Manage.Receivables.PrintInvoices"), frmInvoiceFollowUp)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Contains("PI-1|Acme Manufacturing", strRows)
+    End Sub
+
 End Class
