@@ -137,4 +137,33 @@ Public Class InvoiceTests
         Assert.Contains("PI-1|Acme Manufacturing", strRows)
     End Sub
 
+    <Fact>
+    Public Sub CreateChecksTakesTheNextCheckNumberOfTheAccountAndCreatesACheckBatchForTheCheckedInvoices()
+        Dim intCarrierID As Integer = PayableTests.NewContact("CARCHK", "Check Run Carrier")
+        PayableTests.NewBankAccount("Checks " & intCarrierID)
+        AddServerRow("Invoices", "InvoiceID", 94001, "InvoiceType", "Cost", "InvoiceNumber", "CC-1", "InvoiceDateInt", 20240105, "BillAsContactID", intCarrierID,
+                     "BillToContactID", 1, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+
+        Dim f As frmAPCreateTransactions = CType(ClientSession.RunFunction("Manage.Payables.CreateChecks"), frmAPCreateTransactions)
+        ClientSession.OnUI(Sub()
+                               f.AgentContactID = intCarrierID
+                               ClaimTests.ClickLink(f.lnkGetInvoices)
+                               f.tflvwInvoices.Items(0).Checked = True
+                               f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Checks " & intCarrierID)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray)
+        Dim decCheckNumber As Decimal = ClientSession.OnUI(Function() f.tfdecBeginningCheckNumber.Value)
+        Dim g As frmAPTransactionBatch = ClientSession.OnUI(Function()
+                                                                 ClaimTests.ClickLink(f.lnkCreateChecks)
+                                                                 Return Application.OpenForms.OfType(Of frmAPTransactionBatch).Single
+                                                             End Function)
+        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.APTransactionBatchID)
+        ClientSession.OnUI(Sub() g.Close())
+
+        Assert.Equal({"You are about to create one check for " & Format(300D, "Currency") & ". Are you sure you want to continue?"}, ClientSession.Messages)
+        Assert.Equal({"CC-1|Check Run Carrier"}, strRows)
+        Assert.Equal(1001D, decCheckNumber)
+        Assert.True(intBatchID > 0)
+    End Sub
+
 End Class
