@@ -15,7 +15,7 @@ Public Class InvoiceTests
         Dim objStore As BOServer.clsStore = CType(objAnswers.GetType.GetField("mobjStore", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objAnswers), BOServer.clsStore)
         SyncLock objStore
             Dim objRow As DataRow = objStore.Data.Tables(strTable).NewRow
-            objRow("CompanyID") = basMain.pobjUser.CompanyID
+            If objRow.Table.Columns.Contains("CompanyID") Then objRow("CompanyID") = basMain.pobjUser.CompanyID
             If objRow.Table.Columns.Contains("SubscriberID") Then objRow("SubscriberID") = basMain.pobjUser.SubscriberID
             For intPair As Integer = 0 To objPairs.Length - 1 Step 2
                 objRow(CStr(objPairs(intPair))) = objPairs(intPair + 1)
@@ -164,6 +164,78 @@ Public Class InvoiceTests
         Assert.Equal({"CC-1|Check Run Carrier"}, strRows)
         Assert.Equal(1001D, decCheckNumber)
         Assert.True(intBatchID > 0)
+    End Sub
+
+    ''' <summary>An A/R invoice export of one invoice line as the server holds it, with the accounts, customer and invoice its file is made from.</summary>
+    Private Shared Sub AddARInvoiceExport(ByVal intExportID As Integer, ByVal strExportType As String)
+        AddServerRow("InvoiceExports", "InvoiceExportID", intExportID, "InvoiceExportBatchID", intExportID, "ContentType", "AR Invoices", "ExportType", strExportType,
+                     "ExportStatus", "File Not Created", "CreatedDate", Now)
+        AddServerRow("InvoiceExportDetails", "InvoiceExportDetailID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
+                     "InvoiceNumber", "EX-" & intExportID, "DebitAccount", "Accounts Receivable", "CreditAccount", "Freight Income", "Amount", 410.5D, "MemoText", "Linehaul")
+        AddServerRow("InvoiceExportCreditAccounts", "InvoiceExportCreditAccountID", intExportID, "InvoiceExportID", intExportID, "CreditAccount", "Freight Income")
+        AddServerRow("InvoiceExportDebitAccounts", "InvoiceExportDebitAccountID", intExportID, "InvoiceExportID", intExportID, "DebitAccount", "Accounts Receivable")
+        AddServerRow("InvoiceExportCreditDebits", "InvoiceExportCreditDebitID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "DebitAccount", "Accounts Receivable")
+        AddServerRow("InvoiceExportContacts", "InvoiceExportContactID", intExportID, "InvoiceExportID", intExportID, "ContactID", 1, "ContactCode", "ACME", "ContactName", "Acme Manufacturing",
+                     "BillingAddressIsPhysical", True, "ContactStreet", "100 Main St", "ContactCity", "Chicago", "ContactState", "IL", "ContactZip", "60601", "ContactCountry", "US",
+                     "ContactPhone", "312-555-0110", "ContactFax", "", "PaymentTerms", 30)
+        AddServerRow("InvoiceExportInvoices", "InvoiceExportInvoiceID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
+                     "InvoiceNumber", "EX-" & intExportID, "InvoiceDate", #2/3/2024#, "BillToContactID", 1, "PaymentTerms", 30)
+    End Sub
+
+    <Theory>
+    <InlineData("Manage.Payables.Exports.Search", 96001)>
+    <InlineData("Manage.Receivables.Exports.Search", 96002)>
+    Public Sub TheExportSearchFindsAnExportByItsIDAndOpensIt(ByVal strFunction As String, ByVal intExportID As Integer)
+        AddARInvoiceExport(intExportID, "Quickbooks IIF")
+
+        Dim f As frmInvoiceExportSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceExportSearch)
+        ClientSession.OnUI(Sub()
+                               f.tfdecInvoiceExportID.Value = intExportID
+                               ClaimTests.ClickLink(f.lnkFind)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim g As frmInvoiceExport = ClientSession.OnUI(Function()
+                                                            OpenFirstRow(f.tflvwResults)
+                                                            Return Application.OpenForms.OfType(Of frmInvoiceExport).Single
+                                                        End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceExportID.Text & "|" & g.txtContentType.Text & "|" & g.tflvwDetails.Items(0).Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({intExportID & "|AR Invoices|File Not Created"}, strRows)
+        Assert.Equal(intExportID & "|AR Invoices|EX-" & intExportID, strOpened)
+    End Sub
+
+    <Fact>
+    Public Sub AnInvoiceExportToQuickBooksSendsItsAccountsCustomerAndInvoiceThroughTheRequestProcessorAndMarksItsLinesExported()
+        AddARInvoiceExport(96010, "Quickbooks XML")
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests.Export." & Process.GetCurrentProcess.Id)
+        IO.Directory.CreateDirectory(strFolder)
+        ClientSession.Messages.Clear()
+
+        Dim f As frmInvoiceExport = ClientSession.OnUI(Function()
+                                                            Dim frmExport As New frmInvoiceExport With {.MdiParent = basMain.pfrmMDIMain}
+                                                            frmExport.Show()
+                                                            Return frmExport
+                                                        End Function)
+        Dim strFiles As String() = ClientSession.OnUI(Function() f.CreateFile(96010, strFolder, True))
+        Dim strStatus As String = ClientSession.OnUI(Function()
+                                                         f.InvoiceExportID = 96010
+                                                         Return f.txtExportStatus.Text & "|" & f.tflvwDetails.Items(0).SubItems(7).Text
+                                                     End Function)
+        ClientSession.OnUI(Sub() f.Close())
+        Dim strLog As String = IO.File.ReadAllText(strFiles(0))
+        IO.Directory.Delete(strFolder, True)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("File Created|Successful", strStatus)
+        Assert.Contains("<AccountAddRq><AccountAdd><Name>Accounts Receivable</Name>", strLog)
+        Assert.Contains("<CustomerAddRs statusCode=""0""", strLog)
+        Assert.Contains("<InvoiceAddRs statusCode=""0""", strLog)
+        Assert.Contains("<TxnDate>2024-02-03</TxnDate><RefNumber>EX-96010</RefNumber><DueDate>2024-03-04</DueDate>", strLog)
     End Sub
 
 End Class
