@@ -238,4 +238,23 @@ Public Class InvoiceTests
         Assert.Contains("<TxnDate>2024-02-03</TxnDate><RefNumber>EX-96010</RefNumber><DueDate>2024-03-04</DueDate>", strLog)
     End Sub
 
+    <Theory>
+    <InlineData("Manage.Payables.Exports.Create", "Cost")>
+    <InlineData("Manage.Receivables.Exports.Create", "Charge")>
+    Public Sub CreateExportsListsTheInvoicesToExportAndTotalsTheCheckedOnes(ByVal strFunction As String, ByVal strType As String)
+        AddServerRow("Invoices", "InvoiceID", 97000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "XP-" & strType, "InvoiceDateInt", 20240210, "BillToContactID", 1, "InvoiceAmount", 123.45D)
+
+        Dim f As frmExportInvoices = CType(ClientSession.RunFunction(strFunction), frmExportInvoices)
+        Dim lvw As ctlTFListview = If(strType = "Cost", f.tflvwAPInvoices, f.tflvwARInvoices)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        If strType = "Cost" Then f.chkAPInvoices.Checked = True Else f.chkARInvoices.Checked = True
+                                                        lvw.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "XP-" & strType).Checked = True
+                                                        Return If(strType = "Cost", f.lblSelectedTotalAPInvoices, f.lblSelectedTotalARInvoices).Text
+                                                    End Function)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal(Format(123.45D, "Currency"), strTotal)
+    End Sub
+
 End Class
