@@ -552,6 +552,7 @@ Public Class clsAnswers
         mobjStore.Persist()
         Dim objType As Type = objMethod.ReturnType
         If objType Is GetType(Void) Then Return Nothing
+        If objType Is GetType(Integer()) AndAlso objSaved IsNot Nothing Then Return objPlan.Tables.Select(Function(t) If(clsStore.IDColumn(t) IsNot Nothing AndAlso objSaved.Tables.Contains(t.TableName) AndAlso objSaved.Tables(t.TableName).Rows.Count > 0, CInt(If(objSaved.Tables(t.TableName).Rows(0)(clsStore.IDColumn(t).ColumnName), 0)), 0)).ToArray
         If objType Is GetType(DataSet) AndAlso objSaved Is Nothing AndAlso lngID <> 0 Then Return Query(New clsPlan With {.Tables = {objPlan.Tables(0)}.ToList}, New List(Of clsArg) From {New clsArg With {.Name = clsStore.IDColumn(objPlan.Tables(0)).ColumnName, .Value = lngID}}, False)
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
