@@ -1,0 +1,59 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+<Collection("Client")>
+Public Class AuditTests
+
+    ''' <summary>Types a contact code into a box and leaves it.</summary>
+    Friend Shared Sub LeaveWithCode(ByVal txt As Control, ByVal strCode As String)
+        txt.Text = strCode
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txt, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Enters a new audit of a carrier freight bill (ACME billed, FASTCAR hauling) and saves it through File.Save.</summary>
+    Friend Shared Sub SaveNewAudit(ByVal strPRO As String, ByVal strOrderNumber As String)
+        Dim f As frmAuditInvoice = CType(ClientSession.RunFunction("Manage.Audits.New"), frmAuditInvoice)
+        ClientSession.OnUI(Sub()
+                               LeaveWithCode(f.txtOrderContactCode, "ACME")
+                               f.cboMethodOfPayment.Text = "3P"
+                               LeaveWithCode(f.txtBillToContactCode, "ACME")
+                               LeaveWithCode(f.txtAgentContactCode, "FASTCAR")
+                               f.txtPRONumber.Text = strPRO
+                               f.txtOrderNumber.Text = strOrderNumber
+                               basMain.pfrmMDIMain.RunApplicationFunction("File.Save")
+                               f.Close()
+                           End Sub)
+    End Sub
+
+    ''' <summary>Searches the audits by PRO number on the audit search's results tab; the search window and its rows.</summary>
+    Friend Shared Function SearchAudits(ByVal strPRO As String) As frmLoadInvoiceSearch
+        Dim f As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Audits.Search"), frmLoadInvoiceSearch)
+        ClientSession.OnUI(Sub()
+                               f.optAuditedAP.Checked = True
+                               f.txtPRONumber.Text = strPRO
+                               f.tabMain.SelectedTab = f.pagResults
+                           End Sub)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub AnAuditOfANewCarrierFreightBillIsSavedThroughFileSaveAndComesBackOnReopening()
+        SaveNewAudit("AUD-PRO-1", "ORD-AUD-1")
+        Dim strMessages As String() = ClientSession.Messages.ToArray
+
+        Dim f As frmLoadInvoiceSearch = SearchAudits("AUD-PRO-1")
+        Dim g As frmAuditInvoice = ClientSession.OnUI(Function()
+                                                           InvoiceTests.OpenFirstRow(f.tflvwInvoices)
+                                                           Return Application.OpenForms.OfType(Of frmAuditInvoice).Single
+                                                       End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.txtPRONumber.Text & "|" & g.txtOrderNumber.Text & "|" & g.txtBillToContactCode.Text & "|" & g.txtAgentContactCode.Text & "|" & g.cboMethodOfPayment.Text & "|" & g.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Contains("Audit saved. Would you like to create another?", strMessages)
+        Assert.Equal("AUD-PRO-1|ORD-AUD-1|ACME|FASTCAR|3P|Audit - Carrier Freight Bill", strOpened)
+    End Sub
+
+End Class
