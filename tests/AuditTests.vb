@@ -52,7 +52,7 @@ Public Class AuditTests
                                f.Close()
                            End Sub)
 
-        Assert.Contains("Audit saved. Would you like to create another?", strMessages)
+        Assert.Equal({"Update origin to requested by contact?", "Audit saved. Would you like to create another?", "Update origin to requested by contact?", "Abandon changes?"}, strMessages)
         Assert.Equal("AUD-PRO-1|ORD-AUD-1|ACME|FASTCAR|3P|Audit - Carrier Freight Bill", strOpened)
     End Sub
 
