@@ -56,4 +56,30 @@ Public Class AuditTests
         Assert.Equal("AUD-PRO-1|ORD-AUD-1|ACME|FASTCAR|3P|Audit - Carrier Freight Bill", strOpened)
     End Sub
 
+    <Fact>
+    Public Sub TheFreightBillSearchFindsAFreightBillByItsPRONumberAndOpensIt()
+        SaveNewAudit("FB-PRO-7", "ORD-FB-7")
+
+        Dim f As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices"), frmLoadInvoiceSearch)
+        ClientSession.OnUI(Sub()
+                               f.optUnauditedBrokerageAP.Checked = True
+                               f.txtPRONumber.Text = "FB-PRO-7"
+                               f.tabMain.SelectedTab = f.pagResults
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(4).Text).ToArray)
+        Dim g As frmLoadInvoice = ClientSession.OnUI(Function()
+                                                          InvoiceTests.OpenFirstRow(f.tflvwInvoices)
+                                                          Return Application.OpenForms.OfType(Of frmLoadInvoice).Single
+                                                      End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.txtPRONumber.Text & "|" & g.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"FB-PRO-7|Acme Manufacturing"}, strRows)
+        Assert.Equal("FB-PRO-7|Carrier Freight Bill - Open", strOpened)
+    End Sub
+
 End Class
