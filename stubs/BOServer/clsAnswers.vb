@@ -26,6 +26,7 @@ Public Class clsAnswers
         Public Mapped As Boolean
         Public TableNames As New Dictionary(Of DataTable, String)
         Public Aliases As New Dictionary(Of Integer, String())
+        Public Joins As New List(Of String())
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -123,6 +124,11 @@ Public Class clsAnswers
                 strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
             End If
             For Each strTable As String In strTables.Split(","c)
+                Dim objJoin As Match = Regex.Match(strTable, "^\s*\+\s*(\w+)\s*/\s*(\w+)\s*$")
+                If objJoin.Success Then
+                    If mobjStore.Data.Tables.Contains(objJoin.Groups(1).Value) Then objPlan.Joins.Add({objJoin.Groups(1).Value, objJoin.Groups(2).Value})
+                    Continue For
+                End If
                 Dim objAlias As Match = Regex.Match(strTable, "^\s*(\w+)\s*=\s*(\w+)\s*/\s*(\w+)\s*$")
                 Dim strNames() As String = Regex.Split(strTable.Trim, "\s+as\s+")
                 If objAlias.Success AndAlso mobjStore.Data.Tables.Contains(objAlias.Groups(2).Value) Then
@@ -380,6 +386,19 @@ Public Class clsAnswers
                 objChosen(objID.ColumnName) = New HashSet(Of String)(objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objID.ColumnName).ToString))
             End If
             If Not objResult.Tables.Contains(objOut.TableName) Then objResult.Tables.Add(objOut)
+        Next
+        ' +Table/Column: the first table's empty columns take the values of the same-named columns of
+        ' the row of Table whose key its Column holds.
+        For Each strJoin As String() In objPlan.Joins
+            If objResult.Tables.Count = 0 OrElse Not objResult.Tables(0).Columns.Contains(strJoin(1)) Then Continue For
+            Dim objFrom As DataTable = mobjStore.Data.Tables(strJoin(0))
+            For Each objRow As DataRow In objResult.Tables(0).Rows
+                Dim objFound As DataRow = If(IsDBNull(objRow(strJoin(1))), Nothing, objFrom.Rows.Find(objRow(strJoin(1))))
+                If objFound Is Nothing Then Continue For
+                For Each objColumn As DataColumn In objResult.Tables(0).Columns
+                    If IsDBNull(objRow(objColumn)) AndAlso objFrom.Columns.Contains(objColumn.ColumnName) Then SetValue(objRow, objColumn.ColumnName, objFound(objColumn.ColumnName))
+                Next
+            Next
         Next
         Present(objResult)
         Return objResult
