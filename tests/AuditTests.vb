@@ -82,4 +82,58 @@ Public Class AuditTests
         Assert.Equal("FB-PRO-7|Carrier Freight Bill - Open", strOpened)
     End Sub
 
+    <Fact>
+    Public Sub CreateBatchesListsTheCustomersAuditsAndCreatesAPaymentBatchGroupFromTheCheckedOnes()
+        SaveNewAudit("BAT-PRO-1", "ORD-BAT-1")
+
+        Dim f As frmCreateAuditBatches = CType(ClientSession.RunFunction("Manage.Audits.Batches.CreateBatches"), frmCreateAuditBatches)
+        ClientSession.OnUI(Sub()
+                               LeaveWithCode(f.txtBillToCode, "ACME")
+                               ClaimTests.ClickLink(f.lnkGetAudits)
+                           End Sub)
+        Dim strRow As String = ClientSession.OnUI(Function()
+                                                      Dim objItem As ListViewItem = f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "BAT-PRO-1")
+                                                      objItem.Checked = True
+                                                      Return objItem.SubItems(2).Text & "|" & objItem.SubItems(3).Text
+                                                  End Function)
+        Dim g As frmAuditBatchGroup = ClientSession.OnUI(Function()
+                                                              ClaimTests.ClickLink(f.lnkCreateBatches)
+                                                              Return Application.OpenForms.OfType(Of frmAuditBatchGroup).Single
+                                                          End Function)
+        Dim strGroup As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("ACME|FASTCAR", strRow)
+        Assert.Matches("^[1-9][0-9]*\|Acme Manufacturing$", strGroup)
+    End Sub
+
+    <Fact>
+    Public Sub TheBatchGroupSearchFindsAGroupByItsIDAndOpensIt()
+        InvoiceTests.AddServerRow("AuditBatchGroups", "AuditBatchGroupID", 98001, "BillToContactID", 1, "NumberOfAudits", 4, "TotalPayAmount", 1500D, "CreatedDate", Now)
+
+        Dim f As frmSearchAuditBatchGroups = CType(ClientSession.RunFunction("Manage.Audits.Batches.SearchBatchGroups"), frmSearchAuditBatchGroups)
+        ClientSession.OnUI(Sub()
+                               f.tfdecAuditBatchGroupID.Value = 98001
+                               ClaimTests.ClickLink(f.lnkSearch)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text).ToArray)
+        Dim g As frmAuditBatchGroup = ClientSession.OnUI(Function()
+                                                              InvoiceTests.OpenFirstRow(f.tflvwResults)
+                                                              Return Application.OpenForms.OfType(Of frmAuditBatchGroup).Single
+                                                          End Function)
+        Dim strOpened As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"98001|Acme Manufacturing|" & Format(1500D, "Currency") & "|4"}, strRows)
+        Assert.Equal("98001|Acme Manufacturing", strOpened)
+    End Sub
+
 End Class
