@@ -136,4 +136,18 @@ Public Class AuditTests
         Assert.Equal("98001|Acme Manufacturing", strOpened)
     End Sub
 
+    <Fact>
+    Public Sub ReconcileAuditsOpensWithItsResultColumnsAndSaysItsSearchIsToCome()
+        Dim f As frmReconcileAudits = CType(ClientSession.RunFunction("Manage.Audits.Reconcile"), frmReconcileAudits)
+        ClientSession.OnUI(Sub()
+                               f.tfdecAuditBatchGroupID.Value = 5
+                               f.tabMain.SelectedTab = f.pagResults
+                           End Sub)
+        Dim intColumns As Integer = ClientSession.OnUI(Function() f.tflvwResults.Columns.Count)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Equal(12, intColumns)
+        Assert.Equal({"Feature Coming Soon!"}, ClientSession.Messages)
+    End Sub
+
 End Class

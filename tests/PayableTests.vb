@@ -76,4 +76,39 @@ Public Class PayableTests
         Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
     End Sub
 
+    <Fact>
+    Public Sub CreateSalesRepPaymentsListsTheRepsOpenCommissionsAndCreatesAPayment()
+        InvoiceTests.AddServerRow("SalesReps", "SalesRepID", 99001, "SalesRepName", "Sam Seller", "FirstName", "Sam", "LastName", "Seller")
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 99001, "LoadID", 99001, "LoadInvoiceType", "Charge", "PRONumber", "SR-1", "BillToContactID", 1,
+                                  "LoadInvoiceAmount", 900D, "AllocatedCostAmount", 700D)
+        InvoiceTests.AddServerRow("LoadInvoiceSalesReps", "LoadInvoiceSalesRepID", 99001, "LoadInvoiceID", 99001, "SalesRepID", 99001, "SalesRepName", "Sam Seller")
+
+        Dim f As frmSalesRepPaymentsCreate = CType(ClientSession.RunFunction("Tools.SalesRepPayments.CreatePayments"), frmSalesRepPaymentsCreate)
+        ClientSession.OnUI(Sub()
+                               f.SalesRepID = 99001
+                               ClaimTests.ClickLink(f.lnkGetOpenCommissions)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        ClientSession.OnUI(Sub()
+                               f.txtFirstPaymentNumber.Text = "SRP-5001"
+                               ClaimTests.ClickLink(f.lnkCreatePayments)
+                               f.Close()
+                           End Sub)
+
+        Assert.Equal({"99001|Sam Seller|" & Format(900D, "Currency") & "|" & Format(700D, "Currency")}, strRows)
+        Assert.Single(ClientSession.Messages)
+        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for", ClientSession.Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub TheSalesRepPaymentSearchOpens()
+        Dim f As Form = ClientSession.RunFunction("Tools.SalesRepPayments.Search")
+        Dim strTitle As String = ClientSession.OnUI(Function() f.Text)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.IsType(Of frmSalesRepPaymentSearch)(f)
+        Assert.Equal("Search Sales Rep Payments", strTitle)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
