@@ -100,4 +100,33 @@ Public Class ClaimTests
                            End Sub)
     End Sub
 
+    <Fact>
+    Public Sub ClaimTotalsAddUpEachLineItemsDetailsAndTheLineItems()
+        ClientSession.Start()
+        Dim objDS As DataSet = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IClaims)), BridaLin.IClaims).GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0)
+        Dim objClaim As DataRow = objDS.Tables("Claims").NewRow
+        objClaim("ClaimID") = 77
+        objClaim("ClaimTotalAmount") = 999D
+        objDS.Tables("Claims").Rows.Add(objClaim)
+        Dim intItems(2) As Integer
+        For intItem As Integer = 0 To 2
+            Dim objItem As DataRow = objDS.Tables("ClaimLineItems").NewRow
+            objItem("ClaimID") = 77
+            objItem("ClaimLineItemAmount") = 5D
+            objDS.Tables("ClaimLineItems").Rows.Add(objItem)
+            intItems(intItem) = CInt(objItem("ClaimLineItemScreenID"))
+        Next
+        For Each objDetail As Object() In {New Object() {intItems(0), 120D}, New Object() {intItems(0), 30.5D}, New Object() {intItems(1), DBNull.Value}, New Object() {intItems(1), 12.25D}}
+            Dim objRow As DataRow = objDS.Tables("ClaimLineItemDetails").NewRow
+            objRow("ClaimLineItemScreenID") = objDetail(0)
+            objRow("ClaimAmount") = objDetail(1)
+            objDS.Tables("ClaimLineItemDetails").Rows.Add(objRow)
+        Next
+
+        Assert.True(ClientSession.OnUI(Function() basMain.SyncClaimTotals(objDS)))
+
+        Assert.Equal({150.5D, 12.25D, 0D}, objDS.Tables("ClaimLineItems").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("ClaimLineItemAmount"))).ToArray)
+        Assert.Equal(162.75D, CDec(objDS.Tables("Claims").Rows(0)("ClaimTotalAmount")))
+    End Sub
+
 End Class

@@ -257,4 +257,81 @@ Public Class InvoiceTests
         Assert.Equal(Format(123.45D, "Currency"), strTotal)
     End Sub
 
+    ''' <summary>
+    ''' A new load (as the load and audit windows start one) with a pickup at ACME and a dropoff at
+    ''' BREWCO, orders A (length 20) and B (length 28, a HAZ accessorial; billed to BREWCO) both
+    ''' picked up at the first stop, A also dropped at the second, and one freight bill of the type.
+    ''' </summary>
+    Private Shared Function LoadWithFreightBill(ByVal strType As String) As BridaLin.ClientObjects.clsLoad
+        Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False)
+        objLoad.LoadID = 0
+        objLoad.LoadDataRow("LoadTypeID") = 1
+        With objLoad.LoadDataSet
+            Dim objPickup As DataRow = .Tables("LoadStops").NewRow
+            objPickup("LoadStopScreenID") = 1 : objPickup("PickupOrDropoff") = "P" : objPickup("StopContactID") = 1 : objPickup("PickupOrDropoffDateTimeBeginInt") = 20240115
+            .Tables("LoadStops").Rows.Add(objPickup)
+            Dim objDropoff As DataRow = .Tables("LoadStops").NewRow
+            objDropoff("LoadStopScreenID") = 2 : objDropoff("PickupOrDropoff") = "D" : objDropoff("StopContactID") = 3
+            .Tables("LoadStops").Rows.Add(objDropoff)
+            For Each objOrder As Object() In {New Object() {1, 20D, 0, "PPD"}, New Object() {2, 28D, 3, "COL"}}
+                Dim objRow As DataRow = .Tables("LoadOrders").NewRow
+                objRow("LoadOrderScreenID") = objOrder(0) : objRow("TotalLength") = objOrder(1) : objRow("OrderContactID") = 1 : objRow("BillToContactID") = objOrder(2) : objRow("MethodOfPayment") = objOrder(3) : objRow("IsHazMat") = False
+                .Tables("LoadOrders").Rows.Add(objRow)
+            Next
+            Dim objHaz As DataRow = .Tables("LoadOrderAccessorials").NewRow
+            objHaz("LoadOrderScreenID") = 2 : objHaz("ChargeCode") = "HAZ"
+            .Tables("LoadOrderAccessorials").Rows.Add(objHaz)
+            For Each objStopOrder As Integer() In {New Integer() {1, 1, 1}, New Integer() {2, 1, 2}, New Integer() {3, 2, 1}}
+                Dim objRow As DataRow = .Tables("LoadStopOrders").NewRow
+                objRow("LoadStopOrderScreenID") = objStopOrder(0) : objRow("LoadStopScreenID") = objStopOrder(1) : objRow("LoadOrderScreenID") = objStopOrder(2)
+                .Tables("LoadStopOrders").Rows.Add(objRow)
+            Next
+            Dim objInvoice As DataRow = .Tables("LoadInvoices").NewRow
+            objInvoice("LoadInvoiceType") = strType : objInvoice("FirstPickupLoadStopScreenID") = 1 : objInvoice("LastDropoffLoadStopScreenID") = 2 : objInvoice("MethodOfPayment") = "PPD"
+            .Tables("LoadInvoices").Rows.Add(objInvoice)
+            If strType = "Cost" Then
+                For Each intStop As Integer In {1, 2}
+                    Dim objRow As DataRow = .Tables("LoadInvoiceStops").NewRow
+                    objRow("LoadInvoiceScreenID") = objInvoice("LoadInvoiceScreenID") : objRow("LoadStopScreenID") = intStop
+                    .Tables("LoadInvoiceStops").Rows.Add(objRow)
+                Next
+            Else
+                For Each intOrder As Integer In {2, 1}
+                    Dim objRow As DataRow = .Tables("LoadInvoiceOrders").NewRow
+                    objRow("LoadInvoiceScreenID") = objInvoice("LoadInvoiceScreenID") : objRow("LoadOrderScreenID") = intOrder
+                    .Tables("LoadInvoiceOrders").Rows.Add(objRow)
+                Next
+            End If
+            objLoad.SetCurrentLoadInvoice(CInt(objInvoice("LoadInvoiceScreenID")))
+        End With
+        Return objLoad
+    End Function
+
+    <Fact>
+    Public Sub ACarrierFreightBillTakesItsLongestStopItsOrdersHazardAndTheBillToContactsOfItsFirstOrderAndStops()
+        ClientSession.Start()
+        Dim objBill As BridaLin.ClientObjects.clsLoadInvoice = LoadWithFreightBill("Cost").CurrentLoadInvoice
+
+        Assert.Equal(48D, objBill.MaxStopLength)
+        Assert.Equal({1, 2}, objBill.LoadOrderScreenIDs.Cast(Of Integer).ToArray)
+        Assert.True(objBill.IsHazMat)
+        Assert.Equal({"HAZ"}, objBill.Accessorials)
+        Assert.Equal(1, objBill.OriginLoadStopScreenID)
+        Assert.Equal(2, objBill.DestinationLoadStopScreenID)
+        Assert.Equal(20240115, objBill.PickupRequestedDateInt)
+        Assert.Equal("1|ACME|PPD", objBill.CustomerBillToContactID & "|" & objBill.CustomerBillToContactCode & "|" & objBill.CustomerMethodOfPayment)
+        Assert.Equal("1|ACME|3|BREWCO", objBill.PPDBillToContactID & "|" & objBill.PPDBillToContactCode & "|" & objBill.COLBillToContactID & "|" & objBill.COLBillToContactCode)
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerFreightBillAddsUpItsOrdersLengthsAndBillsTheFirstOrdersBillToContact()
+        ClientSession.Start()
+        Dim objBill As BridaLin.ClientObjects.clsLoadInvoice = LoadWithFreightBill("Charge").CurrentLoadInvoice
+
+        Assert.Equal(48D, objBill.MaxStopLength)
+        Assert.Equal({2, 1}, objBill.LoadOrderScreenIDs.Cast(Of Integer).ToArray)
+        Assert.True(objBill.IsHazMat)
+        Assert.Equal("3|BREWCO|COL", objBill.CustomerBillToContactID & "|" & objBill.CustomerBillToContactCode & "|" & objBill.CustomerMethodOfPayment)
+    End Sub
+
 End Class

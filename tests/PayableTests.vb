@@ -111,4 +111,26 @@ Public Class PayableTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub EnterPaymentsListsTheCarriersOpenInvoicesAndTotalsTheBalancesOfTheSelectedOnes()
+        Dim intCarrierID As Integer = NewContact("CARBAL", "Balance Carrier")
+        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95101, "InvoiceType", "Cost", "InvoiceNumber", "OB-1", "BillAsContactID", intCarrierID, "InvoiceAmount", 500D, "InvoiceBalance", 320.4D)
+        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95102, "InvoiceType", "Cost", "InvoiceNumber", "OB-2", "BillAsContactID", intCarrierID, "InvoiceAmount", 90D, "InvoiceBalance", 90D)
+
+        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        EnterCode(f.txtAgentCode, "CARBAL")
+                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                                            objItem.Selected = True
+                                                        Next
+                                                        Return f.lblInvoicesTotalSelectedData.Text
+                                                    End Function)
+        Dim strInvoices As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"OB-1", "OB-2"}, strInvoices)
+        Assert.Equal(Format(410.4D, "Currency"), strTotal)
+    End Sub
+
 End Class
