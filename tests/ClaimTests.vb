@@ -129,4 +129,40 @@ Public Class ClaimTests
         Assert.Equal(162.75D, CDec(objDS.Tables("Claims").Rows(0)("ClaimTotalAmount")))
     End Sub
 
+    <Fact>
+    Public Sub FileUndoPutsBackTheSavedClaimAndFileDeleteRemovesIt()
+        ClientSession.Start()
+        Dim objClaims As BridaLin.IClaims = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IClaims)), BridaLin.IClaims)
+        Dim objDS As DataSet = objClaims.GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0)
+        Dim objRow As DataRow = objDS.Tables("Claims").NewRow
+        objRow("ClaimID") = objClaims.GetNewClaimID(basMain.pRequestSettings)
+        objRow("ClaimStatusID") = 1
+        objRow("ClaimNumber") = "UNDO-1"
+        objDS.Tables("Claims").Rows.Add(objRow)
+        Dim intClaimID As Integer = objClaims.SaveClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, True, objDS, "admin", New Integer() {})
+        ClientSession.Messages.Clear()
+
+        Dim f As frmClaim = ClientSession.OnUI(Function()
+                                                    Dim frmOpen As New frmClaim With {.MdiParent = basMain.pfrmMDIMain}
+                                                    frmOpen.ClaimID = intClaimID
+                                                    frmOpen.Show()
+                                                    frmOpen.Activate()
+                                                    Return frmOpen
+                                                End Function)
+        Dim strUndone As String = ClientSession.OnUI(Function()
+                                                         f.txtClaimNumber.Text = "CHANGED"
+                                                         basMain.pfrmMDIMain.RunApplicationFunction("File.Undo")
+                                                         Return f.txtClaimNumber.Text
+                                                     End Function)
+        Dim bOpen As Boolean = ClientSession.OnUI(Function()
+                                                      basMain.pfrmMDIMain.RunApplicationFunction("File.Delete")
+                                                      Return Application.OpenForms.OfType(Of frmClaim).Any
+                                                  End Function)
+
+        Assert.Equal("UNDO-1", strUndone)
+        Assert.Equal({"Are you sure you want to delete this claim?"}, ClientSession.Messages)
+        Assert.False(bOpen)
+        Assert.Equal(0, objClaims.GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intClaimID).Tables("Claims").Rows.Count)
+    End Sub
+
 End Class
