@@ -45,7 +45,7 @@ Public Class PayableTests
                                f.txtPaymentNumber.Text = "1001"
                                f.datPaymentDate.Value = #3/4/2024#
                                f.tfdecPaymentAmount.Value = 250
-                               f.cboBankAccount.SelectedIndex = 1
+                               f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Operating")
                                ClaimTests.ClickLink(f.lnkAddTransaction)
                                f.Close()
                            End Sub)

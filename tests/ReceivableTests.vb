@@ -17,7 +17,7 @@ Public Class ReceivableTests
                                f.txtReceiptNumber.Text = "CHK-778"
                                f.datReceiptDate.Value = #5/6/2024#
                                f.tfdecReceiptAmount.Value = 480.25D
-                               f.cboBankAccount.SelectedIndex = f.cboBankAccount.Items.Count - 1
+                               f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Deposits")
                                ClaimTests.ClickLink(f.lnkAddTransaction)
                                f.Close()
                            End Sub)
