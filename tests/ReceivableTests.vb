@@ -64,4 +64,25 @@ Public Class ReceivableTests
         Assert.Contains("99.50", strOpened)
     End Sub
 
+    <Fact>
+    Public Sub FileDeleteAsksAndRemovesAnOpenReceipt()
+        Dim intContactID As Integer = PayableTests.NewContact("CUSTDEL", "Delete Customer")
+        Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
+        Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "D-1", "", 20240101, 10D, 0, 0, 1, "admin")
+        ClientSession.Messages.Clear()
+
+        Dim bOpen As Boolean = ClientSession.OnUI(Function()
+                                                      Dim frmReceipt As New frmARTransaction With {.MdiParent = basMain.pfrmMDIMain}
+                                                      frmReceipt.ARTransactionID = intReceiptID
+                                                      frmReceipt.Show()
+                                                      frmReceipt.Activate()
+                                                      basMain.pfrmMDIMain.RunApplicationFunction("File.Delete")
+                                                      Return Application.OpenForms.OfType(Of frmARTransaction).Any
+                                                  End Function)
+
+        Assert.Equal({"Are you sure you want to delete this check?"}, ClientSession.Messages)
+        Assert.False(bOpen)
+        Assert.Equal(0, objInvoices.GetARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intReceiptID, True, "admin").Tables("ARTransactions").Rows.Count)
+    End Sub
+
 End Class
