@@ -15,7 +15,8 @@ Public Class clsAnswers
     End Class
 
     ''' <summary>What a method works on: its verb, the rest of its name, its tables, and the fixed
-    ''' column values and argument renames of its map line.</summary>
+    ''' column values, argument renames and table aliases (index in Tables: name, column of the first
+    ''' table pointing at the row) of its map line.</summary>
     Private Class clsPlan
         Public Verb As String = ""
         Public Noun As String = ""
@@ -23,6 +24,10 @@ Public Class clsAnswers
         Public Fixed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public Renames As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Public GroupBy As New List(Of String)
+        Public Mapped As Boolean
+        Public TableNames As New Dictionary(Of DataTable, String)
+        Public Aliases As New Dictionary(Of Integer, String())
+        Public Joins As New List(Of String())
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -60,6 +65,7 @@ Public Class clsAnswers
             Case "IFilterSessions.ApplyFilters" : Return ApplyFilters(objArgs)
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
+            Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -115,6 +121,7 @@ Public Class clsAnswers
         Next
         Dim strLine As String = mobjStore.MapEntry(If(strMapKey, objMethod.DeclaringType.Name & "." & strName))
         If strLine IsNot Nothing Then
+            objPlan.Mapped = True
             Dim strParts() As String = strLine.Split(";"c)
             Dim strTables As String = strParts(0)
             If strTables.Contains(":") Then
@@ -122,7 +129,20 @@ Public Class clsAnswers
                 strTables = strTables.Substring(strTables.IndexOf(":"c) + 1)
             End If
             For Each strTable As String In strTables.Split(","c)
-                If mobjStore.Data.Tables.Contains(strTable.Trim) Then objPlan.Tables.Add(mobjStore.Data.Tables(strTable.Trim))
+                Dim objJoin As Match = Regex.Match(strTable, "^\s*\+\s*(\w+)\s*/\s*(\w+)\s*$")
+                If objJoin.Success Then
+                    If mobjStore.Data.Tables.Contains(objJoin.Groups(1).Value) Then objPlan.Joins.Add({objJoin.Groups(1).Value, objJoin.Groups(2).Value})
+                    Continue For
+                End If
+                Dim objAlias As Match = Regex.Match(strTable, "^\s*(\w+)\s*=\s*(\w+)\s*/\s*(\w+)\s*$")
+                Dim strNames() As String = Regex.Split(strTable.Trim, "\s+as\s+")
+                If objAlias.Success AndAlso mobjStore.Data.Tables.Contains(objAlias.Groups(2).Value) Then
+                    objPlan.Aliases(objPlan.Tables.Count) = {objAlias.Groups(1).Value, objAlias.Groups(3).Value}
+                    objPlan.Tables.Add(mobjStore.Data.Tables(objAlias.Groups(2).Value))
+                ElseIf mobjStore.Data.Tables.Contains(strNames(0)) Then
+                    objPlan.Tables.Add(mobjStore.Data.Tables(strNames(0)))
+                    If strNames.Length > 1 Then objPlan.TableNames(mobjStore.Data.Tables(strNames(0))) = strNames(1)
+                End If
             Next
             For Each strPair As String In String.Join(",", strParts.Skip(1)).Split(","c)
                 If strPair.Contains(">") Then
@@ -204,7 +224,8 @@ Public Class clsAnswers
 
     Private Shared Function FilterMatches(ByVal objCell As Object, ByVal objType As Type, ByVal objFilter As BridaLin.clsQueryFilter) As Boolean
         Dim objValues() As Object = If(objFilter.Value, New Object() {})
-        If objValues.Length = 0 Then Return True
+        ' A blank date box gives the date 0: no test.
+        If objValues.Length = 0 OrElse (objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate AndAlso objValues.All(Function(v) IsEmpty(v))) Then Return True
         Select Case UCase(Trim(objFilter.Operator))
             Case "", "=", "IN" : Return objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
             Case "!=", "<>", "NOT IN" : Return Not objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
@@ -234,12 +255,14 @@ Public Class clsAnswers
 
     ''' <summary>
     ''' The tests a row of objTable must pass for these arguments: equal to each non-empty argument
-    ''' whose name is a column (from the start, for a search), XOnly = True, XFrom/XTo ranges, lists,
+    ''' whose name is a column (from the start, for a search; a search's true IsX arguments are
+    ''' alternatives: IsShipper or IsBillTo), XOnly = True, XFrom/XTo ranges, lists,
     ''' an argument that is a column of the table a key column points at, the filters of a filter
     ''' session, and the fixed values of the map line.
     ''' </summary>
     Private Function Filters(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg), ByVal objFixed As Dictionary(Of String, String), ByVal bSearch As Boolean) As List(Of Func(Of DataRow, Boolean))
         Dim objFilters As New List(Of Func(Of DataRow, Boolean))
+        Dim objAnyOf As New List(Of String)
         For Each objArg As clsArg In objArgs
             Dim objValue As Object = objArg.Value
             Dim strName As String = objArg.Name
@@ -255,7 +278,9 @@ Public Class clsAnswers
                 End If
             ElseIf objTable.Columns.Contains(strName) Then
                 Dim objType As Type = objTable.Columns(strName).DataType
-                If bSearch AndAlso TypeOf objValue Is String Then
+                If bSearch AndAlso TypeOf objValue Is Boolean AndAlso strName.StartsWith("Is") Then
+                    objAnyOf.Add(strName)
+                ElseIf bSearch AndAlso TypeOf objValue Is String Then
                     objFilters.Add(Function(r) TextMatches(r(strName), CStr(objValue)))
                 Else
                     objFilters.Add(Function(r) CompareCell(r(strName), objValue, objType) = 0)
@@ -285,6 +310,7 @@ Public Class clsAnswers
                 Next
             End If
         Next
+        If objAnyOf.Count > 0 Then objFilters.Add(Function(r) objAnyOf.Any(Function(c) CompareCell(r(c), True, GetType(Boolean)) = 0))
         If objFixed IsNot Nothing Then
             For Each objPair As KeyValuePair(Of String, String) In objFixed
                 If Not objTable.Columns.Contains(objPair.Key) Then Continue For
@@ -321,19 +347,36 @@ Public Class clsAnswers
     ''' <summary>
     ''' The rows of the plan's tables that pass the filters. A later table keeps only the rows that
     ''' carry the ID of a row chosen in an earlier one. A key argument of 0 or -1 of the first table (not in a search)
-    ''' asks for a new record: every table comes back empty.
+    ''' asks a method named for one record (GetContact, GetLoad) for a new record: every table comes
+    ''' back empty; a method named for the table (GetBankAccounts, GetFollowupLoads) lists every row.
     ''' </summary>
     Private Function Query(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal bSearch As Boolean) As DataSet
         Dim objResult As New DataSet
         Dim bNew As Boolean = False
         If objPlan.Tables.Count > 0 AndAlso clsStore.IDColumn(objPlan.Tables(0)) IsNot Nothing Then
             Dim objKey As Object = Arg(objArgs, clsStore.IDColumn(objPlan.Tables(0)).ColumnName)
-            bNew = Not bSearch AndAlso IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1)
+            Dim strNoun As String = Regex.Replace(objPlan.Noun, "(By|For|To|From|With)[A-Z].*$", "")
+            bNew = Not bSearch AndAlso IsNumber(objKey) AndAlso (CDec(objKey) = 0 OrElse CDec(objKey) = -1) AndAlso Not (objPlan.Noun.StartsWith(objPlan.Tables(0).TableName) OrElse strNoun.EndsWith(objPlan.Tables(0).TableName))
         End If
         Dim objChosen As New Dictionary(Of String, HashSet(Of String))
-        For Each objTable As DataTable In objPlan.Tables
+        For intTable As Integer = 0 To objPlan.Tables.Count - 1
+            Dim objTable As DataTable = objPlan.Tables(intTable)
             Dim objOut As DataTable = objTable.Clone
+            If objPlan.TableNames.ContainsKey(objTable) Then objOut.TableName = objPlan.TableNames(objTable)
             Dim objID As DataColumn = clsStore.IDColumn(objTable)
+            If objPlan.Aliases.ContainsKey(intTable) Then
+                ' Alias=Table/Column: the rows of Table whose key the first table's Column holds.
+                objOut.TableName = objPlan.Aliases(intTable)(0)
+                Dim strColumn As String = objPlan.Aliases(intTable)(1)
+                If objResult.Tables.Count > 0 AndAlso objResult.Tables(0).Columns.Contains(strColumn) AndAlso objID IsNot Nothing Then
+                    For Each objRow As DataRow In objResult.Tables(0).Rows
+                        Dim objFound As DataRow = If(IsDBNull(objRow(strColumn)), Nothing, objTable.Rows.Find(objRow(strColumn)))
+                        If objFound IsNot Nothing Then objOut.ImportRow(objFound)
+                    Next
+                End If
+                objResult.Tables.Add(objOut)
+                Continue For
+            End If
             If Not bNew Then
                 Dim objFilters As List(Of Func(Of DataRow, Boolean)) = Filters(objTable, objArgs, objPlan.Fixed, bSearch)
                 For Each objPair As KeyValuePair(Of String, HashSet(Of String)) In objChosen
@@ -350,6 +393,19 @@ Public Class clsAnswers
                 objChosen(objID.ColumnName) = New HashSet(Of String)(objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objID.ColumnName).ToString))
             End If
             If Not objResult.Tables.Contains(objOut.TableName) Then objResult.Tables.Add(objOut)
+        Next
+        ' +Table/Column: the first table's empty columns take the values of the same-named columns of
+        ' the row of Table whose key its Column holds.
+        For Each strJoin As String() In objPlan.Joins
+            If objResult.Tables.Count = 0 OrElse Not objResult.Tables(0).Columns.Contains(strJoin(1)) Then Continue For
+            Dim objFrom As DataTable = mobjStore.Data.Tables(strJoin(0))
+            For Each objRow As DataRow In objResult.Tables(0).Rows
+                Dim objFound As DataRow = If(IsDBNull(objRow(strJoin(1))), Nothing, objFrom.Rows.Find(objRow(strJoin(1))))
+                If objFound Is Nothing Then Continue For
+                For Each objColumn As DataColumn In objResult.Tables(0).Columns
+                    If IsDBNull(objRow(objColumn)) AndAlso objFrom.Columns.Contains(objColumn.ColumnName) Then SetValue(objRow, objColumn.ColumnName, objFound(objColumn.ColumnName))
+                Next
+            Next
         Next
         Present(objResult)
         Return objResult
@@ -376,13 +432,22 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Readies rows for the client: an empty column named like a key column's table's column is
+    ''' Readies rows for the client: a computed column (its schema's expression) goes out as plain
+    ''' values the client may change; an empty column named like a key column's table's column is
     ''' filled from that table (CompanyID gives CompanyName, BillToContactID gives BillToContactCode
     ''' from Contacts.ContactCode); XScreenID takes the value of XID and becomes the key where the
     ''' table has one; the store's relations between the tables come along.
     ''' </summary>
     Private Sub Present(ByVal objDS As DataSet)
         For Each objOut As DataTable In objDS.Tables
+            For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).Where(Function(c) c.Expression <> "").ToArray
+                Dim objValues() As Object = objOut.Rows.Cast(Of DataRow).Select(Function(r) r(objColumn)).ToArray
+                objColumn.Expression = ""
+                objColumn.ReadOnly = False
+                For intRow As Integer = 0 To objValues.Length - 1
+                    objOut.Rows(intRow)(objColumn) = objValues(intRow)
+                Next
+            Next
             For Each objColumn As DataColumn In objOut.Columns.Cast(Of DataColumn).ToArray
                 If Not objColumn.ColumnName.EndsWith("ID") Then Continue For
                 For Each objParent As DataTable In mobjStore.Data.Tables
@@ -496,14 +561,15 @@ Public Class clsAnswers
     ''' <summary>
     ''' Merges the DataSet arguments, or, with fixed values in the map line, sets them on the rows
     ''' the arguments select, or stores one row of the first table from the scalar arguments; removes
-    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID.
+    ''' the IDs of the Delete... integer arrays; writes the store; returns the saved ID (as text, the
+    ''' argument the method names where it has one: SaveZipCode gives strZipCode).
     ''' </summary>
     Private Function Save(ByVal objMethod As MethodInfo, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Object
         Dim lngID As Long = 0
         Dim objSaved As DataSet = Nothing
         For Each objArg As clsArg In objArgs
             If TypeOf objArg.Value Is DataSet Then
-                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan)
+                Dim lngSavedID As Long = SaveDataSet(CType(objArg.Value, DataSet), objPlan, objArgs)
                 If objSaved Is Nothing Then
                     objSaved = CType(objArg.Value, DataSet)
                     lngID = lngSavedID
@@ -523,6 +589,7 @@ Public Class clsAnswers
                 End If
             Else
                 lngID = SaveRow(objPlan.Tables(0), objArgs)
+                SaveListRows(objPlan, objArgs, lngID)
             End If
         End If
         For Each objArg As clsArg In objArgs
@@ -531,12 +598,34 @@ Public Class clsAnswers
         mobjStore.Persist()
         Dim objType As Type = objMethod.ReturnType
         If objType Is GetType(Void) Then Return Nothing
+        If objType Is GetType(Integer()) AndAlso objSaved IsNot Nothing Then Return objPlan.Tables.Select(Function(t) If(clsStore.IDColumn(t) IsNot Nothing AndAlso objSaved.Tables.Contains(t.TableName) AndAlso objSaved.Tables(t.TableName).Rows.Count > 0, CInt(If(objSaved.Tables(t.TableName).Rows(0)(clsStore.IDColumn(t).ColumnName), 0)), 0)).ToArray
+        If objType Is GetType(DataSet) AndAlso objSaved Is Nothing AndAlso lngID <> 0 Then Return Query(New clsPlan With {.Tables = {objPlan.Tables(0)}.ToList}, New List(Of clsArg) From {New clsArg With {.Name = clsStore.IDColumn(objPlan.Tables(0)).ColumnName, .Value = lngID}}, False)
         If objType Is GetType(DataSet) Then Return objSaved
         If objType Is GetType(Boolean) Then Return True
-        If objType Is GetType(String) Then Return lngID.ToString
+        If objType Is GetType(String) Then Return If(TypeOf Arg(objArgs, objPlan.Noun) Is String, CStr(Arg(objArgs, objPlan.Noun)), lngID.ToString)
         If IsNumber(If(objType.IsValueType, Activator.CreateInstance(objType), Nothing)) Then Return Convert.ChangeType(lngID, objType)
         Return Nothing
     End Function
+
+    ''' <summary>
+    ''' For an integer array argument named for a column of a later table of the plan (intLoadIDs:
+    ''' LoadID), stores a row of that table for each value, carrying the saved row's ID and the
+    ''' other arguments that are its columns (CreateLoadGroup, AddLoadsToLoadGroup).
+    ''' </summary>
+    Private Sub SaveListRows(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg), ByVal lngID As Long)
+        Dim objMainID As DataColumn = clsStore.IDColumn(objPlan.Tables(0))
+        For Each objArg As clsArg In objArgs.Where(Function(a) TypeOf a.Value Is Integer() AndAlso Not a.Name.StartsWith("Delete")).ToList
+            Dim strColumn As String = Regex.Replace(objArg.Name, "s$", "")
+            For Each objTable As DataTable In objPlan.Tables.Skip(1).Where(Function(t) t.Columns.Contains(strColumn))
+                For Each objValue As Object In CType(objArg.Value, Array)
+                    Dim objRowArgs As List(Of clsArg) = objArgs.Where(Function(a) a IsNot objArg).ToList
+                    objRowArgs.Add(New clsArg With {.Name = strColumn, .Value = objValue})
+                    If objMainID IsNot Nothing Then objRowArgs.Add(New clsArg With {.Name = objMainID.ColumnName, .Value = lngID})
+                    SaveRow(objTable, objRowArgs)
+                Next
+            Next
+        Next
+    End Sub
 
     ''' <summary>
     ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
@@ -571,14 +660,29 @@ Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' Merges a DataSet into the store by table name (a table or column the store lacks is added):
+    ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
+    ''' it has one; a table or column the store lacks is added):
     ''' a row whose ID is empty or not above 0 gets the next ID, and the rows that carry its old key,
-    ''' its XScreenID or hang under it by a relation take the new one; deleted rows are removed.
+    ''' its XScreenID or hang under it by a relation take the new one; rows of the other tables with an
+    ''' empty key of the record saved (the one row of the plan's first table) take its key; deleted
+    ''' rows are removed; tables a map line names as aliases are not stored; the
+    ''' call's other arguments named as columns (intCompanyID) fill the rows' empty cells of that name.
     ''' Returns the ID of the first row of the plan's first table (else of the DataSet's first).
     ''' </summary>
-    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan) As Long
+    Private Function SaveDataSet(ByVal objDS As DataSet, ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Long
         objDS.EnforceConstraints = False
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objDS.Tables.Cast(Of DataTable).Where(Function(t) Not mobjStore.Data.Tables.Contains(t.TableName) AndAlso mobjStore.IsAlias(t.TableName)).ToArray
+            objDS.Tables.Remove(objTable)
+        Next
+        Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
+        For Each objTable As DataTable In objTables
+            For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objArg.Name)) Then SetValue(objRow, objArg.Name, objArg.Value)
+                Next
+            Next
+        Next
+        For Each objTable As DataTable In objTables
             If Not mobjStore.Data.Tables.Contains(objTable.TableName) Then
                 Dim objNew As DataTable = mobjStore.Data.Tables.Add(objTable.TableName)
                 For Each objColumn As DataColumn In objTable.Columns
@@ -591,7 +695,7 @@ Public Class clsAnswers
                 If Not objStored.Columns.Contains(objColumn.ColumnName) Then objStored.Columns.Add(objColumn.ColumnName, objColumn.DataType)
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objID As DataColumn = clsStore.IDColumn(objStored)
             If objID Is Nothing OrElse Not objTable.Columns.Contains(objID.ColumnName) Then Continue For
@@ -605,7 +709,18 @@ Public Class clsAnswers
                 Next
             Next
         Next
-        For Each objTable As DataTable In objDS.Tables
+        Dim objRecord As DataTable = If(objPlan.Tables.Count > 0 AndAlso objDS.Tables.Contains(objPlan.Tables(0).TableName), objDS.Tables(objPlan.Tables(0).TableName), Nothing)
+        Dim objRecordID As DataColumn = If(objRecord Is Nothing, Nothing, clsStore.IDColumn(objPlan.Tables(0)))
+        If objRecordID IsNot Nothing AndAlso objRecord.Columns.Contains(objRecordID.ColumnName) AndAlso objRecord.Rows.Cast(Of DataRow).Count(Function(r) r.RowState <> DataRowState.Deleted) = 1 Then
+            Dim objRecordRow As DataRow = objRecord.Rows.Cast(Of DataRow).First(Function(r) r.RowState <> DataRowState.Deleted)
+            For Each objTable As DataTable In objTables
+                If objTable Is objRecord OrElse Not objTable.Columns.Contains(objRecordID.ColumnName) Then Continue For
+                For Each objRow As DataRow In objTable.Rows
+                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objRecordID.ColumnName)) Then SetValue(objRow, objRecordID.ColumnName, objRecordRow(objRecordID.ColumnName))
+                Next
+            Next
+        End If
+        For Each objTable As DataTable In objTables
             Dim objStored As DataTable = mobjStore.Data.Tables(objTable.TableName)
             Dim objKey() As DataColumn = objStored.PrimaryKey
             If objKey.Length = 0 Then
@@ -908,6 +1023,17 @@ Public Class clsAnswers
         Next
         mobjStore.Persist()
         Return lngID
+    End Function
+
+    ''' <summary>ISystemUtilities.GetFormattedAddress(WithContactPerson): the address in lines (name,
+    ''' attention, street, "City, State Zip", the country when asked for, the contact person with
+    ''' phone and fax), empty parts left out.</summary>
+    Private Function FormattedAddress(ByVal objArgs As List(Of clsArg)) As String
+        Dim strText As Func(Of String, String) = Function(n) CStr(If(Arg(objArgs, n), "")).Trim
+        Dim strCityLine As String = strText("City") & If(strText("City") <> "" AndAlso strText("State") & strText("Zip") <> "", ", ", "") & (strText("State") & " " & strText("Zip")).Trim
+        Dim strLines As New List(Of String) From {strText("Name"), strText("Attention"), strText("Street"), strCityLine, If(CBool(If(Arg(objArgs, "ShowCountry"), False)), strText("Country"), "")}
+        strLines.Add(String.Join(" ", {strText("ContactPersonName"), strText("ContactPersonPhone"), strText("ContactPersonFax")}.Where(Function(s) s <> "")))
+        Return String.Join(vbCrLf, strLines.Where(Function(s) s <> ""))
     End Function
 
 #End Region

@@ -1,0 +1,136 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+<Collection("Client")>
+Public Class PayableTests
+
+    ''' <summary>Stores a contact on the server (as the contact screen's save does) and gives its ID.</summary>
+    Friend Shared Function NewContact(ByVal strCode As String, ByVal strName As String) As Integer
+        ClientSession.Start()
+        Dim objDS As New DataSet
+        Dim objDT As DataTable = objDS.Tables.Add("Contacts")
+        For Each strColumn As String In {"ContactID", "CompanyID", "SubscriberID"}
+            objDT.Columns.Add(strColumn, GetType(Integer))
+        Next
+        For Each strColumn As String In {"ContactCode", "ContactName", "ContactStreet", "ContactCity", "ContactState", "ContactZip", "ContactCountry"}
+            objDT.Columns.Add(strColumn, GetType(String))
+        Next
+        objDT.PrimaryKey = {objDT.Columns("ContactID")}
+        objDT.Rows.Add(-1, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, strCode, strName, "1 Main St", "Springfield", "IL", "62701", "USA")
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IContacts)), BridaLin.IContacts).SaveContact(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, objDS, 0, 0, 0, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, New Integer() {}, "admin")
+    End Function
+
+    ''' <summary>Stores a bank account on the server (as the bank account screen does) and gives its ID.</summary>
+    Friend Shared Function NewBankAccount(ByVal strAccountName As String) As Integer
+        ClientSession.Start()
+        Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IGLCodes)), BridaLin.IGLCodes).SaveBankAccount(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "First Bank", "071000013", strAccountName, "123456", 1001, False, 0, "admin")
+    End Function
+
+    ''' <summary>Types a code into a box and presses Enter.</summary>
+    Friend Shared Sub EnterCode(ByVal txt As Control, ByVal strCode As String)
+        txt.Text = strCode
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txt, {New KeyEventArgs(Keys.Enter)})
+    End Sub
+
+    <Fact>
+    Public Sub APaymentEnteredForACarrierIsSavedAndListedOnReopening()
+        NewContact("CARPAY", "Pay Me Trucking")
+        NewBankAccount("Operating")
+
+        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        ClientSession.OnUI(Sub()
+                               EnterCode(f.txtAgentCode, "CARPAY")
+                               ClaimTests.ClickLink(f.lnkAddTransaction)
+                               f.cboPaymentType.Text = "Check"
+                               f.txtPaymentNumber.Text = "1001"
+                               f.datPaymentDate.Value = #3/4/2024#
+                               f.tfdecPaymentAmount.Value = 250
+                               f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Operating")
+                               ClaimTests.ClickLink(f.lnkAddTransaction)
+                               f.Close()
+                           End Sub)
+
+        Dim g As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        ClientSession.OnUI(Sub() EnterCode(g.txtAgentCode, "CARPAY"))
+        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text & "/" & i.SubItems(4).Text).ToArray)
+        Dim strAccount As String = ClientSession.OnUI(Function() g.cboBankAccount.Text)
+        ClientSession.OnUI(Sub() g.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal(1, strRows.Length)
+        Assert.StartsWith("Check/1001/", strRows(0))
+        Assert.Contains("250.00", strRows(0))
+        Assert.Equal("Operating", strAccount)
+    End Sub
+
+    <Fact>
+    Public Sub PrintChecksListsTheChecksEnteredForCarriers()
+        Dim intContactID As Integer = NewContact("CARPRT", "Print Check Lines")
+        CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).SaveAPTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "5150", "", 20240708, 75.25D, 0, 0, 1, "admin")
+
+        Dim f As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(4).Text & "/" & i.SubItems(5).Text).ToArray)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
+    End Sub
+
+    <Fact>
+    Public Sub CreateSalesRepPaymentsListsTheRepsOpenCommissionsAndCreatesAPayment()
+        InvoiceTests.AddServerRow("SalesReps", "SalesRepID", 99001, "SalesRepName", "Sam Seller", "FirstName", "Sam", "LastName", "Seller")
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 99001, "LoadID", 99001, "LoadInvoiceType", "Charge", "PRONumber", "SR-1", "BillToContactID", 1,
+                                  "LoadInvoiceAmount", 900D, "AllocatedCostAmount", 700D)
+        InvoiceTests.AddServerRow("LoadInvoiceSalesReps", "LoadInvoiceSalesRepID", 99001, "LoadInvoiceID", 99001, "SalesRepID", 99001, "SalesRepName", "Sam Seller")
+
+        Dim f As frmSalesRepPaymentsCreate = CType(ClientSession.RunFunction("Tools.SalesRepPayments.CreatePayments"), frmSalesRepPaymentsCreate)
+        ClientSession.OnUI(Sub()
+                               f.SalesRepID = 99001
+                               ClaimTests.ClickLink(f.lnkGetOpenCommissions)
+                           End Sub)
+        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        ClientSession.OnUI(Sub()
+                               f.txtFirstPaymentNumber.Text = "SRP-5001"
+                               ClaimTests.ClickLink(f.lnkCreatePayments)
+                               f.Close()
+                           End Sub)
+
+        Assert.Equal({"99001|Sam Seller|" & Format(900D, "Currency") & "|" & Format(700D, "Currency")}, strRows)
+        Assert.Single(ClientSession.Messages)
+        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for", ClientSession.Messages(0))
+    End Sub
+
+    <Fact>
+    Public Sub TheSalesRepPaymentSearchOpens()
+        Dim f As Form = ClientSession.RunFunction("Tools.SalesRepPayments.Search")
+        Dim strTitle As String = ClientSession.OnUI(Function() f.Text)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.IsType(Of frmSalesRepPaymentSearch)(f)
+        Assert.Equal("Search Sales Rep Payments", strTitle)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub EnterPaymentsListsTheCarriersOpenInvoicesAndTotalsTheBalancesOfTheSelectedOnes()
+        Dim intCarrierID As Integer = NewContact("CARBAL", "Balance Carrier")
+        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95101, "InvoiceType", "Cost", "InvoiceNumber", "OB-1", "BillAsContactID", intCarrierID, "InvoiceAmount", 500D, "InvoiceBalance", 320.4D)
+        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95102, "InvoiceType", "Cost", "InvoiceNumber", "OB-2", "BillAsContactID", intCarrierID, "InvoiceAmount", 90D, "InvoiceBalance", 90D)
+
+        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        EnterCode(f.txtAgentCode, "CARBAL")
+                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                                            objItem.Selected = True
+                                                        Next
+                                                        Return f.lblInvoicesTotalSelectedData.Text
+                                                    End Function)
+        Dim strInvoices As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"OB-1", "OB-2"}, strInvoices)
+        Assert.Equal(Format(410.4D, "Currency"), strTotal)
+    End Sub
+
+End Class

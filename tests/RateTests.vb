@@ -1,0 +1,162 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+''' <summary>Rates: rate bases and their rates, rate profiles, the manual rate search and the rate histories.</summary>
+<Collection("Client")>
+Public Class RateTests
+
+    ''' <summary>Saves a Manual rate base for the carrier FASTCAR through File.Save; returns its window.</summary>
+    Private Shared Function NewRateBase(ByVal strDescription As String) As frmRateBase
+        Dim f As frmRateBase = CType(ClientSession.RunFunction("Directory.Rates.RateBases.New"), frmRateBase)
+        ClientSession.OnUI(Sub() f.cboRateBaseType.SelectedIndex = f.cboRateBaseType.FindStringExact("Manual"))
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.txtRateBaseDescription.Text = strDescription
+                               f.datRateBaseDate.Value = #1/15/2024#
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ANewRateBaseIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmRateBase = NewRateBase("Midwest 2024")
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmRateBaseSearch = CType(ClientSession.RunFunction("Directory.Rates.RateBases.Search"), frmRateBaseSearch)
+        ClientSession.OnUI(Sub() s.txtRateBaseDescription.Text = "Midwest")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwRateBases, 1, "Midwest 2024"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwRateBases)
+        ClientSession.OnUI(Sub()
+                               Dim r As frmRateBase = Application.OpenForms.OfType(Of frmRateBase).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("Manual", r.cboRateBaseType.Text)
+                               Assert.Equal("FASTCAR", r.txtAgentCode.Text)
+                               Assert.Equal("Fast Carriers Inc.", r.txtAgentName.Text)
+                               Assert.Equal(#1/15/2024#, r.datRateBaseDate.Value)
+                               r.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ARateOfARateBaseComesBackOnReopeningItsRates()
+        Dim f As frmRateBase = NewRateBase("Lanes 2024")
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Click(f.lnkEditRates)
+        Dim r As frmRateBaseRates = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmRateBaseRates).Single(Function(x) Not objBefore.Contains(x)))
+        DirectoryTests.Run("File.New")
+        ClientSession.OnUI(Sub()
+                               r.txtOriginPoint.Text = "60601"
+                               r.txtDestinationPoint.Text = "53202"
+                               r.cboRateType.SelectedIndex = r.cboRateType.FindStringExact("Per Mile")
+                               r.tfdecRate.Value = 2.35D
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() r.Close())
+
+        objBefore = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Click(f.lnkEditRates)
+        ClientSession.OnUI(Sub()
+                               r = Application.OpenForms.OfType(Of frmRateBaseRates).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal({"60601|53202|Per Mile"}, r.tflvwRates.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text).ToArray)
+                               Assert.Equal(2.35D, r.tfdecRate.Value)
+                               r.Close()
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ANewCarrierRateProfileIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = f.cboContactService.FindStringExact("Standard Truckload")
+                               f.txtRateProfileDescription.Text = "Fast TL 2024"
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                               f.chkHasFAKs.Checked = True
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmRateProfileSearch = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.Search"), frmRateProfileSearch)
+        ClientSession.OnUI(Sub() s.txtRateProfileDescription.Text = "Fast TL")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim p As frmRateProfile = Application.OpenForms.OfType(Of frmRateProfile).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.True(p.optCarrier.Checked)
+                               Assert.Equal("FASTCAR", p.txtAgentCode.Text)
+                               Assert.Equal("Standard Truckload", p.cboContactService.Text)
+                               Assert.Equal(#1/1/2024#, p.datValidFromDate.Value)
+                               Assert.Equal(#12/31/2024#, p.datValidToDate.Value)
+                               Assert.True(p.chkHasFAKs.Checked)
+                               p.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>A percentage pricing method keeps its factor as a fraction (15 is saved as 0.15) and shows it as a
+    ''' percentage again; a flat factor is kept as entered.</summary>
+    <Theory>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.MarkUpNetFreightByPercentage, 15, 0.15)>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin, 40, 0.4)>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.FlatFactor, 25, 25)>
+    Public Sub ACustomerProfilesPricingFactorIsSavedAsAFractionOnlyForPercentMethods(ByVal intMethod As Integer, ByVal decEntered As Decimal, ByVal decSaved As Decimal)
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.optCustomer.Checked = True
+                               f.optIndirect.Checked = True
+                           End Sub)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "STANDIN")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = 0
+                               f.txtRateProfileDescription.Text = "Pricing " & intMethod
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                               f.cboCustomerPricingMethod.SelectedItem = f.cboCustomerPricingMethod.Items.Cast(Of basStringUtils.ComboItem).Single(Function(i) i.ID = intMethod)
+                               f.tfdecCustomerPricingMethodFactor.Value = decEntered
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim intID As Integer = ClientSession.OnUI(Function() f.RateProfileID)
+        Dim objStored As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).GetRateProfile(basMain.pRequestSettings, 1, 1, intID, False).Tables("RateProfiles").Rows(0)
+        Assert.Equal(decSaved, CDec(objStored("CustomerPricingMethodFactor")))
+
+        ClientSession.OnUI(Sub() f.Close())
+        f = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.RateProfileID = intID
+                               Assert.Equal(intMethod, CType(f.cboCustomerPricingMethod.SelectedItem, basStringUtils.ComboItem).ID)
+                               Assert.Equal(decEntered, f.tfdecCustomerPricingMethodFactor.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub TheManualRateSearchShowsTheCarriersRatesFromAnOrigin()
+        Dim f As frmRateSearch = CType(ClientSession.RunFunction("Tools.RateSearch.SearchManualRates"), frmRateSearch)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub() f.txtOriginPoint.Text = "606")
+        DirectoryTests.Click(f.lnkFind)
+        ClientSession.OnUI(Sub()
+                               Dim strRows As String() = f.tflvwRates.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(6).Text).ToArray
+                               Assert.Contains("Seed lanes 2024|Per Mile|60601|46204", strRows)
+                               Assert.All(strRows, Sub(r) Assert.StartsWith("606", r.Split("|"c)(2)))
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+End Class
