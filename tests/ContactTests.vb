@@ -98,20 +98,6 @@ Public Class ContactTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
-    ''' <summary>Answers the contact search the link opens by finding the code and opening the contact.</summary>
-    Private Shared Sub PickContact(ByVal objLink As LinkLabel, ByVal strCode As String)
-        ClientSession.OnDialog = Function(d)
-                                     Dim s As frmContactSearch = TryCast(d, frmContactSearch)
-                                     If s Is Nothing Then Return False
-                                     s.txtCode.Text = strCode
-                                     DirectoryTests.Click(s.lnkFind)
-                                     DirectoryTests.Pick(s.tflvwContacts, 0, strCode)
-                                     DirectoryTests.Activate(s.tflvwContacts)
-                                     Return True
-                                 End Function
-        DirectoryTests.Click(objLink)
-    End Sub
-
     <Fact>
     Public Sub ANewWebUserIsFoundBySearchAndOpensWithItsDefaultContacts()
         Dim f As frmWebUser = CType(ClientSession.RunFunction("Directory.WebUsers.New"), frmWebUser)
@@ -122,8 +108,8 @@ Public Class ContactTests
                                f.cboBillAsContacts.SelectedIndex = f.cboBillAsContacts.FindStringExact("STANDIN")
                                f.chkShowCarrierRate.Checked = True
                            End Sub)
-        PickContact(f.lnkDefaultBillToContact, "ACME")
-        PickContact(f.lnkDefaultOrderedByContact, "BREWCO")
+        DirectoryTests.PickContact(f.lnkDefaultBillToContact, "ACME")
+        DirectoryTests.PickContact(f.lnkDefaultOrderedByContact, "BREWCO")
         DirectoryTests.Run("File.Save")
         Assert.Equal({"Password set to user name."}, ClientSession.Messages)
         ClientSession.OnUI(Sub() f.Close())

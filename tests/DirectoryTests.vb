@@ -38,6 +38,20 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objList, {EventArgs.Empty}))
     End Sub
 
+    ''' <summary>Answers the contact search the link opens by finding the code and opening the contact.</summary>
+    Friend Shared Sub PickContact(ByVal objLink As LinkLabel, ByVal strCode As String)
+        ClientSession.OnDialog = Function(d)
+                                     Dim s As frmContactSearch = TryCast(d, frmContactSearch)
+                                     If s Is Nothing Then Return False
+                                     s.txtCode.Text = strCode
+                                     Click(s.lnkFind)
+                                     Pick(s.tflvwContacts, 0, strCode)
+                                     Activate(s.tflvwContacts)
+                                     Return True
+                                 End Function
+        Click(objLink)
+    End Sub
+
     <Theory>
     <InlineData(True)>
     <InlineData(False)>
