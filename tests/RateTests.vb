@@ -71,4 +71,77 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ANewCarrierRateProfileIsFoundBySearchAndOpensAsSaved()
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = f.cboContactService.FindStringExact("Standard Truckload")
+                               f.txtRateProfileDescription.Text = "Fast TL 2024"
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                               f.chkHasFAKs.Checked = True
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() f.Close())
+
+        Dim s As frmRateProfileSearch = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.Search"), frmRateProfileSearch)
+        ClientSession.OnUI(Sub() s.txtRateProfileDescription.Text = "Fast TL")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Activate(s.tflvwResults)
+        ClientSession.OnUI(Sub()
+                               Dim p As frmRateProfile = Application.OpenForms.OfType(Of frmRateProfile).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.True(p.optCarrier.Checked)
+                               Assert.Equal("FASTCAR", p.txtAgentCode.Text)
+                               Assert.Equal("Standard Truckload", p.cboContactService.Text)
+                               Assert.Equal(#1/1/2024#, p.datValidFromDate.Value)
+                               Assert.Equal(#12/31/2024#, p.datValidToDate.Value)
+                               Assert.True(p.chkHasFAKs.Checked)
+                               p.Close()
+                               s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>A percentage pricing method keeps its factor as a fraction (15 is saved as 0.15) and shows it as a
+    ''' percentage again; a flat factor is kept as entered.</summary>
+    <Theory>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.MarkUpNetFreightByPercentage, 15, 0.15)>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.PercentOfCurrentGrossMargin, 40, 0.4)>
+    <InlineData(BridaLin.clsTFEnums.CustomerPricingMethodID.FlatFactor, 25, 25)>
+    Public Sub ACustomerProfilesPricingFactorIsSavedAsAFractionOnlyForPercentMethods(ByVal intMethod As Integer, ByVal decEntered As Decimal, ByVal decSaved As Decimal)
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.optCustomer.Checked = True
+                               f.optIndirect.Checked = True
+                           End Sub)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "STANDIN")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = 0
+                               f.txtRateProfileDescription.Text = "Pricing " & intMethod
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                               f.cboCustomerPricingMethod.SelectedItem = f.cboCustomerPricingMethod.Items.Cast(Of basStringUtils.ComboItem).Single(Function(i) i.ID = intMethod)
+                               f.tfdecCustomerPricingMethodFactor.Value = decEntered
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim intID As Integer = ClientSession.OnUI(Function() f.RateProfileID)
+        Dim objStored As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).GetRateProfile(basMain.pRequestSettings, 1, 1, intID, False).Tables("RateProfiles").Rows(0)
+        Assert.Equal(decSaved, CDec(objStored("CustomerPricingMethodFactor")))
+
+        ClientSession.OnUI(Sub() f.Close())
+        f = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.RateProfileID = intID
+                               Assert.Equal(intMethod, CType(f.cboCustomerPricingMethod.SelectedItem, basStringUtils.ComboItem).ID)
+                               Assert.Equal(decEntered, f.tfdecCustomerPricingMethodFactor.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
