@@ -159,4 +159,23 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Theory>
+    <InlineData("Tools.RateSearch.CustomerRateHistory", "ACME", "Acme Manufacturing|Fast Carriers Inc.|PRO1001")>
+    <InlineData("Tools.RateSearch.CarrierRateHistory", "FASTCAR", "Fast Carriers Inc.|Acme Manufacturing|PRO1001")>
+    Public Sub TheRateHistoryShowsTheContactsInvoicedLoadsInTheDateRange(ByVal strFunction As String, ByVal strCode As String, ByVal strRow As String)
+        Dim f As frmRateHistory = CType(ClientSession.RunFunction(strFunction), frmRateHistory)
+        DirectoryTests.PickContact(f.lnkGetBillToOrAgentCode, strCode)
+        ClientSession.OnUI(Sub()
+                               f.datPRODateFrom.Value = #2/1/2024#
+                               f.datPRODateTo.Value = #2/29/2024#
+                           End Sub)
+        DirectoryTests.Click(f.lnkFind)
+        Assert.Equal({strRow}, ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray))
+        ClientSession.OnUI(Sub() f.datPRODateFrom.Value = #3/1/2024#)
+        DirectoryTests.Click(f.lnkFind)
+        Assert.Equal(0, ClientSession.OnUI(Function() f.tflvwResults.Items.Count))
+        ClientSession.OnUI(Sub() f.Close())
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
