@@ -178,4 +178,62 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    ''' <summary>Raises a control's Enter or Leave as moving the focus into or out of it does.</summary>
+    Private Shared Sub Focus(ByVal objControl As Control, ByVal strEvent As String)
+        GetType(Control).GetMethod("On" & strEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objControl, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerZipTypedOnARateProfileFillsCityAndStateAndTheCustomerIsSavedWithIt()
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = 0
+                               f.txtRateProfileDescription.Text = "Zip customers"
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                           End Sub)
+        Dim strKnown As String = "", strUnknown As String = ""
+        Dim bSearched As Boolean = False
+        ClientSession.OnDialog = Function(d)
+                                     If TypeOf d Is frmContactSearch AndAlso Not bSearched Then
+                                         bSearched = True
+                                         Dim s As frmContactSearch = CType(d, frmContactSearch)
+                                         s.txtCode.Text = "ACME"
+                                         DirectoryTests.Click(s.lnkFind)
+                                         DirectoryTests.Activate(s.tflvwContacts)
+                                     ElseIf TypeOf d Is frmRateProfileCustomer Then
+                                         Dim c As frmRateProfileCustomer = CType(d, frmRateProfileCustomer)
+                                         Focus(c.txtZip, "Enter")
+                                         c.txtZip.Text = "53202"
+                                         Focus(c.txtZip, "Leave")
+                                         strKnown = c.txtCity.Text & "|" & c.txtState.Text
+                                         Focus(c.txtZip, "Enter")
+                                         c.txtZip.Text = "00001"
+                                         Focus(c.txtZip, "Leave")
+                                         strUnknown = c.txtCity.Text & "|" & c.txtState.Text
+                                         c.txtZip.Text = "53202"
+                                         c.txtStreet.Text = "77 Lake Dr"
+                                         DirectoryTests.Click(c.lnkOk)
+                                         Return True
+                                     End If
+                                     Return False
+                                 End Function
+        DirectoryTests.Click(f.lnkAddCustomer)
+        Assert.Equal("Milwaukee|WI", strKnown)
+        Assert.Equal("Milwaukee|WI", strUnknown)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim intID As Integer = ClientSession.OnUI(Function() f.RateProfileID)
+        ClientSession.OnUI(Sub() f.Close())
+
+        f = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.RateProfileID = intID
+                               Assert.Equal({"ACME|77 Lake Dr|Milwaukee|WI|53202"}, f.tflvwCustomers.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {0, 2, 3, 4, 5}.Select(Function(n) i.SubItems(n).Text))).ToArray)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
