@@ -236,4 +236,52 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    ''' <summary>A fuel surcharge step saved from the rate profile details through File.Save: a "% of Net" factor is
+    ''' kept as a fraction (12 is saved as 0.12), a per-distance factor as entered; both show as entered again.</summary>
+    <Theory>
+    <InlineData("% of Net", 12, 0.12)>
+    <InlineData("Per Distance Unit", 0.35, 0.35)>
+    Public Sub AFuelSurchargeStepOfARateProfileComesBackOnReopeningItsDetails(ByVal strMethod As String, ByVal decEntered As Decimal, ByVal decSaved As Decimal)
+        Dim f As frmRateProfileDetails = OpenDetailsOfSeedProfile()
+        ClientSession.OnUI(Sub() f.tabMain.SelectedIndex = 2)
+        DirectoryTests.Run("File.New")
+        Dim decFrom As Decimal = If(strMethod.Contains("%"), 3D, 4D)
+        ClientSession.OnUI(Sub()
+                               f.tfdecFuelSurchargeAverageAmountFrom.Value = decFrom
+                               f.tfdecFuelSurchargeAverageAmountTo.Value = decFrom + 0.99D
+                               f.cboFuelSurchargePricingMethod.Text = strMethod
+                               f.tfdecFuelSurchargePricingMethodFactor.Value = decEntered
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim objStored As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).GetRateProfileDetails(basMain.pRequestSettings, 1, 1, 1).Tables("RateProfileFuelSurchargeDetails").Select("FuelSurchargeAverageAmountFrom = " & decFrom).Single
+        Assert.Equal(decSaved, CDec(objStored("FuelSurchargePricingMethodFactor")))
+        ClientSession.OnUI(Sub() f.Close())
+
+        f = OpenDetailsOfSeedProfile()
+        ClientSession.OnUI(Sub()
+                               f.tabMain.SelectedIndex = 2
+                               f.tflvwFuelSurcharge.Items.Cast(Of ListViewItem).Single(Function(i) CDec(i.Text) = decFrom).Selected = True
+                               Assert.Equal(strMethod, f.cboFuelSurchargePricingMethod.Text)
+                               Assert.Equal(decEntered, f.tfdecFuelSurchargePricingMethodFactor.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>Opens the seed rate profile and its pricing and FAK details from it, as its link does.</summary>
+    Private Shared Function OpenDetailsOfSeedProfile() As frmRateProfileDetails
+        Dim p As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               p.RateProfileID = 1
+                               p.Modified = False
+                           End Sub)
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Click(p.lnkRateProfileDetails)
+        Return ClientSession.OnUI(Function()
+                                      p.Close()
+                                      Return Application.OpenForms.OfType(Of frmRateProfileDetails).Single(Function(x) Not objBefore.Contains(x))
+                                  End Function)
+    End Function
+
 End Class
