@@ -542,7 +542,9 @@ Public Class clsAnswers
 
     ''' <summary>
     ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
-    ''' CreatedBy/ModifiedBy only): the row with the given key, or a new one with the next ID.
+    ''' CreatedBy/ModifiedBy only): the row with the given key, or a new one with the next ID, which
+    ''' the row another key argument names records where it has an empty column for it (a new
+    ''' driver of intEmployeeID becomes Employees.DriverID).
     ''' </summary>
     Private Function SaveRow(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg)) As Long
         Dim objValues As New Dictionary(Of String, Object)
@@ -569,6 +571,14 @@ Public Class clsAnswers
             If objUser IsNot Nothing AndAlso objTable.Columns.Contains(strColumn) Then SetValue(objRow, strColumn, objUser)
         Next
         If bNew Then objTable.Rows.Add(objRow)
+        If bNew AndAlso objID IsNot Nothing Then
+            For Each objPair As KeyValuePair(Of String, Object) In objValues
+                Dim objOwner As DataTable = If(objPair.Key.EndsWith("ID") AndAlso objPair.Key <> objID.ColumnName, mobjStore.TableWithKey(objPair.Key), Nothing)
+                If objOwner Is Nothing OrElse objOwner Is objTable OrElse Not objOwner.Columns.Contains(objID.ColumnName) Then Continue For
+                Dim objOwnerRow As DataRow = objOwner.Rows.Find(objPair.Value)
+                If objOwnerRow IsNot Nothing AndAlso IsEmpty(objOwnerRow(objID.ColumnName)) Then SetValue(objOwnerRow, objID.ColumnName, objRow(objID))
+            Next
+        End If
         Return If(objID Is Nothing OrElse IsDBNull(objRow(objID)), 0, CLng(objRow(objID)))
     End Function
 
