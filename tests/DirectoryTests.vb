@@ -303,4 +303,44 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub DriverDetailsSavedForAnEmployeeComeBackFromTheEmployee()
+        Dim objBefore As Form() = Nothing
+        Dim e As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
+        ClientSession.OnUI(Sub()
+                               e.EmployeeID = 1
+                               e.chkIsDriver.Checked = True
+                               objBefore = Application.OpenForms.Cast(Of Form).ToArray
+                           End Sub)
+        Click(e.lnkEditDriverDetails)
+        Dim d As frmDriver = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmDriver).Single(Function(x) Not objBefore.Contains(x)))
+        ClientSession.OnUI(Sub()
+                               d.txtDriverNumber.Text = "D-7"
+                               d.txtDriversLicense.Text = "IL-H123"
+                               d.cboPayType.Text = "Mile"
+                               d.tfdecPayRate1.Value = 0.55D
+                               d.chkActive.Checked = True
+                           End Sub)
+        Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub() d.Close())
+
+        e = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
+        ClientSession.OnUI(Sub()
+                               e.EmployeeID = 1
+                               Assert.True(e.chkIsDriver.Checked)
+                               objBefore = Application.OpenForms.Cast(Of Form).ToArray
+                           End Sub)
+        Click(e.lnkEditDriverDetails)
+        ClientSession.OnUI(Sub()
+                               d = Application.OpenForms.OfType(Of frmDriver).Single(Function(x) Not objBefore.Contains(x))
+                               Assert.Equal("D-7", d.txtDriverNumber.Text)
+                               Assert.Equal("IL-H123", d.txtDriversLicense.Text)
+                               Assert.Equal("Mile", d.cboPayType.Text)
+                               Assert.Equal(0.55D, d.tfdecPayRate1.Value)
+                               d.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
 End Class
