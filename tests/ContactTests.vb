@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports PRILAVEX
 
-''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists; web users.</summary>
+''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists; web users; routing guides.</summary>
 <Collection("Client")>
 Public Class ContactTests
 
@@ -130,6 +130,51 @@ Public Class ContactTests
                                Assert.True(w.chkShowCarrierRate.Checked)
                                w.Close()
                                s.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ARuleOfANewRoutingGuideOfAContactComesBackOnReopeningTheGuide()
+        Dim c As frmContact = CType(ClientSession.RunFunction("Directory.Contacts.New"), frmContact)
+        ClientSession.OnUI(Sub()
+                               c.ContactID = 3
+                               c.Modified = False
+                           End Sub)
+        Dim bGuides As Boolean = False
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        ClientSession.OnDialog = Function(d)
+                                     If TypeOf d Is frmRoutingGuide Then
+                                         DirectoryTests.Click(CType(d, frmRoutingGuide).lnkOk)
+                                         Return True
+                                     ElseIf TypeOf d Is frmContactRoutingGuides AndAlso Not bGuides Then
+                                         ' The guide's own dialog is answered on a later round, once this one has returned.
+                                         bGuides = True
+                                         Dim g As frmContactRoutingGuides = CType(d, frmContactRoutingGuides)
+                                         g.BeginInvoke(New MethodInvoker(Sub()
+                                                                             DirectoryTests.Click(g.lnkAddRoutingGuide)
+                                                                             DirectoryTests.Click(g.lnkEditRoutingGuideDetails)
+                                                                         End Sub))
+                                     End If
+                                     Return False
+                                 End Function
+        DirectoryTests.Click(c.lnkRoutingGuides)
+        Dim r As frmRoutingGuideRules = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmRoutingGuideRules).Single(Function(x) Not objBefore.Contains(x)))
+        DirectoryTests.Run("File.New")
+        ClientSession.OnUI(Sub() r.txtRuleDescription.Text = "Beer goes by reefer")
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim intGuideID As Integer = ClientSession.OnUI(Function() r.RoutingGuideID)
+        ClientSession.OnUI(Sub() r.Close())
+
+        ClientSession.OnUI(Sub()
+                               r = New frmRoutingGuideRules
+                               r.MdiParent = basMain.pfrmMDIMain
+                               r.RoutingGuideID = intGuideID
+                               r.Show()
+                               Assert.Equal({"Beer goes by reefer"}, r.tflvwRules.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+                               r.Close()
+                               c.Close()
                            End Sub)
         Assert.Empty(ClientSession.Messages)
     End Sub
