@@ -159,4 +159,129 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Theory>
+    <InlineData("Tools.RateSearch.CustomerRateHistory", "ACME", "Acme Manufacturing|Fast Carriers Inc.|PRO1001")>
+    <InlineData("Tools.RateSearch.CarrierRateHistory", "FASTCAR", "Fast Carriers Inc.|Acme Manufacturing|PRO1001")>
+    Public Sub TheRateHistoryShowsTheContactsInvoicedLoadsInTheDateRange(ByVal strFunction As String, ByVal strCode As String, ByVal strRow As String)
+        Dim f As frmRateHistory = CType(ClientSession.RunFunction(strFunction), frmRateHistory)
+        DirectoryTests.PickContact(f.lnkGetBillToOrAgentCode, strCode)
+        ClientSession.OnUI(Sub()
+                               f.datPRODateFrom.Value = #2/1/2024#
+                               f.datPRODateTo.Value = #2/29/2024#
+                           End Sub)
+        DirectoryTests.Click(f.lnkFind)
+        Assert.Equal({strRow}, ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray))
+        ClientSession.OnUI(Sub() f.datPRODateFrom.Value = #3/1/2024#)
+        DirectoryTests.Click(f.lnkFind)
+        Assert.Equal(0, ClientSession.OnUI(Function() f.tflvwResults.Items.Count))
+        ClientSession.OnUI(Sub() f.Close())
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>Raises a control's Enter or Leave as moving the focus into or out of it does.</summary>
+    Private Shared Sub Focus(ByVal objControl As Control, ByVal strEvent As String)
+        GetType(Control).GetMethod("On" & strEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objControl, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerZipTypedOnARateProfileFillsCityAndStateAndTheCustomerIsSavedWithIt()
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = 0
+                               f.txtRateProfileDescription.Text = "Zip customers"
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                           End Sub)
+        Dim strKnown As String = "", strUnknown As String = ""
+        Dim bSearched As Boolean = False
+        ClientSession.OnDialog = Function(d)
+                                     If TypeOf d Is frmContactSearch AndAlso Not bSearched Then
+                                         bSearched = True
+                                         Dim s As frmContactSearch = CType(d, frmContactSearch)
+                                         s.txtCode.Text = "ACME"
+                                         DirectoryTests.Click(s.lnkFind)
+                                         DirectoryTests.Activate(s.tflvwContacts)
+                                     ElseIf TypeOf d Is frmRateProfileCustomer Then
+                                         Dim c As frmRateProfileCustomer = CType(d, frmRateProfileCustomer)
+                                         Focus(c.txtZip, "Enter")
+                                         c.txtZip.Text = "53202"
+                                         Focus(c.txtZip, "Leave")
+                                         strKnown = c.txtCity.Text & "|" & c.txtState.Text
+                                         Focus(c.txtZip, "Enter")
+                                         c.txtZip.Text = "00001"
+                                         Focus(c.txtZip, "Leave")
+                                         strUnknown = c.txtCity.Text & "|" & c.txtState.Text
+                                         c.txtZip.Text = "53202"
+                                         c.txtStreet.Text = "77 Lake Dr"
+                                         DirectoryTests.Click(c.lnkOk)
+                                         Return True
+                                     End If
+                                     Return False
+                                 End Function
+        DirectoryTests.Click(f.lnkAddCustomer)
+        Assert.Equal("Milwaukee|WI", strKnown)
+        Assert.Equal("Milwaukee|WI", strUnknown)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim intID As Integer = ClientSession.OnUI(Function() f.RateProfileID)
+        ClientSession.OnUI(Sub() f.Close())
+
+        f = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               f.RateProfileID = intID
+                               Assert.Equal({"ACME|77 Lake Dr|Milwaukee|WI|53202"}, f.tflvwCustomers.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {0, 2, 3, 4, 5}.Select(Function(n) i.SubItems(n).Text))).ToArray)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>A fuel surcharge step saved from the rate profile details through File.Save: a "% of Net" factor is
+    ''' kept as a fraction (12 is saved as 0.12), a per-distance factor as entered; both show as entered again.</summary>
+    <Theory>
+    <InlineData("% of Net", 12, 0.12)>
+    <InlineData("Per Distance Unit", 0.35, 0.35)>
+    Public Sub AFuelSurchargeStepOfARateProfileComesBackOnReopeningItsDetails(ByVal strMethod As String, ByVal decEntered As Decimal, ByVal decSaved As Decimal)
+        Dim f As frmRateProfileDetails = OpenDetailsOfSeedProfile()
+        ClientSession.OnUI(Sub() f.tabMain.SelectedIndex = 2)
+        DirectoryTests.Run("File.New")
+        Dim decFrom As Decimal = If(strMethod.Contains("%"), 3D, 4D)
+        ClientSession.OnUI(Sub()
+                               f.tfdecFuelSurchargeAverageAmountFrom.Value = decFrom
+                               f.tfdecFuelSurchargeAverageAmountTo.Value = decFrom + 0.99D
+                               f.cboFuelSurchargePricingMethod.Text = strMethod
+                               f.tfdecFuelSurchargePricingMethodFactor.Value = decEntered
+                           End Sub)
+        DirectoryTests.Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        Dim objStored As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).GetRateProfileDetails(basMain.pRequestSettings, 1, 1, 1).Tables("RateProfileFuelSurchargeDetails").Select("FuelSurchargeAverageAmountFrom = " & decFrom).Single
+        Assert.Equal(decSaved, CDec(objStored("FuelSurchargePricingMethodFactor")))
+        ClientSession.OnUI(Sub() f.Close())
+
+        f = OpenDetailsOfSeedProfile()
+        ClientSession.OnUI(Sub()
+                               f.tabMain.SelectedIndex = 2
+                               f.tflvwFuelSurcharge.Items.Cast(Of ListViewItem).Single(Function(i) CDec(i.Text) = decFrom).Selected = True
+                               Assert.Equal(strMethod, f.cboFuelSurchargePricingMethod.Text)
+                               Assert.Equal(decEntered, f.tfdecFuelSurchargePricingMethodFactor.Value)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    ''' <summary>Opens the seed rate profile and its pricing and FAK details from it, as its link does.</summary>
+    Private Shared Function OpenDetailsOfSeedProfile() As frmRateProfileDetails
+        Dim p As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        ClientSession.OnUI(Sub()
+                               p.RateProfileID = 1
+                               p.Modified = False
+                           End Sub)
+        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        DirectoryTests.Click(p.lnkRateProfileDetails)
+        Return ClientSession.OnUI(Function()
+                                      p.Close()
+                                      Return Application.OpenForms.OfType(Of frmRateProfileDetails).Single(Function(x) Not objBefore.Contains(x))
+                                  End Function)
+    End Function
+
 End Class
