@@ -1,0 +1,523 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+Imports BridaLin
+Imports BridaLin.ClientObjects
+
+''' <summary>
+''' Loads, their tracking windows, the dispatch board, load groups, recurring loads and posts, as
+''' the main window opens them, and the rules of clsLoad the load screen saves through.
+''' </summary>
+<Collection("Client")>
+Public Class LoadTests
+
+#Region "Steps"
+
+    ''' <summary>Clicks a link as the user does.</summary>
+    Friend Shared Sub Click(ByVal lnk As LinkLabel)
+        GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lnk, {New LinkLabelLinkClickedEventArgs(lnk.Links(0))})
+    End Sub
+
+    ''' <summary>Leaves a box as the user does (tabbing out of it).</summary>
+    Friend Shared Sub Leave(ByVal ctl As Control)
+        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctl, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Opens (double-clicks) the list's row of that key.</summary>
+    Friend Shared Sub Activate(ByVal lvw As ctlTFListview, ByVal strKey As String)
+        lvw.PickItem(strKey)
+        GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lvw, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>The values of a column of the rows a list shows.</summary>
+    Friend Shared Function Column(ByVal lvw As ctlTFListview, ByVal strColumn As String) As String()
+        Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) Convert.ToString(lvw.GetItem(CStr(i.Tag))(strColumn))).ToArray)
+    End Function
+
+    ''' <summary>A new load with a pickup in strCity and a drop-off, saved through File.Save; its ID.</summary>
+    Friend Shared Function NewLoad(ByVal strCity As String) As Integer
+        Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewClassic"), frmLoad)
+        Try
+            For Each strKind As String In {"P", "D"}
+                ClientSession.OnDialog = Function(dlg)
+                                             Dim frmStop As frmLoadStop = TryCast(dlg, frmLoadStop)
+                                             If frmStop Is Nothing Then Return False
+                                             frmStop.txtStopName.Text = If(strKind = "P", "Shipper", "Consignee")
+                                             frmStop.txtStopCity.Text = If(strKind = "P", strCity, "Houston")
+                                             frmStop.txtStopState.Text = "TX"
+                                             Click(frmStop.lnkOk)
+                                             Return True
+                                         End Function
+                ClientSession.OnUI(Sub() Click(If(strKind = "P", frm.lnkLoadStopsAddPick, frm.lnkLoadStopsAddDrop)))
+            Next
+            ClientSession.RunFunction("File.Save")
+            Return ClientSession.OnUI(Function() frm.LoadID)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Function
+
+    ''' <summary>Opens a load the way the load search does.</summary>
+    Friend Shared Function OpenLoad(ByVal intLoadID As Integer) As frmLoad
+        Return ClientSession.OnUI(Function()
+                                      Dim frm As New frmLoad
+                                      frm.MdiParent = basMain.pfrmMDIMain
+                                      frm.LoadID = intLoadID
+                                      frm.Show()
+                                      Return frm
+                                  End Function)
+    End Function
+
+    ''' <summary>Sets a load's status through the load object, as the dispatch board's quick edits save a load.</summary>
+    Private Shared Sub SetLoadStatus(ByVal intLoadID As Integer, ByVal intStatus As clsTFEnums.LoadStatusID)
+        ClientSession.OnUI(Sub()
+                               Dim objLoad As New clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                               objLoad.LoadID = intLoadID
+                               objLoad.LoadDataRow("LoadStatusID") = intStatus
+                               objLoad.SaveLoad(True, True, True, "", "", True)
+                           End Sub)
+    End Sub
+
+    ''' <summary>Holds a load with a reason through the load screen's workflow menu.</summary>
+    Private Shared Sub HoldLoad(ByVal intLoadID As Integer, ByVal strReason As String)
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        ClientSession.OnUI(Sub()
+                               frm.txtWorkflowStatusNotes.Text = strReason
+                               frm.lnkUpdateWorkflowStatus.ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = "Move to Hold").PerformClick()
+                               frm.Close()
+                           End Sub)
+    End Sub
+
+    ''' <summary>The loads a tracking function lists, and their notes column.</summary>
+    Private Shared Function Tracked(ByVal strFunction As String, Optional ByRef strNotes As String() = Nothing) As Integer()
+        Dim frm As frmLoadTracking = CType(ClientSession.RunFunction(strFunction), frmLoadTracking)
+        Try
+            strNotes = Column(frm.tflvwLoads, "WorkflowStatusNotes")
+            Return Column(frm.tflvwLoads, "LoadID").Select(Function(s) CInt(s)).ToArray
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Function
+
+    Private Shared Function NewLoadObject() As clsLoad
+        Return ClientSession.OnUI(Function()
+                                      Dim objLoad As New clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                                      objLoad.LoadID = 0
+                                      Return objLoad
+                                  End Function)
+    End Function
+
+#End Region
+
+#Region "Jobs"
+
+    <Fact>
+    Public Sub ManageLoadsNewOpensANewAvailableLoad()
+        Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.New"), frmLoad)
+        Try
+            Assert.Equal("Load (New)", ClientSession.OnUI(Function() frm.Text))
+            Assert.Equal(CInt(clsTFEnums.LoadStatusID.Available), ClientSession.OnUI(Function() CInt(frm.LoadObject.LoadDataRow("LoadStatusID"))))
+            Assert.Equal("Brokerage", ClientSession.OnUI(Function() frm.cboLoadType.Text))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsNewClassicSavesTheLoadWithItsStopsThroughFileSave()
+        Dim intLoadID As Integer = NewLoad("Dallas")
+        Dim strSaveMessages As String() = ClientSession.Messages.ToArray
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            Assert.True(intLoadID > 0)
+            ' The stops link to no order: the program asks and saves on "No".
+            Assert.Equal({"Warning: Not all stops are linked to an order." & vbNewLine & "It is very important that all stops record the orders that are picked up or dropped off on them." & vbNewLine & "Would you like to correct this now?"}, strSaveMessages)
+            Assert.Equal({"Dallas", "Houston"}, Column(frm.tflvwStops, "StopCity"))
+            Assert.Equal({"P", "D"}, Column(frm.tflvwStops, "PickupOrDropoff"))
+            Assert.Equal("Load " & intLoadID, ClientSession.OnUI(Function() frm.Text))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsNewWizardSavesALoadWithItsStopsOrderAndItem()
+        Dim strSteps As New List(Of String)
+        Dim bBusy As Boolean
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmWizard As frmNewLoadWizard = TryCast(dlg, frmNewLoadWizard)
+                                     If frmWizard Is Nothing OrElse bBusy Then Return False
+                                     Dim ctlStep As Control = frmWizard.panControl.Controls(0)
+                                     Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
+                                     Dim lnkNext As LinkLabel = frmWizard.lnkNext
+                                     strSteps.Add(ctlStep.GetType.Name)
+                                     Select Case ctlStep.GetType.Name
+                                         Case "ctlNewLoadWizard_Stop"
+                                             objFind("txtStopName").Text = "Stop " & strSteps.Count
+                                             objFind("txtStopCity").Text = If(strSteps.Count = 2, "Austin", "El Paso")
+                                             objFind("txtStopState").Text = "TX"
+                                         Case "ctlNewLoadWizard_Order"
+                                             objFind("txtOrderContactCode").Text = "ACME"
+                                             Leave(objFind("txtOrderContactCode"))
+                                             objFind("txtOrderNumber").Text = "WIZ-1"
+                                             objFind("txtItemDescription").Text = "Steel coils"
+                                             CType(objFind("tfdecPallets"), ctlTFDecimal).Value = 2
+                                             CType(objFind("tfdecActualWeight"), ctlTFDecimal).Value = 1500
+                                         Case "ctlNewLoadWizard_Carrier"
+                                             CType(objFind("radNoCarrier"), RadioButton).Checked = True
+                                         Case "ctlNewLoadWizard_Invoice"
+                                             CType(objFind("radNoCharges"), RadioButton).Checked = True
+                                         Case "ctlNewLoadWizard_Finish"
+                                             lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
+                                     End Select
+                                     ' Clicked after this check returns, so that a message box the step shows is closed meanwhile.
+                                     bBusy = True
+                                     frmWizard.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Click(lnkNext)
+                                                                                 bBusy = False
+                                                                             End Sub))
+                                     Return ctlStep.GetType.Name = "ctlNewLoadWizard_Finish"
+                                 End Function
+        Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewWizard"), frmLoad)
+        Try
+            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
+            Assert.Empty(ClientSession.Messages)
+            Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
+            ClientSession.OnUI(Sub() frm.Close())
+            frm = OpenLoad(intLoadID)
+            Assert.Equal({"Austin", "El Paso"}, Column(frm.tflvwStops, "StopCity"))
+            Assert.Equal({"WIZ-1"}, Column(frm.tflvwOrders, "OrderNumber"))
+            ' Both stops carry the order's item (SyncLoadTotals): 2 pallets, 1500 lbs each.
+            Assert.Equal({"2", "2"}, Column(frm.tflvwStops, "TotalPallets"))
+            Assert.Equal({1500D, 1500D}, Column(frm.tflvwStops, "TotalActualWeight").Select(Function(s) CDec(s)).ToArray)
+        Finally
+            ClientSession.OnDialog = Nothing
+            If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsSearchFindsASavedLoadAndOpensIt()
+        Dim intLoadID As Integer = NewLoad("Waco")
+        Dim frmSearch As frmLoadSearch = CType(ClientSession.RunFunction("Manage.Loads.Search"), frmLoadSearch)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = intLoadID
+                                   frmSearch.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Equal({CStr(intLoadID)}, Column(frmSearch.tflvwLoads, "LoadID"))
+            Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+            ClientSession.OnUI(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
+            Dim frm As frmLoad = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoad).First(Function(f) Not objBefore.Contains(f)))
+            Assert.Equal(intLoadID, ClientSession.OnUI(Function() frm.LoadID))
+            ClientSession.OnUI(Sub() frm.Close())
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frmSearch.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsConsolidateListsLoadsNeedingACarrier()
+        Dim intLoadID As Integer = NewLoad("Tyler")
+        Dim frm As frmConsolidation = CType(ClientSession.RunFunction("Manage.Loads.Consolidate"), frmConsolidation)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.chkNeedsACarrier.Checked = True
+                                   Click(frm.lnkSearchLoads)
+                               End Sub)
+            Assert.Contains(CStr(intLoadID), Column(frm.tflvwLoads, "LoadID"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsRecurringSavesATemplateThroughFileSaveAndDeletesIt()
+        Dim intLoadID As Integer = NewLoad("Lubbock")
+        Dim frm As frmRecurringLoads = CType(ClientSession.RunFunction("Manage.Loads.Recurring"), frmRecurringLoads)
+        Try
+            ClientSession.RunFunction("File.New")
+            ClientSession.OnUI(Sub()
+                                   frm.tfdecLoadID.Value = intLoadID
+                                   frm.txtNumberOfLoadsToCreate.Value = 3
+                                   frm.txtComments.Text = "Every Monday"
+                                   frm.Modify()
+                               End Sub)
+            ClientSession.RunFunction("File.Save")
+            Assert.Empty(ClientSession.Messages)
+            Assert.Contains("Every Monday", Column(frm.tflvwRecurringLoads, "Comments"))
+            Dim strRow As String = ClientSession.OnUI(Function() CStr(frm.tflvwRecurringLoads.Items.Cast(Of ListViewItem).First(Function(i) frm.tflvwRecurringLoads.GetItem(CStr(i.Tag))("Comments").ToString = "Every Monday").Tag))
+            Assert.Equal({CStr(intLoadID), "3"}, ClientSession.OnUI(Function() {CStr(frm.tflvwRecurringLoads.GetItem(strRow)("LoadID")), CStr(frm.tflvwRecurringLoads.GetItem(strRow)("NumberOfLoadsToCreate"))}))
+
+            ClientSession.OnUI(Sub() frm.tflvwRecurringLoads.PickItem(strRow))
+            ClientSession.RunFunction("File.Delete")
+            Assert.Equal({"Are you sure you want to delete this recurring load?"}, ClientSession.Messages)
+            Assert.DoesNotContain("Every Monday", Column(frm.tflvwRecurringLoads, "Comments"))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsLoadGroupsSearchFindsAGroupMadeFromOpenLoads()
+        Dim intLoadID As Integer = NewLoad("Midland")
+        Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
+        Dim intGroupID As Integer
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.tfdecLoadID.Value = intLoadID
+                                   Click(frm.lnkGetOpenLoads)
+                                   frm.tflvwResults.Items(0).Checked = True
+                                   Click(frm.lnkCreateLoadGroup)
+                               End Sub)
+            intGroupID = ClientSession.OnUI(Function() frm.LoadGroupID)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        Dim frmSearch As frmLoadGroupSearch = CType(ClientSession.RunFunction("Manage.Loads.LoadGroups.Search"), frmLoadGroupSearch)
+        Try
+            ClientSession.OnUI(Sub() Click(frmSearch.lnkFind))
+            Assert.Contains(CStr(intGroupID), Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
+            Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+            ClientSession.OnUI(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
+            Dim frmGroup As frmLoadGroup = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoadGroup).First(Function(f) Not objBefore.Contains(f)))
+            Assert.Equal({CStr(intLoadID)}, Column(frmGroup.tflvwResults, "LoadID"))
+            ClientSession.OnUI(Sub() frmGroup.Close())
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frmSearch.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageLoadsSearchLoadInvoicesOpensTheFreightBillSearch()
+        Dim frm As Form = ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices")
+        Try
+            Assert.IsType(Of frmLoadInvoiceSearch)(frm)
+            Assert.Equal("Subscriber", CType(frm, frmLoadInvoiceSearch).SearchContext)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackAvailableListsANewLoad()
+        Dim intLoadID As Integer = NewLoad("Abilene")
+        Assert.Contains(intLoadID, Tracked("Manage.Track.Available"))
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackAssignedListsAnAssignedLoadOnly()
+        Dim intAssigned As Integer = NewLoad("Amarillo")
+        Dim intAvailable As Integer = NewLoad("Amarillo")
+        SetLoadStatus(intAssigned, clsTFEnums.LoadStatusID.Assigned)
+        Dim intListed As Integer() = Tracked("Manage.Track.Assigned")
+        Assert.Contains(intAssigned, intListed)
+        Assert.DoesNotContain(intAvailable, intListed)
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackDispatchedListsADispatchedLoadButNotAHeldOne()
+        Dim intDispatched As Integer = NewLoad("Beaumont")
+        Dim intHeld As Integer = NewLoad("Beaumont")
+        SetLoadStatus(intDispatched, clsTFEnums.LoadStatusID.Dispatched)
+        SetLoadStatus(intHeld, clsTFEnums.LoadStatusID.Dispatched)
+        HoldLoad(intHeld, "Waiting for paperwork")
+        Dim intListed As Integer() = Tracked("Manage.Track.Dispatched")
+        Assert.Contains(intDispatched, intListed)
+        Assert.DoesNotContain(intHeld, intListed)
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackInTransitListsALoadInTransit()
+        Dim intLoadID As Integer = NewLoad("Laredo")
+        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.InTransit)
+        Assert.Contains(intLoadID, Tracked("Manage.Track.InTransit"))
+        Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackDeliveredListsADeliveredLoad()
+        Dim intLoadID As Integer = NewLoad("Odessa")
+        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.Delivered)
+        Assert.Contains(intLoadID, Tracked("Manage.Track.Delivered"))
+    End Sub
+
+    <Fact>
+    Public Sub ManageTrackOnHoldListsHeldLoadsWithTheirReasonAndNotDispatchedOnes()
+        Dim intHeld As Integer = NewLoad("Killeen")
+        Dim intDispatched As Integer = NewLoad("Killeen")
+        HoldLoad(intHeld, "Customer credit check")
+        SetLoadStatus(intDispatched, clsTFEnums.LoadStatusID.Dispatched)
+        Dim strNotes As String() = Nothing
+        Dim intListed As Integer() = Tracked("Manage.Track.OnHold", strNotes)
+        Assert.Contains(intHeld, intListed)
+        Assert.Equal("Customer credit check", strNotes(Array.IndexOf(intListed, intHeld)))
+        Assert.DoesNotContain(intDispatched, intListed)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub ToolsDispatchBoardShowsDispatchedLoads()
+        Dim intLoadID As Integer = NewLoad("Temple")
+        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.Dispatched)
+        Dim frm As frmDispatchBoard = CType(ClientSession.RunFunction("Tools.DispatchBoard"), frmDispatchBoard)
+        Try
+            Assert.Contains(CStr(intLoadID), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolsOpenLoadsListsTheLoadsFound()
+        Dim intLoadID As Integer = NewLoad("Tyler")
+        Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.tfdecLoadID.Value = intLoadID
+                                   Click(frm.lnkGetOpenLoads)
+                               End Sub)
+            Assert.Equal("Get Open Loads", ClientSession.OnUI(Function() frm.Text))
+            Assert.Equal({CStr(intLoadID)}, Column(frm.tflvwResults, "LoadID"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToolsPostedLoadsShowsThePosts()
+        Dim intBidID As Integer = ClientSession.OnUI(Function()
+                                                         Dim objBids As IBids = CType(basMain.pobjRemotingHelper.GetObject(GetType(IBids)), IBids)
+                                                         Dim objDS As DataSet = objBids.GetBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1)
+                                                         Dim drPost As DataRow = objDS.Tables("Bids").NewRow
+                                                         drPost("BidID") = 0
+                                                         drPost("BidType") = "Post"
+                                                         drPost("OriginCity") = "Dallas"
+                                                         drPost("OriginState") = "TX"
+                                                         drPost("CommodityDescription") = "Lumber"
+                                                         objDS.Tables("Bids").Rows.Add(drPost)
+                                                         Return objBids.SaveBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, objDS, basMain.pobjUser.UserName)
+                                                     End Function)
+        Dim frm As Form = ClientSession.RunFunction("Tools.PostedLoads")
+        Try
+            Dim lvw As ctlTFListview = CType(frm.Controls.Find("tflvwPosts", True)(0), ctlTFListview)
+            Assert.Contains(CStr(intBidID), Column(lvw, "BidID"))
+            Assert.Contains("Dallas, TX", Column(lvw, "OriginLocation"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+#End Region
+
+#Region "File.Delete and File.Undo"
+
+    <Fact>
+    Public Sub FileUndoOnALoadDropsTheEditsAndFileDeleteRemovesIt()
+        Dim intLoadID As Integer = NewLoad("Galveston")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtWorkflowStatusNotes.Text = "Not saved"
+                                   frm.Activate()
+                               End Sub)
+            ClientSession.RunFunction("File.Undo")
+            Assert.Equal("", ClientSession.OnUI(Function() frm.txtWorkflowStatusNotes.Text))
+            ClientSession.RunFunction("File.Delete")
+            Assert.Equal({"Are you sure you want to delete this load?"}, ClientSession.Messages)
+            Assert.True(ClientSession.OnUI(Function() frm.IsDisposed))
+        Finally
+            ClientSession.OnUI(Sub() If Not frm.IsDisposed Then frm.Close())
+        End Try
+        Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
+    End Sub
+
+#End Region
+
+#Region "Rules"
+
+    <Fact>
+    Public Sub SaveRefusesALoadWithoutALoadType()
+        Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewClassic"), frmLoad)
+        Try
+            ClientSession.OnUI(Sub() frm.cboLoadType.SelectedIndex = -1)
+            ClientSession.RunFunction("File.Save")
+            Assert.Equal({"Please select a load type for this load."}, ClientSession.Messages)
+            Assert.Equal("Load (New)", ClientSession.OnUI(Function() frm.Text))
+        Finally
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SyncLoadTotalsAddsTheItemsUpOnTheOrderAndOnTheStopCarryingThem()
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+        objLoad.AddOrderToLoad(drOrder)
+        For Each decItem As Decimal() In {New Decimal() {2, 400}, New Decimal() {3, 250.5D}}
+            Dim drItem As DataRow = objLoad.CreateNewOrderItemRow(CInt(drOrder("LoadOrderScreenID")))
+            drItem("Pallets") = decItem(0)
+            drItem("ActualWeight") = decItem(1)
+            objLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drItem)
+        Next
+        Dim drStop As DataRow = objLoad.CreateNewStopRow("P")
+        drStop("StopCountry") = "CA"
+        objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
+        objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+
+        Assert.True(objLoad.SyncLoadTotals())
+
+        Assert.Equal({5D, 650.5D}, {CDec(drOrder("TotalPallets")), CDec(drOrder("TotalActualWeight"))})
+        Assert.Equal({5D, 650.5D}, {CDec(drStop("TotalPallets")), CDec(drStop("TotalActualWeight"))})
+        ' The order picks up outside the US.
+        Assert.False(CBool(drOrder("IsUS")))
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesCarrierFreightBillsOnADedicatedLoad()
+        Dim objLoad As clsLoad = NewLoadObject()
+        objLoad.LoadDataRow("LoadTypeID") = clsTFEnums.LoadTypeID.Dedicated
+        objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(objLoad.CreateNewInvoiceRow("Cost"))
+
+        Dim objError As Exception = Record.Exception(Sub() objLoad.SaveLoad(True, True, True, "", "", True))
+
+        Assert.Equal("Loads of type 'Dedicated' may not have carrier PROs.", objError.Message)
+    End Sub
+
+    <Fact>
+    Public Sub SaveSharesTheCarrierCostOutOverTheCustomerFreightBillsToTheCent()
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim drCost As DataRow = objLoad.CreateNewInvoiceRow("Cost")
+        objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drCost)
+        Dim drCostCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
+        drCostCharge("LoadInvoiceScreenID") = drCost("LoadInvoiceScreenID")
+        drCostCharge("ChargeAmount") = 100D
+        objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCostCharge)
+        Dim drCharges As New List(Of DataRow)
+        For intCharge As Integer = 1 To 3
+            Dim drCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+            drCharge("LoadInvoiceType") = "Charge"
+            drCharge("InvoiceStatus") = "Open"
+            drCharge("PRONumber") = "PRO" & intCharge
+            objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drCharge)
+            drCharges.Add(drCharge)
+        Next
+
+        Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+
+        Assert.Equal({33.33D, 33.33D, 33.34D}, drCharges.Select(Function(r) CDec(r("AllocatedCostAmount"))).ToArray)
+    End Sub
+
+#End Region
+
+End Class
