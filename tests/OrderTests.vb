@@ -1,0 +1,159 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+
+''' <summary>
+''' Orders as the main window opens them: a new order saved through File.Save, the order search,
+''' the unrouted orders and the import window, File.Undo and File.Delete of an order.
+''' </summary>
+<Collection("Client")>
+Public Class OrderTests
+
+    ''' <summary>A new order of the seed contact ACME with its pickup and delivery, saved through File.Save; its ID.</summary>
+    Friend Shared Function NewOrder(ByVal strOrderNumber As String) As Integer
+        Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderContactCode.Text = "ACME"
+                                   LoadTests.Leave(frm.txtOrderContactCode)
+                                   frm.txtOrderNumber.Text = strOrderNumber
+                                   frm.cboEquipmentType.SelectedIndex = 0
+                               End Sub)
+            For Each strPrefix As String In {"Pickup", "Dropoff"}
+                ClientSession.OnDialog = Function(dlg)
+                                             Dim frmAddress As frmLoadOrderAddress = TryCast(dlg, frmLoadOrderAddress)
+                                             If frmAddress Is Nothing Then Return False
+                                             frmAddress.txtName.Text = strPrefix & " Dock"
+                                             frmAddress.txtCity.Text = If(strPrefix = "Pickup", "Fort Worth", "San Antonio")
+                                             frmAddress.txtState.Text = "TX"
+                                             LoadTests.Click(frmAddress.lnkOk)
+                                             Return True
+                                         End Function
+                ClientSession.OnUI(Sub() LoadTests.Click(If(strPrefix = "Pickup", frm.lnkEditPickupRequestedAddress, frm.lnkEditDropoffRequestedAddress)))
+            Next
+            ClientSession.RunFunction("File.Save")
+            Return ClientSession.OnUI(Function() frm.LoadOrderID)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Function
+
+    ''' <summary>Opens an order the way the order search does.</summary>
+    Private Shared Function OpenOrder(ByVal intLoadOrderID As Integer) As frmLoadOrder
+        Return ClientSession.OnUI(Function()
+                                      Dim frm As New frmLoadOrder
+                                      frm.MdiParent = basMain.pfrmMDIMain
+                                      frm.SetLoadOrder(intLoadOrderID, False)
+                                      frm.Show()
+                                      Return frm
+                                  End Function)
+    End Function
+
+    <Fact>
+    Public Sub ManageOrdersNewSavesTheOrderThroughFileSaveAndItComesBackOnReopening()
+        Dim intLoadOrderID As Integer = NewOrder("ORD-NEW")
+        Dim strSaveMessages As String() = ClientSession.Messages.ToArray
+        Dim frm As frmLoadOrder = OpenOrder(intLoadOrderID)
+        Try
+            Assert.True(intLoadOrderID > 0)
+            Assert.Empty(strSaveMessages)
+            Assert.Equal("ORD-NEW", ClientSession.OnUI(Function() frm.txtOrderNumber.Text))
+            Assert.Equal("ACME", ClientSession.OnUI(Function() frm.txtOrderContactCode.Text))
+            Assert.StartsWith("Pickup Dock" & vbCrLf, ClientSession.OnUI(Function() frm.txtPickupRequestedAddress.Text))
+            Assert.Contains("San Antonio, TX", ClientSession.OnUI(Function() frm.txtDropoffRequestedAddress.Text))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageOrdersSearchFindsAnOrderByItsNumber()
+        Dim intLoadOrderID As Integer = NewOrder("ORD-SEARCH")
+        Dim frm As frmLoadOrderSearch = CType(ClientSession.RunFunction("Manage.Orders.Search"), frmLoadOrderSearch)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderNumber.Text = "ORD-SEARCH"
+                                   frm.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Equal({"ORD-SEARCH"}, LoadTests.Column(frm.tflvwOrders, "OrderNumber"))
+            Assert.Equal({"Fort Worth, TX"}, LoadTests.Column(frm.tflvwOrders, "PickupRequestedLocation"))
+            Assert.Equal({CStr(intLoadOrderID)}, LoadTests.Column(frm.tflvwOrders, "LoadOrderID"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageOrdersUnroutedListsOrdersOnNoLoad()
+        Dim intLoadOrderID As Integer = NewOrder("ORD-UNROUTED")
+        Dim frm As frmLoadTracking = CType(ClientSession.RunFunction("Manage.Orders.Unrouted"), frmLoadTracking)
+        Try
+            Dim strOrders As String() = LoadTests.Column(frm.tflvwLoads, "LoadOrderID")
+            Assert.Equal("Unrouted Orders", ClientSession.OnUI(Function() frm.Text))
+            Assert.Contains(CStr(intLoadOrderID), strOrders)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageOrdersImportAsksForALoadAndFindsNoneOfAnotherSubscriber()
+        Dim strShown As New List(Of String)
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmImport As frmLoadOrderImport = TryCast(dlg, frmLoadOrderImport)
+                                     If frmImport Is Nothing Then Return False
+                                     strShown.Add(frmImport.Text)
+                                     ' Clicked after this check returns, so that the message boxes they show are closed meanwhile.
+                                     frmImport.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 LoadTests.Click(frmImport.lnkImportLoad)
+                                                                                 frmImport.tfdecLoadID.Value = 1
+                                                                                 LoadTests.Click(frmImport.lnkImportLoad)
+                                                                                 frmImport.Close()
+                                                                             End Sub))
+                                     Return True
+                                 End Function
+        ClientSession.RunFunction("Manage.Orders.Import")
+        Assert.Equal({"Import Data"}, strShown)
+        Assert.Equal({"Please enter a load id.", "Specified Load ID was not found in subscriber's database."}, ClientSession.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesAnOrderWithoutAnOrderedByContact()
+        Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
+        Try
+            ClientSession.OnUI(Sub() frm.txtOrderNumber.Text = "ORD-NOBODY")
+            ClientSession.RunFunction("File.Save")
+            Assert.Equal({"Please specify the ordered by contact."}, ClientSession.Messages)
+            Assert.Equal(0, ClientSession.OnUI(Function() frm.LoadOrderID))
+        Finally
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileUndoOnAnOrderDropsTheEditsAndFileDeleteRemovesIt()
+        Dim intLoadOrderID As Integer = NewOrder("ORD-UNDO")
+        Dim frm As frmLoadOrder = OpenOrder(intLoadOrderID)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderNumber.Text = "ORD-CHANGED"
+                                   frm.Modify()
+                               End Sub)
+            ClientSession.RunFunction("File.Undo")
+            Assert.Equal("ORD-UNDO", ClientSession.OnUI(Function() frm.txtOrderNumber.Text))
+            ClientSession.RunFunction("File.Delete")
+            Assert.Equal({"Are you sure you want to delete this order?"}, ClientSession.Messages)
+            Assert.True(ClientSession.OnUI(Function() frm.IsDisposed))
+        Finally
+            ClientSession.OnUI(Sub() If Not frm.IsDisposed Then frm.Close())
+        End Try
+        Dim frmUnrouted As frmLoadTracking = CType(ClientSession.RunFunction("Manage.Orders.Unrouted"), frmLoadTracking)
+        Assert.DoesNotContain(CStr(intLoadOrderID), LoadTests.Column(frmUnrouted.tflvwLoads, "LoadOrderID"))
+        ClientSession.OnUI(Sub() frmUnrouted.Close())
+    End Sub
+
+End Class
