@@ -42,6 +42,8 @@ Public NotInheritable Class ClientSession
             objSinkProvider.Next = New clsReplyBufferSinkProvider
             ChannelServices.RegisterChannel(New Http.HttpChannel(objProperties, objSinkProvider, Nothing), False)
             Dim objServer As New Uri(Setting("BOLoginServerLocation"))
+            ' A file left by an earlier run whose process had the same ID would be read instead of the seeds.
+            IO.File.Delete(IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests." & Process.GetCurrentProcess.Id & ".xml"))
             BOServer.BOServer.Start(objServer.Port, IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests." & Process.GetCurrentProcess.Id & ".xml"))
             mbStarted = True
         End If
