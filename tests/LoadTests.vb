@@ -58,6 +58,7 @@ Public Class LoadTests
 
     ''' <summary>Opens a load the way the load search does.</summary>
     Friend Shared Function OpenLoad(ByVal intLoadID As Integer) As frmLoad
+        ClientSession.Start()
         Return ClientSession.OnUI(Function()
                                       Dim frm As New frmLoad
                                       frm.MdiParent = basMain.pfrmMDIMain
@@ -99,6 +100,7 @@ Public Class LoadTests
     End Function
 
     Private Shared Function NewLoadObject() As clsLoad
+        ClientSession.Start()
         Return ClientSession.OnUI(Function()
                                       Dim objLoad As New clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
                                       objLoad.LoadID = 0
@@ -392,6 +394,7 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ToolsPostedLoadsShowsThePosts()
+        ClientSession.Start()
         Dim intBidID As Integer = ClientSession.OnUI(Function()
                                                          Dim objBids As IBids = CType(basMain.pobjRemotingHelper.GetObject(GetType(IBids)), IBids)
                                                          Dim objDS As DataSet = objBids.GetBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1)

@@ -1,0 +1,174 @@
+Imports System.Windows.Forms
+Imports PRILAVEX
+Imports BridaLin.ClientObjects
+
+''' <summary>
+''' Quotes as the main window opens them: a new quote saved through File.Save, the quote search,
+''' the current quotes, File.Delete of a quote; the totals and rules of clsQuote it saves through.
+''' </summary>
+<Collection("Client")>
+Public Class QuoteTests
+
+    ''' <summary>A new quote requested by and shipped from the seed contact ACME, saved through File.Save; its ID.</summary>
+    Private Shared Function NewQuote(ByVal strOrderNumber As String) As Integer
+        Dim frm As frmQuote = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderContactCode.Text = "ACME"
+                                   LoadTests.Leave(frm.txtOrderContactCode)
+                                   frm.txtShipperContactCode.Text = "ACME"
+                                   LoadTests.Leave(frm.txtShipperContactCode)
+                                   frm.txtSpecialInstructions.Text = "Liftgate at delivery"
+                                   frm.txtOrderNumber.Text = strOrderNumber
+                                   frm.ActiveControl = frm.txtOrderNumber
+                               End Sub)
+            ClientSession.RunFunction("File.Save")
+            Return ClientSession.OnUI(Function() frm.QuoteID)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Function
+
+    ''' <summary>Opens a quote the way the quote search does.</summary>
+    Private Shared Function OpenQuote(ByVal intQuoteID As Integer) As frmQuote
+        Return ClientSession.OnUI(Function()
+                                      Dim frm As New frmQuote
+                                      frm.MdiParent = basMain.pfrmMDIMain
+                                      frm.SetQuoteID(intQuoteID, False)
+                                      frm.Show()
+                                      frm.ActiveControl = frm.txtOrderNumber
+                                      Return frm
+                                  End Function)
+    End Function
+
+    Private Shared Function NewQuoteObject() As clsQuote
+        ClientSession.Start()
+        Return ClientSession.OnUI(Function()
+                                      Dim objQuote As New clsQuote(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, True)
+                                      objQuote.QuoteID = 0
+                                      Return objQuote
+                                  End Function)
+    End Function
+
+    <Fact>
+    Public Sub ManageQuotesNewSavesTheQuoteThroughFileSaveAndItComesBackOnReopening()
+        Dim intQuoteID As Integer = NewQuote("Q-NEW")
+        Dim strSaveMessages As String() = ClientSession.Messages.ToArray
+        Dim frm As frmQuote = OpenQuote(intQuoteID)
+        Try
+            Assert.True(intQuoteID > 0)
+            Assert.Empty(strSaveMessages)
+            Assert.Equal("Quote " & intQuoteID, ClientSession.OnUI(Function() frm.Text))
+            Assert.Equal({"Q-NEW", "ACME", "ACME", "Liftgate at delivery"}, ClientSession.OnUI(Function() {frm.txtOrderNumber.Text, frm.txtOrderContactCode.Text, frm.txtShipperContactCode.Text, frm.txtSpecialInstructions.Text}))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageQuotesSearchFindsAQuoteByItsNumber()
+        Dim intQuoteID As Integer = NewQuote("Q-SEARCH")
+        Dim frm As frmQuoteSearch = CType(ClientSession.RunFunction("Manage.Quotes.Search"), frmQuoteSearch)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderNumber.Text = "Q-SEARCH"
+                                   frm.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Equal({CStr(intQuoteID)}, LoadTests.Column(frm.tflvwOrders, "CustomerOrderID"))
+            Assert.Equal({"Acme Manufacturing"}, LoadTests.Column(frm.tflvwOrders, "OrderContactName"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ManageQuotesCurrentListsOpenQuotesButNotCanceledOnes()
+        Dim intOpen As Integer = NewQuote("Q-CURRENT")
+        Dim intCanceled As Integer = NewQuote("Q-CANCELED")
+        ClientSession.OnUI(Sub()
+                               Dim objQuote As New clsQuote(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, True)
+                               objQuote.QuoteID = intCanceled
+                               objQuote.QuoteDataRow("CustomerOrderStatusID") = BridaLin.clsTFEnums.CustomerOrderStatusID.Canceled
+                               objQuote.SaveQuote(True, "", "", True, False)
+                           End Sub)
+        Dim frm As frmLoadTracking = CType(ClientSession.RunFunction("Manage.Quotes.Current"), frmLoadTracking)
+        Try
+            Dim strQuotes As String() = LoadTests.Column(frm.tflvwLoads, "CustomerOrderID")
+            Assert.Equal("Current Quotes", ClientSession.OnUI(Function() frm.Text))
+            Assert.Contains(CStr(intOpen), strQuotes)
+            Assert.DoesNotContain(CStr(intCanceled), strQuotes)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileDeleteRemovesAQuote()
+        Dim intQuoteID As Integer = NewQuote("Q-DELETE")
+        Dim frm As frmQuote = OpenQuote(intQuoteID)
+        ClientSession.RunFunction("File.Delete")
+        Assert.Contains("Are you sure you want to delete this quote?", ClientSession.Messages)
+        Assert.True(ClientSession.OnUI(Function() frm.IsDisposed))
+        Dim frmSearch As frmQuoteSearch = CType(ClientSession.RunFunction("Manage.Quotes.Search"), frmQuoteSearch)
+        ClientSession.OnUI(Sub()
+                               frmSearch.txtOrderNumber.Text = "Q-DELETE"
+                               frmSearch.tabMain.SelectedIndex = 1
+                           End Sub)
+        Assert.Empty(LoadTests.Column(frmSearch.tflvwOrders, "CustomerOrderID"))
+        ClientSession.OnUI(Sub() frmSearch.Close())
+    End Sub
+
+    <Fact>
+    Public Sub SyncQuoteTotalsAddsUpTheItemsAndTheCharges()
+        Dim objQuote As clsQuote = NewQuoteObject()
+        For Each decItem As Decimal() In {New Decimal() {2, 400, 10, 1.5D}, New Decimal() {3, 250.5D, 20, 2.25D}}
+            Dim drItem As DataRow = objQuote.QuoteDataSet.Tables("CustomerOrderItems").NewRow
+            drItem("CustomerOrderID") = objQuote.QuoteID
+            drItem("Pallets") = decItem(0)
+            drItem("ActualWeight") = decItem(1)
+            drItem("DimWeight") = decItem(2)
+            drItem("Cube") = decItem(3)
+            objQuote.QuoteDataSet.Tables("CustomerOrderItems").Rows.Add(drItem)
+        Next
+        For Each decCharge As Decimal In {120.5D, 35D}
+            Dim drCharge As DataRow = objQuote.QuoteDataSet.Tables("CustomerOrderCharges").NewRow
+            drCharge("CustomerOrderID") = objQuote.QuoteID
+            drCharge("ChargeAmount") = decCharge
+            objQuote.QuoteDataSet.Tables("CustomerOrderCharges").Rows.Add(drCharge)
+        Next
+
+        Assert.True(objQuote.SyncQuoteTotals())
+
+        With objQuote.QuoteDataRow
+            Assert.Equal({5D, 650.5D, 30D, 3.75D, 155.5D}, {CDec(.Item("TotalPallets")), CDec(.Item("TotalActualWeight")), CDec(.Item("TotalDimWeight")), CDec(.Item("TotalCube")), CDec(.Item("TotalChargeAmount"))})
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesAQuoteWithoutItsRequestedByContactOrWithAChargeWithoutACode()
+        Dim frm As frmQuote = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
+        Try
+            ClientSession.OnUI(Sub() frm.txtOrderNumber.Text = "Q-NOBODY")
+            ClientSession.RunFunction("File.Save")
+            Assert.Equal({"Please specify the 'Requested By' contact."}, ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+
+        Dim objQuote As clsQuote = NewQuoteObject()
+        objQuote.QuoteDataRow("OrderContactID") = 1
+        Dim drCharge As DataRow = objQuote.QuoteDataSet.Tables("CustomerOrderCharges").NewRow
+        drCharge("CustomerOrderID") = objQuote.QuoteID
+        drCharge("ChargeAmount") = 10D
+        objQuote.QuoteDataSet.Tables("CustomerOrderCharges").Rows.Add(drCharge)
+        Dim objError As Exception = Record.Exception(Sub() objQuote.SaveQuote(True, "", "", True, False))
+        Assert.Equal("All charges must have a charge code specified before you can save this quote.", objError.Message)
+    End Sub
+
+End Class
