@@ -32,7 +32,7 @@ Public Class clsAnswers
         {"Get", "Get"}, {"Find", "Get"}, {"Search", "Get"}, {"List", "Get"}, {"Lookup", "Get"}, {"Check", "Get"}, {"Is", "Get"}, {"Return", "Get"},
         {"Save", "Save"}, {"Update", "Save"}, {"Insert", "Save"}, {"Add", "Save"}, {"Create", "Save"}, {"Set", "Save"}, {"Store", "Save"},
         {"Mark", "Save"}, {"Assign", "Save"}, {"Change", "Save"}, {"Toggle", "Save"}, {"Record", "Save"}, {"Log", "Save"},
-        {"Delete", "Delete"}, {"Remove", "Delete"}}
+        {"Delete", "Delete"}, {"Remove", "Delete"}, {"Copy", "Copy"}}
 
     Private ReadOnly mobjStore As clsStore
     Private ReadOnly mstrURL As String
@@ -71,6 +71,7 @@ Public Class clsAnswers
             Case "Get" : Return Shape(objMethod, objPlan, Query(objPlan, objArgs, objMethod.Name.StartsWith("Find") OrElse objMethod.Name.StartsWith("Search")))
             Case "Save" : Return Save(objMethod, objPlan, objArgs)
             Case "Delete" : Return Delete(objMethod, objPlan, objArgs)
+            Case "Copy" : Return Copy(objPlan, objArgs)
         End Select
         Return Shape(objMethod, objPlan, Nothing)
     End Function
@@ -779,6 +780,38 @@ Public Class clsAnswers
         If objMethod.ReturnType Is GetType(Boolean) Then Return True
         If IsNumber(If(objMethod.ReturnType.IsValueType AndAlso objMethod.ReturnType IsNot GetType(Void), Activator.CreateInstance(objMethod.ReturnType), Nothing)) Then Return Convert.ChangeType(objDeleted.Distinct.Count, objMethod.ReturnType)
         Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Copy...: stores the rows of the method's tables that the arguments select (as a Get chooses
+    ''' them) again, intNumberOfCopies times (once without it), each row with a new ID and the new IDs
+    ''' of the copied rows it carries; answers the new IDs of the first table's rows.
+    ''' </summary>
+    Private Function Copy(ByVal objPlan As clsPlan, ByVal objArgs As List(Of clsArg)) As Integer()
+        Dim objSource As DataSet = Query(objPlan, objArgs.Where(Function(a) Not a.Name.StartsWith("Copy")).ToList, False)
+        Dim objNewIDs As New List(Of Integer)
+        For intCopy As Integer = 1 To Math.Max(1, CInt(If(Arg(objArgs, "NumberOfCopies"), 1)))
+            Dim objMoved As New Dictionary(Of String, Dictionary(Of String, Long))
+            For Each objTable As DataTable In objPlan.Tables
+                Dim objID As DataColumn = clsStore.IDColumn(objTable)
+                If objID Is Nothing OrElse Not objSource.Tables.Contains(objTable.TableName) Then Continue For
+                objMoved(objID.ColumnName) = New Dictionary(Of String, Long)
+                For Each objRow As DataRow In objSource.Tables(objTable.TableName).Rows
+                    Dim objNew As DataRow = objTable.NewRow
+                    For Each objColumn As DataColumn In objTable.Columns
+                        If objRow.Table.Columns.Contains(objColumn.ColumnName) Then SetValue(objNew, objColumn.ColumnName, objRow(objColumn.ColumnName))
+                    Next
+                    objMoved(objID.ColumnName)(objRow(objID.ColumnName).ToString) = mobjStore.NextID(objTable)
+                    For Each objPair As KeyValuePair(Of String, Dictionary(Of String, Long)) In objMoved
+                        If objTable.Columns.Contains(objPair.Key) AndAlso objPair.Value.ContainsKey(objNew(objPair.Key).ToString) Then SetValue(objNew, objPair.Key, objPair.Value(objNew(objPair.Key).ToString))
+                    Next
+                    objTable.Rows.Add(objNew)
+                    If objTable Is objPlan.Tables(0) Then objNewIDs.Add(CInt(objNew(objID)))
+                Next
+            Next
+        Next
+        mobjStore.Persist()
+        Return objNewIDs.ToArray
     End Function
 
 #End Region
