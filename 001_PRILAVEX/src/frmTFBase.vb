@@ -478,12 +478,12 @@ Partial Public Class frmTFBase
             Else : bReadOnly = False
             End If
             If bReadOnly Then
-                clrBackColor = ColorTranslator.FromOle(-2147483626)
+                clrBackColor = SystemColors.ControlLight
             Else
                 If bEnabled Then
-                    clrBackColor = ColorTranslator.FromOle(-2147483643) '=SystemColors.Window 
+                    clrBackColor = SystemColors.Window
                 Else
-                    clrBackColor = ColorTranslator.FromOle(-2147483626) '=SystemColors.ControlLight
+                    clrBackColor = SystemColors.ControlLight
                 End If
             End If
             ' ctlTFContactName is matched first, so it gets only Enabled and no back colour
@@ -547,9 +547,9 @@ Partial Public Class frmTFBase
         Try
             Dim clrBackColor As Color
             If bReadOnly Then
-                clrBackColor = ColorTranslator.FromOle(-2147483626) 'SystemColors.ControlLight
+                clrBackColor = SystemColors.ControlLight
             Else
-                clrBackColor = ColorTranslator.FromOle(-2147483643) 'SystemColors.Window
+                clrBackColor = SystemColors.Window
             End If
             If TypeOf ctl Is ctlTFContactName Then
                 Dim ctlContact As ctlTFContactName = CType(ctl, ctlTFContactName)
