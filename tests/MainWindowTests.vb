@@ -249,6 +249,8 @@ Public Class MainWindowTests
             .Columns.Add("LoadOrderID", GetType(Integer))
             .Columns.Add("OrderNumber", GetType(String))
             .Columns.Add("LoadOrderStatus", GetType(String))
+            .Columns.Add("CompanyID", GetType(Integer))
+            .Columns.Add("SubscriberID", GetType(Integer))
             .Rows.Add(-1, "PO-4711", "Available")
             .Rows.Add(-2, "PO-5820", "Available")
         End With

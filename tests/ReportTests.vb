@@ -37,9 +37,7 @@ Public Class ReportTests
     Public Sub AReportOfTheReportsMenuShowsItsRowsInTheViewer()
         ClientSession.Start()
         Dim objDS As New DataSet
-        objDS.Tables.Add("Loads").Columns.Add("LoadID", GetType(Integer))
-        objDS.Tables("Loads").Columns.Add("LoadNumber", GetType(String))
-        objDS.Tables("Loads").Rows.Add(-1, "RPT-4711")
+        Table(objDS, "Loads", "LoadID", "LoadNumber").Rows.Add(-1, "RPT-4711")
         CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).SaveLoad(basMain.pRequestSettings, 1, 1, True, objDS, 0, "admin")
         ClientSession.Messages.Clear()
 
@@ -63,9 +61,10 @@ Public Class ReportTests
         Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).SaveLoad(basMain.pRequestSettings, 1, 1, True, objDS, 0, "admin")
     End Function
 
+    ''' <summary>A table of these columns and, as the client's records have them, CompanyID and SubscriberID (the save fills them in, the reports select by them).</summary>
     Private Shared Function Table(ByVal objDS As DataSet, ByVal strName As String, ByVal ParamArray strColumns() As String) As DataTable
         Dim objTable As DataTable = objDS.Tables.Add(strName)
-        For Each strColumn As String In strColumns
+        For Each strColumn As String In strColumns.Concat({"CompanyID", "SubscriberID"})
             objTable.Columns.Add(strColumn, If(strColumn.EndsWith("ID"), GetType(Integer), GetType(String)))
         Next
         Return objTable
@@ -100,6 +99,28 @@ Public Class ReportTests
         Assert.Contains("ClaimNumber: CLM-3001", strPage)
         Assert.Contains("ClaimLineItems: ClaimLineItemID: ", strPage)
         Assert.Contains("ItemDescription: Crushed pallet", strPage)
+    End Sub
+
+    <Fact>
+    Public Sub FilePrintOnALoadPreviewsTheLoadSheetChosenInThePrintDialog()
+        Dim intLoadID As Integer = LoadTests.NewLoad("Waco")
+        Dim frmLoad As frmLoad = LoadTests.OpenLoad(intLoadID)
+        ClientSession.Messages.Clear()
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmPrint As frmPrintLoad = TryCast(dlg, frmPrintLoad)
+                                     If frmPrint Is Nothing Then Return False
+                                     ClickLink(frmPrint.lnkPrint)
+                                     Return True
+                                 End Function
+        ClientSession.RunFunction("File.Print")
+
+        Dim strPages As String() = Pages(Viewers.Single.ctlViewer)
+        CloseAll()
+        Assert.Empty(ClientSession.Messages)
+        Dim strPage As String = Assert.Single(strPages)
+        Assert.StartsWith("Load Sheet", strPage)
+        Assert.Contains("LoadID: " & intLoadID & vbLf, strPage)
+        Assert.Contains("StopCity: Waco", strPage)
     End Sub
 
     <Fact>

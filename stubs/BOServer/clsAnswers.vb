@@ -28,6 +28,7 @@ Public Class clsAnswers
         Public TableNames As New Dictionary(Of DataTable, String)
         Public Aliases As New Dictionary(Of Integer, String())
         Public Joins As New List(Of String())
+        Public Omitted As New List(Of String)
     End Class
 
     Private Shared ReadOnly mstrVerbs As New Dictionary(Of String, String) From {
@@ -150,6 +151,8 @@ Public Class clsAnswers
                     objPlan.Renames(strPair.Split(">"c)(0).Trim) = strPair.Split(">"c)(1).Trim
                 ElseIf strPair.Contains("=") Then
                     objPlan.Fixed(strPair.Split("="c)(0).Trim) = strPair.Split("="c)(1).Trim
+                ElseIf strPair.Trim.StartsWith("-") Then
+                    objPlan.Omitted.Add(strPair.Trim.Substring(1).Trim)
                 ElseIf strPair.Trim <> "" Then
                     objPlan.GroupBy.Add(strPair.Trim)
                 End If
@@ -409,6 +412,9 @@ Public Class clsAnswers
             Next
         Next
         Present(objResult)
+        For Each strColumn As String In objPlan.Omitted.Where(Function(c) objResult.Tables.Count > 0 AndAlso objResult.Tables(0).Columns.Contains(c))
+            objResult.Tables(0).Columns.Remove(strColumn)
+        Next
         Return objResult
     End Function
 

@@ -89,9 +89,11 @@ Public Class clsStore
         Return Nothing
     End Function
 
-    ''' <summary>The table whose single key column is named strColumn, or Nothing.</summary>
+    ''' <summary>The table whose single key column is named strColumn (the one named for it first:
+    ''' LoadInvoiceID is the key of LoadInvoices before RateHistory), or Nothing.</summary>
     Public Function TableWithKey(ByVal strColumn As String) As DataTable
-        For Each objTable As DataTable In Data.Tables
+        Dim objNamed As DataTable = FindTable(Text.RegularExpressions.Regex.Replace(strColumn, "ID$", ""))
+        For Each objTable As DataTable In {objNamed}.Concat(Data.Tables.Cast(Of DataTable)).Where(Function(t) t IsNot Nothing)
             If objTable.PrimaryKey.Length = 1 AndAlso objTable.PrimaryKey(0).ColumnName = strColumn Then Return objTable
         Next
         Return Nothing
