@@ -48,6 +48,8 @@ Public NotInheritable Class ClientSession
             BOServer.BOServer.Start(objServer.Port, IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests." & Process.GetCurrentProcess.Id & ".xml"))
             mbStarted = True
         End If
+        ' A program that has ended (File.Exit, an ended session) leaves its UI thread's loop ending: wait for it to go.
+        If basMain.pfrmMDIMain Is Nothing AndAlso mobjUIThread IsNot Nothing Then mobjUIThread.Join(2000)
         If mobjUIThread Is Nothing OrElse Not mobjUIThread.IsAlive Then
             Dim objReady As New ManualResetEvent(False)
             mobjUIThread = New Thread(Sub()
