@@ -109,6 +109,13 @@ Public NotInheritable Class ClientSession
                     End Function)
     End Function
 
+    ''' <summary>Does what a test does to open a window (a click, a double-click on a found row) and returns the one window of type T it opened.</summary>
+    Public Shared Function Opened(Of T As Form)(ByVal objAction As Action) As T
+        Dim objBefore As Form() = OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
+        objAction()
+        Return OnUI(Function() Application.OpenForms.OfType(Of T).Single(Function(f) Not objBefore.Contains(f)))
+    End Function
+
     Public Shared Sub OnUI(ByVal objAction As Action)
         OnUI(Function()
                  objAction()

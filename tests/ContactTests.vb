@@ -32,10 +32,8 @@ Public Class ContactTests
         ClientSession.OnUI(Sub() s.txtCode.Text = "GLOB")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Activate(s.tflvwContacts)
+        Dim c As frmContact = ClientSession.Opened(Of frmContact)(Sub() DirectoryTests.Activate(s.tflvwContacts))
         ClientSession.OnUI(Sub()
-                               Dim c As frmContact = Application.OpenForms.OfType(Of frmContact).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Globex Corporation", c.txtName.Text)
                                Assert.True(c.chkIsShipper.Checked)
                                Assert.True(c.chkIsBillTo.Checked)
@@ -86,10 +84,8 @@ Public Class ContactTests
         ClientSession.OnUI(Sub() s.txtListName.Text = "Dispatch")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Activate(s.tflvwResults)
+        Dim l As frmDistributionList = ClientSession.Opened(Of frmDistributionList)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
-                               Dim l As frmDistributionList = Application.OpenForms.OfType(Of frmDistributionList).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Dispatch alerts", l.txtListName.Text)
                                Assert.Equal({"Email|Night desk|night@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
                                l.Close()
@@ -118,10 +114,8 @@ Public Class ContactTests
         ClientSession.OnUI(Sub() s.txtLastName.Text = "Web")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 3, "Webb"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Activate(s.tflvwResults)
+        Dim w As frmWebUser = ClientSession.Opened(Of frmWebUser)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
-                               Dim w As frmWebUser = Application.OpenForms.OfType(Of frmWebUser).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Wanda", w.txtFirstName.Text)
                                Assert.Equal("wanda@example.com", w.txtEmailAddress.Text)
                                Assert.Equal("ACME", w.txtDefaultBillToContactCode.Text)
@@ -142,7 +136,6 @@ Public Class ContactTests
                                c.Modified = False
                            End Sub)
         Dim bGuides As Boolean = False
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
         ClientSession.OnDialog = Function(d)
                                      If TypeOf d Is frmRoutingGuide Then
                                          DirectoryTests.Click(CType(d, frmRoutingGuide).lnkOk)
@@ -158,8 +151,7 @@ Public Class ContactTests
                                      End If
                                      Return False
                                  End Function
-        DirectoryTests.Click(c.lnkRoutingGuides)
-        Dim r As frmRoutingGuideRules = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmRoutingGuideRules).Single(Function(x) Not objBefore.Contains(x)))
+        Dim r As frmRoutingGuideRules = ClientSession.Opened(Of frmRoutingGuideRules)(Sub() DirectoryTests.Click(c.lnkRoutingGuides))
         DirectoryTests.Run("File.New")
         ClientSession.OnUI(Sub() r.txtRuleDescription.Text = "Beer goes by reefer")
         DirectoryTests.Run("File.Save")

@@ -186,10 +186,8 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() s.txtAirportCode.Text = "MK")
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwAirports, 0, "MKE"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        Activate(s.tflvwAirports)
+        Dim a As frmAirport = ClientSession.Opened(Of frmAirport)(Sub() Activate(s.tflvwAirports))
         ClientSession.OnUI(Sub()
-                               Dim a As frmAirport = Application.OpenForms.OfType(Of frmAirport).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Mitchell International", a.txtAirportName.Text)
                                Assert.Equal("Milwaukee", a.txtCity.Text)
                                Assert.Equal("WI", a.txtState.Text)
@@ -217,11 +215,9 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() s.txtZipCode.Text = "537")
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwZipCodes, 0, "53703"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        Activate(s.tflvwZipCodes)
+        Dim z As frmZipCodes = ClientSession.Opened(Of frmZipCodes)(Sub() Activate(s.tflvwZipCodes))
         Assert.Empty(ClientSession.Messages)
         ClientSession.OnUI(Sub()
-                               Dim z As frmZipCodes = Application.OpenForms.OfType(Of frmZipCodes).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Madison", z.txtCity.Text)
                                Assert.Equal("WI", z.txtState.Text)
                                z.Close()
@@ -252,10 +248,8 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() s.txtLastName.Text = "Whit")
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwEmployees, 1, "Whitfield"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        Activate(s.tflvwEmployees)
+        Dim e As frmEmployee = ClientSession.Opened(Of frmEmployee)(Sub() Activate(s.tflvwEmployees))
         ClientSession.OnUI(Sub()
-                               Dim e As frmEmployee = Application.OpenForms.OfType(Of frmEmployee).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Dana", e.txtFirstName.Text)
                                Assert.Equal("Female", e.cboSex.Text)
                                Assert.Equal("Other", e.cboRace.Text)
@@ -288,10 +282,8 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() s.txtEquipmentNumber.Text = "T-1")
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwResults, 0, "T-101"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        Activate(s.tflvwResults)
+        Dim e As frmEquipment = ClientSession.Opened(Of frmEquipment)(Sub() Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
-                               Dim e As frmEquipment = Application.OpenForms.OfType(Of frmEquipment).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Day cab", e.txtEquipmentDescription.Text)
                                Assert.Equal("Tractor", e.cboEquipmentCategory1.Text)
                                Assert.Equal("Kenworth", e.txtEquipmentMake.Text)
@@ -305,15 +297,12 @@ Public Class DirectoryTests
 
     <Fact>
     Public Sub DriverDetailsSavedForAnEmployeeComeBackFromTheEmployee()
-        Dim objBefore As Form() = Nothing
         Dim e As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
         ClientSession.OnUI(Sub()
                                e.EmployeeID = 1
                                e.chkIsDriver.Checked = True
-                               objBefore = Application.OpenForms.Cast(Of Form).ToArray
                            End Sub)
-        Click(e.lnkEditDriverDetails)
-        Dim d As frmDriver = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmDriver).Single(Function(x) Not objBefore.Contains(x)))
+        Dim d As frmDriver = ClientSession.Opened(Of frmDriver)(Sub() Click(e.lnkEditDriverDetails))
         ClientSession.OnUI(Sub()
                                d.txtDriverNumber.Text = "D-7"
                                d.txtDriversLicense.Text = "IL-H123"
@@ -329,11 +318,9 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub()
                                e.EmployeeID = 1
                                Assert.True(e.chkIsDriver.Checked)
-                               objBefore = Application.OpenForms.Cast(Of Form).ToArray
                            End Sub)
-        Click(e.lnkEditDriverDetails)
+        d = ClientSession.Opened(Of frmDriver)(Sub() Click(e.lnkEditDriverDetails))
         ClientSession.OnUI(Sub()
-                               d = Application.OpenForms.OfType(Of frmDriver).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("D-7", d.txtDriverNumber.Text)
                                Assert.Equal("IL-H123", d.txtDriversLicense.Text)
                                Assert.Equal("Mile", d.cboPayType.Text)

@@ -208,9 +208,7 @@ Public Class LoadTests
                                    frmSearch.tabMain.SelectedIndex = 1
                                End Sub)
             Assert.Equal({CStr(intLoadID)}, Column(frmSearch.tflvwLoads, "LoadID"))
-            Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-            ClientSession.OnUI(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
-            Dim frm As frmLoad = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoad).First(Function(f) Not objBefore.Contains(f)))
+            Dim frm As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
             Assert.Equal(intLoadID, ClientSession.OnUI(Function() frm.LoadID))
             ClientSession.OnUI(Sub() frm.Close())
             Assert.Empty(ClientSession.Messages)
@@ -282,9 +280,7 @@ Public Class LoadTests
         Try
             ClientSession.OnUI(Sub() Click(frmSearch.lnkFind))
             Assert.Contains(CStr(intGroupID), Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
-            Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-            ClientSession.OnUI(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
-            Dim frmGroup As frmLoadGroup = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoadGroup).First(Function(f) Not objBefore.Contains(f)))
+            Dim frmGroup As frmLoadGroup = ClientSession.Opened(Of frmLoadGroup)(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
             Assert.Equal({CStr(intLoadID)}, Column(frmGroup.tflvwResults, "LoadID"))
             ClientSession.OnUI(Sub() frmGroup.Close())
             Assert.Empty(ClientSession.Messages)

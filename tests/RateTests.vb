@@ -28,10 +28,8 @@ Public Class RateTests
         ClientSession.OnUI(Sub() s.txtRateBaseDescription.Text = "Midwest")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwRateBases, 1, "Midwest 2024"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Activate(s.tflvwRateBases)
+        Dim r As frmRateBase = ClientSession.Opened(Of frmRateBase)(Sub() DirectoryTests.Activate(s.tflvwRateBases))
         ClientSession.OnUI(Sub()
-                               Dim r As frmRateBase = Application.OpenForms.OfType(Of frmRateBase).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal("Manual", r.cboRateBaseType.Text)
                                Assert.Equal("FASTCAR", r.txtAgentCode.Text)
                                Assert.Equal("Fast Carriers Inc.", r.txtAgentName.Text)
@@ -45,9 +43,7 @@ Public Class RateTests
     <Fact>
     Public Sub ARateOfARateBaseComesBackOnReopeningItsRates()
         Dim f As frmRateBase = NewRateBase("Lanes 2024")
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Click(f.lnkEditRates)
-        Dim r As frmRateBaseRates = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmRateBaseRates).Single(Function(x) Not objBefore.Contains(x)))
+        Dim r As frmRateBaseRates = ClientSession.Opened(Of frmRateBaseRates)(Sub() DirectoryTests.Click(f.lnkEditRates))
         DirectoryTests.Run("File.New")
         ClientSession.OnUI(Sub()
                                r.txtOriginPoint.Text = "60601"
@@ -59,10 +55,8 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
         ClientSession.OnUI(Sub() r.Close())
 
-        objBefore = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Click(f.lnkEditRates)
+        r = ClientSession.Opened(Of frmRateBaseRates)(Sub() DirectoryTests.Click(f.lnkEditRates))
         ClientSession.OnUI(Sub()
-                               r = Application.OpenForms.OfType(Of frmRateBaseRates).Single(Function(x) Not objBefore.Contains(x))
                                Assert.Equal({"60601|53202|Per Mile"}, r.tflvwRates.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text).ToArray)
                                Assert.Equal(2.35D, r.tfdecRate.Value)
                                r.Close()
@@ -90,10 +84,8 @@ Public Class RateTests
         ClientSession.OnUI(Sub() s.txtRateProfileDescription.Text = "Fast TL")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Activate(s.tflvwResults)
+        Dim p As frmRateProfile = ClientSession.Opened(Of frmRateProfile)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
-                               Dim p As frmRateProfile = Application.OpenForms.OfType(Of frmRateProfile).Single(Function(x) Not objBefore.Contains(x))
                                Assert.True(p.optCarrier.Checked)
                                Assert.Equal("FASTCAR", p.txtAgentCode.Text)
                                Assert.Equal("Standard Truckload", p.cboContactService.Text)
@@ -276,12 +268,9 @@ Public Class RateTests
                                p.RateProfileID = 1
                                p.Modified = False
                            End Sub)
-        Dim objBefore As Form() = ClientSession.OnUI(Function() Application.OpenForms.Cast(Of Form).ToArray)
-        DirectoryTests.Click(p.lnkRateProfileDetails)
-        Return ClientSession.OnUI(Function()
-                                      p.Close()
-                                      Return Application.OpenForms.OfType(Of frmRateProfileDetails).Single(Function(x) Not objBefore.Contains(x))
-                                  End Function)
+        Dim d As frmRateProfileDetails = ClientSession.Opened(Of frmRateProfileDetails)(Sub() DirectoryTests.Click(p.lnkRateProfileDetails))
+        ClientSession.OnUI(Sub() p.Close())
+        Return d
     End Function
 
 End Class
