@@ -5,7 +5,7 @@
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
-Public Class clsAnswers
+Partial Public Class clsAnswers
 
     ''' <summary>An argument of a call: its parameter's name, that name less its type prefix, and its value.</summary>
     Private Class clsArg
