@@ -63,7 +63,7 @@ Public Class ContactTests
     End Sub
 
     <Fact>
-    Public Sub ANewDistributionListWithARecipientIsFoundBySearchAndOpensAsSaved()
+    Public Sub ANewDistributionListWithARecipientIsFoundBySearchWithItsCountAndCreatorAndOpensAsSaved()
         Dim f As frmDistributionList = CType(ClientSession.RunFunction("Directory.DistributionLists.New"), frmDistributionList)
         ClientSession.OnUI(Sub() f.txtListName.Text = "Dispatch alerts")
         ClientSession.OnDialog = Function(d)
@@ -84,6 +84,11 @@ Public Class ContactTests
         ClientSession.OnUI(Sub() s.txtListName.Text = "Dispatch")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
+        ClientSession.OnUI(Sub()
+                               Dim i As ListViewItem = s.tflvwResults.SelectedItems(0)
+                               Assert.Equal("1|admin", i.SubItems(1).Text & "|" & i.SubItems(2).Text)
+                               Assert.Equal(Today, CDate(i.SubItems(3).Text).Date)
+                           End Sub)
         Dim l As frmDistributionList = ClientSession.Opened(Of frmDistributionList)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
                                Assert.Equal("Dispatch alerts", l.txtListName.Text)
@@ -95,7 +100,7 @@ Public Class ContactTests
     End Sub
 
     <Fact>
-    Public Sub ANewWebUserIsFoundBySearchAndOpensWithItsDefaultContacts()
+    Public Sub ANewWebUserGetsItsEmailAsUserNameOpensWithItsDefaultContactsAndIsGoneOnceDeleted()
         Dim f As frmWebUser = CType(ClientSession.RunFunction("Directory.WebUsers.New"), frmWebUser)
         ClientSession.OnUI(Sub()
                                f.txtFirstName.Text = "Wanda"
@@ -113,19 +118,26 @@ Public Class ContactTests
         Dim s As frmWebUserSearch = CType(ClientSession.RunFunction("Directory.WebUsers.Search"), frmWebUserSearch)
         ClientSession.OnUI(Sub() s.txtLastName.Text = "Web")
         DirectoryTests.Click(s.lnkFind)
-        Assert.True(DirectoryTests.Pick(s.tflvwResults, 3, "Webb"))
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "wanda@example.com"))
         Dim w As frmWebUser = ClientSession.Opened(Of frmWebUser)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
+                               Assert.Equal("wanda@example.com", w.txtUserName.Text)
                                Assert.Equal("Wanda", w.txtFirstName.Text)
                                Assert.Equal("wanda@example.com", w.txtEmailAddress.Text)
                                Assert.Equal("ACME", w.txtDefaultBillToContactCode.Text)
                                Assert.Equal("BREWCO", w.txtDefaultOrderedByContactCode.Text)
                                Assert.Equal("STANDIN", w.cboBillAsContacts.Text)
                                Assert.True(w.chkShowCarrierRate.Checked)
-                               w.Close()
+                               w.Activate()
+                           End Sub)
+        DirectoryTests.Run("File.Delete")
+        Assert.Equal({"Are you sure you want to delete this web user?"}, ClientSession.Messages)
+        DirectoryTests.Click(s.lnkFind)
+        ClientSession.OnUI(Sub()
+                               Assert.False(w.Visible)
+                               Assert.Equal(0, s.tflvwResults.Items.Count)
                                s.Close()
                            End Sub)
-        Assert.Empty(ClientSession.Messages)
     End Sub
 
     <Fact>

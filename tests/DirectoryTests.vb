@@ -263,7 +263,7 @@ Public Class DirectoryTests
     End Sub
 
     <Fact>
-    Public Sub NewFleetEquipmentIsFoundBySearchAndOpensAsSaved()
+    Public Sub NewFleetEquipmentIsFoundBySearchAvailableInItsCategoryAndOpensAsSaved()
         Dim f As frmEquipment = CType(ClientSession.RunFunction("Directory.Fleet.New"), frmEquipment)
         ClientSession.OnUI(Sub()
                                f.txtEquipmentNumber.Text = "T-101"
@@ -282,6 +282,7 @@ Public Class DirectoryTests
         ClientSession.OnUI(Sub() s.txtEquipmentNumber.Text = "T-1")
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwResults, 0, "T-101"))
+        Assert.Equal("Tractor||Available", ClientSession.OnUI(Function() String.Join("|", {1, 2, 4}.Select(Function(n) s.tflvwResults.SelectedItems(0).SubItems(n).Text))))
         Dim e As frmEquipment = ClientSession.Opened(Of frmEquipment)(Sub() Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
                                Assert.Equal("Day cab", e.txtEquipmentDescription.Text)
@@ -321,6 +322,7 @@ Public Class DirectoryTests
                            End Sub)
         d = ClientSession.Opened(Of frmDriver)(Sub() Click(e.lnkEditDriverDetails))
         ClientSession.OnUI(Sub()
+                               Assert.Equal("Sam Hauler", d.txtDriverName.Text)
                                Assert.Equal("D-7", d.txtDriverNumber.Text)
                                Assert.Equal("IL-H123", d.txtDriversLicense.Text)
                                Assert.Equal("Mile", d.cboPayType.Text)

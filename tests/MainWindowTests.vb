@@ -242,7 +242,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub QuickFindListsTheRecentOrdersThatMatchAndRefreshesOnTheNextSearch()
+    Public Sub QuickFindListsTheRecentOrdersAndLoadsThatMatchAndRefreshesOnTheNextSearch()
         ClientSession.Start()
         Dim objDS As New DataSet
         With objDS.Tables.Add("LoadOrders")
@@ -255,6 +255,7 @@ Public Class MainWindowTests
             .Rows.Add(-2, "PO-5820", "Available")
         End With
         CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoadOrders)), BridaLin.ILoadOrders).SaveLoadOrder(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1, objDS, New Integer() {}, basMain.pobjUser.UserName)
+        Dim intLoadID As Integer = LoadTests.NewLoad("Beaumont")
         ClientSession.Messages.Clear()
         Dim QuickFind = Function(strText As String) ClientSession.OnUI(Function()
                                                                             Dim objToolbar As ToolStrip = basMain.pfrmMDIMain.Controls.OfType(Of ToolStrip).First(Function(s) Not TypeOf s Is MenuStrip)
@@ -267,11 +268,14 @@ Public Class MainWindowTests
         Dim objFirst = QuickFind("4711")
         Try
             Dim objSecond = QuickFind("no such order")
+            QuickFind(CStr(intLoadID))
+            Dim strLoads As String() = LoadTests.Column(objFirst.Item1.tflvwLoads, "DataSource").Zip(LoadTests.Column(objFirst.Item1.tflvwLoads, "LoadID"), Function(a, b) a & "|" & b).ToArray
 
             Assert.Equal("Quick Search Results", objFirst.Item2)
             Assert.Equal({"Unrouted Order|PO-4711|Available"}, objFirst.Item3)
             Assert.Same(objFirst.Item1, objSecond.Item1)
             Assert.Empty(objSecond.Item3)
+            Assert.Contains("Load|" & intLoadID, strLoads)
             Assert.Empty(ClientSession.Messages)
         Finally
             CloseAll(objFirst.Item1)

@@ -137,15 +137,15 @@ Public Class RateTests
     End Sub
 
     <Fact>
-    Public Sub TheManualRateSearchShowsTheCarriersRatesFromAnOrigin()
+    Public Sub TheManualRateSearchShowsTheCarriersRatesFromAnOriginWithTheCarrier()
         Dim f As frmRateSearch = CType(ClientSession.RunFunction("Tools.RateSearch.SearchManualRates"), frmRateSearch)
         DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
         ClientSession.OnUI(Sub() f.txtOriginPoint.Text = "606")
         DirectoryTests.Click(f.lnkFind)
         ClientSession.OnUI(Sub()
-                               Dim strRows As String() = f.tflvwRates.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(6).Text).ToArray
-                               Assert.Contains("Seed lanes 2024|Per Mile|60601|46204", strRows)
-                               Assert.All(strRows, Sub(r) Assert.StartsWith("606", r.Split("|"c)(2)))
+                               Dim strRows As String() = f.tflvwRates.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text & "|" & i.SubItems(6).Text).ToArray
+                               Assert.Contains("Fast Carriers Inc.|Seed lanes 2024|Per Mile|60601|46204", strRows)
+                               Assert.All(strRows, Sub(r) Assert.StartsWith("606", r.Split("|"c)(3)))
                                f.Close()
                            End Sub)
         Assert.Empty(ClientSession.Messages)

@@ -67,6 +67,13 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
+            Case "IContacts.FindDistributionLists" : Return FindDistributionLists(objMethod, objArgs)
+            Case "IEquipment.FindEquipment" : Return FindEquipment(objMethod, objArgs)
+            Case "IRateBases.FindRateBaseRates" : Return FindRateBaseRates(objMethod, objArgs)
+            Case "ILoads.GetFollowupLoads" : Return FollowupLoads(objMethod, objArgs)
+            Case "IWebUsers.SaveWebLogin" : Return SaveWebLogin(objMethod, objArgs)
+            Case "IClaims.SaveClaim" : Return SaveClaim(objMethod, objArgs)
+            Case "IMessageServer.SendMessage" : Return SendMessage(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
@@ -635,8 +642,8 @@ Partial Public Class clsAnswers
     End Sub
 
     ''' <summary>
-    ''' Stores one row from the arguments named as its columns (the acting strUserName goes to
-    ''' CreatedBy/ModifiedBy only): the row with the given key, or a new one with the next ID, which
+    ''' Stores one row from the arguments named as its columns (the acting strUserName is only
+    ''' stamped, see Stamp): the row with the given key, or a new one with the next ID, which
     ''' the row another key argument names records where it has an empty column for it (a new
     ''' driver of intEmployeeID becomes Employees.DriverID).
     ''' </summary>
@@ -660,10 +667,7 @@ Partial Public Class clsAnswers
         For Each objPair As KeyValuePair(Of String, Object) In objValues
             SetValue(objRow, objPair.Key, objPair.Value)
         Next
-        Dim objUser As Object = Arg(objArgs, "UserName")
-        For Each strColumn As String In {"ModifiedBy", "LastModifiedBy", "UpdatedBy", If(bNew, "CreatedBy", "")}
-            If objUser IsNot Nothing AndAlso objTable.Columns.Contains(strColumn) Then SetValue(objRow, strColumn, objUser)
-        Next
+        Stamp(objRow, Arg(objArgs, "UserName"), bNew)
         If bNew Then objTable.Rows.Add(objRow)
         If bNew AndAlso objID IsNot Nothing Then
             For Each objPair As KeyValuePair(Of String, Object) In objValues
@@ -675,6 +679,19 @@ Partial Public Class clsAnswers
         End If
         Return If(objID Is Nothing OrElse IsDBNull(objRow(objID)), 0, CLng(objRow(objID)))
     End Function
+
+    ''' <summary>The acting user (strUserName) on a stored row: ModifiedBy, LastModifiedBy, UpdatedBy each
+    ''' time; on a new row, empty CreatedBy/CreatedUserName take it and an empty CreatedDate the time.</summary>
+    Private Shared Sub Stamp(ByVal objRow As DataRow, ByVal objUser As Object, ByVal bNew As Boolean)
+        For Each strColumn As String In {"ModifiedBy", "LastModifiedBy", "UpdatedBy", "CreatedBy", "CreatedUserName", "CreatedDate"}
+            If Not objRow.Table.Columns.Contains(strColumn) OrElse (strColumn.StartsWith("Created") AndAlso Not (bNew AndAlso IsDBNull(objRow(strColumn)))) Then Continue For
+            If strColumn = "CreatedDate" Then
+                SetValue(objRow, strColumn, Now)
+            ElseIf objUser IsNot Nothing Then
+                SetValue(objRow, strColumn, objUser)
+            End If
+        Next
+    End Sub
 
     ''' <summary>
     ''' Merges a DataSet into the store by table name (only the tables of the method's map line when
@@ -760,6 +777,7 @@ Partial Public Class clsAnswers
                 For Each objColumn As DataColumn In objTable.Columns
                     If objStored.Columns.Contains(objColumn.ColumnName) Then SetValue(objFound, objColumn.ColumnName, objRow(objColumn))
                 Next
+                Stamp(objFound, Arg(objArgs, "UserName"), objFound.RowState = DataRowState.Detached)
                 If objFound.RowState = DataRowState.Detached Then objStored.Rows.Add(objFound)
             Next
         Next
