@@ -16,28 +16,51 @@ Public Class MessageTests
     End Function
 
     <Fact>
-    Public Sub ReadingANotificationShowsItsTextAndFilesItAsAccepted()
-        Dim frmBrowser As frmMessageBrowser = ClientSession.RunFunction("Tools.Messages")
-        Assert.Equal("New:System Notification (1)", TreeText(frmBrowser))
+    Public Sub ASentNotificationRaisesTheNoticeAndReadingItShowsItsTextMarksItReadAndFilesItAsAccepted()
+        ClientSession.Start()
+        ClientSession.Messages.Clear()
+        ' The notification window a developer opens with Ctrl+Shift+D: a message to admin.
+        ClientSession.OnUI(Sub()
+                               Using frmSend As New frmMessageSystemNotification
+                                   frmSend.cboCompanies.SelectedIndex = 0
+                                   frmSend.cboCompanySubscribers.SelectedItem = frmSend.cboCompanySubscribers.Items.Cast(Of ComboItem).First(Function(i) i.Value = "Main Office")
+                                   frmSend.lstUsers.SetItemChecked(frmSend.lstUsers.Items.IndexOf(frmSend.lstUsers.Items.Cast(Of ComboItem).First(Function(i) i.Value = "admin")), True)
+                                   frmSend.txtMessage.Text = "Dock 3 is closed for repairs until Monday."
+                                   ReportTests.ClickLink(frmSend.lnkCreateMessage)
+                               End Using
+                           End Sub)
+        Assert.Equal({"Message sent"}, ClientSession.Messages)
+        Dim objMessages As BridaLin.IMessageServer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IMessageServer)), BridaLin.IMessageServer)
+        Dim Unread = Function() objMessages.GetUnreadMessages(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, basMain.pobjUser.UserName).Tables(0).Rows.Count
+        Assert.Equal(1, Unread())
+        Dim bNotice As Boolean = ClientSession.OnUI(Function()
+                                                        GetType(frmMDIMain).GetMethod("mtmrCheckMessages_Tick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(basMain.pfrmMDIMain, {basMain.pfrmMDIMain, EventArgs.Empty})
+                                                        Return Application.OpenForms.OfType(Of frmSystemNotify).Any(Function(f) f.Visible)
+                                                    End Function)
+        Assert.True(bNotice)
 
+        Dim frmBrowser As frmMessageBrowser = ClientSession.RunFunction("Tools.Messages")
+        Assert.Equal("New:System Notification (2)", TreeText(frmBrowser))
         Dim strNote As String = Nothing
         ClientSession.OnDialog = Function(f)
                                      strNote = CType(f, frmMessageNote).txtNote.Text
                                      f.Close()
                                      Return True
                                  End Function
-        Dim strRow As String = ClientSession.OnUI(Function()
-                                                      frmBrowser.tvwMain.SelectedNode = frmBrowser.tvwMain.Nodes(0).Nodes(0)
-                                                      frmBrowser.tflvwMessages.Items(0).Selected = True
-                                                      ReportTests.ClickLink(frmBrowser.lnkViewMessage)
-                                                      Return frmBrowser.tflvwMessages.Items(0).SubItems(6).Text
-                                                  End Function)
-        Assert.Equal("This is a system notification message", strRow)
-        Assert.Equal("The office is closed on Friday; loads due that day go out on Thursday.", strNote)
+        Dim strRows As String() = ClientSession.OnUI(Function()
+                                                         frmBrowser.tvwMain.SelectedNode = frmBrowser.tvwMain.Nodes(0).Nodes(0)
+                                                         Dim strShown As String() = frmBrowser.tflvwMessages.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(6).Text).ToArray
+                                                         frmBrowser.tflvwMessages.Items(1).Selected = True
+                                                         ReportTests.ClickLink(frmBrowser.lnkViewMessage)
+                                                         Return strShown
+                                                     End Function)
+        Assert.Equal({"New|admin|This is a system notification message", "New|admin|This is a system notification message"}, strRows)
+        Assert.Equal("Dock 3 is closed for repairs until Monday.", strNote)
+        Assert.Equal(0, Unread())
         ClientSession.OnUI(Sub() frmBrowser.Close())
 
         frmBrowser = ClientSession.RunFunction("Tools.Messages")
-        Assert.Equal("Accepted:System Notification (1)", TreeText(frmBrowser))
+        Assert.Equal("Accepted:System Notification (1);New:System Notification (1)", TreeText(frmBrowser))
         ClientSession.OnUI(Sub() frmBrowser.Close())
         Assert.Empty(ClientSession.Messages)
     End Sub
