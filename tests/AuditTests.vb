@@ -37,7 +37,7 @@ Public Class AuditTests
     End Function
 
     <Fact>
-    Public Sub AnAuditOfANewCarrierFreightBillIsSavedThroughFileSaveAndComesBackOnReopening()
+    Public Sub AnAuditOfANewCarrierFreightBillIsSavedThroughFileSaveAndComesBackOnReopeningWithTheAdjustmentReasonsInItsDetails()
         SaveNewAudit("AUD-PRO-1", "ORD-AUD-1")
         Dim strMessages As String() = ClientSession.Messages.ToArray
 
@@ -47,6 +47,18 @@ Public Class AuditTests
                                                            Return Application.OpenForms.OfType(Of frmAuditInvoice).Single
                                                        End Function)
         Dim strOpened As String = ClientSession.OnUI(Function() g.txtPRONumber.Text & "|" & g.txtOrderNumber.Text & "|" & g.txtBillToContactCode.Text & "|" & g.txtAgentContactCode.Text & "|" & g.cboMethodOfPayment.Text & "|" & g.Text)
+        ClientSession.Messages.Clear()
+        Dim strReasons As String = Nothing
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmDetails As frmAuditDetails = TryCast(dlg, frmAuditDetails)
+                                     If frmDetails Is Nothing Then Return False
+                                     Dim cboReason As ComboBox = frmDetails.panAdjustments.Controls.OfType(Of ctlTFInvoiceAdjustment).First.cboAdjustmentReason
+                                     strReasons = String.Join(",", cboReason.Items.Cast(Of Object).Select(Function(i) cboReason.GetItemText(i)))
+                                     ClaimTests.ClickLink(frmDetails.lnkCancel)
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(g.lnkViewAuditDetails))
+        Dim strDetailsMessages As String() = ClientSession.Messages.ToArray
         ClientSession.OnUI(Sub()
                                g.Close()
                                f.Close()
@@ -54,6 +66,8 @@ Public Class AuditTests
 
         Assert.Equal({"Update origin to requested by contact?", "Audit saved. Would you like to create another?", "Update origin to requested by contact?", "Abandon changes?"}, strMessages)
         Assert.Equal("AUD-PRO-1|ORD-AUD-1|ACME|FASTCAR|3P|Audit - Carrier Freight Bill", strOpened)
+        Assert.Empty(strDetailsMessages)
+        Assert.Equal(",Negotiated Pricing,Rate Discrepancy,Duplicate Billing,Accessorial Not Authorized", strReasons)
     End Sub
 
     <Fact>
