@@ -96,58 +96,85 @@ Public Class AuditTests
         Assert.Equal("FB-PRO-7|Carrier Freight Bill - Open", strOpened)
     End Sub
 
+    ''' <summary>Puts an audit of a FASTCAR freight bill billed to ACME into the server, priced as the audit engine leaves it (pay amount = carrier amount).</summary>
+    Private Shared Sub AddPricedAudit(ByVal intID As Integer, ByVal strPRO As String, ByVal decPayAmount As Decimal)
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", intID, "LoadInvoiceType", "Cost", "PRONumber", strPRO, "BillToContactID", 1, "BillToContactCode", "ACME", "AgentContactID", 2, "AgentContactCode", "FASTCAR", "LoadInvoiceAmount", decPayAmount)
+        InvoiceTests.AddServerRow("Audits", "AuditID", intID, "LoadInvoiceID", intID, "PayAmount", decPayAmount, "CarrierAmount", decPayAmount)
+    End Sub
+
+    ''' <summary>The rows of a list, the given columns of each joined by "|".</summary>
+    Private Shared Function Rows(ByVal lvw As ListView, ByVal ParamArray intColumns() As Integer) As String()
+        Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", intColumns.Select(Function(c) i.SubItems(c).Text))).ToArray)
+    End Function
+
     <Fact>
-    Public Sub CreateBatchesListsTheCustomersAuditsAndCreatesAPaymentBatchGroupFromTheCheckedOnes()
+    Public Sub CreateBatchesMakesAPaymentBatchOfTheCheckedAuditsOfACarrierAndOpensIt()
         SaveNewAudit("BAT-PRO-1", "ORD-BAT-1")
+        AddPricedAudit(97001, "BAT-PRO-2", 400D)
 
         Dim f As frmCreateAuditBatches = CType(ClientSession.RunFunction("Manage.Audits.Batches.CreateBatches"), frmCreateAuditBatches)
         ClientSession.OnUI(Sub()
                                LeaveWithCode(f.txtBillToCode, "ACME")
                                ClaimTests.ClickLink(f.lnkGetAudits)
+                               For Each objItem As ListViewItem In f.tflvwResults.Items
+                                   objItem.Checked = objItem.Text.StartsWith("BAT-PRO-")
+                               Next
                            End Sub)
-        Dim strRow As String = ClientSession.OnUI(Function()
-                                                      Dim objItem As ListViewItem = f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "BAT-PRO-1")
-                                                      objItem.Checked = True
-                                                      Return objItem.SubItems(2).Text & "|" & objItem.SubItems(3).Text
-                                                  End Function)
-        Dim g As frmAuditBatchGroup = ClientSession.OnUI(Function()
-                                                              ClaimTests.ClickLink(f.lnkCreateBatches)
-                                                              Return Application.OpenForms.OfType(Of frmAuditBatchGroup).Single
-                                                          End Function)
-        Dim strGroup As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text)
+        Dim strChecked As String() = ClientSession.OnUI(Function() f.tflvwResults.CheckedItems.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
+        Dim strTotals As String = ClientSession.OnUI(Function() f.tfdecTotalAudits.Value & "|" & f.tfdecTotalBatches.Value & "|" & f.txtTotalPayAmount.Text)
+        Dim g As frmAuditBatch = ClientSession.Opened(Of frmAuditBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateBatches)))
+        Dim strBatch As String = ClientSession.OnUI(Function() g.tfdecAuditBatchID.Value & "|" & g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text & "|" & g.txtAgentName.Text & "|" & g.tfdecTotalAudits.Value & "|" & g.txtTotalPayAmount.Text)
+        Dim strAudits As String() = Rows(g.tflvwResults, 0, 3, 4, 5)
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkGetAudits))
+        Dim strLeft As String() = Rows(f.tflvwResults, 0)
         ClientSession.OnUI(Sub()
                                g.Close()
                                f.Close()
                            End Sub)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal("ACME|FASTCAR", strRow)
-        Assert.Matches("^[1-9][0-9]*\|Acme Manufacturing$", strGroup)
+        Assert.Equal({"BAT-PRO-1|ACME|FASTCAR|" & Format(0D, "Currency"), "BAT-PRO-2|ACME|FASTCAR|" & Format(400D, "Currency")}, strChecked.OrderBy(Function(r) r))
+        Assert.Equal("2|1|" & Format(400D, "Currency"), strTotals)
+        Assert.Matches("^[1-9][0-9]*\|[1-9][0-9]*\|Acme Manufacturing\|Fast Carriers Inc\.\|2\|" & Text.RegularExpressions.Regex.Escape(Format(400D, "Currency")) & "$", strBatch)
+        Assert.Equal({"BAT-PRO-1|FASTCAR|" & Format(0D, "Currency") & "|" & Format(0D, "Currency"), "BAT-PRO-2|FASTCAR|" & Format(400D, "Currency") & "|" & Format(400D, "Currency")}, strAudits.OrderBy(Function(r) r))
+        Assert.DoesNotContain(strLeft, Function(r) r.StartsWith("BAT-PRO-"))
     End Sub
 
     <Fact>
-    Public Sub TheBatchGroupSearchFindsAGroupByItsIDAndOpensIt()
-        InvoiceTests.AddServerRow("AuditBatchGroups", "AuditBatchGroupID", 98001, "BillToContactID", 1, "NumberOfAudits", 4, "TotalPayAmount", 1500D, "CreatedDate", Now)
+    Public Sub TheBatchGroupSearchShowsAGroupsAmountsAndCountsOpensItAndItsBatchAndPrintsIt()
+        AddPricedAudit(97011, "SBG-PRO-1", 1000D)
+        AddPricedAudit(97012, "SBG-PRO-2", 500D)
+        Dim intGroupID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IAudits)), BridaLin.IAudits).CreateAuditBatchGroup(basMain.pRequestSettings, 1, 1, 1, {97011, 97012}, "admin")
 
         Dim f As frmSearchAuditBatchGroups = CType(ClientSession.RunFunction("Manage.Audits.Batches.SearchBatchGroups"), frmSearchAuditBatchGroups)
         ClientSession.OnUI(Sub()
-                               f.tfdecAuditBatchGroupID.Value = 98001
+                               f.tfdecAuditBatchGroupID.Value = intGroupID
                                ClaimTests.ClickLink(f.lnkSearch)
                            End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text).ToArray)
-        Dim g As frmAuditBatchGroup = ClientSession.OnUI(Function()
-                                                              InvoiceTests.OpenFirstRow(f.tflvwResults)
-                                                              Return Application.OpenForms.OfType(Of frmAuditBatchGroup).Single
-                                                          End Function)
-        Dim strOpened As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text)
+        Dim strRows As String() = Rows(f.tflvwResults, 0, 1, 2, 3, 4, 5)
+        Dim g As frmAuditBatchGroup = ClientSession.Opened(Of frmAuditBatchGroup)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(f.tflvwResults)))
+        Dim strGroup As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text & "|" & g.tfdecTotalAuditBatches.Value & "|" & g.txtTotalPayAmount.Text)
+        Dim strBatches As String() = Rows(g.tflvwResults, 1, 2, 3, 4, 5)
+        Dim h As frmAuditBatch = ClientSession.Opened(Of frmAuditBatch)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(g.tflvwResults)))
+        Dim strAudits As String() = Rows(h.tflvwResults, 0, 5)
         ClientSession.OnUI(Sub()
-                               g.Close()
-                               f.Close()
+                               h.Close()
+                               g.Activate()
                            End Sub)
+        Dim r As frmRptBase = CType(ClientSession.RunFunction("File.Print"), frmRptBase)
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(r.lnkPrint))
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        ReportTests.CloseAll()
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal({"98001|Acme Manufacturing|" & Format(1500D, "Currency") & "|4"}, strRows)
-        Assert.Equal("98001|Acme Manufacturing", strOpened)
+        Dim strTotal As String = Format(1500D, "Currency")
+        Assert.Equal({intGroupID & "|Acme Manufacturing|" & strTotal & "|" & strTotal & "|1|2"}, strRows)
+        Assert.Equal(intGroupID & "|Acme Manufacturing|1|" & strTotal, strGroup)
+        Assert.Equal({"ACME|FASTCAR|" & strTotal & "|" & strTotal & "|2"}, strBatches)
+        Assert.Equal({"SBG-PRO-1|" & Format(1000D, "Currency"), "SBG-PRO-2|" & Format(500D, "Currency")}, strAudits.OrderBy(Function(a) a))
+        Assert.StartsWith("Payment Batch Group", Assert.Single(strPages))
+        Assert.Contains("AuditBatches: AuditBatchID: ", strPages(0))
+        Assert.Contains("TotalPayAmount: 1500", strPages(0))
     End Sub
 
     <Fact>
