@@ -130,17 +130,42 @@ Public Class ToolsTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    ''' <summary>A control's controls, theirs and so on.</summary>
+    Private Shared Function Descendants(ByVal ctl As Control) As IEnumerable(Of Control)
+        Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+
     <Fact>
-    Public Sub ImportDataListsTheImportsAndWantsOnePickedBeforeAFile()
+    Public Sub ImportDataWantsAnImportPickedBeforeAFileAndRecordsTheUploadedFileInTheImportHistory()
+        Dim strFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "orders-" & Process.GetCurrentProcess.Id & ".txt")
+        IO.File.WriteAllText(strFile, "ACME01|Acme Supply|ORD-7001" & vbCrLf)
         Dim frmImport As frmImportData = ClientSession.RunFunction("Tools.SystemIntegration.ImportData")
         Dim strImports As String = ClientSession.OnUI(Function()
                                                           frmImport.btnBrowse.PerformClick()
-                                                          Dim strRows As String = String.Join(",", frmImport.tflvwImportData.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
-                                                          frmImport.Close()
-                                                          Return strRows
+                                                          Return String.Join(",", frmImport.tflvwImportData.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
                                                       End Function)
+        ' The file dialog, answered as a user does: the file's path typed into its name box, then Open.
+        ClientSession.OnDialog = Function(dlg)
+                                     Descendants(dlg).OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = strFile
+                                     Descendants(dlg).OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                     Return True
+                                 End Function
+        Dim strChosen As String = ClientSession.OnUI(Function()
+                                                         frmImport.tflvwImportData.Items(0).Selected = True
+                                                         frmImport.btnBrowse.PerformClick()
+                                                         Return frmImport.txtUploadFile.Text
+                                                     End Function)
+        ClientSession.OnUI(Sub()
+                               frmImport.btnUpload.PerformClick()
+                               frmImport.Close()
+                           End Sub)
+        Dim objHistory As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ISystemIntegration)), BridaLin.ISystemIntegration).GetDataImportHistory(basMain.pRequestSettings, 1, 1, 0, False, "admin").Tables(0).Select().Single(Function(r) r("DataImportFileLocation").ToString = strFile)
+        IO.File.Delete(strFile)
+
         Assert.Equal("Customer order file,Carrier status file", strImports)
-        Assert.Equal({"You must pick a data import type to upload a file"}, ClientSession.Messages)
+        Assert.Equal(strFile, strChosen)
+        Assert.Equal("1|" & IO.Path.GetFileName(strFile) & "|Uploaded|admin", objHistory("DataImportID") & "|" & objHistory("DataImportFileName") & "|" & objHistory("DataImportStatus") & "|" & objHistory("CreatedBy"))
+        Assert.Equal({"You must pick a data import type to upload a file", "Customer order file uploaded (import " & objHistory("DataImportHistoryID") & ")."}, ClientSession.Messages)
     End Sub
 
     <Fact>

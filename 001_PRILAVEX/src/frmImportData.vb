@@ -223,6 +223,34 @@ Public Class frmImportData
 
     Private Sub btnUpload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpload.Click
 
+        Dim objSystemIntegration As BridaLin.ISystemIntegration
+        Dim intDataImportHistoryID As Integer
+
+        Try
+            'validates that a file of a data import type was picked
+            If Nz(mintDataImportID).ToString = "0" Or Nz(mstrDataImportFileLocation) = "" Then
+                Throw New Exception("You must pick a data import type and a file to upload")
+            End If
+
+            objSystemIntegration = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemIntegration,BridaLin")), BridaLin.ISystemIntegration)
+
+            'records the file in the data import history
+            intDataImportHistoryID = objSystemIntegration.SaveDataImportHistory(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, mintDataImportID, IO.Path.GetFileName(mstrDataImportFileLocation), mstrDataImportFileLocation, "", pobjUser.UserName)
+
+            'marks the import as uploaded
+            objSystemIntegration.UpdateDataImportHistoryStatus(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintDataImportID, intDataImportHistoryID, "Uploaded", pobjUser.UserName)
+
+            'clears the upload text box and the file location
+            txtUploadFile.Text = ""
+            mstrDataImportFileLocation = ""
+            Modified = False
+
+            'lets the user know the file is in
+            MsgBox(mstrDataImportDescription & " uploaded (import " & intDataImportHistoryID & ").", MsgBoxStyle.Information, pstrMsgBoxTitle)
+
+        Catch ex As Exception
+            ShowErrorMsg(ex, False)
+        End Try
 
     End Sub
 End Class
