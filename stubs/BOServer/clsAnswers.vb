@@ -74,6 +74,8 @@ Partial Public Class clsAnswers
             Case "IWebUsers.SaveWebLogin" : Return SaveWebLogin(objMethod, objArgs)
             Case "IClaims.SaveClaim" : Return SaveClaim(objMethod, objArgs)
             Case "IMessageServer.SendMessage" : Return SendMessage(objArgs)
+            Case "IAudits.CreateAuditBatchGroup" : Return CreateAuditBatchGroup(objMethod, objArgs)
+            Case "IAudits.GetAuditsToBatch", "IAudits.GetAuditBatchExt" : Return AuditsWithFreightBills(objMethod, objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
