@@ -76,28 +76,75 @@ Public Class PayableTests
         Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
     End Sub
 
+    ''' <summary>A saved load with a carrier freight bill of one cost line and a customer freight bill (billed to ACME) of one charge line; its ID.</summary>
+    Friend Shared Function LoadWithChargeAndCost(ByVal decCharge As Decimal, ByVal decCost As Decimal) As Integer
+        ClientSession.Start()
+        Return ClientSession.OnUI(Function()
+                                      Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                                      objLoad.LoadID = 0
+                                      objLoad.LoadDataRow("LoadTypeID") = 1
+                                      For Each strType As String In {"Cost", "Charge"}
+                                          Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+                                          drBill("LoadID") = objLoad.LoadDataRow("LoadID") : drBill("LoadInvoiceType") = strType : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = strType & "-" & decCharge : drBill("PRODateInt") = basMain.ConvertDateToInteger(Today)
+                                          drBill("BillToContactID") = If(strType = "Charge", 1, 0) : drBill("AgentContactID") = If(strType = "Cost", 2, 0)
+                                          objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
+                                          Dim drLine As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
+                                          drLine("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drLine("ChargeID") = 1 : drLine("ChargeCode") = "FRT" : drLine("ChargeDescription") = "Freight"
+                                          drLine("ChargeAmount") = If(strType = "Charge", decCharge, decCost)
+                                          objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drLine)
+                                      Next
+                                      objLoad.SaveLoad(True, True, True, "", "", True)
+                                      Return objLoad.LoadID
+                                  End Function)
+    End Function
+
     <Fact>
-    Public Sub CreateSalesRepPaymentsListsTheRepsOpenCommissionsAndCreatesAPayment()
-        InvoiceTests.AddServerRow("SalesReps", "SalesRepID", 99001, "SalesRepName", "Sam Seller", "FirstName", "Sam", "LastName", "Seller")
-        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 99001, "LoadID", 99001, "LoadInvoiceType", "Charge", "PRONumber", "SR-1", "BillToContactID", 1,
-                                  "LoadInvoiceAmount", 900D, "AllocatedCostAmount", 700D)
-        InvoiceTests.AddServerRow("LoadInvoiceSalesReps", "LoadInvoiceSalesRepID", 99001, "LoadInvoiceID", 99001, "SalesRepID", 99001, "SalesRepName", "Sam Seller")
+    Public Sub ASalesRepOnACustomerFreightBillIsPaidItsCommissionOnceBySalesRepPayments()
+        Dim frm As frmLoad = LoadTests.OpenLoad(LoadWithChargeAndCost(1000D, 700D))
+        ' The sales reps dialog's Add opens the rep dialog; both are answered as the user does, the outer one closed after the rep is added.
+        ClientSession.OnDialog = Function(dlg)
+                                     If TypeOf dlg Is frmLoadInvoiceSalesReps AndAlso dlg.Tag Is Nothing Then
+                                         dlg.Tag = "adding"
+                                         dlg.BeginInvoke(Sub()
+                                                             ClaimTests.ClickLink(CType(dlg, frmLoadInvoiceSalesReps).lnkAddSalesRep)
+                                                             dlg.Close()
+                                                         End Sub)
+                                     ElseIf TypeOf dlg Is frmContactSalesRep Then
+                                         Dim frmRep As frmContactSalesRep = CType(dlg, frmContactSalesRep)
+                                         frmRep.cboSalesRep.SelectedIndex = frmRep.cboSalesRep.FindStringExact("Sally Seller")
+                                         frmRep.tfdecCommissionPercentage.Value = 10
+                                         ClaimTests.ClickLink(frmRep.lnkOk)
+                                         Return True
+                                     End If
+                                     Return False
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               frm.tabMain.SelectedTab = frm.pagInvoices
+                               frm.tflvwCharges.Items(0).Selected = True
+                               ClaimTests.ClickLink(frm.lnkSalesReps)
+                               frm.Activate()
+                               basMain.pfrmMDIMain.RunApplicationFunction("File.Save")
+                               frm.Close()
+                           End Sub)
 
         Dim f As frmSalesRepPaymentsCreate = CType(ClientSession.RunFunction("Tools.SalesRepPayments.CreatePayments"), frmSalesRepPaymentsCreate)
-        ClientSession.OnUI(Sub()
-                               f.SalesRepID = 99001
-                               ClaimTests.ClickLink(f.lnkGetOpenCommissions)
-                           End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        Dim GetCommissions As Func(Of String()) = Function() ClientSession.OnUI(Function()
+                                                                                     ClaimTests.ClickLink(f.lnkGetOpenCommissions)
+                                                                                     Return f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {3, 5, 6, 7, 9}.Select(Function(c) i.SubItems(c).Text))).ToArray
+                                                                                 End Function)
+        ClientSession.OnUI(Sub() f.SalesRepID = 1)
+        Dim strRows As String() = GetCommissions()
         ClientSession.OnUI(Sub()
                                f.txtFirstPaymentNumber.Text = "SRP-5001"
                                ClaimTests.ClickLink(f.lnkCreatePayments)
-                               f.Close()
                            End Sub)
+        Dim strAfter As String() = GetCommissions()
+        ClientSession.OnUI(Sub() f.Close())
 
-        Assert.Equal({"99001|Sam Seller|" & Format(900D, "Currency") & "|" & Format(700D, "Currency")}, strRows)
+        Assert.Equal({"Sally Seller|" & String.Join("|", {1000D, 700D, 300D, 30D}.Select(Function(d) Format(d, "Currency")))}, strRows)
         Assert.Single(ClientSession.Messages)
-        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for", ClientSession.Messages(0))
+        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for 30\.00$", ClientSession.Messages(0))
+        Assert.Empty(strAfter)
     End Sub
 
     <Fact>

@@ -67,6 +67,8 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
+            Case "ISalesReps.GetSalesRepCommissionsToPay" : Return SalesRepCommissions(objArgs)
+            Case "ISalesReps.CreateSalesRepPayments" : Return CreateSalesRepPayment(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
