@@ -33,9 +33,10 @@ Public Class PayableTests
     End Sub
 
     <Fact>
-    Public Sub APaymentEnteredForACarrierIsSavedAndListedOnReopening()
-        NewContact("CARPAY", "Pay Me Trucking")
+    Public Sub APaymentAppliedToTwoInvoicesOfTheCarrierLowersTheirBalancesAndItsRemainingAmount()
+        Dim intCarrierID As Integer = NewContact("CARPAY", "Pay Me Trucking")
         NewBankAccount("Operating")
+        ReceivableTests.TwoInvoices("Cost", 1, intCarrierID)
 
         Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
         ClientSession.OnUI(Sub()
@@ -44,22 +45,33 @@ Public Class PayableTests
                                f.cboPaymentType.Text = "Check"
                                f.txtPaymentNumber.Text = "1001"
                                f.datPaymentDate.Value = #3/4/2024#
-                               f.tfdecPaymentAmount.Value = 250
+                               f.tfdecPaymentAmount.Value = 400
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Operating")
                                ClaimTests.ClickLink(f.lnkAddTransaction)
-                               f.Close()
                            End Sub)
+        ClientSession.OnDialog = AddressOf ReceivableTests.SaveApplyDialog
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                                            objItem.Selected = True
+                                                        Next
+                                                        Dim strSelected As String = f.lblInvoicesTotalSelectedData.Text
+                                                        f.tfdecAmountToApply.Value = 350
+                                                        ClaimTests.ClickLink(f.lnkApplyFunds)
+                                                        f.Close()
+                                                        Return strSelected
+                                                    End Function)
 
         Dim g As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
         ClientSession.OnUI(Sub() EnterCode(g.txtAgentCode, "CARPAY"))
-        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text & "/" & i.SubItems(4).Text).ToArray)
+        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("/", {1, 2, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "/" & i.SubItems(4).Text).ToArray)
         Dim strAccount As String = ClientSession.OnUI(Function() g.cboBankAccount.Text)
         ClientSession.OnUI(Sub() g.Close())
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal(1, strRows.Length)
-        Assert.StartsWith("Check/1001/", strRows(0))
-        Assert.Contains("250.00", strRows(0))
+        Assert.Equal(Format(500D, "Currency"), strTotal)
+        Assert.Equal({"Check/1001/" & String.Join("/", {400D, 350D, 50D}.Select(Function(d) Format(d, "Currency")))}, strRows)
+        Assert.Equal({Format(200D, "Currency") & "/" & Format(150D, "Currency")}, strInvoices)
         Assert.Equal("Operating", strAccount)
     End Sub
 
@@ -76,8 +88,8 @@ Public Class PayableTests
         Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
     End Sub
 
-    ''' <summary>A saved load with a carrier freight bill of one cost line and a customer freight bill (billed to ACME) of one charge line; its ID.</summary>
-    Friend Shared Function LoadWithChargeAndCost(ByVal decCharge As Decimal, ByVal decCost As Decimal) As Integer
+    ''' <summary>A saved load with a carrier freight bill of one cost line (from the carrier, FASTCAR unless given) and a customer freight bill of one charge line (billed to ACME unless given); its ID.</summary>
+    Friend Shared Function LoadWithChargeAndCost(ByVal decCharge As Decimal, ByVal decCost As Decimal, Optional ByVal intBillToContactID As Integer = 1, Optional ByVal intCarrierID As Integer = 2) As Integer
         ClientSession.Start()
         Return ClientSession.OnUI(Function()
                                       Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
@@ -85,8 +97,8 @@ Public Class PayableTests
                                       objLoad.LoadDataRow("LoadTypeID") = 1
                                       For Each strType As String In {"Cost", "Charge"}
                                           Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
-                                          drBill("LoadID") = objLoad.LoadDataRow("LoadID") : drBill("LoadInvoiceType") = strType : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = strType & "-" & decCharge : drBill("PRODateInt") = basMain.ConvertDateToInteger(Today)
-                                          drBill("BillToContactID") = If(strType = "Charge", 1, 0) : drBill("AgentContactID") = If(strType = "Cost", 2, 0)
+                                          drBill("LoadID") = objLoad.LoadDataRow("LoadID") : drBill("LoadInvoiceType") = strType : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = strType & "-" & decCharge & "-" & intBillToContactID & "-" & intCarrierID : drBill("PRODateInt") = basMain.ConvertDateToInteger(Today)
+                                          drBill("BillToContactID") = If(strType = "Charge", intBillToContactID, 0) : drBill("AgentContactID") = If(strType = "Cost", intCarrierID, 0)
                                           objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
                                           Dim drLine As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
                                           drLine("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drLine("ChargeID") = 1 : drLine("ChargeCode") = "FRT" : drLine("ChargeDescription") = "Freight"
@@ -156,28 +168,6 @@ Public Class PayableTests
         Assert.IsType(Of frmSalesRepPaymentSearch)(f)
         Assert.Equal("Search Sales Rep Payments", strTitle)
         Assert.Empty(ClientSession.Messages)
-    End Sub
-
-    <Fact>
-    Public Sub EnterPaymentsListsTheCarriersOpenInvoicesAndTotalsTheBalancesOfTheSelectedOnes()
-        Dim intCarrierID As Integer = NewContact("CARBAL", "Balance Carrier")
-        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95101, "InvoiceType", "Cost", "InvoiceNumber", "OB-1", "BillAsContactID", intCarrierID, "InvoiceAmount", 500D, "InvoiceBalance", 320.4D)
-        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95102, "InvoiceType", "Cost", "InvoiceNumber", "OB-2", "BillAsContactID", intCarrierID, "InvoiceAmount", 90D, "InvoiceBalance", 90D)
-
-        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
-        Dim strTotal As String = ClientSession.OnUI(Function()
-                                                        EnterCode(f.txtAgentCode, "CARBAL")
-                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
-                                                            objItem.Selected = True
-                                                        Next
-                                                        Return f.lblInvoicesTotalSelectedData.Text
-                                                    End Function)
-        Dim strInvoices As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
-        ClientSession.OnUI(Sub() f.Close())
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal({"OB-1", "OB-2"}, strInvoices)
-        Assert.Equal(Format(410.4D, "Currency"), strTotal)
     End Sub
 
 End Class

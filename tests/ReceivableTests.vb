@@ -4,10 +4,38 @@ Imports PRILAVEX
 <Collection("Client")>
 Public Class ReceivableTests
 
+    ''' <summary>
+    ''' Two invoices of the type (Charge: to the customer; Cost: from the carrier), of one load's
+    ''' freight bill each, of 300.00 and 200.00; their IDs.
+    ''' </summary>
+    Friend Shared Function TwoInvoices(ByVal strType As String, ByVal intCustomerID As Integer, ByVal intCarrierID As Integer) As Integer()
+        Dim intIDs As New List(Of Integer)
+        For Each decAmount As Decimal In {300D, 200D}
+            Dim intLoadID As Integer = PayableTests.LoadWithChargeAndCost(decAmount, decAmount, intCustomerID, intCarrierID)
+            Dim objLoad As DataSet = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).GetLoad(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intLoadID, False)
+            Dim objBill As DataRow = objLoad.Tables("LoadInvoices").Select("LoadInvoiceType = '" & strType & "'")(0)
+            Dim objLine As DataRow = objLoad.Tables("LoadInvoiceCharges").Select("LoadInvoiceID = " & CInt(objBill("LoadInvoiceID")))(0)
+            Dim intID As Integer = 98000 + CInt(objBill("LoadInvoiceID"))
+            InvoiceTests.AddServerRow("Invoices", "InvoiceID", intID, "InvoiceType", strType, "InvoiceNumber", "I-" & intID, "InvoiceDateInt", 20240301, "BillToContactID", intCustomerID,
+                                      "BillAsContactID", If(strType = "Cost", intCarrierID, 4), "InvoiceAmount", decAmount, "InvoiceBalance", decAmount)
+            InvoiceTests.AddServerRow("InvoiceCharges", "InvoiceID", intID, "LoadInvoiceChargeID", objLine("LoadInvoiceChargeID"), "LoadID", intLoadID, "PRONumber", objBill("PRONumber"), "ChargeAmount", decAmount)
+            intIDs.Add(intID)
+        Next
+        Return intIDs.ToArray
+    End Function
+
+    ''' <summary>Answers the apply dialog (frmInvoiceTransactionDetail) with the shares it proposes, as the user saves it.</summary>
+    Friend Shared Function SaveApplyDialog(ByVal dlg As Form) As Boolean
+        If Not TypeOf dlg Is frmInvoiceTransactionDetail Then Return False
+        ClaimTests.ClickLink(CType(dlg, frmInvoiceTransactionDetail).lnkSave)
+        Return True
+    End Function
+
     <Fact>
-    Public Sub AReceiptEnteredForACustomerIsSavedAndListedOnReopening()
-        PayableTests.NewContact("CUSTREC", "Receipt Customer")
+    Public Sub AReceiptAppliedToTwoInvoicesLowersTheirBalancesAndItsRemainingAmount()
+        Dim intCustomerID As Integer = PayableTests.NewContact("CUSTREC", "Receipt Customer")
         PayableTests.NewBankAccount("Deposits")
+        TwoInvoices("Charge", intCustomerID, 2)
 
         Dim f As frmARTransactions = CType(ClientSession.RunFunction("Manage.Receivables.EnterReceipts"), frmARTransactions)
         ClientSession.OnUI(Sub()
@@ -16,30 +44,48 @@ Public Class ReceivableTests
                                f.cboReceiptType.Text = "Check"
                                f.txtReceiptNumber.Text = "CHK-778"
                                f.datReceiptDate.Value = #5/6/2024#
-                               f.tfdecReceiptAmount.Value = 480.25D
+                               f.tfdecReceiptAmount.Value = 600D
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Deposits")
                                ClaimTests.ClickLink(f.lnkAddTransaction)
+                           End Sub)
+        ClientSession.OnDialog = AddressOf SaveApplyDialog
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Selected = True
+                               Next
+                               f.tfdecAmountToApply.Value = 450D
+                               ClaimTests.ClickLink(f.lnkApplyFunds)
                                f.Close()
                            End Sub)
 
         Dim g As frmARTransactions = CType(ClientSession.RunFunction("Manage.Receivables.EnterReceipts"), frmARTransactions)
         ClientSession.OnUI(Sub() PayableTests.EnterCode(g.txtBillToCode, "CUSTREC"))
-        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text & "/" & i.SubItems(4).Text).ToArray)
+        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("/", {1, 2, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "/" & i.SubItems(4).Text).ToArray)
         Dim strAccount As String = ClientSession.OnUI(Function() g.cboBankAccount.Text)
         ClientSession.OnUI(Sub() g.Close())
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal(1, strRows.Length)
-        Assert.StartsWith("Check/CHK-778/", strRows(0))
-        Assert.Contains("480.25", strRows(0))
+        Assert.Equal({"Check/CHK-778/" & String.Join("/", {600D, 450D, 150D}.Select(Function(d) Format(d, "Currency")))}, strRows)
+        Assert.Equal({Format(200D, "Currency") & "/" & Format(50D, "Currency")}, strInvoices)
         Assert.Equal("Deposits", strAccount)
     End Sub
 
+    ''' <summary>Applies an amount of a receipt to the freight bill of an invoice, as the apply dialog saves it.</summary>
+    Private Shared Sub ApplyReceipt(ByVal intReceiptID As Integer, ByVal intInvoiceID As Integer, ByVal decAmount As Decimal)
+        Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
+        Dim objBill As DataRow = objInvoices.GetInvoiceLoadInvoices(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "Charge", intInvoiceID, "admin").Tables(0).Rows(0)
+        objInvoices.SaveARTransactionDetail(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intReceiptID, intInvoiceID, CInt(objBill("LoadInvoiceID")), 0, decAmount, 20240506, "admin")
+    End Sub
+
     <Fact>
-    Public Sub TheReceiptSearchFindsTheReceiptsOfACustomerAndOpensOne()
+    Public Sub TheReceiptSearchFindsAReceiptOfACustomerAndOpensItWithTheInvoicesItPaid()
         Dim intContactID As Integer = PayableTests.NewContact("CUSTSRCH", "Search Customer")
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
-        objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Wire Transfer", "W-55", "", basMain.ConvertDateToInteger(Today), 99.5D, 0, 0, 1, "admin")
+        Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Wire Transfer", "W-55", "", basMain.ConvertDateToInteger(Today), 99.5D, 0, 0, 1, "admin")
+        Dim intInvoiceIDs As Integer() = TwoInvoices("Charge", intContactID, 2)
+        ApplyReceipt(intReceiptID, intInvoiceIDs(0), 60D)
+        ApplyReceipt(intReceiptID, intInvoiceIDs(1), 39.5D)
 
         Dim f As frmARTransactionSearch = CType(ClientSession.RunFunction("Manage.Receivables.SearchReceipts"), frmARTransactionSearch)
         ClientSession.OnUI(Sub()
@@ -53,6 +99,8 @@ Public Class ReceivableTests
                                                             Return Application.OpenForms.OfType(Of frmARTransaction).Single
                                                         End Function)
         Dim strOpened As String = ClientSession.OnUI(Function() g.txtReceiptNumber.Text & "/" & g.txtReceiptType.Text & "/" & g.txtBillToName.Text & "/" & g.txtReceiptAmount.Text)
+        Dim strApplied As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(5).Text).
+                                                            Concat(g.tflvwDetails.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & "/" & i.SubItems(5).Text)).ToArray)
         ClientSession.OnUI(Sub()
                                g.Close()
                                f.Close()
@@ -62,13 +110,17 @@ Public Class ReceivableTests
         Assert.Equal({"W-55/Search Customer"}, strRows)
         Assert.StartsWith("W-55/Wire Transfer/Search Customer/", strOpened)
         Assert.Contains("99.50", strOpened)
+        Assert.Equal({"I-" & intInvoiceIDs(0) & "/" & Format(60D, "Currency"), "I-" & intInvoiceIDs(1) & "/" & Format(39.5D, "Currency"),
+                      "Charge-300-" & intContactID & "-2/" & Format(60D, "Currency"), "Charge-200-" & intContactID & "-2/" & Format(39.5D, "Currency")}, strApplied)
     End Sub
 
     <Fact>
-    Public Sub FileDeleteAsksAndRemovesAnOpenReceipt()
+    Public Sub FileDeleteAsksAndRemovesAnOpenReceiptAndGivesTheInvoiceBackWhatItPaid()
         Dim intContactID As Integer = PayableTests.NewContact("CUSTDEL", "Delete Customer")
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
         Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "D-1", "", 20240101, 10D, 0, 0, 1, "admin")
+        Dim intInvoiceID As Integer = TwoInvoices("Charge", intContactID, 2)(0)
+        ApplyReceipt(intReceiptID, intInvoiceID, 10D)
         ClientSession.Messages.Clear()
 
         Dim bOpen As Boolean = ClientSession.OnUI(Function()
@@ -83,6 +135,7 @@ Public Class ReceivableTests
         Assert.Equal({"Are you sure you want to delete this check?"}, ClientSession.Messages)
         Assert.False(bOpen)
         Assert.Equal(0, objInvoices.GetARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intReceiptID, True, "admin").Tables("ARTransactions").Rows.Count)
+        Assert.Equal(300D, CDec(objInvoices.GetInvoice(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intInvoiceID, True, "admin").Tables("Invoices").Rows(0)("InvoiceBalance")))
     End Sub
 
 End Class

@@ -69,6 +69,12 @@ Partial Public Class clsAnswers
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
             Case "ISalesReps.GetSalesRepCommissionsToPay" : Return SalesRepCommissions(objArgs)
             Case "ISalesReps.CreateSalesRepPayments" : Return CreateSalesRepPayment(objArgs)
+            Case "IInvoices.GetOpenARTransactions", "IInvoices.GetOpenAPTransactions", "IInvoices.GetOpenInvoices" : Return OpenRows(objMethod, objArgs)
+            Case "IInvoices.SaveARTransaction", "IInvoices.SaveAPTransaction" : Return SaveTransaction(objMethod, objArgs)
+            Case "IInvoices.SaveARTransactionDetail", "IInvoices.SaveAPTransactionDetail" : Return SaveTransactionDetail(objMethod, objArgs)
+            Case "IInvoices.DeleteARTransaction", "IInvoices.DeleteAPTransaction", "IInvoices.DeleteARTransactionDetail", "IInvoices.DeleteAPTransactionDetail" : Return DeleteTransaction(objMethod, objArgs)
+            Case "IInvoices.GetARTransaction", "IInvoices.GetAPTransaction" : Return GetTransaction(objMethod, objArgs)
+            Case "IInvoices.GetInvoiceLoadInvoices" : Return InvoiceLoadInvoices(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs

@@ -1,5 +1,5 @@
 ' Stand-in for the product's business-object server: the rules of payments the server computes
-' (sales reps' commissions and their payments).
+' (receipts and payments applied to invoices, sales reps' commissions and their payments).
 Imports System.Reflection
 
 Partial Public Class clsAnswers
@@ -61,6 +61,163 @@ Partial Public Class clsAnswers
         Next
         mobjStore.Persist()
         Return Query(New clsPlan With {.Tables = {objPayments}.ToList}, New List(Of clsArg) From {New clsArg With {.Name = "SalesRepPaymentID", .Value = lngID}}, False)
+    End Function
+
+    ''' <summary>The generic answer to a call (as AnswerCall gives it after its own rules), for a rule that adds to it.</summary>
+    Private Function Generic(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objPlan As clsPlan = PlanOf(objMethod)
+        For Each objArg As clsArg In objArgs
+            If objPlan.Renames.ContainsKey(objArg.Name) Then objArg.Name = objPlan.Renames(objArg.Name)
+        Next
+        Select Case objPlan.Verb
+            Case "Save" : Return Save(objMethod, objPlan, objArgs)
+            Case "Delete" : Return Delete(objMethod, objPlan, objArgs)
+        End Select
+        Return Shape(objMethod, objPlan, Query(objPlan, objArgs, False))
+    End Function
+
+    Private Shared Function Amount(ByVal objValue As Object) As Decimal
+        Return If(objValue Is Nothing OrElse IsDBNull(objValue), 0D, CDec(objValue))
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.GetOpenARTransactions/GetOpenAPTransactions and GetOpenInvoices: the generic rows
+    ''' less those with nothing left (a remaining balance or an invoice balance of 0).
+    ''' </summary>
+    Private Function OpenRows(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim strColumn As String = If(objDS.Tables(0).Columns.Contains("InvoiceBalance"), "InvoiceBalance", "RemainingBalance")
+        For Each objRow As DataRow In objDS.Tables(0).Select(strColumn & " = 0")
+            objDS.Tables(0).Rows.Remove(objRow)
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.SaveARTransaction/SaveAPTransaction: saves the receipt or payment and sets its
+    ''' remaining balance, its amount less what has been applied of it (and, when new, its entry date).
+    ''' </summary>
+    Private Function SaveTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim strSide As String = objMethod.Name.Substring(4, 2)
+        Dim objID As Object = Generic(objMethod, objArgs)
+        Dim objRow As DataRow = mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objID)
+        objRow("RemainingBalance") = Amount(objRow(If(strSide = "AR", "ReceiptAmount", "PaymentAmount"))) - Amount(objRow("AppliedAmount"))
+        If IsDBNull(objRow("CreatedDate")) Then objRow("CreatedDate") = Now
+        mobjStore.Persist()
+        Return objID
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.SaveARTransactionDetail/SaveAPTransactionDetail: stores the amount applied from a
+    ''' receipt or payment to a freight bill of an invoice, with the invoice's number, the freight
+    ''' bill's load, PRO number and date and the GL code, then applies it.
+    ''' </summary>
+    Private Function SaveTransactionDetail(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim strSide As String = objMethod.Name.Substring(4, 2)
+        Dim objID As Object = Generic(objMethod, objArgs)
+        Dim objDetail As DataRow = mobjStore.Data.Tables(strSide & "TransactionDetails").Rows.Find(objID)
+        Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID"))
+        Dim objBill As DataRow = If(IsDBNull(objDetail("LoadInvoiceID")), Nothing, mobjStore.Data.Tables("LoadInvoices").Rows.Find(objDetail("LoadInvoiceID")))
+        Dim objGLCode As DataRow = If(IsDBNull(objDetail("GLCodeID")), Nothing, mobjStore.Data.Tables("GLCodes").Rows.Find(objDetail("GLCodeID")))
+        For Each objSource As DataRow In {objInvoice, objBill, objGLCode}.Where(Function(r) r IsNot Nothing)
+            For Each strColumn As String In {"InvoiceNumber", "LoadID", "PRONumber", "PRODateInt", "GLCode"}
+                If objSource.Table.Columns.Contains(strColumn) AndAlso IsDBNull(objDetail(strColumn)) Then objDetail(strColumn) = objSource(strColumn)
+            Next
+        Next
+        If objInvoice IsNot Nothing Then objDetail("BillToContactName") = ContactName(objInvoice("BillToContactID"))
+        If objBill IsNot Nothing Then objDetail("AgentContactName") = ContactName(objBill("AgentContactID"))
+        objDetail("CreatedDate") = Now
+        Apply(strSide, objDetail, 1)
+        mobjStore.Persist()
+        Return objID
+    End Function
+
+    Private Function ContactName(ByVal objContactID As Object) As Object
+        Dim objContact As DataRow = If(IsDBNull(objContactID), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objContactID))
+        Return If(objContact Is Nothing, DBNull.Value, objContact("ContactName"))
+    End Function
+
+    ''' <summary>
+    ''' Applies (intSign 1) or takes back (-1) a detail's amount: it adds to the applied amount of its
+    ''' receipt or payment, whose remaining balance falls by it, and lowers the balances of its
+    ''' invoice and freight bill.
+    ''' </summary>
+    Private Sub Apply(ByVal strSide As String, ByVal objDetail As DataRow, ByVal intSign As Integer)
+        Dim decAmount As Decimal = intSign * Amount(objDetail("PaymentAmount"))
+        Dim objTransaction As DataRow = mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objDetail(strSide & "TransactionID"))
+        If objTransaction IsNot Nothing Then
+            objTransaction("AppliedAmount") = Amount(objTransaction("AppliedAmount")) + decAmount
+            objTransaction("RemainingBalance") = Amount(objTransaction(If(strSide = "AR", "ReceiptAmount", "PaymentAmount"))) - Amount(objTransaction("AppliedAmount"))
+        End If
+        Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID"))
+        If objInvoice IsNot Nothing Then objInvoice("InvoiceBalance") = If(IsDBNull(objInvoice("InvoiceBalance")), Amount(objInvoice("InvoiceAmount")), Amount(objInvoice("InvoiceBalance"))) - decAmount
+        Dim objBill As DataRow = If(IsDBNull(objDetail("LoadInvoiceID")), Nothing, mobjStore.Data.Tables("LoadInvoices").Rows.Find(objDetail("LoadInvoiceID")))
+        If objBill IsNot Nothing Then objBill("LoadInvoiceBalance") = If(IsDBNull(objBill("LoadInvoiceBalance")), Amount(objBill("LoadInvoiceAmount")), Amount(objBill("LoadInvoiceBalance"))) - decAmount
+    End Sub
+
+    ''' <summary>
+    ''' IInvoices.DeleteARTransaction(Detail)/DeleteAPTransaction(Detail): takes back what the
+    ''' details removed had applied, then removes them (and the receipt or payment).
+    ''' </summary>
+    Private Function DeleteTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim strSide As String = objMethod.Name.Substring(6, 2)
+        Dim strKey As String = If(objMethod.Name.EndsWith("Detail"), strSide & "TransactionDetailID", strSide & "TransactionID")
+        Dim objID As Object = Arg(objArgs, strKey)
+        For Each objDetail As DataRow In mobjStore.Data.Tables(strSide & "TransactionDetails").Rows
+            If Not IsEmpty(objID) AndAlso CompareCell(objDetail(strKey), objID, GetType(Integer)) = 0 Then Apply(strSide, objDetail, -1)
+        Next
+        Return Generic(objMethod, objArgs)
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.GetARTransaction/GetAPTransaction: the receipt or payment and its details, and
+    ''' (AR/APTransactionInvoices) each invoice it was applied to with the total applied to it.
+    ''' </summary>
+    Private Function GetTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim strSide As String = objMethod.Name.Substring(3, 2)
+        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim objInvoices As DataTable = objDS.Tables(strSide & "TransactionInvoices")
+        For Each objGroup In objDS.Tables(strSide & "TransactionDetails").Rows.Cast(Of DataRow).GroupBy(Function(r) r("InvoiceID").ToString)
+            Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objGroup.First()("InvoiceID"))
+            If objInvoice Is Nothing Then Continue For
+            objInvoices.Rows.Add(objGroup.First()(strSide & "TransactionID"), objInvoice("InvoiceID"), objInvoice("InvoiceNumber"), objInvoice("InvoiceDateInt"),
+                                 ContactName(objInvoice("BillToContactID")), ContactName(objInvoice("BillAsContactID")), objGroup.Sum(Function(r) Amount(r("PaymentAmount"))))
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.GetInvoiceLoadInvoices: the freight bills of an invoice (those of its charge lines,
+    ''' InvoiceCharges), each with the amount it holds on the invoice, what receipts (a charge
+    ''' invoice) or payments (a cost invoice) applied to it there, and its balance.
+    ''' </summary>
+    Private Function InvoiceLoadInvoices(ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim strSide As String = If(CStr(Arg(objArgs, "InvoiceType")) = "Cost", "AP", "AR")
+        Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(Arg(objArgs, "InvoiceID"))
+        Dim objOut As New DataTable("InvoiceLoadInvoices")
+        For Each strColumn As String In {"InvoiceID", "LoadInvoiceID", "GLCodeID"}
+            objOut.Columns.Add(strColumn, GetType(Integer))
+        Next
+        For Each strColumn As String In {"InvoiceNumber", "PRONumber", "GLCode"}
+            objOut.Columns.Add(strColumn, GetType(String))
+        Next
+        For Each strColumn As String In {"ChargeAmount", "AppliedAmount", "UnappliedAmount", "Balance"}
+            objOut.Columns.Add(strColumn, GetType(Decimal))
+        Next
+        If objInvoice IsNot Nothing Then
+            Dim objLines = mobjStore.Data.Tables("InvoiceCharges").Select("InvoiceID = " & CInt(objInvoice("InvoiceID"))).Select(Function(r) New With {.Line = r, .Charge = If(IsDBNull(r("LoadInvoiceChargeID")), Nothing, mobjStore.Data.Tables("LoadInvoiceCharges").Rows.Find(r("LoadInvoiceChargeID")))})
+            For Each objGroup In objLines.Where(Function(l) l.Charge IsNot Nothing).GroupBy(Function(l) CInt(l.Charge("LoadInvoiceID")))
+                Dim decCharged As Decimal = objGroup.Sum(Function(l) Amount(l.Line("ChargeAmount")))
+                Dim decApplied As Decimal = mobjStore.Data.Tables(strSide & "TransactionDetails").Select("InvoiceID = " & CInt(objInvoice("InvoiceID")) & " AND LoadInvoiceID = " & objGroup.Key).Sum(Function(r) Amount(r("PaymentAmount")))
+                objOut.Rows.Add(objInvoice("InvoiceID"), objGroup.Key, objGroup.First().Charge("GLCodeID"), objInvoice("InvoiceNumber"), objGroup.First().Line("PRONumber"), objGroup.First().Line("GLCode"),
+                                decCharged, decApplied, DBNull.Value, decCharged - decApplied)
+            Next
+        End If
+        Dim objDS As New DataSet
+        objDS.Tables.Add(objOut)
+        Return objDS
     End Function
 
 End Class
