@@ -26,41 +26,79 @@ Public Class InvoiceTests
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' A load saved through the load object (as the load screen saves one) with a customer freight
+    ''' bill strPRO billed to intCustomerID with a linehaul and a fuel charge, and a carrier freight
+    ''' bill strPRO & "C" of intCarrierID billed to the company (contact 4) with one linehaul cost.
+    ''' </summary>
+    Friend Shared Function SaveLoadWithBills(ByVal strPRO As String, ByVal intCustomerID As Integer, ByVal decLinehaul As Decimal, ByVal intCarrierID As Integer, ByVal decCost As Decimal) As Integer
+        ClientSession.Start()
+        Return ClientSession.OnUI(Function()
+                                      Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                                      objLoad.LoadID = 0
+                                      objLoad.LoadDataRow("LoadTypeID") = 1
+                                      For Each objBill As Object() In {New Object() {"Charge", strPRO, intCustomerID, 0, New Object() {"LH", decLinehaul, "FSC", 50D}}, New Object() {"Cost", strPRO & "C", 4, intCarrierID, New Object() {"LH", decCost}}}
+                                          Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+                                          drBill("LoadInvoiceType") = objBill(0) : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = objBill(1) : drBill("PRODateInt") = 20240501
+                                          drBill("BillToContactID") = objBill(2) : drBill("AgentContactID") = objBill(3) : drBill("PaymentTerms") = "30"
+                                          objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
+                                          Dim objCharges As Object() = CType(objBill(4), Object())
+                                          For intCharge As Integer = 0 To objCharges.Length - 1 Step 2
+                                              Dim drCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
+                                              drCharge("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drCharge("ChargeCode") = objCharges(intCharge) : drCharge("ChargeAmount") = objCharges(intCharge + 1)
+                                              objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCharge)
+                                          Next
+                                      Next
+                                      Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+                                      Return CInt(objLoad.LoadID)
+                                  End Function)
+    End Function
+
+    ''' <summary>Gets a close-out window's open freight bills and gives the PRO numbers of those starting with strPRO.</summary>
+    Private Shared Function CloseOutList(ByVal f As frmCreateInvoices, ByVal strPRO As String) As String()
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkGetLoadInvoices))
+        Return LoadTests.Column(f.tflvwResults, "PRONumber").Where(Function(s) s.StartsWith(strPRO)).ToArray
+    End Function
+
     <Theory>
-    <InlineData("Manage.Payables.CloseOut", "Cost", "A/P Invoice")>
-    <InlineData("Manage.Receivables.CloseOut", "Charge", "A/R Invoice")>
-    Public Sub CloseOutListsTheOpenFreightBillsAndCreatesAnInvoiceBatchFromTheCheckedOnes(ByVal strFunction As String, ByVal strType As String, ByVal strTypeDescription As String)
-        Dim strPRO As String = "CO-" & strType
-        AddServerRow("LoadInvoices", "LoadInvoiceID", 90000 + strType.Length, "LoadInvoiceType", strType, "PRONumber", strPRO, "PRODateInt", basMain.ConvertDateToInteger(Today),
-                     "LoadInvoiceAmount", 640D, "AdjustmentAmount", -40D, "InvoiceStatus", "Open", "BillToContactCode", "ACME", "BillToContactName", "Acme Manufacturing")
+    <InlineData("Manage.Payables.CloseOut", "Cost", "C", "P-0099|Stand-in Freight Co.|Fast Carriers Inc.|$300.00", "P-0100|Stand-in Freight Co.|Close Out Carrier|$350.00", "LH|$300.00")>
+    <InlineData("Manage.Receivables.CloseOut", "Charge", "", "R-0099|Acme Manufacturing||$450.00", "R-0100|Brew Co. Warehouse||$550.00", "LH|$400.00,FSC|$50.00")>
+    Public Sub CloseOutOfTwoLoadsFreightBillsMakesABatchOfTwoInvoicesWithTheirCharges(ByVal strFunction As String, ByVal strType As String, ByVal strSuffix As String, ByVal strFirst As String, ByVal strSecond As String, ByVal strCharges As String)
+        Dim strPRO As String = "CO" & strType.ToUpper & Process.GetCurrentProcess.Id & "-"
+        SaveLoadWithBills(strPRO & "1", 1, 400D, 2, 300D)
+        SaveLoadWithBills(strPRO & "2", 3, 500D, PayableTests.NewContact("COCAR", "Close Out Carrier"), 350D)
 
         Dim f As frmCreateInvoices = CType(ClientSession.RunFunction(strFunction), frmCreateInvoices)
         ClientSession.OnUI(Sub()
                                f.chkApprovedOnly.Checked = False
                                f.chkDeliveredOnly.Checked = False
-                               ClaimTests.ClickLink(f.lnkGetLoadInvoices)
                            End Sub)
-        Dim strRow As String = ClientSession.OnUI(Function()
-                                                      Dim objItem As ListViewItem = f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strPRO)
-                                                      objItem.Checked = True
-                                                      Return objItem.SubItems(5).Text & "|" & objItem.SubItems(11).Text
-                                                  End Function)
-        Dim strTotal As String = ClientSession.OnUI(Function() f.txtTotalAmount.Text)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           f.txtFirstInvoiceNumber.Text = "INV-" & strType
-                                                           ClaimTests.ClickLink(f.lnkCreateInvoices)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
-        Dim strBatch As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text)
+        Dim strListed As String() = CloseOutList(f, strPRO)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        For Each objItem As ListViewItem In f.tflvwResults.Items
+                                                            objItem.Checked = strListed.Contains(CStr(f.tflvwResults.GetItem(CStr(objItem.Tag))("PRONumber")))
+                                                        Next
+                                                        f.txtFirstInvoiceNumber.Text = If(strType = "Cost", "P-0099", "R-0099")
+                                                        Return f.txtTotalAmount.Text
+                                                    End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateInvoices)))
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {1, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim h As frmInvoice = ClientSession.Opened(Of frmInvoice)(Sub() ClientSession.OnUI(Sub() OpenFirstRow(g.tflvwInvoices)))
+        Dim strInvoiceCharges As String = ClientSession.OnUI(Function() String.Join(",", h.tflvwCharges.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "|" & i.SubItems(5).Text)))
+        Dim strLeft As String() = CloseOutList(f, strPRO)
         ClientSession.OnUI(Sub()
+                               h.Close()
                                g.Close()
                                f.Close()
                            End Sub)
 
+        Dim strMoney As Func(Of String, String) = Function(t) t.Replace("$", Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol)
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal("ACME - Acme Manufacturing|" & Format(600D, "Currency"), strRow)
-        Assert.Equal(Format(600D, "Currency"), strTotal)
-        Assert.Matches("^[1-9][0-9]*\|" & strTypeDescription & "$", strBatch)
+        Assert.Equal({strPRO & "1" & strSuffix, strPRO & "2" & strSuffix}, strListed)
+        Assert.Equal(Format(If(strType = "Cost", 650D, 1000D), "Currency"), strTotal)
+        Assert.Equal({strMoney(strFirst), strMoney(strSecond)}, strInvoices)
+        Assert.Equal(strMoney(strCharges), strInvoiceCharges)
+        Assert.Empty(strLeft)
     End Sub
 
     ''' <summary>Activates (double-clicks) the first row of a list.</summary>

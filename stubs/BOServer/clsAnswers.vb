@@ -67,6 +67,8 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
+            Case "IInvoices.GetLoadInvoicesToCloseout" : Return LoadInvoicesToCloseout(objMethod, objArgs)
+            Case "IInvoices.CreateInvoiceBatch" : Return CreateInvoiceBatch(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
