@@ -102,6 +102,7 @@ Public NotInheritable Class ClientSession
     Public Shared Function RunFunction(ByVal strTag As String) As Form
         Start()
         Messages.Clear()
+        Answers.Clear()
         Return OnUI(Function()
                         Dim objBefore As Form() = Application.OpenForms.Cast(Of Form).ToArray
                         basMain.pfrmMDIMain.RunApplicationFunction(strTag)
@@ -150,11 +151,14 @@ Public NotInheritable Class ClientSession
             If objForm.GetType.Name = "MessageBoxForm" Then
                 Dim objText = objForm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 Messages.Add(If(objText Is Nothing, objForm.Text, CStr(objText.GetValue(objForm))))
-                objForm.Close()
+                If Answers.Count > 0 Then objForm.DialogResult = Answers.Dequeue() Else objForm.Close()
             ElseIf objForm.Modal AndAlso OnDialog IsNot Nothing Then
                 If OnDialog(objForm) Then OnDialog = Nothing
             End If
         Next
     End Sub
+
+    ''' <summary>The answers (Yes, No...) the next message boxes get, in turn; a box with none left is closed (Cancel).</summary>
+    Public Shared ReadOnly Answers As New Queue(Of DialogResult)
 
 End Class

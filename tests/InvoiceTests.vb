@@ -86,14 +86,23 @@ Public Class InvoiceTests
         Dim h As frmInvoice = ClientSession.Opened(Of frmInvoice)(Sub() ClientSession.OnUI(Sub() OpenFirstRow(g.tflvwInvoices)))
         Dim strInvoiceCharges As String = ClientSession.OnUI(Function() String.Join(",", h.tflvwCharges.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "|" & i.SubItems(5).Text)))
         Dim strLeft As String() = CloseOutList(f, strPRO)
+        Dim strMessages As String() = ClientSession.Messages.ToArray
+        Dim k As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction.Replace("CloseOut", "SearchInvoiceBatches")), frmInvoiceBatchSearch)
+        Dim strBatch As String = ClientSession.OnUI(Function()
+                                                        k.tfdecInvoiceBatchID.Value = CDec(g.txtInvoiceBatchID.Text)
+                                                        ClaimTests.ClickLink(k.lnkSearch)
+                                                        Return String.Join("|", {3, 4, 5, 6}.Select(Function(c) k.tflvwResults.Items(0).SubItems(c).Text)) & "|" & g.txtFirstInvoiceNumber.Text & "|" & g.txtLastInvoiceNumber.Text
+                                                    End Function)
         ClientSession.OnUI(Sub()
+                               k.Close()
                                h.Close()
                                g.Close()
                                f.Close()
                            End Sub)
 
         Dim strMoney As Func(Of String, String) = Function(t) t.Replace("$", Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol)
-        Assert.Empty(ClientSession.Messages)
+        Assert.Empty(strMessages)
+        Assert.Equal("2|2|" & strFirst.Split("|"c)(1) & "|admin|" & strFirst.Split("|"c)(0) & "|" & strSecond.Split("|"c)(0), strBatch)
         Assert.Equal({strPRO & "1" & strSuffix, strPRO & "2" & strSuffix}, strListed)
         Assert.Equal(Format(If(strType = "Cost", 650D, 1000D), "Currency"), strTotal)
         Assert.Equal({strMoney(strFirst), strMoney(strSecond)}, strInvoices)
@@ -110,9 +119,11 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoices", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoices", "Charge")>
-    Public Sub TheInvoiceSearchFindsAnInvoiceByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceSearchFindsAnInvoiceOfItsSideByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
         AddServerRow("Invoices", "InvoiceID", 91000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
                      "BillToContactID", 1, "InvoiceAmount", 812.4D, "InvoiceBalance", 812.4D)
+        AddServerRow("Invoices", "InvoiceID", 91100 + strType.Length, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
+                     "BillToContactID", 3, "InvoiceAmount", 5D, "InvoiceBalance", 5D)
 
         Dim f As frmInvoiceSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceSearch)
         ClientSession.OnUI(Sub()
@@ -138,20 +149,15 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoiceBatches", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoiceBatches", "Charge")>
-    Public Sub TheInvoiceBatchSearchFindsABatchByItsIDAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceBatchSearchListsTheBatchesOfItsSideAndOpensOne(ByVal strFunction As String, ByVal strType As String)
         Dim intBatchID As Integer = 92000 + strType.Length
         AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID, "InvoiceType", strType, "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 3)
+        AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID + 100, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 1)
 
         Dim f As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceBatchSearch)
-        ClientSession.OnUI(Sub()
-                               f.tfdecInvoiceBatchID.Value = intBatchID
-                               ClaimTests.ClickLink(f.lnkSearch)
-                           End Sub)
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkSearch))
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           OpenFirstRow(f.tflvwResults)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() LoadTests.Activate(f.tflvwResults, CStr(intBatchID))))
         Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text & "|" & g.txtFirstInvoiceNumber.Text)
         ClientSession.OnUI(Sub()
                                g.Close()
@@ -159,49 +165,96 @@ Public Class InvoiceTests
                            End Sub)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal({intBatchID & "|3"}, strRows)
+        Assert.Contains(intBatchID & "|3", strRows)
+        Assert.DoesNotContain(strRows, Function(r) r.StartsWith(intBatchID + 100 & "|"))
         Assert.Equal(intBatchID & "|" & If(strType = "Cost", "A/P Invoice", "A/R Invoice") & "|B-" & strType, strOpened)
     End Sub
 
     <Fact>
-    Public Sub PrintInvoicesListsTheCustomerInvoices()
-        AddServerRow("Invoices", "InvoiceID", 93001, "InvoiceType", "Charge", "InvoiceNumber", "PI-1", "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D)
+    Public Sub PrintInvoicesListsTheCustomerInvoicesNotPrintedAndPrintsTheCheckedOnes()
+        For Each objInvoice As Object() In {New Object() {93001, "Charge", "PI-1", DBNull.Value}, New Object() {93002, "Cost", "PI-2", DBNull.Value}, New Object() {93003, "Charge", "PI-3", Now}, New Object() {93004, "Charge", "PI-4", DBNull.Value}}
+            AddServerRow("Invoices", "InvoiceID", objInvoice(0), "InvoiceType", objInvoice(1), "InvoiceNumber", objInvoice(2), "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D, "InvoicePrintBatchDate", objInvoice(3))
+        Next
 
         Dim f As frmInvoiceFollowUp = CType(ClientSession.RunFunction("Manage.Receivables.PrintInvoices"), frmInvoiceFollowUp)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        ClientSession.OnUI(Sub() f.Close())
+        Dim strPrintable As Func(Of String()) = Function() ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Where(Function(i) i.Text.StartsWith("PI-")).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strRows As String() = strPrintable()
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnDialog = Function(dlg)
+                                     If TypeOf dlg IsNot frmPrintInvoice Then Return False
+                                     ClaimTests.ClickLink(CType(dlg, frmPrintInvoice).lnkPrint)
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = objItem.Text.StartsWith("PI-")
+                               Next
+                               ClaimTests.ClickLink(f.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strLeft As String() = strPrintable()
+        ReportTests.CloseAll()
 
-        Assert.Empty(ClientSession.Messages)
-        Assert.Contains("PI-1|Acme Manufacturing", strRows)
+        Assert.Equal({"PI-1|Acme Manufacturing", "PI-4|Acme Manufacturing"}, strRows)
+        Assert.Equal({"Would you like to update the print date on each of these invoices?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("InvoiceNumber: PI-1", strPages(0))
+        Assert.Contains("InvoiceNumber: PI-4", strPages(1))
+        Assert.Empty(strLeft)
     End Sub
 
     <Fact>
-    Public Sub CreateChecksTakesTheNextCheckNumberOfTheAccountAndCreatesACheckBatchForTheCheckedInvoices()
+    Public Sub CreateChecksMakesNumberedChecksForTheCheckedInvoicesThatPrintChecksListsAndPrints()
         Dim intCarrierID As Integer = PayableTests.NewContact("CARCHK", "Check Run Carrier")
         PayableTests.NewBankAccount("Checks " & intCarrierID)
         AddServerRow("Invoices", "InvoiceID", 94001, "InvoiceType", "Cost", "InvoiceNumber", "CC-1", "InvoiceDateInt", 20240105, "BillAsContactID", intCarrierID,
-                     "BillToContactID", 1, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+                     "BillToContactID", 4, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+        AddServerRow("Invoices", "InvoiceID", 94002, "InvoiceType", "Cost", "InvoiceNumber", "CC-2", "InvoiceDateInt", 20240106, "BillAsContactID", intCarrierID,
+                     "BillToContactID", 4, "InvoiceAmount", 200D, "InvoiceBalance", 150D)
 
         Dim f As frmAPCreateTransactions = CType(ClientSession.RunFunction("Manage.Payables.CreateChecks"), frmAPCreateTransactions)
         ClientSession.OnUI(Sub()
                                f.AgentContactID = intCarrierID
+                               f.optGroupByOnePerInvoice.Checked = True
                                ClaimTests.ClickLink(f.lnkGetInvoices)
-                               f.tflvwInvoices.Items(0).Checked = True
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = True
+                               Next
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Checks " & intCarrierID)
                            End Sub)
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray)
         Dim decCheckNumber As Decimal = ClientSession.OnUI(Function() f.tfdecBeginningCheckNumber.Value)
-        Dim g As frmAPTransactionBatch = ClientSession.OnUI(Function()
-                                                                 ClaimTests.ClickLink(f.lnkCreateChecks)
-                                                                 Return Application.OpenForms.OfType(Of frmAPTransactionBatch).Single
-                                                             End Function)
-        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.APTransactionBatchID)
+        Dim g As frmAPTransactionBatch = ClientSession.Opened(Of frmAPTransactionBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateChecks)))
+        Dim strChecks As String() = ClientSession.OnUI(Function() g.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strCreateMessages As String() = ClientSession.Messages.ToArray
         ClientSession.OnUI(Sub() g.Close())
 
-        Assert.Equal({"You are about to create one check for " & Format(300D, "Currency") & ". Are you sure you want to continue?"}, ClientSession.Messages)
-        Assert.Equal({"CC-1|Check Run Carrier"}, strRows)
+        Dim p As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
+        Dim strListed As Func(Of String()) = Function() ClientSession.OnUI(Function() p.tflvwAPTransactions.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(4).Text = "Check Run Carrier").Select(Function(i) i.SubItems(1).Text & "|" & (i.SubItems(7).Text <> "")).ToArray)
+        Dim strToPrint As String() = strListed()
+        For Each objAnswer As DialogResult In {DialogResult.Yes, DialogResult.No, DialogResult.Yes}
+            ClientSession.Answers.Enqueue(objAnswer)
+        Next
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In p.tflvwAPTransactions.Items
+                                   objItem.Checked = objItem.SubItems(4).Text = "Check Run Carrier"
+                               Next
+                               ClaimTests.ClickLink(p.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strPrinted As String() = strListed()
+        ReportTests.CloseAll()
+
+        Assert.Equal({"CC-1|Check Run Carrier", "CC-2|Check Run Carrier"}, strRows)
         Assert.Equal(1001D, decCheckNumber)
-        Assert.True(intBatchID > 0)
+        Assert.Equal({"You are about to create 2 checks for " & Format(450D, "Currency") & ". Are you sure you want to continue?"}, strCreateMessages)
+        Assert.Equal({"1001|Check Run Carrier|" & Format(300D, "Currency"), "1002|Check Run Carrier|" & Format(150D, "Currency")}, strChecks)
+        Assert.Equal({"1001|False", "1002|False"}, strToPrint)
+        Assert.Equal({"Preview first?", "The checks in this batch already have check numbers.  Would you like to update the check numbers?", "Would you like to update the print date for these checks?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("PaymentNumber: 1001", strPages(0))
+        Assert.Contains("PaymentNumber: 1002", strPages(1))
+        Assert.Equal({"1001|True", "1002|True"}, strPrinted)
     End Sub
 
     ''' <summary>An A/R invoice export of one invoice line as the server holds it, with the accounts, customer and invoice its file is made from.</summary>

@@ -67,8 +67,13 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
-            Case "IInvoices.GetLoadInvoicesToCloseout" : Return LoadInvoicesToCloseout(objMethod, objArgs)
+            Case "IInvoices.GetLoadInvoicesToCloseout", "IInvoices.GetInvoices", "IInvoices.GetInvoiceBatches" : Return OfSides(objMethod, objArgs)
             Case "IInvoices.CreateInvoiceBatch" : Return CreateInvoiceBatch(objArgs)
+            Case "IInvoices.GetInvoicePrintBatch" : Return InvoicePrintBatch(objMethod, objArgs)
+            Case "IInvoices.UpdateInvoicePrintBatch" : Return UpdateInvoicePrintBatch(objArgs)
+            Case "IInvoices.CreateAPTransactionBatch" : Return CreateAPTransactionBatch(objArgs)
+            Case "IInvoices.GetAPTransactionPrintBatch" : Return APTransactionPrintBatch(objMethod, objArgs)
+            Case "IInvoices.UpdateAPTransactionPrintBatch" : Return UpdateAPTransactionPrintBatch(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
