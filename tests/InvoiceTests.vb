@@ -26,41 +26,88 @@ Public Class InvoiceTests
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' A load saved through the load object (as the load screen saves one) with a customer freight
+    ''' bill strPRO billed to intCustomerID with a linehaul and a fuel charge, and a carrier freight
+    ''' bill strPRO & "C" of intCarrierID billed to the company (contact 4) with one linehaul cost.
+    ''' </summary>
+    Friend Shared Function SaveLoadWithBills(ByVal strPRO As String, ByVal intCustomerID As Integer, ByVal decLinehaul As Decimal, ByVal intCarrierID As Integer, ByVal decCost As Decimal) As Integer
+        ClientSession.Start()
+        Return ClientSession.OnUI(Function()
+                                      Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                                      objLoad.LoadID = 0
+                                      objLoad.LoadDataRow("LoadTypeID") = 1
+                                      For Each objBill As Object() In {New Object() {"Charge", strPRO, intCustomerID, 0, New Object() {"LH", decLinehaul, "FSC", 50D}}, New Object() {"Cost", strPRO & "C", 4, intCarrierID, New Object() {"LH", decCost}}}
+                                          Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+                                          drBill("LoadInvoiceType") = objBill(0) : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = objBill(1) : drBill("PRODateInt") = 20240501
+                                          drBill("BillToContactID") = objBill(2) : drBill("AgentContactID") = objBill(3) : drBill("PaymentTerms") = "30"
+                                          objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
+                                          Dim objCharges As Object() = CType(objBill(4), Object())
+                                          For intCharge As Integer = 0 To objCharges.Length - 1 Step 2
+                                              Dim drCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
+                                              drCharge("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drCharge("ChargeCode") = objCharges(intCharge) : drCharge("ChargeAmount") = objCharges(intCharge + 1)
+                                              objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCharge)
+                                          Next
+                                      Next
+                                      Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+                                      Return CInt(objLoad.LoadID)
+                                  End Function)
+    End Function
+
+    ''' <summary>Gets a close-out window's open freight bills and gives the PRO numbers of those starting with strPRO.</summary>
+    Private Shared Function CloseOutList(ByVal f As frmCreateInvoices, ByVal strPRO As String) As String()
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkGetLoadInvoices))
+        Return LoadTests.Column(f.tflvwResults, "PRONumber").Where(Function(s) s.StartsWith(strPRO)).ToArray
+    End Function
+
     <Theory>
-    <InlineData("Manage.Payables.CloseOut", "Cost", "A/P Invoice")>
-    <InlineData("Manage.Receivables.CloseOut", "Charge", "A/R Invoice")>
-    Public Sub CloseOutListsTheOpenFreightBillsAndCreatesAnInvoiceBatchFromTheCheckedOnes(ByVal strFunction As String, ByVal strType As String, ByVal strTypeDescription As String)
-        Dim strPRO As String = "CO-" & strType
-        AddServerRow("LoadInvoices", "LoadInvoiceID", 90000 + strType.Length, "LoadInvoiceType", strType, "PRONumber", strPRO, "PRODateInt", basMain.ConvertDateToInteger(Today),
-                     "LoadInvoiceAmount", 640D, "AdjustmentAmount", -40D, "InvoiceStatus", "Open", "BillToContactCode", "ACME", "BillToContactName", "Acme Manufacturing")
+    <InlineData("Manage.Payables.CloseOut", "Cost", "C", "P-0099|Stand-in Freight Co.|Fast Carriers Inc.|$300.00", "P-0100|Stand-in Freight Co.|Close Out Carrier|$350.00", "LH|$300.00")>
+    <InlineData("Manage.Receivables.CloseOut", "Charge", "", "R-0099|Acme Manufacturing||$450.00", "R-0100|Brew Co. Warehouse||$550.00", "LH|$400.00,FSC|$50.00")>
+    Public Sub CloseOutOfTwoLoadsFreightBillsMakesABatchOfTwoInvoicesWithTheirCharges(ByVal strFunction As String, ByVal strType As String, ByVal strSuffix As String, ByVal strFirst As String, ByVal strSecond As String, ByVal strCharges As String)
+        Dim strPRO As String = "CO" & strType.ToUpper & Process.GetCurrentProcess.Id & "-"
+        SaveLoadWithBills(strPRO & "1", 1, 400D, 2, 300D)
+        SaveLoadWithBills(strPRO & "2", 3, 500D, PayableTests.NewContact("COCAR", "Close Out Carrier"), 350D)
 
         Dim f As frmCreateInvoices = CType(ClientSession.RunFunction(strFunction), frmCreateInvoices)
         ClientSession.OnUI(Sub()
                                f.chkApprovedOnly.Checked = False
                                f.chkDeliveredOnly.Checked = False
-                               ClaimTests.ClickLink(f.lnkGetLoadInvoices)
                            End Sub)
-        Dim strRow As String = ClientSession.OnUI(Function()
-                                                      Dim objItem As ListViewItem = f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strPRO)
-                                                      objItem.Checked = True
-                                                      Return objItem.SubItems(5).Text & "|" & objItem.SubItems(11).Text
-                                                  End Function)
-        Dim strTotal As String = ClientSession.OnUI(Function() f.txtTotalAmount.Text)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           f.txtFirstInvoiceNumber.Text = "INV-" & strType
-                                                           ClaimTests.ClickLink(f.lnkCreateInvoices)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
-        Dim strBatch As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text)
+        Dim strListed As String() = CloseOutList(f, strPRO)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        For Each objItem As ListViewItem In f.tflvwResults.Items
+                                                            objItem.Checked = strListed.Contains(CStr(f.tflvwResults.GetItem(CStr(objItem.Tag))("PRONumber")))
+                                                        Next
+                                                        f.txtFirstInvoiceNumber.Text = If(strType = "Cost", "P-0099", "R-0099")
+                                                        Return f.txtTotalAmount.Text
+                                                    End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateInvoices)))
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {1, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim h As frmInvoice = ClientSession.Opened(Of frmInvoice)(Sub() ClientSession.OnUI(Sub() OpenFirstRow(g.tflvwInvoices)))
+        Dim strInvoiceCharges As String = ClientSession.OnUI(Function() String.Join(",", h.tflvwCharges.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "|" & i.SubItems(5).Text)))
+        Dim strLeft As String() = CloseOutList(f, strPRO)
+        Dim strMessages As String() = ClientSession.Messages.ToArray
+        Dim k As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction.Replace("CloseOut", "SearchInvoiceBatches")), frmInvoiceBatchSearch)
+        Dim strBatch As String = ClientSession.OnUI(Function()
+                                                        k.tfdecInvoiceBatchID.Value = CDec(g.txtInvoiceBatchID.Text)
+                                                        ClaimTests.ClickLink(k.lnkSearch)
+                                                        Return String.Join("|", {3, 4, 5, 6}.Select(Function(c) k.tflvwResults.Items(0).SubItems(c).Text)) & "|" & g.txtFirstInvoiceNumber.Text & "|" & g.txtLastInvoiceNumber.Text
+                                                    End Function)
         ClientSession.OnUI(Sub()
+                               k.Close()
+                               h.Close()
                                g.Close()
                                f.Close()
                            End Sub)
 
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal("ACME - Acme Manufacturing|" & Format(600D, "Currency"), strRow)
-        Assert.Equal(Format(600D, "Currency"), strTotal)
-        Assert.Matches("^[1-9][0-9]*\|" & strTypeDescription & "$", strBatch)
+        Dim strMoney As Func(Of String, String) = Function(t) t.Replace("$", Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol)
+        Assert.Empty(strMessages)
+        Assert.Equal("2|2|" & strFirst.Split("|"c)(1) & "|admin|" & strFirst.Split("|"c)(0) & "|" & strSecond.Split("|"c)(0), strBatch)
+        Assert.Equal({strPRO & "1" & strSuffix, strPRO & "2" & strSuffix}, strListed)
+        Assert.Equal(Format(If(strType = "Cost", 650D, 1000D), "Currency"), strTotal)
+        Assert.Equal({strMoney(strFirst), strMoney(strSecond)}, strInvoices)
+        Assert.Equal(strMoney(strCharges), strInvoiceCharges)
+        Assert.Empty(strLeft)
     End Sub
 
     ''' <summary>Activates (double-clicks) the first row of a list.</summary>
@@ -72,9 +119,11 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoices", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoices", "Charge")>
-    Public Sub TheInvoiceSearchFindsAnInvoiceByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceSearchFindsAnInvoiceOfItsSideByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
         AddServerRow("Invoices", "InvoiceID", 91000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
                      "BillToContactID", 1, "InvoiceAmount", 812.4D, "InvoiceBalance", 812.4D)
+        AddServerRow("Invoices", "InvoiceID", 91100 + strType.Length, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
+                     "BillToContactID", 3, "InvoiceAmount", 5D, "InvoiceBalance", 5D)
 
         Dim f As frmInvoiceSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceSearch)
         ClientSession.OnUI(Sub()
@@ -100,20 +149,15 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoiceBatches", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoiceBatches", "Charge")>
-    Public Sub TheInvoiceBatchSearchFindsABatchByItsIDAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceBatchSearchListsTheBatchesOfItsSideAndOpensOne(ByVal strFunction As String, ByVal strType As String)
         Dim intBatchID As Integer = 92000 + strType.Length
         AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID, "InvoiceType", strType, "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 3)
+        AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID + 100, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 1)
 
         Dim f As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceBatchSearch)
-        ClientSession.OnUI(Sub()
-                               f.tfdecInvoiceBatchID.Value = intBatchID
-                               ClaimTests.ClickLink(f.lnkSearch)
-                           End Sub)
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkSearch))
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           OpenFirstRow(f.tflvwResults)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() LoadTests.Activate(f.tflvwResults, CStr(intBatchID))))
         Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text & "|" & g.txtFirstInvoiceNumber.Text)
         ClientSession.OnUI(Sub()
                                g.Close()
@@ -121,49 +165,96 @@ Public Class InvoiceTests
                            End Sub)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal({intBatchID & "|3"}, strRows)
+        Assert.Contains(intBatchID & "|3", strRows)
+        Assert.DoesNotContain(strRows, Function(r) r.StartsWith(intBatchID + 100 & "|"))
         Assert.Equal(intBatchID & "|" & If(strType = "Cost", "A/P Invoice", "A/R Invoice") & "|B-" & strType, strOpened)
     End Sub
 
     <Fact>
-    Public Sub PrintInvoicesListsTheCustomerInvoices()
-        AddServerRow("Invoices", "InvoiceID", 93001, "InvoiceType", "Charge", "InvoiceNumber", "PI-1", "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D)
+    Public Sub PrintInvoicesListsTheCustomerInvoicesNotPrintedAndPrintsTheCheckedOnes()
+        For Each objInvoice As Object() In {New Object() {93001, "Charge", "PI-1", DBNull.Value}, New Object() {93002, "Cost", "PI-2", DBNull.Value}, New Object() {93003, "Charge", "PI-3", Now}, New Object() {93004, "Charge", "PI-4", DBNull.Value}}
+            AddServerRow("Invoices", "InvoiceID", objInvoice(0), "InvoiceType", objInvoice(1), "InvoiceNumber", objInvoice(2), "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D, "InvoicePrintBatchDate", objInvoice(3))
+        Next
 
         Dim f As frmInvoiceFollowUp = CType(ClientSession.RunFunction("Manage.Receivables.PrintInvoices"), frmInvoiceFollowUp)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        ClientSession.OnUI(Sub() f.Close())
+        Dim strPrintable As Func(Of String()) = Function() ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Where(Function(i) i.Text.StartsWith("PI-")).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strRows As String() = strPrintable()
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnDialog = Function(dlg)
+                                     If TypeOf dlg IsNot frmPrintInvoice Then Return False
+                                     ClaimTests.ClickLink(CType(dlg, frmPrintInvoice).lnkPrint)
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = objItem.Text.StartsWith("PI-")
+                               Next
+                               ClaimTests.ClickLink(f.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strLeft As String() = strPrintable()
+        ReportTests.CloseAll()
 
-        Assert.Empty(ClientSession.Messages)
-        Assert.Contains("PI-1|Acme Manufacturing", strRows)
+        Assert.Equal({"PI-1|Acme Manufacturing", "PI-4|Acme Manufacturing"}, strRows)
+        Assert.Equal({"Would you like to update the print date on each of these invoices?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("InvoiceNumber: PI-1", strPages(0))
+        Assert.Contains("InvoiceNumber: PI-4", strPages(1))
+        Assert.Empty(strLeft)
     End Sub
 
     <Fact>
-    Public Sub CreateChecksTakesTheNextCheckNumberOfTheAccountAndCreatesACheckBatchForTheCheckedInvoices()
+    Public Sub CreateChecksMakesNumberedChecksForTheCheckedInvoicesThatPrintChecksListsAndPrints()
         Dim intCarrierID As Integer = PayableTests.NewContact("CARCHK", "Check Run Carrier")
         PayableTests.NewBankAccount("Checks " & intCarrierID)
         AddServerRow("Invoices", "InvoiceID", 94001, "InvoiceType", "Cost", "InvoiceNumber", "CC-1", "InvoiceDateInt", 20240105, "BillAsContactID", intCarrierID,
-                     "BillToContactID", 1, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+                     "BillToContactID", 4, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+        AddServerRow("Invoices", "InvoiceID", 94002, "InvoiceType", "Cost", "InvoiceNumber", "CC-2", "InvoiceDateInt", 20240106, "BillAsContactID", intCarrierID,
+                     "BillToContactID", 4, "InvoiceAmount", 200D, "InvoiceBalance", 150D)
 
         Dim f As frmAPCreateTransactions = CType(ClientSession.RunFunction("Manage.Payables.CreateChecks"), frmAPCreateTransactions)
         ClientSession.OnUI(Sub()
                                f.AgentContactID = intCarrierID
+                               f.optGroupByOnePerInvoice.Checked = True
                                ClaimTests.ClickLink(f.lnkGetInvoices)
-                               f.tflvwInvoices.Items(0).Checked = True
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = True
+                               Next
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Checks " & intCarrierID)
                            End Sub)
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray)
         Dim decCheckNumber As Decimal = ClientSession.OnUI(Function() f.tfdecBeginningCheckNumber.Value)
-        Dim g As frmAPTransactionBatch = ClientSession.OnUI(Function()
-                                                                 ClaimTests.ClickLink(f.lnkCreateChecks)
-                                                                 Return Application.OpenForms.OfType(Of frmAPTransactionBatch).Single
-                                                             End Function)
-        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.APTransactionBatchID)
+        Dim g As frmAPTransactionBatch = ClientSession.Opened(Of frmAPTransactionBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateChecks)))
+        Dim strChecks As String() = ClientSession.OnUI(Function() g.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strCreateMessages As String() = ClientSession.Messages.ToArray
         ClientSession.OnUI(Sub() g.Close())
 
-        Assert.Equal({"You are about to create one check for " & Format(300D, "Currency") & ". Are you sure you want to continue?"}, ClientSession.Messages)
-        Assert.Equal({"CC-1|Check Run Carrier"}, strRows)
+        Dim p As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
+        Dim strListed As Func(Of String()) = Function() ClientSession.OnUI(Function() p.tflvwAPTransactions.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(4).Text = "Check Run Carrier").Select(Function(i) i.SubItems(1).Text & "|" & (i.SubItems(7).Text <> "")).ToArray)
+        Dim strToPrint As String() = strListed()
+        For Each objAnswer As DialogResult In {DialogResult.Yes, DialogResult.No, DialogResult.Yes}
+            ClientSession.Answers.Enqueue(objAnswer)
+        Next
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In p.tflvwAPTransactions.Items
+                                   objItem.Checked = objItem.SubItems(4).Text = "Check Run Carrier"
+                               Next
+                               ClaimTests.ClickLink(p.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strPrinted As String() = strListed()
+        ReportTests.CloseAll()
+
+        Assert.Equal({"CC-1|Check Run Carrier", "CC-2|Check Run Carrier"}, strRows)
         Assert.Equal(1001D, decCheckNumber)
-        Assert.True(intBatchID > 0)
+        Assert.Equal({"You are about to create 2 checks for " & Format(450D, "Currency") & ". Are you sure you want to continue?"}, strCreateMessages)
+        Assert.Equal({"1001|Check Run Carrier|" & Format(300D, "Currency"), "1002|Check Run Carrier|" & Format(150D, "Currency")}, strChecks)
+        Assert.Equal({"1001|False", "1002|False"}, strToPrint)
+        Assert.Equal({"Preview first?", "The checks in this batch already have check numbers.  Would you like to update the check numbers?", "Would you like to update the print date for these checks?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("PaymentNumber: 1001", strPages(0))
+        Assert.Contains("PaymentNumber: 1002", strPages(1))
+        Assert.Equal({"1001|True", "1002|True"}, strPrinted)
     End Sub
 
     ''' <summary>An A/R invoice export of one invoice line as the server holds it, with the accounts, customer and invoice its file is made from.</summary>

@@ -36,7 +36,7 @@ Public Class PayableTests
     Public Sub APaymentAppliedToTwoInvoicesOfTheCarrierLowersTheirBalancesAndItsRemainingAmount()
         Dim intCarrierID As Integer = NewContact("CARPAY", "Pay Me Trucking")
         NewBankAccount("Operating")
-        ReceivableTests.TwoInvoices("Cost", 1, intCarrierID)
+        ReceivableTests.TwoInvoices("PAY" & intCarrierID & "-", "Cost", 1, intCarrierID)
 
         Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
         ClientSession.OnUI(Sub()
@@ -88,31 +88,9 @@ Public Class PayableTests
         Assert.Contains(strRows, Function(r) r.StartsWith("5150/Print Check Lines/") AndAlso r.Contains("75.25"))
     End Sub
 
-    ''' <summary>A saved load with a carrier freight bill of one cost line (from the carrier, FASTCAR unless given) and a customer freight bill of one charge line (billed to ACME unless given); its ID.</summary>
-    Friend Shared Function LoadWithChargeAndCost(ByVal decCharge As Decimal, ByVal decCost As Decimal, Optional ByVal intBillToContactID As Integer = 1, Optional ByVal intCarrierID As Integer = 2) As Integer
-        ClientSession.Start()
-        Return ClientSession.OnUI(Function()
-                                      Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
-                                      objLoad.LoadID = 0
-                                      objLoad.LoadDataRow("LoadTypeID") = 1
-                                      For Each strType As String In {"Cost", "Charge"}
-                                          Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
-                                          drBill("LoadID") = objLoad.LoadDataRow("LoadID") : drBill("LoadInvoiceType") = strType : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = strType & "-" & decCharge & "-" & intBillToContactID & "-" & intCarrierID : drBill("PRODateInt") = basMain.ConvertDateToInteger(Today)
-                                          drBill("BillToContactID") = If(strType = "Charge", intBillToContactID, 0) : drBill("AgentContactID") = If(strType = "Cost", intCarrierID, 0)
-                                          objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
-                                          Dim drLine As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
-                                          drLine("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drLine("ChargeID") = 1 : drLine("ChargeCode") = "FRT" : drLine("ChargeDescription") = "Freight"
-                                          drLine("ChargeAmount") = If(strType = "Charge", decCharge, decCost)
-                                          objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drLine)
-                                      Next
-                                      objLoad.SaveLoad(True, True, True, "", "", True)
-                                      Return objLoad.LoadID
-                                  End Function)
-    End Function
-
     <Fact>
     Public Sub ASalesRepOnACustomerFreightBillIsPaidItsCommissionOnceBySalesRepPayments()
-        Dim frm As frmLoad = LoadTests.OpenLoad(LoadWithChargeAndCost(1000D, 700D))
+        Dim frm As frmLoad = LoadTests.OpenLoad(InvoiceTests.SaveLoadWithBills("SR" & Process.GetCurrentProcess.Id, 1, 950D, 2, 700D))
         ' The sales reps dialog's Add opens the rep dialog; both are answered as the user does, the outer one closed after the rep is added.
         ClientSession.OnDialog = Function(dlg)
                                      If TypeOf dlg Is frmLoadInvoiceSalesReps AndAlso dlg.Tag Is Nothing Then

@@ -5,23 +5,21 @@ Imports PRILAVEX
 Public Class ReceivableTests
 
     ''' <summary>
-    ''' Two invoices of the type (Charge: to the customer; Cost: from the carrier), of one load's
-    ''' freight bill each, of 300.00 and 200.00; their IDs.
+    ''' Two invoices of the type (Charge: to the customer; Cost: from the carrier), numbered strPRO &amp; "1"
+    ''' and strPRO &amp; "2", closed out (as frmCreateInvoices does) of one freight bill each of two loads
+    ''' (charges strPRO &amp; "1" and "2" of 250.00 + 50.00 fuel and 150.00 + 50.00, costs strPRO &amp; "1C"
+    ''' and "2C" of 300.00 and 200.00); their IDs.
     ''' </summary>
-    Friend Shared Function TwoInvoices(ByVal strType As String, ByVal intCustomerID As Integer, ByVal intCarrierID As Integer) As Integer()
-        Dim intIDs As New List(Of Integer)
-        For Each decAmount As Decimal In {300D, 200D}
-            Dim intLoadID As Integer = PayableTests.LoadWithChargeAndCost(decAmount, decAmount, intCustomerID, intCarrierID)
+    Friend Shared Function TwoInvoices(ByVal strPRO As String, ByVal strType As String, ByVal intCustomerID As Integer, ByVal intCarrierID As Integer) As Integer()
+        Dim intBillIDs As New List(Of Integer)
+        For Each intLoad As Integer In {1, 2}
+            Dim intLoadID As Integer = InvoiceTests.SaveLoadWithBills(strPRO & intLoad, intCustomerID, If(intLoad = 1, 250D, 150D), intCarrierID, If(intLoad = 1, 300D, 200D))
             Dim objLoad As DataSet = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).GetLoad(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intLoadID, False)
-            Dim objBill As DataRow = objLoad.Tables("LoadInvoices").Select("LoadInvoiceType = '" & strType & "'")(0)
-            Dim objLine As DataRow = objLoad.Tables("LoadInvoiceCharges").Select("LoadInvoiceID = " & CInt(objBill("LoadInvoiceID")))(0)
-            Dim intID As Integer = 98000 + CInt(objBill("LoadInvoiceID"))
-            InvoiceTests.AddServerRow("Invoices", "InvoiceID", intID, "InvoiceType", strType, "InvoiceNumber", "I-" & intID, "InvoiceDateInt", 20240301, "BillToContactID", intCustomerID,
-                                      "BillAsContactID", If(strType = "Cost", intCarrierID, 4), "InvoiceAmount", decAmount, "InvoiceBalance", decAmount)
-            InvoiceTests.AddServerRow("InvoiceCharges", "InvoiceID", intID, "LoadInvoiceChargeID", objLine("LoadInvoiceChargeID"), "LoadID", intLoadID, "PRONumber", objBill("PRONumber"), "ChargeAmount", decAmount)
-            intIDs.Add(intID)
+            intBillIDs.Add(CInt(objLoad.Tables("LoadInvoices").Select("LoadInvoiceType = '" & strType & "'")(0)("LoadInvoiceID")))
         Next
-        Return intIDs.ToArray
+        Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
+        Dim intBatchID As Integer = CInt(objInvoices.CreateInvoiceBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, strType, basMain.ConvertDateToInteger(Today), intBillIDs.ToArray, False, strPRO & "1", "admin").Tables(0).Rows(0)("InvoiceBatchID"))
+        Return objInvoices.GetInvoiceBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intBatchID, True, "admin").Tables("Invoices").Rows.Cast(Of DataRow).Select(Function(r) CInt(r("InvoiceID"))).OrderBy(Function(i) i).ToArray
     End Function
 
     ''' <summary>Answers the apply dialog (frmInvoiceTransactionDetail) with the shares it proposes, as the user saves it.</summary>
@@ -35,7 +33,7 @@ Public Class ReceivableTests
     Public Sub AReceiptAppliedToTwoInvoicesLowersTheirBalancesAndItsRemainingAmount()
         Dim intCustomerID As Integer = PayableTests.NewContact("CUSTREC", "Receipt Customer")
         PayableTests.NewBankAccount("Deposits")
-        TwoInvoices("Charge", intCustomerID, 2)
+        TwoInvoices("RCA" & intCustomerID & "-", "Charge", intCustomerID, 2)
 
         Dim f As frmARTransactions = CType(ClientSession.RunFunction("Manage.Receivables.EnterReceipts"), frmARTransactions)
         ClientSession.OnUI(Sub()
@@ -83,7 +81,7 @@ Public Class ReceivableTests
         Dim intContactID As Integer = PayableTests.NewContact("CUSTSRCH", "Search Customer")
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
         Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Wire Transfer", "W-55", "", basMain.ConvertDateToInteger(Today), 99.5D, 0, 0, 1, "admin")
-        Dim intInvoiceIDs As Integer() = TwoInvoices("Charge", intContactID, 2)
+        Dim intInvoiceIDs As Integer() = TwoInvoices("RCS" & intContactID & "-", "Charge", intContactID, 2)
         ApplyReceipt(intReceiptID, intInvoiceIDs(0), 60D)
         ApplyReceipt(intReceiptID, intInvoiceIDs(1), 39.5D)
 
@@ -110,8 +108,8 @@ Public Class ReceivableTests
         Assert.Equal({"W-55/Search Customer"}, strRows)
         Assert.StartsWith("W-55/Wire Transfer/Search Customer/", strOpened)
         Assert.Contains("99.50", strOpened)
-        Assert.Equal({"I-" & intInvoiceIDs(0) & "/" & Format(60D, "Currency"), "I-" & intInvoiceIDs(1) & "/" & Format(39.5D, "Currency"),
-                      "Charge-300-" & intContactID & "-2/" & Format(60D, "Currency"), "Charge-200-" & intContactID & "-2/" & Format(39.5D, "Currency")}, strApplied)
+        Assert.Equal({"RCS" & intContactID & "-1/" & Format(60D, "Currency"), "RCS" & intContactID & "-2/" & Format(39.5D, "Currency"),
+                      "RCS" & intContactID & "-1/" & Format(60D, "Currency"), "RCS" & intContactID & "-2/" & Format(39.5D, "Currency")}, strApplied)
     End Sub
 
     <Fact>
@@ -119,7 +117,7 @@ Public Class ReceivableTests
         Dim intContactID As Integer = PayableTests.NewContact("CUSTDEL", "Delete Customer")
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
         Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "D-1", "", 20240101, 10D, 0, 0, 1, "admin")
-        Dim intInvoiceID As Integer = TwoInvoices("Charge", intContactID, 2)(0)
+        Dim intInvoiceID As Integer = TwoInvoices("RCD" & intContactID & "-", "Charge", intContactID, 2)(0)
         ApplyReceipt(intReceiptID, intInvoiceID, 10D)
         ClientSession.Messages.Clear()
 

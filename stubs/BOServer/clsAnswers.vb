@@ -75,6 +75,13 @@ Partial Public Class clsAnswers
             Case "IInvoices.DeleteARTransaction", "IInvoices.DeleteAPTransaction", "IInvoices.DeleteARTransactionDetail", "IInvoices.DeleteAPTransactionDetail" : Return DeleteTransaction(objMethod, objArgs)
             Case "IInvoices.GetARTransaction", "IInvoices.GetAPTransaction" : Return GetTransaction(objMethod, objArgs)
             Case "IInvoices.GetInvoiceLoadInvoices" : Return InvoiceLoadInvoices(objArgs)
+            Case "IInvoices.GetLoadInvoicesToCloseout", "IInvoices.GetInvoices", "IInvoices.GetInvoiceBatches" : Return OfSides(objMethod, objArgs)
+            Case "IInvoices.CreateInvoiceBatch" : Return CreateInvoiceBatch(objArgs)
+            Case "IInvoices.GetInvoicePrintBatch" : Return InvoicePrintBatch(objMethod, objArgs)
+            Case "IInvoices.UpdateInvoicePrintBatch" : Return UpdateInvoicePrintBatch(objArgs)
+            Case "IInvoices.CreateAPTransactionBatch" : Return CreateAPTransactionBatch(objArgs)
+            Case "IInvoices.GetAPTransactionPrintBatch" : Return APTransactionPrintBatch(objMethod, objArgs)
+            Case "IInvoices.UpdateAPTransactionPrintBatch" : Return UpdateAPTransactionPrintBatch(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs

@@ -133,11 +133,6 @@ Partial Public Class clsAnswers
         Return objID
     End Function
 
-    Private Function ContactName(ByVal objContactID As Object) As Object
-        Dim objContact As DataRow = If(IsDBNull(objContactID), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objContactID))
-        Return If(objContact Is Nothing, DBNull.Value, objContact("ContactName"))
-    End Function
-
     ''' <summary>
     ''' Applies (intSign 1) or takes back (-1) a detail's amount: it adds to the applied amount of its
     ''' receipt or payment, whose remaining balance falls by it, and lowers the balances of its
@@ -178,6 +173,7 @@ Partial Public Class clsAnswers
         Dim strSide As String = objMethod.Name.Substring(3, 2)
         Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
         Dim objInvoices As DataTable = objDS.Tables(strSide & "TransactionInvoices")
+        objInvoices.Clear()
         For Each objGroup In objDS.Tables(strSide & "TransactionDetails").Rows.Cast(Of DataRow).GroupBy(Function(r) r("InvoiceID").ToString)
             Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objGroup.First()("InvoiceID"))
             If objInvoice Is Nothing Then Continue For
