@@ -257,95 +257,121 @@ Public Class InvoiceTests
         Assert.Equal({"1001|True", "1002|True"}, strPrinted)
     End Sub
 
-    ''' <summary>An A/R invoice export of one invoice line as the server holds it, with the accounts, customer and invoice its file is made from.</summary>
-    Private Shared Sub AddARInvoiceExport(ByVal intExportID As Integer, ByVal strExportType As String)
-        AddServerRow("InvoiceExports", "InvoiceExportID", intExportID, "InvoiceExportBatchID", intExportID, "ContentType", "AR Invoices", "ExportType", strExportType,
-                     "ExportStatus", "File Not Created", "CreatedDate", Now)
-        AddServerRow("InvoiceExportDetails", "InvoiceExportDetailID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
-                     "InvoiceNumber", "EX-" & intExportID, "DebitAccount", "Accounts Receivable", "CreditAccount", "Freight Income", "Amount", 410.5D, "MemoText", "Linehaul")
-        AddServerRow("InvoiceExportCreditAccounts", "InvoiceExportCreditAccountID", intExportID, "InvoiceExportID", intExportID, "CreditAccount", "Freight Income")
-        AddServerRow("InvoiceExportDebitAccounts", "InvoiceExportDebitAccountID", intExportID, "InvoiceExportID", intExportID, "DebitAccount", "Accounts Receivable")
-        AddServerRow("InvoiceExportCreditDebits", "InvoiceExportCreditDebitID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "DebitAccount", "Accounts Receivable")
-        AddServerRow("InvoiceExportContacts", "InvoiceExportContactID", intExportID, "InvoiceExportID", intExportID, "ContactID", 1, "ContactCode", "ACME", "ContactName", "Acme Manufacturing",
-                     "BillingAddressIsPhysical", True, "ContactStreet", "100 Main St", "ContactCity", "Chicago", "ContactState", "IL", "ContactZip", "60601", "ContactCountry", "US",
-                     "ContactPhone", "312-555-0110", "ContactFax", "", "PaymentTerms", 30)
-        AddServerRow("InvoiceExportInvoices", "InvoiceExportInvoiceID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
-                     "InvoiceNumber", "EX-" & intExportID, "InvoiceDate", #2/3/2024#, "BillToContactID", 1, "PaymentTerms", 30)
-    End Sub
+    ''' <summary>The folder a test's exports of strTag are written to.</summary>
+    Private Shared Function ExportFolder(ByVal strTag As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests.Export." & Process.GetCurrentProcess.Id & strTag)
+    End Function
 
-    <Theory>
-    <InlineData("Manage.Payables.Exports.Search", 96001)>
-    <InlineData("Manage.Receivables.Exports.Search", 96002)>
-    Public Sub TheExportSearchFindsAnExportByItsIDAndOpensIt(ByVal strFunction As String, ByVal intExportID As Integer)
-        AddARInvoiceExport(intExportID, "Quickbooks IIF")
-
-        Dim f As frmInvoiceExportSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceExportSearch)
-        ClientSession.OnUI(Sub()
-                               f.tfdecInvoiceExportID.Value = intExportID
-                               ClaimTests.ClickLink(f.lnkFind)
-                           End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
-        Dim g As frmInvoiceExport = ClientSession.OnUI(Function()
-                                                            OpenFirstRow(f.tflvwResults)
-                                                            Return Application.OpenForms.OfType(Of frmInvoiceExport).Single
-                                                        End Function)
-        Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceExportID.Text & "|" & g.txtContentType.Text & "|" & g.tflvwDetails.Items(0).Text)
-        ClientSession.OnUI(Sub()
-                               g.Close()
-                               f.Close()
-                           End Sub)
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal({intExportID & "|AR Invoices|File Not Created"}, strRows)
-        Assert.Equal(intExportID & "|AR Invoices|EX-" & intExportID, strOpened)
-    End Sub
-
-    <Fact>
-    Public Sub AnInvoiceExportToQuickBooksSendsItsAccountsCustomerAndInvoiceThroughTheRequestProcessorAndMarksItsLinesExported()
-        AddARInvoiceExport(96010, "Quickbooks XML")
-        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests.Export." & Process.GetCurrentProcess.Id)
+    ''' <summary>
+    ''' Exports, as the user does in the Exports.Create window, to ExportFolder(strTag) as strKind:
+    ''' two customer invoices XA{tag}-1/-2 (300.00, 200.00) of customer XC{tag} and two carrier
+    ''' invoices XP{tag}-1/-2 (300.00, 200.00) of carrier XV{tag}, each closed out of a load's
+    ''' freight bill; receipt R{tag} of 400.00 applied 300.00 and 100.00 to the customer invoices and
+    ''' payment P{tag} of 500.00 paying the carrier invoices (Peachtree CSV takes no receipts).
+    ''' Returns the batch window the export opens.
+    ''' </summary>
+    Private Shared Function Export(ByVal strFunction As String, ByVal strKind As String, ByVal strTag As String) As frmInvoiceExportBatch
+        Dim intCustomerID As Integer = PayableTests.NewContact("XC" & strTag, "Export Customer " & strTag)
+        Dim intCarrierID As Integer = PayableTests.NewContact("XV" & strTag, "Export Carrier " & strTag)
+        Dim intBankID As Integer = PayableTests.NewBankAccount("Bank " & strTag)
+        Dim intCharges As Integer() = ReceivableTests.TwoInvoices("XA" & strTag & "-", "Charge", intCustomerID, intCarrierID)
+        Dim intCosts As Integer() = ReceivableTests.TwoInvoices("XP" & strTag & "-", "Cost", intCustomerID, intCarrierID)
+        Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
+        Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intCustomerID, 0, "Check", "R" & strTag, "", 20240506, 400D, 0, 0, intBankID, "admin")
+        ReceivableTests.Apply("Charge", intReceiptID, intCharges(0), 300D)
+        ReceivableTests.Apply("Charge", intReceiptID, intCharges(1), 100D)
+        Dim intPaymentID As Integer = objInvoices.SaveAPTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intCarrierID, 0, "Check", "P" & strTag, "", 20240506, 500D, 0, 0, intBankID, "admin")
+        ReceivableTests.Apply("Cost", intPaymentID, intCosts(0), 300D)
+        ReceivableTests.Apply("Cost", intPaymentID, intCosts(1), 200D)
+        Dim strFolder As String = ExportFolder(strTag)
+        If IO.Directory.Exists(strFolder) Then IO.Directory.Delete(strFolder, True)
         IO.Directory.CreateDirectory(strFolder)
-        ClientSession.Messages.Clear()
-
-        Dim f As frmInvoiceExport = ClientSession.OnUI(Function()
-                                                            Dim frmExport As New frmInvoiceExport With {.MdiParent = basMain.pfrmMDIMain}
-                                                            frmExport.Show()
-                                                            Return frmExport
-                                                        End Function)
-        Dim strFiles As String() = ClientSession.OnUI(Function() f.CreateFile(96010, strFolder, True))
-        Dim strStatus As String = ClientSession.OnUI(Function()
-                                                         f.InvoiceExportID = 96010
-                                                         Return f.txtExportStatus.Text & "|" & f.tflvwDetails.Items(0).SubItems(7).Text
-                                                     End Function)
-        ClientSession.OnUI(Sub() f.Close())
-        Dim strLog As String = IO.File.ReadAllText(strFiles(0))
-        IO.Directory.Delete(strFolder, True)
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal("File Created|Successful", strStatus)
-        Assert.Contains("<AccountAddRq><AccountAdd><Name>Accounts Receivable</Name>", strLog)
-        Assert.Contains("<CustomerAddRs statusCode=""0""", strLog)
-        Assert.Contains("<InvoiceAddRs statusCode=""0""", strLog)
-        Assert.Contains("<TxnDate>2024-02-03</TxnDate><RefNumber>EX-96010</RefNumber><DueDate>2024-03-04</DueDate>", strLog)
-    End Sub
-
-    <Theory>
-    <InlineData("Manage.Payables.Exports.Create", "Cost")>
-    <InlineData("Manage.Receivables.Exports.Create", "Charge")>
-    Public Sub CreateExportsListsTheInvoicesToExportAndTotalsTheCheckedOnes(ByVal strFunction As String, ByVal strType As String)
-        AddServerRow("Invoices", "InvoiceID", 97000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "XP-" & strType, "InvoiceDateInt", 20240210, "BillToContactID", 1, "InvoiceAmount", 123.45D)
 
         Dim f As frmExportInvoices = CType(ClientSession.RunFunction(strFunction), frmExportInvoices)
-        Dim lvw As ctlTFListview = If(strType = "Cost", f.tflvwAPInvoices, f.tflvwARInvoices)
-        Dim strTotal As String = ClientSession.OnUI(Function()
-                                                        If strType = "Cost" Then f.chkAPInvoices.Checked = True Else f.chkARInvoices.Checked = True
-                                                        lvw.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "XP-" & strType).Checked = True
-                                                        Return If(strType = "Cost", f.lblSelectedTotalAPInvoices, f.lblSelectedTotalARInvoices).Text
-                                                    End Function)
-        ClientSession.OnUI(Sub() f.Close())
+        Return ClientSession.Opened(Of frmInvoiceExportBatch)(Sub() ClientSession.OnUI(Sub()
+                                                                                           f.chkAPInvoices.Checked = True
+                                                                                           f.chkAPPayments.Checked = True
+                                                                                           f.chkARInvoices.Checked = True
+                                                                                           f.chkARReceipts.Checked = strKind <> "Peachtree CSV"
+                                                                                           For Each lvw As ctlTFListview In {f.tflvwAPInvoices, f.tflvwAPPayments, f.tflvwARInvoices, f.tflvwARReceipts}
+                                                                                               For Each objItem As ListViewItem In lvw.Items
+                                                                                                   objItem.Checked = objItem.Text.StartsWith("XA" & strTag & "-") OrElse objItem.Text.StartsWith("XP" & strTag & "-")
+                                                                                               Next
+                                                                                           Next
+                                                                                           f.txtSaveFolder.Text = strFolder
+                                                                                           f.optFileTypeIIF.Checked = strKind = "Quickbooks IIF"
+                                                                                           f.optFileTypePeachtreeCSV.Checked = strKind = "Peachtree CSV"
+                                                                                           f.optFileTypeQBXML.Checked = strKind = "Quickbooks XML"
+                                                                                           ClaimTests.ClickLink(f.lnkExport)
+                                                                                           f.Close()
+                                                                                       End Sub))
+    End Function
+
+    <Theory>
+    <InlineData("Manage.Receivables.Exports.Create", "Quickbooks IIF", "I", 4, "AR-Invoices.iif>""Accounts Receivable"",""XCI"",""300"",""XAI-1""|AR-Receipts.iif>""Bank I"",""XCI"",""400"",""RI""|AP-Invoices.iif>""Accounts Payable"",""XVI"",""-200"",""XPI-2""|AP-Payments.iif>""Bank I"",""XVI"",""-500"",""PI""")>
+    <InlineData("Manage.Payables.Exports.Create", "Peachtree CSV", "P", 5, "AP-Invoices_Vendors.csv>""XVP"",""Export Carrier P""|AP-Invoices_Transactions.csv>""XVP"",""XPP-2""|AP-Payments_Transactions.csv>""XPP-2"","""",""Accounts Payable"",""200"",""200""|AR-Invoices_Customers.csv>""XCP"",""Export Customer P""|AR-Invoices_Transactions.csv>""XCP"",""XAP-1""")>
+    <InlineData("Manage.Payables.Exports.Create", "Quickbooks XML", "Q", 4, "AP-Invoices.xml><BillAddRs statusCode=""0""|AP-Payments.xml><BillPaymentCheckAddRs statusCode=""0""|AR-Invoices.xml><InvoiceAddRs statusCode=""0""|AR-Receipts.xml><ReceivePaymentAddRs statusCode=""0""")>
+    Public Sub AnExportOfCheckedInvoicesPaymentsAndReceiptsWritesTheFilesOfItsKindAndShowsItsBatch(ByVal strFunction As String, ByVal strKind As String, ByVal strTag As String, ByVal intFiles As Integer, ByVal strExpected As String)
+        Dim g As frmInvoiceExportBatch = Export(strFunction, strKind, strTag)
+        Dim strExports As String() = ClientSession.OnUI(Function() g.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray)
+        ClientSession.OnUI(Sub() g.Close())
+        Dim strFiles As String() = IO.Directory.GetFiles(ExportFolder(strTag))
+        Dim strTexts As String() = strFiles.Select(Function(s) IO.File.ReadAllText(s)).ToArray
+        IO.Directory.Delete(ExportFolder(strTag), True)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal(Format(123.45D, "Currency"), strTotal)
+        Assert.Equal({"AP Invoices", "AP Payments", "AR Invoices", "AR Receipts"}.Take(If(strKind = "Peachtree CSV", 3, 4)).Select(Function(s) s & "|File Created"), strExports)
+        Assert.Equal(intFiles, strFiles.Length)
+        For Each strPair As String In strExpected.Split("|"c)
+            Dim intAt As Integer = strPair.IndexOf(">"c)
+            Assert.Contains(strPair.Substring(intAt + 1), strTexts(Array.FindIndex(strFiles, Function(s) s.EndsWith(strPair.Substring(0, intAt)))))
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("Manage.Payables.Exports.Search", "S")>
+    <InlineData("Manage.Receivables.Exports.Search", "T")>
+    Public Sub TheExportSearchFindsTheExportsOfABatchThatPrintsAndOpensOneWhichDeletesIt(ByVal strFunction As String, ByVal strTag As String)
+        Dim g As frmInvoiceExportBatch = Export("Manage.Receivables.Exports.Create", "Quickbooks IIF", strTag)
+        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.InvoiceExportBatchID)
+        Dim frmReport As frmRptBase = ClientSession.Opened(Of frmRptBase)(Sub() ClientSession.OnUI(Sub()
+                                                                                                   g.Activate()
+                                                                                                   basMain.pfrmMDIMain.RunApplicationFunction("File.Print")
+                                                                                               End Sub))
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(frmReport.lnkPrint))
+        Dim strPage As String = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer).Single
+        ReportTests.CloseAll()
+        IO.Directory.Delete(ExportFolder(strTag), True)
+
+        Dim f As frmInvoiceExportSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceExportSearch)
+        Dim Find As Func(Of String()) = Function() ClientSession.OnUI(Function()
+                                                                          f.tfdecInvoiceExportBatchID.Value = intBatchID
+                                                                          ClaimTests.ClickLink(f.lnkFind)
+                                                                          Return f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray
+                                                                      End Function)
+        Dim strFound As String() = Find()
+        Dim h As frmInvoiceExport = ClientSession.Opened(Of frmInvoiceExport)(Sub() ClientSession.OnUI(Sub()
+                                                                                                         f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "AR Invoices").Selected = True
+                                                                                                         GetType(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.tflvwResults, {EventArgs.Empty})
+                                                                                                     End Sub))
+        Dim strDetails As String() = ClientSession.OnUI(Function() h.tflvwDetails.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        Dim bOpen As Boolean = ClientSession.OnUI(Function()
+                                                      h.Activate()
+                                                      basMain.pfrmMDIMain.RunApplicationFunction("File.Delete")
+                                                      Return Application.OpenForms.OfType(Of frmInvoiceExport).Any
+                                                  End Function)
+        Dim strLeft As String() = Find()
+        ClientSession.OnUI(Sub() f.Close())
+        Dim strToExport As String() = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).GetInvoicesToExport(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "Charge", 0, "admin").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("InvoiceNumber").ToString).ToArray
+
+        Assert.Contains("ContentType: AR Receipts", strPage)
+        Assert.Equal({"AP Invoices|File Created", "AP Payments|File Created", "AR Invoices|File Created", "AR Receipts|File Created"}, strFound)
+        Assert.Equal({"XA" & strTag & "-1|" & Format(250D, "Currency") & "|LH", "XA" & strTag & "-1|" & Format(50D, "Currency") & "|FSC", "XA" & strTag & "-2|" & Format(150D, "Currency") & "|LH", "XA" & strTag & "-2|" & Format(50D, "Currency") & "|FSC"}, strDetails)
+        Assert.Equal({"Are you sure you want to delete this export?"}, ClientSession.Messages)
+        Assert.False(bOpen)
+        Assert.Equal({"AP Invoices|File Created", "AP Payments|File Created", "AR Receipts|File Created"}, strLeft)
+        Assert.Contains("XA" & strTag & "-1", strToExport)
     End Sub
 
     ''' <summary>

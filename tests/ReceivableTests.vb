@@ -69,11 +69,15 @@ Public Class ReceivableTests
         Assert.Equal("Deposits", strAccount)
     End Sub
 
-    ''' <summary>Applies an amount of a receipt to the freight bill of an invoice, as the apply dialog saves it.</summary>
-    Private Shared Sub ApplyReceipt(ByVal intReceiptID As Integer, ByVal intInvoiceID As Integer, ByVal decAmount As Decimal)
+    ''' <summary>Applies an amount of a receipt (strType Charge) or payment (Cost) to the freight bill of an invoice, as the apply dialog saves it.</summary>
+    Friend Shared Sub Apply(ByVal strType As String, ByVal intTransactionID As Integer, ByVal intInvoiceID As Integer, ByVal decAmount As Decimal)
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
-        Dim objBill As DataRow = objInvoices.GetInvoiceLoadInvoices(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "Charge", intInvoiceID, "admin").Tables(0).Rows(0)
-        objInvoices.SaveARTransactionDetail(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intReceiptID, intInvoiceID, CInt(objBill("LoadInvoiceID")), 0, decAmount, 20240506, "admin")
+        Dim intBillID As Integer = CInt(objInvoices.GetInvoiceLoadInvoices(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, strType, intInvoiceID, "admin").Tables(0).Rows(0)("LoadInvoiceID"))
+        If strType = "Cost" Then
+            objInvoices.SaveAPTransactionDetail(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intTransactionID, intInvoiceID, intBillID, 0, decAmount, 20240506, "admin")
+        Else
+            objInvoices.SaveARTransactionDetail(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intTransactionID, intInvoiceID, intBillID, 0, decAmount, 20240506, "admin")
+        End If
     End Sub
 
     <Fact>
@@ -82,8 +86,8 @@ Public Class ReceivableTests
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
         Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Wire Transfer", "W-55", "", basMain.ConvertDateToInteger(Today), 99.5D, 0, 0, 1, "admin")
         Dim intInvoiceIDs As Integer() = TwoInvoices("RCS" & intContactID & "-", "Charge", intContactID, 2)
-        ApplyReceipt(intReceiptID, intInvoiceIDs(0), 60D)
-        ApplyReceipt(intReceiptID, intInvoiceIDs(1), 39.5D)
+        Apply("Charge", intReceiptID, intInvoiceIDs(0), 60D)
+        Apply("Charge", intReceiptID, intInvoiceIDs(1), 39.5D)
 
         Dim f As frmARTransactionSearch = CType(ClientSession.RunFunction("Manage.Receivables.SearchReceipts"), frmARTransactionSearch)
         ClientSession.OnUI(Sub()
@@ -118,7 +122,7 @@ Public Class ReceivableTests
         Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
         Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intContactID, 0, "Check", "D-1", "", 20240101, 10D, 0, 0, 1, "admin")
         Dim intInvoiceID As Integer = TwoInvoices("RCD" & intContactID & "-", "Charge", intContactID, 2)(0)
-        ApplyReceipt(intReceiptID, intInvoiceID, 10D)
+        Apply("Charge", intReceiptID, intInvoiceID, 10D)
         ClientSession.Messages.Clear()
 
         Dim bOpen As Boolean = ClientSession.OnUI(Function()

@@ -75,6 +75,8 @@ Partial Public Class clsAnswers
             Case "IInvoices.DeleteARTransaction", "IInvoices.DeleteAPTransaction", "IInvoices.DeleteARTransactionDetail", "IInvoices.DeleteAPTransactionDetail" : Return DeleteTransaction(objMethod, objArgs)
             Case "IInvoices.GetARTransaction", "IInvoices.GetAPTransaction" : Return GetTransaction(objMethod, objArgs)
             Case "IInvoices.GetInvoiceLoadInvoices" : Return InvoiceLoadInvoices(objArgs)
+            Case "IInvoices.GetInvoicesToExport", "IInvoices.GetAPTransactionDetailsToExport", "IInvoices.GetARTransactionDetailsToExport" : Return ToExport(objMethod, objArgs)
+            Case "IInvoices.CreateInvoiceExports" : Return CreateInvoiceExports(objArgs)
             Case "IInvoices.GetLoadInvoicesToCloseout", "IInvoices.GetInvoices", "IInvoices.GetInvoiceBatches" : Return OfSides(objMethod, objArgs)
             Case "IInvoices.CreateInvoiceBatch" : Return CreateInvoiceBatch(objArgs)
             Case "IInvoices.GetInvoicePrintBatch" : Return InvoicePrintBatch(objMethod, objArgs)

@@ -1,5 +1,6 @@
 ' Stand-in for the product's business-object server: the rules of payments the server computes
-' (receipts and payments applied to invoices, sales reps' commissions and their payments).
+' (receipts and payments applied to invoices, sales reps' commissions and their payments, invoice
+' exports).
 Imports System.Reflection
 
 Partial Public Class clsAnswers
@@ -215,5 +216,145 @@ Partial Public Class clsAnswers
         objDS.Tables.Add(objOut)
         Return objDS
     End Function
+
+#Region "Invoice exports"
+
+    ''' <summary>The debit and credit accounts of a line of the kind (Charge/Cost): its GL code's, else the usual ones.</summary>
+    Private Function LineAccounts(ByVal objGLCode As Object, ByVal strType As String) As String()
+        Dim objCode As DataRow = mobjStore.Data.Tables("GLCodes").Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r("GLCode").ToString = objGLCode.ToString AndAlso r("DebitAccount").ToString <> "" AndAlso r("CreditAccount").ToString <> "")
+        If objCode IsNot Nothing Then Return {objCode("DebitAccount").ToString, objCode("CreditAccount").ToString}
+        Return If(strType = "Charge", {"Accounts Receivable", "Freight Income"}, {"Freight Expense", "Accounts Payable"})
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.GetInvoicesToExport, GetAP/ARTransactionDetailsToExport: the invoices of the type,
+    ''' or the amounts applied from payments or receipts, that no export holds yet; the amounts with
+    ''' their payment's or receipt's type, number, bank account, payer and post date.
+    ''' </summary>
+    Private Function ToExport(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim objRows As DataTable = objDS.Tables(0)
+        Dim strSide As String = If(objRows.TableName = "Invoices", "", objRows.TableName.Substring(0, 2))
+        Dim strKey As String = If(strSide = "", "InvoiceID", strSide & "TransactionDetailID")
+        Dim objExported As New HashSet(Of String)(mobjStore.Data.Tables("InvoiceExportDetails").Rows.Cast(Of DataRow).
+            Where(Function(r) strSide <> "" OrElse (IsDBNull(r("APTransactionDetailID")) AndAlso IsDBNull(r("ARTransactionDetailID")))).Select(Function(r) r(strKey).ToString))
+        For Each objRow As DataRow In objRows.Rows.Cast(Of DataRow).Where(Function(r) objExported.Contains(r(strKey).ToString)).ToArray
+            objRows.Rows.Remove(objRow)
+        Next
+        If strSide <> "" Then
+            For Each strColumn As String In {"BillAsContactName", "PaymentType", "PaymentNumber", "ReceiptType", "ReceiptNumber", "ARTxnBillToContactCode", "FundingAccountName", "CreditAccountName"}
+                objRows.Columns.Add(strColumn, GetType(String))
+            Next
+            objRows.Columns.Add("PostDate", GetType(Date))
+            For Each objRow As DataRow In objRows.Rows
+                Dim objTransaction As DataRow = mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objRow(strSide & "TransactionID"))
+                Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objRow("InvoiceID"))
+                If objInvoice IsNot Nothing Then objRow("BillAsContactName") = ContactName(objInvoice("BillAsContactID"))
+                If Not IsDBNull(objRow("PostDateInt")) Then objRow("PostDate") = Date.ParseExact(objRow("PostDateInt").ToString, "yyyyMMdd", Nothing)
+                If objTransaction Is Nothing Then Continue For
+                For Each strColumn As String In {"PaymentType", "PaymentNumber", "ReceiptType", "ReceiptNumber"}
+                    If objTransaction.Table.Columns.Contains(strColumn) Then objRow(strColumn) = objTransaction(strColumn)
+                Next
+                Dim objAccount As DataRow = If(IsDBNull(objTransaction("BankAccountID")), Nothing, mobjStore.Data.Tables("BankAccounts").Rows.Find(objTransaction("BankAccountID")))
+                objRow(If(strSide = "AP", "FundingAccountName", "CreditAccountName")) = If(objAccount Is Nothing, DBNull.Value, objAccount("AccountName"))
+                If strSide = "AR" Then
+                    Dim objPayer As DataRow = If(IsDBNull(objTransaction("BillToContactID")), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objTransaction("BillToContactID")))
+                    If objPayer IsNot Nothing Then objRow("ARTxnBillToContactCode") = objPayer("ContactCode")
+                End If
+            Next
+        End If
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+    ''' <summary>
+    ''' IInvoices.CreateInvoiceExports: an export of the batch for each kind of content chosen (AP
+    ''' Invoices, AP Payments, AR Invoices, AR Receipts), as the files are made from it: a line per
+    ''' charge of each invoice (its PRO number, accounts of its GL code, amount, description), or per
+    ''' amount applied from a payment or receipt (its check number, the bank and the payables or
+    ''' receivables account, amount, the invoice paid); the export's credit and debit accounts, its
+    ''' transactions (one per invoice, or per check, and pair of accounts), its customers or
+    ''' carriers (blank texts as "") and its invoices. Answers the exports made and (none) their errors.
+    ''' </summary>
+    Private Function CreateInvoiceExports(ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objExports As New List(Of DataRow)
+        For Each strContent As String In {"AP Invoices", "AP Payments", "AR Invoices", "AR Receipts"}
+            Dim strSide As String = strContent.Substring(0, 2)
+            Dim bInvoices As Boolean = strContent.EndsWith("Invoices")
+            Dim intIDs() As Integer = CType(Arg(objArgs, strSide & If(bInvoices, "InvoiceIDs", "TransactionDetailIDs")), Integer())
+            If intIDs Is Nothing OrElse intIDs.Length = 0 Then Continue For
+            Dim objExport As DataRow = AddRow("InvoiceExports", "InvoiceExportBatchID", Arg(objArgs, "InvoiceExportBatchID"), "CompanyID", Arg(objArgs, "CompanyID"), "SubscriberID", Arg(objArgs, "SubscriberID"),
+                                              "ContentType", strContent, "ExportType", Arg(objArgs, "ExportType"), "ExportStatus", "File Not Created", "ExportDateInt", CInt(Today.ToString("yyyyMMdd")), "CreatedDate", Now)
+            objExports.Add(objExport)
+            Dim objLines As New List(Of DataRow)
+            For Each intID As Integer In intIDs
+                If bInvoices Then
+                    Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(intID)
+                    If objInvoice Is Nothing Then Continue For
+                    For Each objCharge As DataRow In mobjStore.Data.Tables("InvoiceCharges").Select("InvoiceID = " & intID).Concat(mobjStore.Data.Tables("InvoiceAdjustments").Select("InvoiceID = " & intID))
+                        Dim strAccounts() As String = LineAccounts(If(objCharge.Table.Columns.Contains("GLCode"), objCharge("GLCode"), ""), objInvoice("InvoiceType").ToString)
+                        objLines.Add(AddRow("InvoiceExportDetails", "InvoiceExportID", objExport("InvoiceExportID"), "InvoiceID", intID, "InvoiceType", objInvoice("InvoiceType"), "InvoiceNumber", objInvoice("InvoiceNumber"),
+                                            "GLCode", If(objCharge.Table.Columns.Contains("GLCode"), objCharge("GLCode"), DBNull.Value), "ReferenceNumber", objCharge("PRONumber"), "DebitAccount", strAccounts(0), "CreditAccount", strAccounts(1),
+                                            "Amount", objCharge("ChargeAmount"), "MemoText", If(objCharge("ChargeDescription").ToString <> "", objCharge("ChargeDescription"), objCharge("ChargeCode")),
+                                            "BillToContactID", objInvoice("BillToContactID"), "AgentContactID", If(strSide = "AP", objInvoice("BillAsContactID"), DBNull.Value)))
+                    Next
+                Else
+                    Dim objDetail As DataRow = mobjStore.Data.Tables(strSide & "TransactionDetails").Rows.Find(intID)
+                    Dim objTransaction As DataRow = If(objDetail Is Nothing, Nothing, mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objDetail(strSide & "TransactionID")))
+                    Dim objInvoice As DataRow = If(objDetail Is Nothing, Nothing, mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID")))
+                    If objTransaction Is Nothing OrElse objInvoice Is Nothing Then Continue For
+                    Dim objAccount As DataRow = If(IsDBNull(objTransaction("BankAccountID")), Nothing, mobjStore.Data.Tables("BankAccounts").Rows.Find(objTransaction("BankAccountID")))
+                    Dim strBank As String = If(objAccount Is Nothing, "Undeposited Funds", objAccount("AccountName").ToString)
+                    objLines.Add(AddRow("InvoiceExportDetails", "InvoiceExportID", objExport("InvoiceExportID"), "InvoiceID", objInvoice("InvoiceID"), "InvoiceType", objInvoice("InvoiceType"), "InvoiceNumber", objInvoice("InvoiceNumber"),
+                                        "GLCode", objDetail("GLCode"), "ReferenceNumber", objTransaction(If(strSide = "AP", "PaymentNumber", "ReceiptNumber")),
+                                        "DebitAccount", If(strSide = "AP", strBank, "Accounts Receivable"), "CreditAccount", If(strSide = "AP", "Accounts Payable", strBank),
+                                        "Amount", objDetail("PaymentAmount"), "MemoText", objInvoice("InvoiceNumber"), strSide & "TransactionDetailID", intID,
+                                        "BillToContactID", If(strSide = "AP", objInvoice("BillToContactID"), objTransaction("BillToContactID")), "AgentContactID", If(strSide = "AP", objTransaction("AgentContactID"), DBNull.Value)))
+                End If
+            Next
+            For Each strAccount As String In objLines.Select(Function(r) r("CreditAccount").ToString).Distinct
+                AddRow("InvoiceExportCreditAccounts", "InvoiceExportID", objExport("InvoiceExportID"), "CreditAccount", strAccount)
+            Next
+            For Each strAccount As String In objLines.Select(Function(r) r("DebitAccount").ToString).Distinct
+                AddRow("InvoiceExportDebitAccounts", "InvoiceExportID", objExport("InvoiceExportID"), "DebitAccount", strAccount)
+            Next
+            For Each objGroup In objLines.GroupBy(Function(r) String.Join(vbTab, If(bInvoices, r("InvoiceID").ToString, r("ReferenceNumber").ToString & vbTab & r(If(strSide = "AP", "AgentContactID", "BillToContactID")).ToString), r("DebitAccount").ToString, r("CreditAccount").ToString))
+                Dim objFirst As DataRow = objGroup.First
+                Dim objDate As Object = DBNull.Value
+                If Not bInvoices Then
+                    Dim objPaid As DataRow = mobjStore.Data.Tables(strSide & "TransactionDetails").Rows.Find(objFirst(strSide & "TransactionDetailID"))
+                    objDate = Date.ParseExact(mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objPaid(strSide & "TransactionID"))(If(strSide = "AP", "PaymentDateInt", "ReceiptDateInt")).ToString, "yyyyMMdd", Nothing)
+                End If
+                AddRow("InvoiceExportCreditDebits", "InvoiceExportID", objExport("InvoiceExportID"), "InvoiceID", If(bInvoices, objFirst("InvoiceID"), DBNull.Value), "BillToContactID", objFirst("BillToContactID"),
+                       "AgentContactID", objFirst("AgentContactID"), "ReferenceNumber", objFirst("ReferenceNumber"), "DebitAccount", objFirst("DebitAccount"), "CreditAccount", objFirst("CreditAccount"),
+                       If(strSide = "AP", "PaymentDate", "ReceiptDate"), objDate, If(strSide = "AP", "PaymentAmount", "ReceiptAmount"), objGroup.Sum(Function(r) Amount(r("Amount"))))
+            Next
+            For Each objContactID As Object In objLines.Select(Function(r) r(If(strSide = "AP", "AgentContactID", "BillToContactID"))).Distinct
+                Dim objContact As DataRow = If(IsDBNull(objContactID), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objContactID))
+                If objContact Is Nothing Then Continue For
+                Dim objRow As DataRow = AddRow("InvoiceExportContacts", "InvoiceExportID", objExport("InvoiceExportID"), "NameOnCheck", objContact("ContactName"))
+                For Each objColumn As DataColumn In objRow.Table.Columns
+                    If IsDBNull(objRow(objColumn)) AndAlso objContact.Table.Columns.Contains(objColumn.ColumnName) Then SetValue(objRow, objColumn.ColumnName, objContact(objColumn.ColumnName))
+                    If IsDBNull(objRow(objColumn)) AndAlso objColumn.DataType Is GetType(String) Then objRow(objColumn) = ""
+                Next
+            Next
+            For Each objInvoiceID As Object In objLines.Select(Function(r) r("InvoiceID")).Distinct
+                Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objInvoiceID)
+                AddRow("InvoiceExportInvoices", "InvoiceExportID", objExport("InvoiceExportID"), "InvoiceID", objInvoiceID, "InvoiceType", objInvoice("InvoiceType"), "InvoiceNumber", objInvoice("InvoiceNumber"),
+                       "InvoiceDate", Date.ParseExact(objInvoice("InvoiceDateInt").ToString, "yyyyMMdd", Nothing), "BillToContactID", objInvoice("BillToContactID"), "BillAsContactID", objInvoice("BillAsContactID"),
+                       "AgentContactID", objInvoice("BillAsContactID"), "PaymentTerms", objInvoice("PaymentTerms"))
+            Next
+        Next
+        mobjStore.Persist()
+        Dim objDS As New DataSet
+        objDS.Tables.Add(mobjStore.Data.Tables("InvoiceExports").Clone)
+        For Each objExport As DataRow In objExports
+            objDS.Tables(0).ImportRow(objExport)
+        Next
+        objDS.Tables.Add(mobjStore.Data.Tables("InvoiceExportDetailErrors").Clone)
+        Return objDS
+    End Function
+
+#End Region
 
 End Class

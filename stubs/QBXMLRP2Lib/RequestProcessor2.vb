@@ -3,7 +3,8 @@
 ' connection and session and answers each request of a qbXML message from what the requests hold.
 ' Records the requests add are kept while the program runs: an ...AddRq is stored and answered as
 ' ...AddRs holding a ...Ret with the request's data plus its new ListID/TxnID and EditSequence; a
-' ...ModRq changes the record with its ListID; a ...QueryRq answers the stored records that match its
+' ...ModRq changes the record with its ListID; an invoice or bill owes its lines' amounts (BalanceRemaining)
+' until payments applied to it lower it; a ...QueryRq answers the stored records that match its
 ' filled elements (statusCode 0), or statusCode 500 when none does. A ...Ref naming a list entry that
 ' no request added (terms, payment methods) gets that entry, as a company file already holds them.
 Imports System.Xml
@@ -86,6 +87,7 @@ Namespace Global.QBXMLRP2Lib
             ElseIf strRequest.EndsWith("Add") AndAlso objRq.Item(strRequest) IsNot Nothing Then
                 Dim objAdd As XmlElement = objRq.Item(strRequest)
                 Dim objRet As XmlElement = NewRecord(strRequest.Substring(0, strRequest.Length - 3), objAdd.ChildNodes, objAdd.Item("TxnDate") IsNot Nothing)
+                Balance(objRet)
                 objRs.AppendChild(objRet.Clone())
 
             ElseIf strRequest.EndsWith("Mod") AndAlso objRq.Item(strRequest) IsNot Nothing Then
@@ -135,6 +137,22 @@ Namespace Global.QBXMLRP2Lib
             FillRefs(objRet)
             Return objRet
         End Function
+
+        ''' <summary>
+        ''' An invoice or bill added owes the sum of its lines' amounts (BalanceRemaining); a payment
+        ''' added lowers the balance of each transaction it is applied to (AppliedToTxnAdd) by its amount.
+        ''' </summary>
+        Private Shared Sub Balance(objRet As XmlElement)
+            Dim objInvariant As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+            If objRet.Name = "InvoiceRet" OrElse objRet.Name = "BillRet" Then
+                Dim decLines As Decimal = objRet.SelectNodes("InvoiceLineAdd/Amount | ExpenseLineAdd/Amount").Cast(Of XmlNode).Sum(Function(n) Decimal.Parse(n.InnerText, objInvariant))
+                SetValue(objRet, "BalanceRemaining", decLines.ToString("0.00", objInvariant))
+            End If
+            For Each objApplied As XmlElement In objRet.SelectNodes("AppliedToTxnAdd")
+                Dim objPaid As XmlElement = mcolRecords.Find(Function(r) Value(r, "TxnID") = Value(objApplied, "TxnID") AndAlso r.Item("BalanceRemaining") IsNot Nothing)
+                If objPaid IsNot Nothing Then SetValue(objPaid, "BalanceRemaining", (Decimal.Parse(Value(objPaid, "BalanceRemaining"), objInvariant) - Decimal.Parse(Value(objApplied, "PaymentAmount"), objInvariant)).ToString("0.00", objInvariant))
+            Next
+        End Sub
 
         ''' <summary>Gives each ...Ref that names an entry by FullName only the ListID of that entry.</summary>
         Private Shared Sub FillRefs(objRet As XmlElement)
