@@ -96,13 +96,14 @@ Partial Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' IInvoices.SaveARTransaction/SaveAPTransaction: saves the receipt or payment and sets its
+    ''' IInvoices.SaveARTransaction/SaveAPTransaction: saves the receipt or payment and sets its applied amount (0 when new) and
     ''' remaining balance, its amount less what has been applied of it (and, when new, its entry date).
     ''' </summary>
     Private Function SaveTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim strSide As String = objMethod.Name.Substring(4, 2)
         Dim objID As Object = Generic(objMethod, objArgs)
         Dim objRow As DataRow = mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objID)
+        objRow("AppliedAmount") = Amount(objRow("AppliedAmount"))
         objRow("RemainingBalance") = Amount(objRow(If(strSide = "AR", "ReceiptAmount", "PaymentAmount"))) - Amount(objRow("AppliedAmount"))
         If IsDBNull(objRow("CreatedDate")) Then objRow("CreatedDate") = Now
         mobjStore.Persist()
