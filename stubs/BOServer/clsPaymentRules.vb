@@ -18,7 +18,7 @@ Partial Public Class clsAnswers
         Dim intCutoff As Integer = CInt(If(Arg(objArgs, "CutoffDate"), 0))
         Dim decCommission As Func(Of DataRow, Decimal) = Function(r)
                                                              Dim objBill As DataRow = objBills.Rows.Find(r("LoadInvoiceID"))
-                                                             Return Math.Round((CDec(If(IsDBNull(objBill("LoadInvoiceAmount")), 0D, objBill("LoadInvoiceAmount"))) - CDec(If(IsDBNull(objBill("AllocatedCostAmount")), 0D, objBill("AllocatedCostAmount")))) * CDec(If(IsDBNull(r("CommissionPercentage")), 0D, r("CommissionPercentage"))), 2)
+                                                             Return Math.Round((Amount(objBill("LoadInvoiceAmount")) - Amount(objBill("AllocatedCostAmount"))) * Amount(r("CommissionPercentage")), 2)
                                                          End Function
         For Each objRow As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
             Dim objBill As DataRow = If(IsDBNull(objRow("LoadInvoiceID")), Nothing, objBills.Rows.Find(objRow("LoadInvoiceID")))
@@ -27,8 +27,8 @@ Partial Public Class clsAnswers
                 objDS.Tables(0).Rows.Remove(objRow)
                 Continue For
             End If
-            objRow("PayableProfit") = CDec(If(IsDBNull(objRow("LoadInvoiceAmount")), 0D, objRow("LoadInvoiceAmount"))) - CDec(If(IsDBNull(objRow("AllocatedCostAmount")), 0D, objRow("AllocatedCostAmount")))
-            objRow("CommissionRate") = CDec(If(IsDBNull(objRow("CommissionPercentage")), 0D, objRow("CommissionPercentage"))) * 100
+            objRow("PayableProfit") = Amount(objRow("LoadInvoiceAmount")) - Amount(objRow("AllocatedCostAmount"))
+            objRow("CommissionRate") = Amount(objRow("CommissionPercentage")) * 100
             objRow("CommissionAmount") = decCommission(objRow)
             objRow("TotalOtherCommission") = mobjStore.Data.Tables("LoadInvoiceSalesReps").Select("LoadInvoiceID = " & CInt(objRow("LoadInvoiceID")) & " AND LoadInvoiceSalesRepID <> " & CInt(objRow("LoadInvoiceSalesRepID"))).Sum(decCommission)
         Next
@@ -61,7 +61,7 @@ Partial Public Class clsAnswers
             objPaid("SalesRepPaymentID") = lngID
         Next
         mobjStore.Persist()
-        Return Query(New clsPlan With {.Tables = {objPayments}.ToList}, New List(Of clsArg) From {New clsArg With {.Name = "SalesRepPaymentID", .Value = lngID}}, False)
+        Return RowAnswer(objPayment)
     End Function
 
     ''' <summary>The generic answer to a call (as AnswerCall gives it after its own rules), for a rule that adds to it.</summary>
