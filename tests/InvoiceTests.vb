@@ -26,41 +26,88 @@ Public Class InvoiceTests
         End SyncLock
     End Function
 
+    ''' <summary>
+    ''' A load saved through the load object (as the load screen saves one) with a customer freight
+    ''' bill strPRO billed to intCustomerID with a linehaul and a fuel charge, and a carrier freight
+    ''' bill strPRO & "C" of intCarrierID billed to the company (contact 4) with one linehaul cost.
+    ''' </summary>
+    Friend Shared Function SaveLoadWithBills(ByVal strPRO As String, ByVal intCustomerID As Integer, ByVal decLinehaul As Decimal, ByVal intCarrierID As Integer, ByVal decCost As Decimal) As Integer
+        ClientSession.Start()
+        Return ClientSession.OnUI(Function()
+                                      Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
+                                      objLoad.LoadID = 0
+                                      objLoad.LoadDataRow("LoadTypeID") = 1
+                                      For Each objBill As Object() In {New Object() {"Charge", strPRO, intCustomerID, 0, New Object() {"LH", decLinehaul, "FSC", 50D}}, New Object() {"Cost", strPRO & "C", 4, intCarrierID, New Object() {"LH", decCost}}}
+                                          Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+                                          drBill("LoadInvoiceType") = objBill(0) : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = objBill(1) : drBill("PRODateInt") = 20240501
+                                          drBill("BillToContactID") = objBill(2) : drBill("AgentContactID") = objBill(3) : drBill("PaymentTerms") = "30"
+                                          objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drBill)
+                                          Dim objCharges As Object() = CType(objBill(4), Object())
+                                          For intCharge As Integer = 0 To objCharges.Length - 1 Step 2
+                                              Dim drCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceCharges").NewRow
+                                              drCharge("LoadInvoiceScreenID") = drBill("LoadInvoiceScreenID") : drCharge("ChargeCode") = objCharges(intCharge) : drCharge("ChargeAmount") = objCharges(intCharge + 1)
+                                              objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCharge)
+                                          Next
+                                      Next
+                                      Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+                                      Return CInt(objLoad.LoadID)
+                                  End Function)
+    End Function
+
+    ''' <summary>Gets a close-out window's open freight bills and gives the PRO numbers of those starting with strPRO.</summary>
+    Private Shared Function CloseOutList(ByVal f As frmCreateInvoices, ByVal strPRO As String) As String()
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkGetLoadInvoices))
+        Return LoadTests.Column(f.tflvwResults, "PRONumber").Where(Function(s) s.StartsWith(strPRO)).ToArray
+    End Function
+
     <Theory>
-    <InlineData("Manage.Payables.CloseOut", "Cost", "A/P Invoice")>
-    <InlineData("Manage.Receivables.CloseOut", "Charge", "A/R Invoice")>
-    Public Sub CloseOutListsTheOpenFreightBillsAndCreatesAnInvoiceBatchFromTheCheckedOnes(ByVal strFunction As String, ByVal strType As String, ByVal strTypeDescription As String)
-        Dim strPRO As String = "CO-" & strType
-        AddServerRow("LoadInvoices", "LoadInvoiceID", 90000 + strType.Length, "LoadInvoiceType", strType, "PRONumber", strPRO, "PRODateInt", basMain.ConvertDateToInteger(Today),
-                     "LoadInvoiceAmount", 640D, "AdjustmentAmount", -40D, "InvoiceStatus", "Open", "BillToContactCode", "ACME", "BillToContactName", "Acme Manufacturing")
+    <InlineData("Manage.Payables.CloseOut", "Cost", "C", "P-0099|Stand-in Freight Co.|Fast Carriers Inc.|$300.00", "P-0100|Stand-in Freight Co.|Close Out Carrier|$350.00", "LH|$300.00")>
+    <InlineData("Manage.Receivables.CloseOut", "Charge", "", "R-0099|Acme Manufacturing||$450.00", "R-0100|Brew Co. Warehouse||$550.00", "LH|$400.00,FSC|$50.00")>
+    Public Sub CloseOutOfTwoLoadsFreightBillsMakesABatchOfTwoInvoicesWithTheirCharges(ByVal strFunction As String, ByVal strType As String, ByVal strSuffix As String, ByVal strFirst As String, ByVal strSecond As String, ByVal strCharges As String)
+        Dim strPRO As String = "CO" & strType.ToUpper & Process.GetCurrentProcess.Id & "-"
+        SaveLoadWithBills(strPRO & "1", 1, 400D, 2, 300D)
+        SaveLoadWithBills(strPRO & "2", 3, 500D, PayableTests.NewContact("COCAR", "Close Out Carrier"), 350D)
 
         Dim f As frmCreateInvoices = CType(ClientSession.RunFunction(strFunction), frmCreateInvoices)
         ClientSession.OnUI(Sub()
                                f.chkApprovedOnly.Checked = False
                                f.chkDeliveredOnly.Checked = False
-                               ClaimTests.ClickLink(f.lnkGetLoadInvoices)
                            End Sub)
-        Dim strRow As String = ClientSession.OnUI(Function()
-                                                      Dim objItem As ListViewItem = f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.Text = strPRO)
-                                                      objItem.Checked = True
-                                                      Return objItem.SubItems(5).Text & "|" & objItem.SubItems(11).Text
-                                                  End Function)
-        Dim strTotal As String = ClientSession.OnUI(Function() f.txtTotalAmount.Text)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           f.txtFirstInvoiceNumber.Text = "INV-" & strType
-                                                           ClaimTests.ClickLink(f.lnkCreateInvoices)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
-        Dim strBatch As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text)
+        Dim strListed As String() = CloseOutList(f, strPRO)
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        For Each objItem As ListViewItem In f.tflvwResults.Items
+                                                            objItem.Checked = strListed.Contains(CStr(f.tflvwResults.GetItem(CStr(objItem.Tag))("PRONumber")))
+                                                        Next
+                                                        f.txtFirstInvoiceNumber.Text = If(strType = "Cost", "P-0099", "R-0099")
+                                                        Return f.txtTotalAmount.Text
+                                                    End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateInvoices)))
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {1, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim h As frmInvoice = ClientSession.Opened(Of frmInvoice)(Sub() ClientSession.OnUI(Sub() OpenFirstRow(g.tflvwInvoices)))
+        Dim strInvoiceCharges As String = ClientSession.OnUI(Function() String.Join(",", h.tflvwCharges.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "|" & i.SubItems(5).Text)))
+        Dim strLeft As String() = CloseOutList(f, strPRO)
+        Dim strMessages As String() = ClientSession.Messages.ToArray
+        Dim k As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction.Replace("CloseOut", "SearchInvoiceBatches")), frmInvoiceBatchSearch)
+        Dim strBatch As String = ClientSession.OnUI(Function()
+                                                        k.tfdecInvoiceBatchID.Value = CDec(g.txtInvoiceBatchID.Text)
+                                                        ClaimTests.ClickLink(k.lnkSearch)
+                                                        Return String.Join("|", {3, 4, 5, 6}.Select(Function(c) k.tflvwResults.Items(0).SubItems(c).Text)) & "|" & g.txtFirstInvoiceNumber.Text & "|" & g.txtLastInvoiceNumber.Text
+                                                    End Function)
         ClientSession.OnUI(Sub()
+                               k.Close()
+                               h.Close()
                                g.Close()
                                f.Close()
                            End Sub)
 
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal("ACME - Acme Manufacturing|" & Format(600D, "Currency"), strRow)
-        Assert.Equal(Format(600D, "Currency"), strTotal)
-        Assert.Matches("^[1-9][0-9]*\|" & strTypeDescription & "$", strBatch)
+        Dim strMoney As Func(Of String, String) = Function(t) t.Replace("$", Globalization.CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol)
+        Assert.Empty(strMessages)
+        Assert.Equal("2|2|" & strFirst.Split("|"c)(1) & "|admin|" & strFirst.Split("|"c)(0) & "|" & strSecond.Split("|"c)(0), strBatch)
+        Assert.Equal({strPRO & "1" & strSuffix, strPRO & "2" & strSuffix}, strListed)
+        Assert.Equal(Format(If(strType = "Cost", 650D, 1000D), "Currency"), strTotal)
+        Assert.Equal({strMoney(strFirst), strMoney(strSecond)}, strInvoices)
+        Assert.Equal(strMoney(strCharges), strInvoiceCharges)
+        Assert.Empty(strLeft)
     End Sub
 
     ''' <summary>Activates (double-clicks) the first row of a list.</summary>
@@ -72,9 +119,11 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoices", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoices", "Charge")>
-    Public Sub TheInvoiceSearchFindsAnInvoiceByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceSearchFindsAnInvoiceOfItsSideByItsNumberAndOpensIt(ByVal strFunction As String, ByVal strType As String)
         AddServerRow("Invoices", "InvoiceID", 91000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
                      "BillToContactID", 1, "InvoiceAmount", 812.4D, "InvoiceBalance", 812.4D)
+        AddServerRow("Invoices", "InvoiceID", 91100 + strType.Length, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
+                     "BillToContactID", 3, "InvoiceAmount", 5D, "InvoiceBalance", 5D)
 
         Dim f As frmInvoiceSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceSearch)
         ClientSession.OnUI(Sub()
@@ -100,20 +149,15 @@ Public Class InvoiceTests
     <Theory>
     <InlineData("Manage.Payables.SearchInvoiceBatches", "Cost")>
     <InlineData("Manage.Receivables.SearchInvoiceBatches", "Charge")>
-    Public Sub TheInvoiceBatchSearchFindsABatchByItsIDAndOpensIt(ByVal strFunction As String, ByVal strType As String)
+    Public Sub TheInvoiceBatchSearchListsTheBatchesOfItsSideAndOpensOne(ByVal strFunction As String, ByVal strType As String)
         Dim intBatchID As Integer = 92000 + strType.Length
         AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID, "InvoiceType", strType, "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 3)
+        AddServerRow("InvoiceBatches", "InvoiceBatchID", intBatchID + 100, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "FirstInvoiceNumber", "B-" & strType, "NumberOfInvoices", 1)
 
         Dim f As frmInvoiceBatchSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceBatchSearch)
-        ClientSession.OnUI(Sub()
-                               f.tfdecInvoiceBatchID.Value = intBatchID
-                               ClaimTests.ClickLink(f.lnkSearch)
-                           End Sub)
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkSearch))
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        Dim g As frmInvoiceBatch = ClientSession.OnUI(Function()
-                                                           OpenFirstRow(f.tflvwResults)
-                                                           Return Application.OpenForms.OfType(Of frmInvoiceBatch).Single
-                                                       End Function)
+        Dim g As frmInvoiceBatch = ClientSession.Opened(Of frmInvoiceBatch)(Sub() ClientSession.OnUI(Sub() LoadTests.Activate(f.tflvwResults, CStr(intBatchID))))
         Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceBatchID.Text & "|" & g.txtInvoiceType.Text & "|" & g.txtFirstInvoiceNumber.Text)
         ClientSession.OnUI(Sub()
                                g.Close()
@@ -121,140 +165,213 @@ Public Class InvoiceTests
                            End Sub)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal({intBatchID & "|3"}, strRows)
+        Assert.Contains(intBatchID & "|3", strRows)
+        Assert.DoesNotContain(strRows, Function(r) r.StartsWith(intBatchID + 100 & "|"))
         Assert.Equal(intBatchID & "|" & If(strType = "Cost", "A/P Invoice", "A/R Invoice") & "|B-" & strType, strOpened)
     End Sub
 
     <Fact>
-    Public Sub PrintInvoicesListsTheCustomerInvoices()
-        AddServerRow("Invoices", "InvoiceID", 93001, "InvoiceType", "Charge", "InvoiceNumber", "PI-1", "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D)
+    Public Sub PrintInvoicesListsTheCustomerInvoicesNotPrintedAndPrintsTheCheckedOnes()
+        For Each objInvoice As Object() In {New Object() {93001, "Charge", "PI-1", DBNull.Value}, New Object() {93002, "Cost", "PI-2", DBNull.Value}, New Object() {93003, "Charge", "PI-3", Now}, New Object() {93004, "Charge", "PI-4", DBNull.Value}}
+            AddServerRow("Invoices", "InvoiceID", objInvoice(0), "InvoiceType", objInvoice(1), "InvoiceNumber", objInvoice(2), "InvoiceDateInt", 20240401, "BillToContactID", 1, "InvoiceAmount", 55D, "InvoicePrintBatchDate", objInvoice(3))
+        Next
 
         Dim f As frmInvoiceFollowUp = CType(ClientSession.RunFunction("Manage.Receivables.PrintInvoices"), frmInvoiceFollowUp)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
-        ClientSession.OnUI(Sub() f.Close())
+        Dim strPrintable As Func(Of String()) = Function() ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Where(Function(i) i.Text.StartsWith("PI-")).Select(Function(i) i.Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strRows As String() = strPrintable()
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnDialog = Function(dlg)
+                                     If TypeOf dlg IsNot frmPrintInvoice Then Return False
+                                     ClaimTests.ClickLink(CType(dlg, frmPrintInvoice).lnkPrint)
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = objItem.Text.StartsWith("PI-")
+                               Next
+                               ClaimTests.ClickLink(f.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strLeft As String() = strPrintable()
+        ReportTests.CloseAll()
 
-        Assert.Empty(ClientSession.Messages)
-        Assert.Contains("PI-1|Acme Manufacturing", strRows)
+        Assert.Equal({"PI-1|Acme Manufacturing", "PI-4|Acme Manufacturing"}, strRows)
+        Assert.Equal({"Would you like to update the print date on each of these invoices?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("InvoiceNumber: PI-1", strPages(0))
+        Assert.Contains("InvoiceNumber: PI-4", strPages(1))
+        Assert.Empty(strLeft)
     End Sub
 
     <Fact>
-    Public Sub CreateChecksTakesTheNextCheckNumberOfTheAccountAndCreatesACheckBatchForTheCheckedInvoices()
+    Public Sub CreateChecksMakesNumberedChecksForTheCheckedInvoicesThatPrintChecksListsAndPrints()
         Dim intCarrierID As Integer = PayableTests.NewContact("CARCHK", "Check Run Carrier")
         PayableTests.NewBankAccount("Checks " & intCarrierID)
         AddServerRow("Invoices", "InvoiceID", 94001, "InvoiceType", "Cost", "InvoiceNumber", "CC-1", "InvoiceDateInt", 20240105, "BillAsContactID", intCarrierID,
-                     "BillToContactID", 1, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+                     "BillToContactID", 4, "InvoiceAmount", 300D, "InvoiceBalance", 300D)
+        AddServerRow("Invoices", "InvoiceID", 94002, "InvoiceType", "Cost", "InvoiceNumber", "CC-2", "InvoiceDateInt", 20240106, "BillAsContactID", intCarrierID,
+                     "BillToContactID", 4, "InvoiceAmount", 200D, "InvoiceBalance", 150D)
 
         Dim f As frmAPCreateTransactions = CType(ClientSession.RunFunction("Manage.Payables.CreateChecks"), frmAPCreateTransactions)
         ClientSession.OnUI(Sub()
                                f.AgentContactID = intCarrierID
+                               f.optGroupByOnePerInvoice.Checked = True
                                ClaimTests.ClickLink(f.lnkGetInvoices)
-                               f.tflvwInvoices.Items(0).Checked = True
+                               For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                   objItem.Checked = True
+                               Next
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Checks " & intCarrierID)
                            End Sub)
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray)
         Dim decCheckNumber As Decimal = ClientSession.OnUI(Function() f.tfdecBeginningCheckNumber.Value)
-        Dim g As frmAPTransactionBatch = ClientSession.OnUI(Function()
-                                                                 ClaimTests.ClickLink(f.lnkCreateChecks)
-                                                                 Return Application.OpenForms.OfType(Of frmAPTransactionBatch).Single
-                                                             End Function)
-        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.APTransactionBatchID)
+        Dim g As frmAPTransactionBatch = ClientSession.Opened(Of frmAPTransactionBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateChecks)))
+        Dim strChecks As String() = ClientSession.OnUI(Function() g.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
+        Dim strCreateMessages As String() = ClientSession.Messages.ToArray
         ClientSession.OnUI(Sub() g.Close())
 
-        Assert.Equal({"You are about to create one check for " & Format(300D, "Currency") & ". Are you sure you want to continue?"}, ClientSession.Messages)
-        Assert.Equal({"CC-1|Check Run Carrier"}, strRows)
+        Dim p As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
+        Dim strListed As Func(Of String()) = Function() ClientSession.OnUI(Function() p.tflvwAPTransactions.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(4).Text = "Check Run Carrier").Select(Function(i) i.SubItems(1).Text & "|" & (i.SubItems(7).Text <> "")).ToArray)
+        Dim strToPrint As String() = strListed()
+        For Each objAnswer As DialogResult In {DialogResult.Yes, DialogResult.No, DialogResult.Yes}
+            ClientSession.Answers.Enqueue(objAnswer)
+        Next
+        ClientSession.OnUI(Sub()
+                               For Each objItem As ListViewItem In p.tflvwAPTransactions.Items
+                                   objItem.Checked = objItem.SubItems(4).Text = "Check Run Carrier"
+                               Next
+                               ClaimTests.ClickLink(p.lnkPrintSelected)
+                           End Sub)
+        Dim strPages As String() = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer)
+        Dim strPrinted As String() = strListed()
+        ReportTests.CloseAll()
+
+        Assert.Equal({"CC-1|Check Run Carrier", "CC-2|Check Run Carrier"}, strRows)
         Assert.Equal(1001D, decCheckNumber)
-        Assert.True(intBatchID > 0)
+        Assert.Equal({"You are about to create 2 checks for " & Format(450D, "Currency") & ". Are you sure you want to continue?"}, strCreateMessages)
+        Assert.Equal({"1001|Check Run Carrier|" & Format(300D, "Currency"), "1002|Check Run Carrier|" & Format(150D, "Currency")}, strChecks)
+        Assert.Equal({"1001|False", "1002|False"}, strToPrint)
+        Assert.Equal({"Preview first?", "The checks in this batch already have check numbers.  Would you like to update the check numbers?", "Would you like to update the print date for these checks?"}, ClientSession.Messages)
+        Assert.Equal(2, strPages.Length)
+        Assert.Contains("PaymentNumber: 1001", strPages(0))
+        Assert.Contains("PaymentNumber: 1002", strPages(1))
+        Assert.Equal({"1001|True", "1002|True"}, strPrinted)
     End Sub
 
-    ''' <summary>An A/R invoice export of one invoice line as the server holds it, with the accounts, customer and invoice its file is made from.</summary>
-    Private Shared Sub AddARInvoiceExport(ByVal intExportID As Integer, ByVal strExportType As String)
-        AddServerRow("InvoiceExports", "InvoiceExportID", intExportID, "InvoiceExportBatchID", intExportID, "ContentType", "AR Invoices", "ExportType", strExportType,
-                     "ExportStatus", "File Not Created", "CreatedDate", Now)
-        AddServerRow("InvoiceExportDetails", "InvoiceExportDetailID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
-                     "InvoiceNumber", "EX-" & intExportID, "DebitAccount", "Accounts Receivable", "CreditAccount", "Freight Income", "Amount", 410.5D, "MemoText", "Linehaul")
-        AddServerRow("InvoiceExportCreditAccounts", "InvoiceExportCreditAccountID", intExportID, "InvoiceExportID", intExportID, "CreditAccount", "Freight Income")
-        AddServerRow("InvoiceExportDebitAccounts", "InvoiceExportDebitAccountID", intExportID, "InvoiceExportID", intExportID, "DebitAccount", "Accounts Receivable")
-        AddServerRow("InvoiceExportCreditDebits", "InvoiceExportCreditDebitID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "DebitAccount", "Accounts Receivable")
-        AddServerRow("InvoiceExportContacts", "InvoiceExportContactID", intExportID, "InvoiceExportID", intExportID, "ContactID", 1, "ContactCode", "ACME", "ContactName", "Acme Manufacturing",
-                     "BillingAddressIsPhysical", True, "ContactStreet", "100 Main St", "ContactCity", "Chicago", "ContactState", "IL", "ContactZip", "60601", "ContactCountry", "US",
-                     "ContactPhone", "312-555-0110", "ContactFax", "", "PaymentTerms", 30)
-        AddServerRow("InvoiceExportInvoices", "InvoiceExportInvoiceID", intExportID, "InvoiceExportID", intExportID, "InvoiceID", intExportID, "InvoiceType", "Charge",
-                     "InvoiceNumber", "EX-" & intExportID, "InvoiceDate", #2/3/2024#, "BillToContactID", 1, "PaymentTerms", 30)
-    End Sub
+    ''' <summary>The folder a test's exports of strTag are written to.</summary>
+    Private Shared Function ExportFolder(ByVal strTag As String) As String
+        Return IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests.Export." & Process.GetCurrentProcess.Id & strTag)
+    End Function
 
-    <Theory>
-    <InlineData("Manage.Payables.Exports.Search", 96001)>
-    <InlineData("Manage.Receivables.Exports.Search", 96002)>
-    Public Sub TheExportSearchFindsAnExportByItsIDAndOpensIt(ByVal strFunction As String, ByVal intExportID As Integer)
-        AddARInvoiceExport(intExportID, "Quickbooks IIF")
-
-        Dim f As frmInvoiceExportSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceExportSearch)
-        ClientSession.OnUI(Sub()
-                               f.tfdecInvoiceExportID.Value = intExportID
-                               ClaimTests.ClickLink(f.lnkFind)
-                           End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
-        Dim g As frmInvoiceExport = ClientSession.OnUI(Function()
-                                                            OpenFirstRow(f.tflvwResults)
-                                                            Return Application.OpenForms.OfType(Of frmInvoiceExport).Single
-                                                        End Function)
-        Dim strOpened As String = ClientSession.OnUI(Function() g.txtInvoiceExportID.Text & "|" & g.txtContentType.Text & "|" & g.tflvwDetails.Items(0).Text)
-        ClientSession.OnUI(Sub()
-                               g.Close()
-                               f.Close()
-                           End Sub)
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal({intExportID & "|AR Invoices|File Not Created"}, strRows)
-        Assert.Equal(intExportID & "|AR Invoices|EX-" & intExportID, strOpened)
-    End Sub
-
-    <Fact>
-    Public Sub AnInvoiceExportToQuickBooksSendsItsAccountsCustomerAndInvoiceThroughTheRequestProcessorAndMarksItsLinesExported()
-        AddARInvoiceExport(96010, "Quickbooks XML")
-        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "PRILAVEX.Tests.Export." & Process.GetCurrentProcess.Id)
+    ''' <summary>
+    ''' Exports, as the user does in the Exports.Create window, to ExportFolder(strTag) as strKind:
+    ''' two customer invoices XA{tag}-1/-2 (300.00, 200.00) of customer XC{tag} and two carrier
+    ''' invoices XP{tag}-1/-2 (300.00, 200.00) of carrier XV{tag}, each closed out of a load's
+    ''' freight bill; receipt R{tag} of 400.00 applied 300.00 and 100.00 to the customer invoices and
+    ''' payment P{tag} of 500.00 paying the carrier invoices (Peachtree CSV takes no receipts).
+    ''' Returns the batch window the export opens.
+    ''' </summary>
+    Private Shared Function Export(ByVal strFunction As String, ByVal strKind As String, ByVal strTag As String) As frmInvoiceExportBatch
+        Dim intCustomerID As Integer = PayableTests.NewContact("XC" & strTag, "Export Customer " & strTag)
+        Dim intCarrierID As Integer = PayableTests.NewContact("XV" & strTag, "Export Carrier " & strTag)
+        Dim intBankID As Integer = PayableTests.NewBankAccount("Bank " & strTag)
+        Dim intCharges As Integer() = ReceivableTests.TwoInvoices("XA" & strTag & "-", "Charge", intCustomerID, intCarrierID)
+        Dim intCosts As Integer() = ReceivableTests.TwoInvoices("XP" & strTag & "-", "Cost", intCustomerID, intCarrierID)
+        Dim objInvoices As BridaLin.IInvoices = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices)
+        Dim intReceiptID As Integer = objInvoices.SaveARTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intCustomerID, 0, "Check", "R" & strTag, "", 20240506, 400D, 0, 0, intBankID, "admin")
+        ReceivableTests.Apply("Charge", intReceiptID, intCharges(0), 300D)
+        ReceivableTests.Apply("Charge", intReceiptID, intCharges(1), 100D)
+        Dim intPaymentID As Integer = objInvoices.SaveAPTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, intCarrierID, 0, "Check", "P" & strTag, "", 20240506, 500D, 0, 0, intBankID, "admin")
+        ReceivableTests.Apply("Cost", intPaymentID, intCosts(0), 300D)
+        ReceivableTests.Apply("Cost", intPaymentID, intCosts(1), 200D)
+        Dim strFolder As String = ExportFolder(strTag)
+        If IO.Directory.Exists(strFolder) Then IO.Directory.Delete(strFolder, True)
         IO.Directory.CreateDirectory(strFolder)
-        ClientSession.Messages.Clear()
-
-        Dim f As frmInvoiceExport = ClientSession.OnUI(Function()
-                                                            Dim frmExport As New frmInvoiceExport With {.MdiParent = basMain.pfrmMDIMain}
-                                                            frmExport.Show()
-                                                            Return frmExport
-                                                        End Function)
-        Dim strFiles As String() = ClientSession.OnUI(Function() f.CreateFile(96010, strFolder, True))
-        Dim strStatus As String = ClientSession.OnUI(Function()
-                                                         f.InvoiceExportID = 96010
-                                                         Return f.txtExportStatus.Text & "|" & f.tflvwDetails.Items(0).SubItems(7).Text
-                                                     End Function)
-        ClientSession.OnUI(Sub() f.Close())
-        Dim strLog As String = IO.File.ReadAllText(strFiles(0))
-        IO.Directory.Delete(strFolder, True)
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal("File Created|Successful", strStatus)
-        Assert.Contains("<AccountAddRq><AccountAdd><Name>Accounts Receivable</Name>", strLog)
-        Assert.Contains("<CustomerAddRs statusCode=""0""", strLog)
-        Assert.Contains("<InvoiceAddRs statusCode=""0""", strLog)
-        Assert.Contains("<TxnDate>2024-02-03</TxnDate><RefNumber>EX-96010</RefNumber><DueDate>2024-03-04</DueDate>", strLog)
-    End Sub
-
-    <Theory>
-    <InlineData("Manage.Payables.Exports.Create", "Cost")>
-    <InlineData("Manage.Receivables.Exports.Create", "Charge")>
-    Public Sub CreateExportsListsTheInvoicesToExportAndTotalsTheCheckedOnes(ByVal strFunction As String, ByVal strType As String)
-        AddServerRow("Invoices", "InvoiceID", 97000 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "XP-" & strType, "InvoiceDateInt", 20240210, "BillToContactID", 1, "InvoiceAmount", 123.45D)
 
         Dim f As frmExportInvoices = CType(ClientSession.RunFunction(strFunction), frmExportInvoices)
-        Dim lvw As ctlTFListview = If(strType = "Cost", f.tflvwAPInvoices, f.tflvwARInvoices)
-        Dim strTotal As String = ClientSession.OnUI(Function()
-                                                        If strType = "Cost" Then f.chkAPInvoices.Checked = True Else f.chkARInvoices.Checked = True
-                                                        lvw.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "XP-" & strType).Checked = True
-                                                        Return If(strType = "Cost", f.lblSelectedTotalAPInvoices, f.lblSelectedTotalARInvoices).Text
-                                                    End Function)
-        ClientSession.OnUI(Sub() f.Close())
+        Return ClientSession.Opened(Of frmInvoiceExportBatch)(Sub() ClientSession.OnUI(Sub()
+                                                                                           f.chkAPInvoices.Checked = True
+                                                                                           f.chkAPPayments.Checked = True
+                                                                                           f.chkARInvoices.Checked = True
+                                                                                           f.chkARReceipts.Checked = strKind <> "Peachtree CSV"
+                                                                                           For Each lvw As ctlTFListview In {f.tflvwAPInvoices, f.tflvwAPPayments, f.tflvwARInvoices, f.tflvwARReceipts}
+                                                                                               For Each objItem As ListViewItem In lvw.Items
+                                                                                                   objItem.Checked = objItem.Text.StartsWith("XA" & strTag & "-") OrElse objItem.Text.StartsWith("XP" & strTag & "-")
+                                                                                               Next
+                                                                                           Next
+                                                                                           f.txtSaveFolder.Text = strFolder
+                                                                                           f.optFileTypeIIF.Checked = strKind = "Quickbooks IIF"
+                                                                                           f.optFileTypePeachtreeCSV.Checked = strKind = "Peachtree CSV"
+                                                                                           f.optFileTypeQBXML.Checked = strKind = "Quickbooks XML"
+                                                                                           ClaimTests.ClickLink(f.lnkExport)
+                                                                                           f.Close()
+                                                                                       End Sub))
+    End Function
+
+    <Theory>
+    <InlineData("Manage.Receivables.Exports.Create", "Quickbooks IIF", "I", 4, "AR-Invoices.iif>""Accounts Receivable"",""XCI"",""300"",""XAI-1""|AR-Receipts.iif>""Bank I"",""XCI"",""400"",""RI""|AP-Invoices.iif>""Accounts Payable"",""XVI"",""-200"",""XPI-2""|AP-Payments.iif>""Bank I"",""XVI"",""-500"",""PI""")>
+    <InlineData("Manage.Payables.Exports.Create", "Peachtree CSV", "P", 5, "AP-Invoices_Vendors.csv>""XVP"",""Export Carrier P""|AP-Invoices_Transactions.csv>""XVP"",""XPP-2""|AP-Payments_Transactions.csv>""XPP-2"","""",""Accounts Payable"",""200"",""200""|AR-Invoices_Customers.csv>""XCP"",""Export Customer P""|AR-Invoices_Transactions.csv>""XCP"",""XAP-1""")>
+    <InlineData("Manage.Payables.Exports.Create", "Quickbooks XML", "Q", 4, "AP-Invoices.xml><BillAddRs statusCode=""0""|AP-Payments.xml><BillPaymentCheckAddRs statusCode=""0""|AR-Invoices.xml><InvoiceAddRs statusCode=""0""|AR-Receipts.xml><ReceivePaymentAddRs statusCode=""0""")>
+    Public Sub AnExportOfCheckedInvoicesPaymentsAndReceiptsWritesTheFilesOfItsKindAndShowsItsBatch(ByVal strFunction As String, ByVal strKind As String, ByVal strTag As String, ByVal intFiles As Integer, ByVal strExpected As String)
+        Dim g As frmInvoiceExportBatch = Export(strFunction, strKind, strTag)
+        Dim strExports As String() = ClientSession.OnUI(Function() g.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text).ToArray)
+        ClientSession.OnUI(Sub() g.Close())
+        Dim strFiles As String() = IO.Directory.GetFiles(ExportFolder(strTag))
+        Dim strTexts As String() = strFiles.Select(Function(s) IO.File.ReadAllText(s)).ToArray
+        IO.Directory.Delete(ExportFolder(strTag), True)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal(Format(123.45D, "Currency"), strTotal)
+        Assert.Equal({"AP Invoices", "AP Payments", "AR Invoices", "AR Receipts"}.Take(If(strKind = "Peachtree CSV", 3, 4)).Select(Function(s) s & "|File Created"), strExports)
+        Assert.Equal(intFiles, strFiles.Length)
+        For Each strPair As String In strExpected.Split("|"c)
+            Dim intAt As Integer = strPair.IndexOf(">"c)
+            Assert.Contains(strPair.Substring(intAt + 1), strTexts(Array.FindIndex(strFiles, Function(s) s.EndsWith(strPair.Substring(0, intAt)))))
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("Manage.Payables.Exports.Search", "S")>
+    <InlineData("Manage.Receivables.Exports.Search", "T")>
+    Public Sub TheExportSearchFindsTheExportsOfABatchThatPrintsAndOpensOneWhichDeletesIt(ByVal strFunction As String, ByVal strTag As String)
+        Dim g As frmInvoiceExportBatch = Export("Manage.Receivables.Exports.Create", "Quickbooks IIF", strTag)
+        Dim intBatchID As Integer = ClientSession.OnUI(Function() g.InvoiceExportBatchID)
+        Dim frmReport As frmRptBase = ClientSession.Opened(Of frmRptBase)(Sub() ClientSession.OnUI(Sub()
+                                                                                                   g.Activate()
+                                                                                                   basMain.pfrmMDIMain.RunApplicationFunction("File.Print")
+                                                                                               End Sub))
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(frmReport.lnkPrint))
+        Dim strPage As String = ReportTests.Pages(ReportTests.Viewers.Single.ctlViewer).Single
+        ReportTests.CloseAll()
+        IO.Directory.Delete(ExportFolder(strTag), True)
+
+        Dim f As frmInvoiceExportSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceExportSearch)
+        Dim Find As Func(Of String()) = Function() ClientSession.OnUI(Function()
+                                                                          f.tfdecInvoiceExportBatchID.Value = intBatchID
+                                                                          ClaimTests.ClickLink(f.lnkFind)
+                                                                          Return f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray
+                                                                      End Function)
+        Dim strFound As String() = Find()
+        Dim h As frmInvoiceExport = ClientSession.Opened(Of frmInvoiceExport)(Sub() ClientSession.OnUI(Sub()
+                                                                                                         f.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(2).Text = "AR Invoices").Selected = True
+                                                                                                         GetType(ListView).GetMethod("OnItemActivate", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f.tflvwResults, {EventArgs.Empty})
+                                                                                                     End Sub))
+        Dim strDetails As String() = ClientSession.OnUI(Function() h.tflvwDetails.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        Dim bOpen As Boolean = ClientSession.OnUI(Function()
+                                                      h.Activate()
+                                                      basMain.pfrmMDIMain.RunApplicationFunction("File.Delete")
+                                                      Return Application.OpenForms.OfType(Of frmInvoiceExport).Any
+                                                  End Function)
+        Dim strLeft As String() = Find()
+        ClientSession.OnUI(Sub() f.Close())
+        Dim strToExport As String() = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).GetInvoicesToExport(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "Charge", 0, "admin").Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("InvoiceNumber").ToString).ToArray
+
+        Assert.Contains("ContentType: AR Receipts", strPage)
+        Assert.Equal({"AP Invoices|File Created", "AP Payments|File Created", "AR Invoices|File Created", "AR Receipts|File Created"}, strFound)
+        Assert.Equal({"XA" & strTag & "-1|" & Format(250D, "Currency") & "|LH", "XA" & strTag & "-1|" & Format(50D, "Currency") & "|FSC", "XA" & strTag & "-2|" & Format(150D, "Currency") & "|LH", "XA" & strTag & "-2|" & Format(50D, "Currency") & "|FSC"}, strDetails)
+        Assert.Equal({"Are you sure you want to delete this export?"}, ClientSession.Messages)
+        Assert.False(bOpen)
+        Assert.Equal({"AP Invoices|File Created", "AP Payments|File Created", "AR Receipts|File Created"}, strLeft)
+        Assert.Contains("XA" & strTag & "-1", strToExport)
     End Sub
 
     ''' <summary>

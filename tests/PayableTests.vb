@@ -33,9 +33,10 @@ Public Class PayableTests
     End Sub
 
     <Fact>
-    Public Sub APaymentEnteredForACarrierIsSavedAndListedOnReopening()
-        NewContact("CARPAY", "Pay Me Trucking")
+    Public Sub APaymentAppliedToTwoInvoicesOfTheCarrierLowersTheirBalancesAndItsRemainingAmount()
+        Dim intCarrierID As Integer = NewContact("CARPAY", "Pay Me Trucking")
         NewBankAccount("Operating")
+        ReceivableTests.TwoInvoices("PAY" & intCarrierID & "-", "Cost", 1, intCarrierID)
 
         Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
         ClientSession.OnUI(Sub()
@@ -44,22 +45,33 @@ Public Class PayableTests
                                f.cboPaymentType.Text = "Check"
                                f.txtPaymentNumber.Text = "1001"
                                f.datPaymentDate.Value = #3/4/2024#
-                               f.tfdecPaymentAmount.Value = 250
+                               f.tfdecPaymentAmount.Value = 400
                                f.cboBankAccount.SelectedIndex = f.cboBankAccount.FindStringExact("Operating")
                                ClaimTests.ClickLink(f.lnkAddTransaction)
-                               f.Close()
                            End Sub)
+        ClientSession.OnDialog = AddressOf ReceivableTests.SaveApplyDialog
+        Dim strTotal As String = ClientSession.OnUI(Function()
+                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
+                                                            objItem.Selected = True
+                                                        Next
+                                                        Dim strSelected As String = f.lblInvoicesTotalSelectedData.Text
+                                                        f.tfdecAmountToApply.Value = 350
+                                                        ClaimTests.ClickLink(f.lnkApplyFunds)
+                                                        f.Close()
+                                                        Return strSelected
+                                                    End Function)
 
         Dim g As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
         ClientSession.OnUI(Sub() EnterCode(g.txtAgentCode, "CARPAY"))
-        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text & "/" & i.SubItems(4).Text).ToArray)
+        Dim strRows As String() = ClientSession.OnUI(Function() g.tflvwTransactions.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("/", {1, 2, 4, 5, 6}.Select(Function(c) i.SubItems(c).Text))).ToArray)
+        Dim strInvoices As String() = ClientSession.OnUI(Function() g.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(3).Text & "/" & i.SubItems(4).Text).ToArray)
         Dim strAccount As String = ClientSession.OnUI(Function() g.cboBankAccount.Text)
         ClientSession.OnUI(Sub() g.Close())
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal(1, strRows.Length)
-        Assert.StartsWith("Check/1001/", strRows(0))
-        Assert.Contains("250.00", strRows(0))
+        Assert.Equal(Format(500D, "Currency"), strTotal)
+        Assert.Equal({"Check/1001/" & String.Join("/", {400D, 350D, 50D}.Select(Function(d) Format(d, "Currency")))}, strRows)
+        Assert.Equal({Format(200D, "Currency") & "/" & Format(150D, "Currency")}, strInvoices)
         Assert.Equal("Operating", strAccount)
     End Sub
 
@@ -77,27 +89,52 @@ Public Class PayableTests
     End Sub
 
     <Fact>
-    Public Sub CreateSalesRepPaymentsListsTheRepsOpenCommissionsAndCreatesAPayment()
-        InvoiceTests.AddServerRow("SalesReps", "SalesRepID", 99001, "SalesRepName", "Sam Seller", "FirstName", "Sam", "LastName", "Seller")
-        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 99001, "LoadID", 99001, "LoadInvoiceType", "Charge", "PRONumber", "SR-1", "BillToContactID", 1,
-                                  "LoadInvoiceAmount", 900D, "AllocatedCostAmount", 700D)
-        InvoiceTests.AddServerRow("LoadInvoiceSalesReps", "LoadInvoiceSalesRepID", 99001, "LoadInvoiceID", 99001, "SalesRepID", 99001, "SalesRepName", "Sam Seller")
+    Public Sub ASalesRepOnACustomerFreightBillIsPaidItsCommissionOnceBySalesRepPayments()
+        Dim frm As frmLoad = LoadTests.OpenLoad(InvoiceTests.SaveLoadWithBills("SR" & Process.GetCurrentProcess.Id, 1, 950D, 2, 700D))
+        ' The sales reps dialog's Add opens the rep dialog; both are answered as the user does, the outer one closed after the rep is added.
+        ClientSession.OnDialog = Function(dlg)
+                                     If TypeOf dlg Is frmLoadInvoiceSalesReps AndAlso dlg.Tag Is Nothing Then
+                                         dlg.Tag = "adding"
+                                         dlg.BeginInvoke(Sub()
+                                                             ClaimTests.ClickLink(CType(dlg, frmLoadInvoiceSalesReps).lnkAddSalesRep)
+                                                             dlg.Close()
+                                                         End Sub)
+                                     ElseIf TypeOf dlg Is frmContactSalesRep Then
+                                         Dim frmRep As frmContactSalesRep = CType(dlg, frmContactSalesRep)
+                                         frmRep.cboSalesRep.SelectedIndex = frmRep.cboSalesRep.FindStringExact("Sally Seller")
+                                         frmRep.tfdecCommissionPercentage.Value = 10
+                                         ClaimTests.ClickLink(frmRep.lnkOk)
+                                         Return True
+                                     End If
+                                     Return False
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               frm.tabMain.SelectedTab = frm.pagInvoices
+                               frm.tflvwCharges.Items(0).Selected = True
+                               ClaimTests.ClickLink(frm.lnkSalesReps)
+                               frm.Activate()
+                               basMain.pfrmMDIMain.RunApplicationFunction("File.Save")
+                               frm.Close()
+                           End Sub)
 
         Dim f As frmSalesRepPaymentsCreate = CType(ClientSession.RunFunction("Tools.SalesRepPayments.CreatePayments"), frmSalesRepPaymentsCreate)
-        ClientSession.OnUI(Sub()
-                               f.SalesRepID = 99001
-                               ClaimTests.ClickLink(f.lnkGetOpenCommissions)
-                           End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(5).Text & "|" & i.SubItems(6).Text).ToArray)
+        Dim GetCommissions As Func(Of String()) = Function() ClientSession.OnUI(Function()
+                                                                                     ClaimTests.ClickLink(f.lnkGetOpenCommissions)
+                                                                                     Return f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) String.Join("|", {3, 5, 6, 7, 9}.Select(Function(c) i.SubItems(c).Text))).ToArray
+                                                                                 End Function)
+        ClientSession.OnUI(Sub() f.SalesRepID = 1)
+        Dim strRows As String() = GetCommissions()
         ClientSession.OnUI(Sub()
                                f.txtFirstPaymentNumber.Text = "SRP-5001"
                                ClaimTests.ClickLink(f.lnkCreatePayments)
-                               f.Close()
                            End Sub)
+        Dim strAfter As String() = GetCommissions()
+        ClientSession.OnUI(Sub() f.Close())
 
-        Assert.Equal({"99001|Sam Seller|" & Format(900D, "Currency") & "|" & Format(700D, "Currency")}, strRows)
+        Assert.Equal({"Sally Seller|" & String.Join("|", {1000D, 700D, 300D, 30D}.Select(Function(d) Format(d, "Currency")))}, strRows)
         Assert.Single(ClientSession.Messages)
-        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for", ClientSession.Messages(0))
+        Assert.Matches("^Payment ID [1-9][0-9]*, Check SRP-5001 created for 30\.00$", ClientSession.Messages(0))
+        Assert.Empty(strAfter)
     End Sub
 
     <Fact>
@@ -109,28 +146,6 @@ Public Class PayableTests
         Assert.IsType(Of frmSalesRepPaymentSearch)(f)
         Assert.Equal("Search Sales Rep Payments", strTitle)
         Assert.Empty(ClientSession.Messages)
-    End Sub
-
-    <Fact>
-    Public Sub EnterPaymentsListsTheCarriersOpenInvoicesAndTotalsTheBalancesOfTheSelectedOnes()
-        Dim intCarrierID As Integer = NewContact("CARBAL", "Balance Carrier")
-        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95101, "InvoiceType", "Cost", "InvoiceNumber", "OB-1", "BillAsContactID", intCarrierID, "InvoiceAmount", 500D, "InvoiceBalance", 320.4D)
-        InvoiceTests.AddServerRow("Invoices", "InvoiceID", 95102, "InvoiceType", "Cost", "InvoiceNumber", "OB-2", "BillAsContactID", intCarrierID, "InvoiceAmount", 90D, "InvoiceBalance", 90D)
-
-        Dim f As frmAPTransactions = CType(ClientSession.RunFunction("Manage.Payables.EnterPayments"), frmAPTransactions)
-        Dim strTotal As String = ClientSession.OnUI(Function()
-                                                        EnterCode(f.txtAgentCode, "CARBAL")
-                                                        For Each objItem As ListViewItem In f.tflvwInvoices.Items
-                                                            objItem.Selected = True
-                                                        Next
-                                                        Return f.lblInvoicesTotalSelectedData.Text
-                                                    End Function)
-        Dim strInvoices As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
-        ClientSession.OnUI(Sub() f.Close())
-
-        Assert.Empty(ClientSession.Messages)
-        Assert.Equal({"OB-1", "OB-2"}, strInvoices)
-        Assert.Equal(Format(410.4D, "Currency"), strTotal)
     End Sub
 
 End Class
