@@ -74,6 +74,7 @@ Partial Public Class clsAnswers
             Case "IInvoices.CreateAPTransactionBatch" : Return CreateAPTransactionBatch(objArgs)
             Case "IInvoices.GetAPTransactionPrintBatch" : Return APTransactionPrintBatch(objMethod, objArgs)
             Case "IInvoices.UpdateAPTransactionPrintBatch" : Return UpdateAPTransactionPrintBatch(objArgs)
+            Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
