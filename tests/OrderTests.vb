@@ -2,13 +2,13 @@ Imports System.Windows.Forms
 Imports PRILAVEX
 
 ''' <summary>
-''' Orders as the main window opens them: a new order saved through File.Save, the order search,
+''' Orders as the main window opens them: a new order with its items saved through File.Save, the order search,
 ''' the unrouted orders and the import window, File.Undo and File.Delete of an order.
 ''' </summary>
 <Collection("Client")>
 Public Class OrderTests
 
-    ''' <summary>A new order of the seed contact ACME with its pickup and delivery, saved through File.Save; its ID.</summary>
+    ''' <summary>A new order of the seed contact ACME with its pickup and delivery and two items (the second hazardous), saved through File.Save; its ID.</summary>
     Friend Shared Function NewOrder(ByVal strOrderNumber As String) As Integer
         Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
         Try
@@ -17,6 +17,7 @@ Public Class OrderTests
                                    LoadTests.Leave(frm.txtOrderContactCode)
                                    frm.txtOrderNumber.Text = strOrderNumber
                                    frm.cboEquipmentType.SelectedIndex = 0
+                                   AddItems(frm.dgvItems)
                                End Sub)
             For Each strPrefix As String In {"Pickup", "Dropoff"}
                 ClientSession.OnDialog = Function(dlg)
@@ -37,6 +38,25 @@ Public Class OrderTests
         End Try
     End Function
 
+    ''' <summary>Two items (the second hazardous) as rows typed into an items grid.</summary>
+    Friend Shared Sub AddItems(ByVal dgv As DataGridView)
+        Dim objItems As DataTable = CType(dgv.DataSource, DataView).Table
+        For Each objItem As Object() In {New Object() {"Steel coils", 2, 4, 1500D, "No"}, New Object() {"Paint drums", 3, 12, 600D, "Yes"}}
+            Dim drItem As DataRow = objItems.NewRow
+            drItem("ItemDescription") = objItem(0)
+            drItem("Pallets") = objItem(1)
+            drItem("Pieces") = objItem(2)
+            drItem("ActualWeight") = objItem(3)
+            drItem("IsHazMatYesNo") = objItem(4)
+            objItems.Rows.Add(drItem)
+        Next
+    End Sub
+
+    ''' <summary>Item rows (of a table or a grid's view) as description|pallets|weight|hazardous.</summary>
+    Friend Shared Function ItemText(ByVal objRows As IEnumerable) As String()
+        Return objRows.Cast(Of Object).Select(Function(r) r("ItemDescription").ToString & "|" & r("Pallets").ToString & "|" & CDec(r("ActualWeight")).ToString & "|" & r("IsHazMatYesNo").ToString).ToArray
+    End Function
+
     ''' <summary>Opens an order the way the order search does.</summary>
     Private Shared Function OpenOrder(ByVal intLoadOrderID As Integer) As frmLoadOrder
         Return ClientSession.OnUI(Function()
@@ -49,7 +69,7 @@ Public Class OrderTests
     End Function
 
     <Fact>
-    Public Sub ManageOrdersNewSavesTheOrderThroughFileSaveAndItComesBackOnReopening()
+    Public Sub ManageOrdersNewSavesTheOrderWithItsItemsThroughFileSaveAndItComesBackOnReopening()
         Dim intLoadOrderID As Integer = NewOrder("ORD-NEW")
         Dim strSaveMessages As String() = ClientSession.Messages.ToArray
         Dim frm As frmLoadOrder = OpenOrder(intLoadOrderID)
@@ -60,6 +80,7 @@ Public Class OrderTests
             Assert.Equal("ACME", ClientSession.OnUI(Function() frm.txtOrderContactCode.Text))
             Assert.StartsWith("Pickup Dock" & vbCrLf, ClientSession.OnUI(Function() frm.txtPickupRequestedAddress.Text))
             Assert.Contains("San Antonio, TX", ClientSession.OnUI(Function() frm.txtDropoffRequestedAddress.Text))
+            Assert.Equal({"Steel coils|2|1500|No", "Paint drums|3|600|Yes"}, ClientSession.OnUI(Function() ItemText(CType(frm.dgvItems.DataSource, DataView))))
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try

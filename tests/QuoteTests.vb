@@ -3,13 +3,15 @@ Imports PRILAVEX
 Imports BridaLin.ClientObjects
 
 ''' <summary>
-''' Quotes as the main window opens them: a new quote saved through File.Save, the quote search,
+''' Quotes as the main window opens them: a new quote with items and a charge saved through File.Save,
+''' made into a load (Create New Load) that Cancel This Load cancels, the quote search,
 ''' the current quotes, File.Delete of a quote; the totals and rules of clsQuote it saves through.
 ''' </summary>
 <Collection("Client")>
 Public Class QuoteTests
 
-    ''' <summary>A new quote requested by and shipped from the seed contact ACME, saved through File.Save; its ID.</summary>
+    ''' <summary>A new quote requested by, shipped from and billed to the seed contact ACME, billed as STANDIN, with two items and a
+    ''' flat freight charge of 850 entered in its grids, saved through File.Save; its ID.</summary>
     Private Shared Function NewQuote(ByVal strOrderNumber As String) As Integer
         Dim frm As frmQuote = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
         Try
@@ -18,7 +20,18 @@ Public Class QuoteTests
                                    LoadTests.Leave(frm.txtOrderContactCode)
                                    frm.txtShipperContactCode.Text = "ACME"
                                    LoadTests.Leave(frm.txtShipperContactCode)
+                                   frm.txtBillToContactCode.Text = "ACME"
+                                   LoadTests.Leave(frm.txtBillToContactCode)
+                                   DirectoryTests.PickContact(frm.lnkGetBillAsCarrierContactCode, "STANDIN")
                                    frm.txtSpecialInstructions.Text = "Liftgate at delivery"
+                                   ' The items and the charge as rows typed into their grids.
+                                   OrderTests.AddItems(frm.dgvItems)
+                                   Dim objCharges As DataTable = CType(frm.grdCharges.DataSource, DataView).Table
+                                   Dim drCharge As DataRow = objCharges.NewRow
+                                   drCharge("ChargeCode") = "FRT"
+                                   drCharge("ChargeUnits") = "Flat Charge"
+                                   drCharge("UnitCharge") = 850D
+                                   objCharges.Rows.Add(drCharge)
                                    frm.txtOrderNumber.Text = strOrderNumber
                                    frm.ActiveControl = frm.txtOrderNumber
                                End Sub)
@@ -50,8 +63,30 @@ Public Class QuoteTests
                                   End Function)
     End Function
 
+    ''' <summary>A new quote (NewQuote) made into a load through its Create New Load link; the load's ID.</summary>
+    Private Shared Function LoadFromQuote(ByVal strOrderNumber As String) As Integer
+        Dim frmQuote As frmQuote = OpenQuote(NewQuote(strOrderNumber))
+        Dim frm As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.OnUI(Sub() LoadTests.Click(frmQuote.lnkCreateNewLoad)))
+        Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
+        ClientSession.OnUI(Sub() frm.Close())
+        Return intLoadID
+    End Function
+
+    ''' <summary>Clicks the button strButton of the message box strText that frm's next action shows, as the user
+    ''' answers it (the session closes other message boxes unanswered). Call on the UI thread before that action.</summary>
+    Private Shared Sub AnswerMessage(ByVal frm As Form, ByVal strText As String, ByVal strButton As String)
+        frm.BeginInvoke(New MethodInvoker(Sub()
+                                              Dim frmBox As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)) = strText)
+                                              If frmBox Is Nothing Then
+                                                  AnswerMessage(frm, strText, strButton)
+                                              Else
+                                                  frmBox.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strButton).PerformClick()
+                                              End If
+                                          End Sub))
+    End Sub
+
     <Fact>
-    Public Sub ManageQuotesNewSavesTheQuoteThroughFileSaveAndItComesBackOnReopening()
+    Public Sub ManageQuotesNewSavesTheQuoteWithItsItemsAndChargeThroughFileSaveAndItComesBackOnReopening()
         Dim intQuoteID As Integer = NewQuote("Q-NEW")
         Dim strSaveMessages As String() = ClientSession.Messages.ToArray
         Dim frm As frmQuote = OpenQuote(intQuoteID)
@@ -60,7 +95,54 @@ Public Class QuoteTests
             Assert.Empty(strSaveMessages)
             Assert.Equal("Quote " & intQuoteID, ClientSession.OnUI(Function() frm.Text))
             Assert.Equal({"Q-NEW", "ACME", "ACME", "Liftgate at delivery"}, ClientSession.OnUI(Function() {frm.txtOrderNumber.Text, frm.txtOrderContactCode.Text, frm.txtShipperContactCode.Text, frm.txtSpecialInstructions.Text}))
+            Assert.Equal({"Steel coils|2|1500|No", "Paint drums|3|600|Yes"}, ClientSession.OnUI(Function() OrderTests.ItemText(CType(frm.dgvItems.DataSource, DataView))))
+            Assert.Equal({"FRT|Freight|Flat Charge|850"}, ClientSession.OnUI(Function() CType(frm.grdCharges.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("ChargeCode").ToString & "|" & r("ChargeDescription").ToString & "|" & r("ChargeUnits").ToString & "|" & CDec(r("ChargeAmount")).ToString).ToArray))
             Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CreateNewLoadMakesTheQuoteALoadWhoseOrderHoldsItsItemsAndCharge()
+        Dim intLoadID As Integer = LoadFromQuote("Q-LOAD")
+        Dim strMessages As String() = ClientSession.Messages.ToArray
+        Dim frm As frmLoad = LoadTests.OpenLoad(intLoadID)
+        Dim strPickups As String() = Nothing
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmPODs As frmLoadPODs = TryCast(dlg, frmLoadPODs)
+                                     If frmPODs Is Nothing Then Return False
+                                     strPickups = {"StopSequence", "StopName", "StopCity", "OrderNumber"}.Select(Function(c) String.Join(",", LoadTests.Column(frmPODs.tflvwPickups, c))).ToArray
+                                     LoadTests.Click(frmPODs.lnkCancel)
+                                     Return True
+                                 End Function
+        Try
+            Assert.Empty(strMessages)
+            Assert.Equal({"Q-LOAD"}, LoadTests.Column(frm.tflvwOrders, "OrderNumber"))
+            Assert.Equal({"Steel coils|2|1500|No", "Paint drums|3|600|Yes"}, ClientSession.OnUI(Function() OrderTests.ItemText(frm.LoadObject.LoadDataSet.Tables("LoadOrderItems").Select("", "ItemSequence"))))
+            Assert.Equal({850D}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("LoadInvoiceType = 'Charge'").Select(Function(r) CDec(r("LoadInvoiceAmount"))).ToArray))
+            ' Pickup/POD Info lists the pickup with its stop and order.
+            ClientSession.OnUI(Sub() LoadTests.Click(frm.lnkPOD))
+            Assert.Equal({"1", "Acme Manufacturing", "Chicago", "Q-LOAD"}, strPickups)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CancelThisLoadCancelsALoadMadeFromAQuoteAndItsOpenFreightBill()
+        Dim intLoadID As Integer = LoadFromQuote("Q-CANCEL")
+        Dim frm As frmLoad = LoadTests.OpenLoad(intLoadID)
+        ClientSession.OnUI(Sub()
+                               AnswerMessage(frm, "Update status of all open freight bills on this load?", "Yes")
+                               LoadTests.Click(frm.lnkToggleLoadCanceled)
+                           End Sub)
+        Try
+            Assert.Equal("Re-open This Load", ClientSession.OnUI(Function() frm.lnkToggleLoadCanceled.Text))
+            Assert.Equal(CInt(BridaLin.clsTFEnums.LoadStatusID.Canceled), ClientSession.OnUI(Function() CInt(frm.LoadObject.LoadDataRow("LoadStatusID"))))
+            Assert.Equal({"Charge|Canceled", "Cost|Canceled"}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("", "LoadInvoiceType").Select(Function(r) r("LoadInvoiceType").ToString & "|" & r("InvoiceStatus").ToString).ToArray))
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try

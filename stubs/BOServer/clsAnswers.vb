@@ -68,6 +68,8 @@ Partial Public Class clsAnswers
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
+            Case "ILoads.GetLoad" : Return LoadWithStopOrders(objMethod, objArgs)
+            Case "ILoads.ToggleLoadCanceled" : Return ToggleLoadCanceled(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs

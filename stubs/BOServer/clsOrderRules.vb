@@ -21,4 +21,46 @@ Partial Public Class clsAnswers
         Return objDS
     End Function
 
+    ''' <summary>
+    ''' ILoads.GetLoad: the load as its map line gives it, each stop order with its stop's StopSequence,
+    ''' StopName and StopCity and its order's OrderNumber (the Pickup/POD Info lists show them).
+    ''' </summary>
+    Private Function LoadWithStopOrders(ByVal objMethod As Reflection.MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objPlan As clsPlan = PlanOf(objMethod)
+        Dim objDS As DataSet = Query(objPlan, objArgs, False)
+        For Each objRow As DataRow In objDS.Tables("LoadStopOrders").Rows
+            Dim objStop As DataRow = objDS.Tables("LoadStops").Select("LoadStopID = " & CInt(If(IsDBNull(objRow("LoadStopID")), 0, objRow("LoadStopID")))).FirstOrDefault
+            Dim objOrder As DataRow = objDS.Tables("LoadOrders").Select("LoadOrderID = " & CInt(If(IsDBNull(objRow("LoadOrderID")), 0, objRow("LoadOrderID")))).FirstOrDefault
+            If objStop IsNot Nothing Then
+                For Each strColumn As String In {"StopSequence", "StopName", "StopCity"}
+                    objRow(strColumn) = objStop(strColumn)
+                Next
+            End If
+            If objOrder IsNot Nothing Then objRow("OrderNumber") = objOrder("OrderNumber")
+        Next
+        objDS.AcceptChanges()
+        Return Shape(objMethod, objPlan, objDS)
+    End Function
+
+    ''' <summary>
+    ''' ILoads.ToggleLoadCanceled: cancels the load (LoadStatusID Canceled), or re-opens a canceled one as
+    ''' Available; with bToggleLoadInvoicesCanceled its open freight bills become Canceled (re-opened:
+    ''' its canceled ones Open). True when the load was found.
+    ''' </summary>
+    Private Function ToggleLoadCanceled(ByVal objArgs As List(Of clsArg)) As Boolean
+        Dim objLoad As DataRow = mobjStore.Data.Tables("Loads").Rows.Find(Arg(objArgs, "LoadID"))
+        If objLoad Is Nothing Then Return False
+        Dim bCancel As Boolean = CompareCell(objLoad("LoadStatusID"), BridaLin.clsTFEnums.LoadStatusID.Canceled, GetType(Integer)) <> 0
+        Dim intStatus As Integer = If(bCancel, BridaLin.clsTFEnums.LoadStatusID.Canceled, BridaLin.clsTFEnums.LoadStatusID.Available)
+        SetValue(objLoad, "LoadStatusID", intStatus)
+        SetValue(objLoad, "LoadStatusDescription", mobjStore.Data.Tables("LoadStatuses").Rows.Find(intStatus)("LoadStatusDescription"))
+        If CBool(If(Arg(objArgs, "ToggleLoadInvoicesCanceled"), False)) Then
+            For Each objBill As DataRow In mobjStore.Data.Tables("LoadInvoices").Select("LoadID = " & CInt(objLoad("LoadID")) & " AND InvoiceStatus = '" & If(bCancel, "Open", "Canceled") & "'")
+                objBill("InvoiceStatus") = If(bCancel, "Canceled", "Open")
+            Next
+        End If
+        mobjStore.Persist()
+        Return True
+    End Function
+
 End Class
