@@ -3,7 +3,7 @@ Imports PRILAVEX
 
 ''' <summary>
 ''' Orders as the main window opens them: a new order with its items saved through File.Save, the order search,
-''' the unrouted orders and the import window, File.Undo and File.Delete of an order.
+''' the unrouted orders and the import of a load by a user of company 4, File.Undo and File.Delete of an order.
 ''' </summary>
 <Collection("Client")>
 Public Class OrderTests
@@ -119,7 +119,8 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub ManageOrdersImportAsksForALoadAndFindsNoneOfAnotherSubscriber()
+    Public Sub ManageOrdersImportTurnsTheSeededLoadOfCompany24IntoALoadOfTheCompany4User()
+        ClientSession.Start()
         Dim strShown As New List(Of String)
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmImport As frmLoadOrderImport = TryCast(dlg, frmLoadOrderImport)
@@ -128,15 +129,32 @@ Public Class OrderTests
                                      ' Clicked after this check returns, so that the message boxes they show are closed meanwhile.
                                      frmImport.BeginInvoke(New MethodInvoker(Sub()
                                                                                  LoadTests.Click(frmImport.lnkImportLoad)
-                                                                                 frmImport.tfdecLoadID.Value = 1
+                                                                                 frmImport.tfdecLoadID.Value = 24001
                                                                                  LoadTests.Click(frmImport.lnkImportLoad)
-                                                                                 frmImport.Close()
+                                                                                 If Not frmImport.IsDisposed Then frmImport.Close()
                                                                              End Sub))
                                      Return True
                                  End Function
-        ClientSession.RunFunction("Manage.Orders.Import")
-        Assert.Equal({"Import Data"}, strShown)
-        Assert.Equal({"Please enter a load id.", "Specified Load ID was not found in subscriber's database."}, ClientSession.Messages)
+        Dim frm As frmLoad = Nothing
+        Try
+            ' The import is offered to users of company 4 only.
+            Assert.True(ClientSession.Login("importer", "import"), String.Join(vbLf, ClientSession.Messages))
+            Assert.True(ClientSession.OnUI(Function()
+                                               basMain.pobjUser.UpdateUserMenus()
+                                               Return basMain.pfrmMDIMain.IsApplicationFunctionEnabled("Manage.Orders.Import")
+                                           End Function))
+            frm = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.RunFunction("Manage.Orders.Import"))
+            Assert.Equal({"Import Data"}, strShown)
+            Assert.Equal({"Please enter a load id.", "Import Successful"}, ClientSession.Messages)
+            ' The closed carrier bill comes over open with its carrier mapped and without its fuel charge, and is billed on to CNT with it.
+            Assert.Equal({"Toledo", "Detroit"}, LoadTests.Column(frm.tflvwStops, "StopCity"))
+            Assert.Equal({"Charge|Open|CNT|1250", "Cost|Open|31|1100"}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("", "LoadInvoiceType").Select(Function(r) r("LoadInvoiceType").ToString & "|" & r("InvoiceStatus").ToString & "|" & If(r("LoadInvoiceType").ToString = "Cost", r("AgentContactID").ToString, r("BillToContactCode").ToString) & "|" & CDec(r("LoadInvoiceAmount")).ToString).ToArray))
+            Assert.Equal("Imported from Subscriber 30, Load 24001", ClientSession.OnUI(Function() frm.txtWorkflowStatusNotes.Text))
+        Finally
+            If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
+            Assert.True(ClientSession.Login("admin", "admin"))
+            ClientSession.OnUI(Sub() basMain.pobjUser.UpdateUserMenus())
+        End Try
     End Sub
 
     <Fact>

@@ -696,9 +696,12 @@ Partial Public Class clsAnswers
         Next
         Dim objTables As List(Of DataTable) = objDS.Tables.Cast(Of DataTable).Where(Function(t) Not objPlan.Mapped OrElse objPlan.Tables.Any(Function(p) p.TableName = t.TableName)).ToList
         For Each objTable As DataTable In objTables
+            Dim objNewID As DataColumn = If(mobjStore.Data.Tables.Contains(objTable.TableName), clsStore.IDColumn(mobjStore.Data.Tables(objTable.TableName)), Nothing)
             For Each objArg As clsArg In objArgs.Where(Function(a) IsScalar(a.Value) AndAlso Not IsEmpty(a.Value) AndAlso Not String.Equals(a.Name, "UserName", StringComparison.OrdinalIgnoreCase) AndAlso objTable.Columns.Contains(a.Name))
                 For Each objRow As DataRow In objTable.Rows
-                    If objRow.RowState <> DataRowState.Deleted AndAlso IsDBNull(objRow(objArg.Name)) Then SetValue(objRow, objArg.Name, objArg.Value)
+                    ' A new row is stored under the calling company and subscriber.
+                    Dim bNew As Boolean = objNewID IsNot Nothing AndAlso objTable.Columns.Contains(objNewID.ColumnName) AndAlso (objArg.Name = "CompanyID" OrElse objArg.Name = "SubscriberID") AndAlso objRow.RowState <> DataRowState.Deleted AndAlso (IsNewID(objRow(objNewID.ColumnName)) OrElse objNewID.Table.Rows.Find(objRow(objNewID.ColumnName)) Is Nothing)
+                    If objRow.RowState <> DataRowState.Deleted AndAlso (IsDBNull(objRow(objArg.Name)) OrElse bNew) Then SetValue(objRow, objArg.Name, objArg.Value)
                 Next
             Next
         Next
