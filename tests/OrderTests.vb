@@ -2,13 +2,13 @@ Imports System.Windows.Forms
 Imports PRILAVEX
 
 ''' <summary>
-''' Orders as the main window opens them: a new order saved through File.Save, the order search,
-''' the unrouted orders and the import window, File.Undo and File.Delete of an order.
+''' Orders as the main window opens them: a new order with its items saved through File.Save, the order search,
+''' the unrouted orders and the import of a load by a user of company 4, File.Undo and File.Delete of an order.
 ''' </summary>
 <Collection("Client")>
 Public Class OrderTests
 
-    ''' <summary>A new order of the seed contact ACME with its pickup and delivery, saved through File.Save; its ID.</summary>
+    ''' <summary>A new order of the seed contact ACME with its pickup and delivery and two items (the second hazardous), saved through File.Save; its ID.</summary>
     Friend Shared Function NewOrder(ByVal strOrderNumber As String) As Integer
         Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
         Try
@@ -17,6 +17,7 @@ Public Class OrderTests
                                    LoadTests.Leave(frm.txtOrderContactCode)
                                    frm.txtOrderNumber.Text = strOrderNumber
                                    frm.cboEquipmentType.SelectedIndex = 0
+                                   AddItems(frm.dgvItems)
                                End Sub)
             For Each strPrefix As String In {"Pickup", "Dropoff"}
                 ClientSession.OnDialog = Function(dlg)
@@ -37,6 +38,25 @@ Public Class OrderTests
         End Try
     End Function
 
+    ''' <summary>Two items (the second hazardous) as rows typed into an items grid.</summary>
+    Friend Shared Sub AddItems(ByVal dgv As DataGridView)
+        Dim objItems As DataTable = CType(dgv.DataSource, DataView).Table
+        For Each objItem As Object() In {New Object() {"Steel coils", 2, 4, 1500D, "No"}, New Object() {"Paint drums", 3, 12, 600D, "Yes"}}
+            Dim drItem As DataRow = objItems.NewRow
+            drItem("ItemDescription") = objItem(0)
+            drItem("Pallets") = objItem(1)
+            drItem("Pieces") = objItem(2)
+            drItem("ActualWeight") = objItem(3)
+            drItem("IsHazMatYesNo") = objItem(4)
+            objItems.Rows.Add(drItem)
+        Next
+    End Sub
+
+    ''' <summary>Item rows (of a table or a grid's view) as description|pallets|weight|hazardous.</summary>
+    Friend Shared Function ItemText(ByVal objRows As IEnumerable) As String()
+        Return objRows.Cast(Of Object).Select(Function(r) r("ItemDescription").ToString & "|" & r("Pallets").ToString & "|" & CDec(r("ActualWeight")).ToString & "|" & r("IsHazMatYesNo").ToString).ToArray
+    End Function
+
     ''' <summary>Opens an order the way the order search does.</summary>
     Private Shared Function OpenOrder(ByVal intLoadOrderID As Integer) As frmLoadOrder
         Return ClientSession.OnUI(Function()
@@ -49,7 +69,7 @@ Public Class OrderTests
     End Function
 
     <Fact>
-    Public Sub ManageOrdersNewSavesTheOrderThroughFileSaveAndItComesBackOnReopening()
+    Public Sub ManageOrdersNewSavesTheOrderWithItsItemsThroughFileSaveAndItComesBackOnReopening()
         Dim intLoadOrderID As Integer = NewOrder("ORD-NEW")
         Dim strSaveMessages As String() = ClientSession.Messages.ToArray
         Dim frm As frmLoadOrder = OpenOrder(intLoadOrderID)
@@ -60,6 +80,7 @@ Public Class OrderTests
             Assert.Equal("ACME", ClientSession.OnUI(Function() frm.txtOrderContactCode.Text))
             Assert.StartsWith("Pickup Dock" & vbCrLf, ClientSession.OnUI(Function() frm.txtPickupRequestedAddress.Text))
             Assert.Contains("San Antonio, TX", ClientSession.OnUI(Function() frm.txtDropoffRequestedAddress.Text))
+            Assert.Equal({"Steel coils|2|1500|No", "Paint drums|3|600|Yes"}, ClientSession.OnUI(Function() ItemText(CType(frm.dgvItems.DataSource, DataView))))
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try
@@ -98,7 +119,8 @@ Public Class OrderTests
     End Sub
 
     <Fact>
-    Public Sub ManageOrdersImportAsksForALoadAndFindsNoneOfAnotherSubscriber()
+    Public Sub ManageOrdersImportTurnsTheSeededLoadOfCompany24IntoALoadOfTheCompany4User()
+        ClientSession.Start()
         Dim strShown As New List(Of String)
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmImport As frmLoadOrderImport = TryCast(dlg, frmLoadOrderImport)
@@ -107,15 +129,32 @@ Public Class OrderTests
                                      ' Clicked after this check returns, so that the message boxes they show are closed meanwhile.
                                      frmImport.BeginInvoke(New MethodInvoker(Sub()
                                                                                  LoadTests.Click(frmImport.lnkImportLoad)
-                                                                                 frmImport.tfdecLoadID.Value = 1
+                                                                                 frmImport.tfdecLoadID.Value = 24001
                                                                                  LoadTests.Click(frmImport.lnkImportLoad)
-                                                                                 frmImport.Close()
+                                                                                 If Not frmImport.IsDisposed Then frmImport.Close()
                                                                              End Sub))
                                      Return True
                                  End Function
-        ClientSession.RunFunction("Manage.Orders.Import")
-        Assert.Equal({"Import Data"}, strShown)
-        Assert.Equal({"Please enter a load id.", "Specified Load ID was not found in subscriber's database."}, ClientSession.Messages)
+        Dim frm As frmLoad = Nothing
+        Try
+            ' The import is offered to users of company 4 only.
+            Assert.True(ClientSession.Login("importer", "import"), String.Join(vbLf, ClientSession.Messages))
+            Assert.True(ClientSession.OnUI(Function()
+                                               basMain.pobjUser.UpdateUserMenus()
+                                               Return basMain.pfrmMDIMain.IsApplicationFunctionEnabled("Manage.Orders.Import")
+                                           End Function))
+            frm = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.RunFunction("Manage.Orders.Import"))
+            Assert.Equal({"Import Data"}, strShown)
+            Assert.Equal({"Please enter a load id.", "Import Successful"}, ClientSession.Messages)
+            ' The closed carrier bill comes over open with its carrier mapped and without its fuel charge, and is billed on to CNT with it.
+            Assert.Equal({"Toledo", "Detroit"}, LoadTests.Column(frm.tflvwStops, "StopCity"))
+            Assert.Equal({"Charge|Open|CNT|1250", "Cost|Open|31|1100"}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("", "LoadInvoiceType").Select(Function(r) r("LoadInvoiceType").ToString & "|" & r("InvoiceStatus").ToString & "|" & If(r("LoadInvoiceType").ToString = "Cost", r("AgentContactID").ToString, r("BillToContactCode").ToString) & "|" & CDec(r("LoadInvoiceAmount")).ToString).ToArray))
+            Assert.Equal("Imported from Subscriber 30, Load 24001", ClientSession.OnUI(Function() frm.txtWorkflowStatusNotes.Text))
+        Finally
+            If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
+            Assert.True(ClientSession.Login("admin", "admin"))
+            ClientSession.OnUI(Sub() basMain.pobjUser.UpdateUserMenus())
+        End Try
     End Sub
 
     <Fact>
