@@ -74,17 +74,6 @@ Public Class QuoteTests
 
     ''' <summary>Clicks the button strButton of the message box strText that frm's next action shows, as the user
     ''' answers it (the session closes other message boxes unanswered). Call on the UI thread before that action.</summary>
-    Private Shared Sub AnswerMessage(ByVal frm As Form, ByVal strText As String, ByVal strButton As String)
-        frm.BeginInvoke(New MethodInvoker(Sub()
-                                              Dim frmBox As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm" AndAlso CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)) = strText)
-                                              If frmBox Is Nothing Then
-                                                  AnswerMessage(frm, strText, strButton)
-                                              Else
-                                                  frmBox.Controls.OfType(Of Button).First(Function(b) b.Text.Replace("&", "") = strButton).PerformClick()
-                                              End If
-                                          End Sub))
-    End Sub
-
     <Fact>
     Public Sub ManageQuotesNewSavesTheQuoteWithItsItemsAndChargeThroughFileSaveAndItComesBackOnReopening()
         Dim intQuoteID As Integer = NewQuote("Q-NEW")
@@ -135,10 +124,8 @@ Public Class QuoteTests
     Public Sub CancelThisLoadCancelsALoadMadeFromAQuoteAndItsOpenFreightBill()
         Dim intLoadID As Integer = LoadFromQuote("Q-CANCEL")
         Dim frm As frmLoad = LoadTests.OpenLoad(intLoadID)
-        ClientSession.OnUI(Sub()
-                               AnswerMessage(frm, "Update status of all open freight bills on this load?", "Yes")
-                               LoadTests.Click(frm.lnkToggleLoadCanceled)
-                           End Sub)
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnUI(Sub() LoadTests.Click(frm.lnkToggleLoadCanceled))
         Try
             Assert.Equal("Re-open This Load", ClientSession.OnUI(Function() frm.lnkToggleLoadCanceled.Text))
             Assert.Equal(CInt(BridaLin.clsTFEnums.LoadStatusID.Canceled), ClientSession.OnUI(Function() CInt(frm.LoadObject.LoadDataRow("LoadStatusID"))))

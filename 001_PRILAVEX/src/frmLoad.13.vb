@@ -95,14 +95,6 @@ Partial Public Class frmLoad
         End Try
     End Sub
 
-    Private Sub lnkToggleLoadCanceled_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkToggleLoadCanceled.LinkClicked
-        Try
-            ToggleLoadCanceled()
-        Catch exGeneral As Exception
-            basErrorHandler.ShowErrorMsg(exGeneral, False)
-        End Try
-    End Sub
-
     Private Sub lnkAssign_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkAssign.LinkClicked
         Dim strResult As String
         Dim strUserName As String
