@@ -67,6 +67,8 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
+            Case "ILoads.SaveLoad" : Return SaveLoadRule(objMethod, objArgs)
+            Case "ILoads.DispatchLoadStop", "ILoads.UndispatchLoadStop", "ILoads.UpdateLoadStatus" : Return LoadStatusRule(objMethod, objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
