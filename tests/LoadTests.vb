@@ -68,31 +68,130 @@ Public Class LoadTests
                                   End Function)
     End Function
 
-    ''' <summary>Sets a load's status through the load object, as the dispatch board's quick edits save a load.</summary>
+    ''' <summary>
+    ''' Answers the next dialog of type T as the user does: fills it, then clicks its OK link; a dialog
+    ''' that refuses the OK is closed, so that the test fails on what it shows instead of hanging.
+    ''' </summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal objFill As Action(Of T), ByVal objOk As Func(Of T, LinkLabel))
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmDialog As T = TryCast(dlg, T)
+                                     If frmDialog Is Nothing Then Return False
+                                     ' Run after this check returns, so that the message boxes it shows are closed meanwhile.
+                                     frmDialog.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Try
+                                                                                     objFill(frmDialog)
+                                                                                     Click(objOk(frmDialog))
+                                                                                 Catch ex As Exception
+                                                                                     ClientSession.Messages.Add(ex.Message)
+                                                                                 Finally
+                                                                                     If frmDialog.DialogResult = DialogResult.None Then frmDialog.DialogResult = DialogResult.Cancel
+                                                                                 End Try
+                                                                             End Sub))
+                                     Return True
+                                 End Function
+    End Sub
+
+    ''' <summary>On the load screen: a new order of ACME on the pickup stop, with an item of 2 pallets
+    ''' and 1200 lbs, which the drop-off stop then takes too.</summary>
+    Private Shared Sub AddOrderToStops(ByVal frm As frmLoad, ByVal strOrderNumber As String)
+        ClientSession.OnUI(Sub() frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag)))
+        AnswerDialog(Of frmLoadOrder)(Sub(frmOrder)
+                                          frmOrder.txtOrderContactCode.Text = "ACME"
+                                          Leave(frmOrder.txtOrderContactCode)
+                                          frmOrder.txtOrderNumber.Text = strOrderNumber
+                                          frmOrder.cboEquipmentType.SelectedIndex = 0
+                                          Dim drvItem As DataRowView = CType(frmOrder.dgvItems.DataSource, DataView).AddNew()
+                                          drvItem("ItemDescription") = "Steel coils"
+                                          drvItem("Pallets") = 2
+                                          drvItem("ActualWeight") = 1200
+                                          drvItem.EndEdit()
+                                      End Sub, Function(frmOrder) frmOrder.lnkOk)
+        ClientSession.OnUI(Sub() Click(frm.lnkLoadStopOrdersAddNew))
+        ClientSession.OnUI(Sub() frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(1).Tag)))
+        AnswerDialog(Of frmLoadOrders)(Sub(frmOrders) frmOrders.tflvwLoadOrders.PickItem(0), Function(frmOrders) frmOrders.lnkOk)
+        ClientSession.OnUI(Sub() Click(frm.lnkLoadStopOrdersAdd))
+    End Sub
+
+    ''' <summary>On the load screen: the carrier of the code on the first stop (its carrier box).</summary>
+    Private Shared Sub SetStopCarrier(ByVal frm As frmLoad, ByVal strCode As String)
+        ClientSession.OnUI(Sub()
+                               frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
+                               frm.txtStopAgentCode.Text = strCode
+                               Leave(frm.txtStopAgentCode)
+                           End Sub)
+    End Sub
+
+    ''' <summary>On the load screen: File.Save with the load's window active.</summary>
+    Private Shared Sub SaveLoad(ByVal frm As frmLoad)
+        ClientSession.OnUI(Sub() frm.Activate())
+        ClientSession.RunFunction("File.Save")
+    End Sub
+
+    ''' <summary>On the load screen: Add Cost, the freight bill of the stops' carrier, then File.Save.</summary>
+    Private Shared Sub AddCost(ByVal frm As frmLoad)
+        AnswerDialog(Of frmLoadInvoice)(Sub(frmBill)
+                                        End Sub, Function(frmBill) frmBill.lnkOk)
+        ClientSession.OnUI(Sub() Click(frm.lnkAddCost))
+        SaveLoad(frm)
+    End Sub
+
+    ''' <summary>Takes a saved load to Assigned, or on to Dispatched, the way the user does on the
+    ''' load screen: a carrier on a stop and its freight bill, then Dispatch.</summary>
     Private Shared Sub SetLoadStatus(ByVal intLoadID As Integer, ByVal intStatus As clsTFEnums.LoadStatusID)
-        ClientSession.OnUI(Sub()
-                               Dim objLoad As New clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
-                               objLoad.LoadID = intLoadID
-                               objLoad.LoadDataRow("LoadStatusID") = intStatus
-                               objLoad.SaveLoad(True, True, True, "", "", True)
-                           End Sub)
-    End Sub
-
-    ''' <summary>Holds a load with a reason through the load screen's workflow menu.</summary>
-    Private Shared Sub HoldLoad(ByVal intLoadID As Integer, ByVal strReason As String)
         Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            SetStopCarrier(frm, "FASTCAR")
+            AddCost(frm)
+            If intStatus = clsTFEnums.LoadStatusID.Dispatched Then Dispatch(frm)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    ''' <summary>On the load screen: Dispatch, answering its dispatch event (now, first stop).</summary>
+    Private Shared Sub Dispatch(ByVal frm As frmLoad)
+        AnswerDialog(Of frmLoadEvent)(Sub(frmEvent) frmEvent.txtComments.Text = "Driver on the way", Function(frmEvent) frmEvent.lnkOk)
+        ClientSession.OnUI(Sub() Click(frm.lnkDispatch))
+    End Sub
+
+    ''' <summary>On the load screen: the workflow menu's item of that caption, with the notes given.</summary>
+    Private Shared Sub ChangeWorkflowStatus(ByVal frm As frmLoad, ByVal strMenu As String, ByVal strNotes As String)
         ClientSession.OnUI(Sub()
-                               frm.txtWorkflowStatusNotes.Text = strReason
-                               frm.lnkUpdateWorkflowStatus.ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = "Move to Hold").PerformClick()
-                               frm.Close()
+                               frm.txtWorkflowStatusNotes.Text = strNotes
+                               frm.lnkUpdateWorkflowStatus.ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = strMenu).PerformClick()
                            End Sub)
     End Sub
 
-    ''' <summary>The loads a tracking function lists, and their notes column.</summary>
-    Private Shared Function Tracked(ByVal strFunction As String, Optional ByRef strNotes As String() = Nothing) As Integer()
+    ''' <summary>On the load screen: Pickup/POD Info, the pickup time (intTab 0) or proof of delivery
+    ''' (intTab 1) of the first order set to now, then File.Save.</summary>
+    Private Shared Sub RecordPickupOrDelivery(ByVal frm As frmLoad, ByVal intTab As Integer)
+        AnswerDialog(Of frmLoadPODs)(Sub(frmPODs)
+                                         frmPODs.tabMain.SelectedIndex = intTab
+                                         Click(If(intTab = 0, frmPODs.lnkPickupNow, frmPODs.lnkPODNow))
+                                         Click(frmPODs.lnkUpdate)
+                                     End Sub, Function(frmPODs) frmPODs.lnkOk)
+        ClientSession.OnUI(Sub() Click(frm.lnkPOD))
+        SaveLoad(frm)
+    End Sub
+
+    ''' <summary>The row a tracking function lists for the load (its columns' values as text), Nothing when it does not list it.</summary>
+    Private Shared Function TrackedRow(ByVal strFunction As String, ByVal intLoadID As Integer) As Dictionary(Of String, String)
         Dim frm As frmLoadTracking = CType(ClientSession.RunFunction(strFunction), frmLoadTracking)
         Try
-            strNotes = Column(frm.tflvwLoads, "WorkflowStatusNotes")
+            Return ClientSession.OnUI(Function()
+                                          Dim drLoad As DataRow = frm.tflvwLoads.GetItem(CStr(intLoadID))
+                                          Return If(drLoad Is Nothing, Nothing, drLoad.Table.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) drLoad(c).ToString))
+                                      End Function)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Function
+
+    ''' <summary>The loads a tracking function lists.</summary>
+    Private Shared Function Tracked(ByVal strFunction As String) As Integer()
+        Dim frm As frmLoadTracking = CType(ClientSession.RunFunction(strFunction), frmLoadTracking)
+        Try
             Return Column(frm.tflvwLoads, "LoadID").Select(Function(s) CInt(s)).ToArray
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -199,8 +298,12 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsSearchFindsASavedLoadAndOpensIt()
+    Public Sub ManageLoadsSearchShowsASavedLoadWithItsSummaryAndOpensIt()
         Dim intLoadID As Integer = NewLoad("Waco")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        AddOrderToStops(frm, "SRCH-1")
+        SaveLoad(frm)
+        ClientSession.OnUI(Sub() frm.Close())
         Dim frmSearch As frmLoadSearch = CType(ClientSession.RunFunction("Manage.Loads.Search"), frmLoadSearch)
         Try
             ClientSession.OnUI(Sub()
@@ -208,11 +311,15 @@ Public Class LoadTests
                                    frmSearch.tabMain.SelectedIndex = 1
                                End Sub)
             Assert.Equal({CStr(intLoadID)}, Column(frmSearch.tflvwLoads, "LoadID"))
-            Dim frm As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
+            Dim drLoad As DataRow = ClientSession.OnUI(Function() frmSearch.tflvwLoads.GetItem(CStr(intLoadID)))
+            Assert.Equal({"Available", "Waco, TX", CStr(basMain.ConvertDateToInteger(Today)), "Houston, TX", "2", "1200", "Acme Manufacturing", "SRCH-1", "admin"},
+                         {"LoadStatusDescription", "FirstStop", "FirstPickupDateInt", "LastStop", "NumberOfStops", "TotalActualWeight", "FirstBillToContactName", "FirstOrderNumber", "CreatedUserName"}.Select(Function(c) drLoad(c).ToString))
+            frm = ClientSession.Opened(Of frmLoad)(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
             Assert.Equal(intLoadID, ClientSession.OnUI(Function() frm.LoadID))
             ClientSession.OnUI(Sub() frm.Close())
             Assert.Empty(ClientSession.Messages)
         Finally
+            ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frmSearch.Close())
         End Try
     End Sub
@@ -302,60 +409,46 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageTrackAvailableListsANewLoad()
+    Public Sub ManageTrackListsALoadInEachStateOfItsLifeCycleWithItsSummary()
         Dim intLoadID As Integer = NewLoad("Abilene")
-        Assert.Contains(intLoadID, Tracked("Manage.Track.Available"))
-    End Sub
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            AddOrderToStops(frm, "TRK-1")
+            SetStopCarrier(frm, "FASTCAR")
+            SaveLoad(frm)
+            Assert.Empty(ClientSession.Messages)
+            ' A carrier on a stop without its freight bill leaves the load available.
+            Dim objRow As Dictionary(Of String, String) = TrackedRow("Manage.Track.Available", intLoadID)
+            Assert.Equal({"Shipper", "Abilene, TX", "Consignee", "Houston, TX", "2", "1200", "TRK-1", "ACME", "admin"},
+                         {"OriginName", "Origin", "DestinationName", "Destination", "NumberOfStops", "TotalActualWeight", "FirstOrderNumberWithStatus", "FirstOrderContactCode", "CreatedUserName"}.Select(Function(c) objRow(c)))
+            Assert.Equal(Today, CDate(objRow("CreatedDate")).Date)
 
-    <Fact>
-    Public Sub ManageTrackAssignedListsAnAssignedLoadOnly()
-        Dim intAssigned As Integer = NewLoad("Amarillo")
-        Dim intAvailable As Integer = NewLoad("Amarillo")
-        SetLoadStatus(intAssigned, clsTFEnums.LoadStatusID.Assigned)
-        Dim intListed As Integer() = Tracked("Manage.Track.Assigned")
-        Assert.Contains(intAssigned, intListed)
-        Assert.DoesNotContain(intAvailable, intListed)
-    End Sub
+            AddCost(frm)
+            Assert.Equal("Fast Carriers Inc.", TrackedRow("Manage.Track.Assigned", intLoadID)("FirstCarrierDriverContact"))
+            Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
 
-    <Fact>
-    Public Sub ManageTrackDispatchedListsADispatchedLoadButNotAHeldOne()
-        Dim intDispatched As Integer = NewLoad("Beaumont")
-        Dim intHeld As Integer = NewLoad("Beaumont")
-        SetLoadStatus(intDispatched, clsTFEnums.LoadStatusID.Dispatched)
-        SetLoadStatus(intHeld, clsTFEnums.LoadStatusID.Dispatched)
-        HoldLoad(intHeld, "Waiting for paperwork")
-        Dim intListed As Integer() = Tracked("Manage.Track.Dispatched")
-        Assert.Contains(intDispatched, intListed)
-        Assert.DoesNotContain(intHeld, intListed)
-    End Sub
+            Dispatch(frm)
+            Assert.NotNull(TrackedRow("Manage.Track.Dispatched", intLoadID))
+            Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Assigned"))
 
-    <Fact>
-    Public Sub ManageTrackInTransitListsALoadInTransit()
-        Dim intLoadID As Integer = NewLoad("Laredo")
-        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.InTransit)
-        Assert.Contains(intLoadID, Tracked("Manage.Track.InTransit"))
-        Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
-    End Sub
+            ChangeWorkflowStatus(frm, "Move to Hold", "Waiting for paperwork")
+            Assert.Equal("Waiting for paperwork", TrackedRow("Manage.Track.OnHold", intLoadID)("WorkflowStatusNotes"))
+            Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Dispatched"))
+            ChangeWorkflowStatus(frm, "Clear Status", "")
 
-    <Fact>
-    Public Sub ManageTrackDeliveredListsADeliveredLoad()
-        Dim intLoadID As Integer = NewLoad("Odessa")
-        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.Delivered)
-        Assert.Contains(intLoadID, Tracked("Manage.Track.Delivered"))
-    End Sub
+            RecordPickupOrDelivery(frm, 0)
+            Assert.NotNull(TrackedRow("Manage.Track.InTransit", intLoadID))
+            Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Dispatched"))
 
-    <Fact>
-    Public Sub ManageTrackOnHoldListsHeldLoadsWithTheirReasonAndNotDispatchedOnes()
-        Dim intHeld As Integer = NewLoad("Killeen")
-        Dim intDispatched As Integer = NewLoad("Killeen")
-        HoldLoad(intHeld, "Customer credit check")
-        SetLoadStatus(intDispatched, clsTFEnums.LoadStatusID.Dispatched)
-        Dim strNotes As String() = Nothing
-        Dim intListed As Integer() = Tracked("Manage.Track.OnHold", strNotes)
-        Assert.Contains(intHeld, intListed)
-        Assert.Equal("Customer credit check", strNotes(Array.IndexOf(intListed, intHeld)))
-        Assert.DoesNotContain(intDispatched, intListed)
-        Assert.Empty(ClientSession.Messages)
+            RecordPickupOrDelivery(frm, 1)
+            Assert.Equal(CStr(basMain.ConvertDateToInteger(Today)), TrackedRow("Manage.Track.Delivered", intLoadID)("DropoffPODDateTimeInt"))
+            Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.InTransit"))
+            Assert.Equal("Delivered", ClientSession.OnUI(Function() frm.txtLoadStatus.Text))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
     End Sub
 
     <Fact>
