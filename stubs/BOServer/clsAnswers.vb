@@ -69,6 +69,7 @@ Partial Public Class clsAnswers
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
             Case "ILoads.SaveLoad" : Return SaveLoadRule(objMethod, objArgs)
             Case "ILoads.DispatchLoadStop", "ILoads.UndispatchLoadStop", "ILoads.UpdateLoadStatus" : Return LoadStatusRule(objMethod, objArgs)
+            Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
