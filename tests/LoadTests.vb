@@ -91,34 +91,48 @@ Public Class LoadTests
                                  End Function
     End Sub
 
+    ''' <summary>Does a step on the load screen and checks the messages it shows.</summary>
+    Private Shared Sub DoStep(ByVal objStep As Action, ByVal ParamArray strMessages() As String)
+        ClientSession.Messages.Clear()
+        ClientSession.OnUI(objStep)
+        Assert.Equal(strMessages, ClientSession.Messages)
+    End Sub
+
     ''' <summary>On the load screen: a new order of ACME on the pickup stop, with an item of 2 pallets
-    ''' and 1200 lbs, which the drop-off stop then takes too.</summary>
+    ''' and 1200 lbs entered in its items grid, which the drop-off stop then takes too.</summary>
     Private Shared Sub AddOrderToStops(ByVal frm As frmLoad, ByVal strOrderNumber As String)
-        ClientSession.OnUI(Sub() frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag)))
         AnswerDialog(Of frmLoadOrder)(Sub(frmOrder)
                                           frmOrder.txtOrderContactCode.Text = "ACME"
                                           Leave(frmOrder.txtOrderContactCode)
                                           frmOrder.txtOrderNumber.Text = strOrderNumber
                                           frmOrder.cboEquipmentType.SelectedIndex = 0
-                                          Dim drvItem As DataRowView = CType(frmOrder.dgvItems.DataSource, DataView).AddNew()
-                                          drvItem("ItemDescription") = "Steel coils"
-                                          drvItem("Pallets") = 2
-                                          drvItem("ActualWeight") = 1200
-                                          drvItem.EndEdit()
+                                          Dim dtItems As DataTable = CType(frmOrder.dgvItems.DataSource, DataView).Table
+                                          Dim drItem As DataRow = dtItems.NewRow
+                                          drItem("ItemDescription") = "Steel coils"
+                                          drItem("Pallets") = 2
+                                          drItem("Pieces") = 10
+                                          drItem("ActualWeight") = 1200
+                                          dtItems.Rows.Add(drItem)
                                       End Sub, Function(frmOrder) frmOrder.lnkOk)
-        ClientSession.OnUI(Sub() Click(frm.lnkLoadStopOrdersAddNew))
-        ClientSession.OnUI(Sub() frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(1).Tag)))
+        DoStep(Sub()
+                   frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
+                   Click(frm.lnkLoadStopOrdersAddNew)
+               End Sub)
         AnswerDialog(Of frmLoadOrders)(Sub(frmOrders) frmOrders.tflvwLoadOrders.PickItem(0), Function(frmOrders) frmOrders.lnkOk)
-        ClientSession.OnUI(Sub() Click(frm.lnkLoadStopOrdersAdd))
+        DoStep(Sub()
+                   frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(1).Tag))
+                   Click(frm.lnkLoadStopOrdersAdd)
+               End Sub)
     End Sub
 
-    ''' <summary>On the load screen: the carrier of the code on the first stop (its carrier box).</summary>
+    ''' <summary>On the load screen: the carrier of the code on the first stop (its carrier box; the
+    ''' other stops are left as they are).</summary>
     Private Shared Sub SetStopCarrier(ByVal frm As frmLoad, ByVal strCode As String)
-        ClientSession.OnUI(Sub()
-                               frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
-                               frm.txtStopAgentCode.Text = strCode
-                               Leave(frm.txtStopAgentCode)
-                           End Sub)
+        DoStep(Sub()
+                   frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
+                   frm.txtStopAgentCode.Text = strCode
+                   Leave(frm.txtStopAgentCode)
+               End Sub, "Update carrier on all stops?")
     End Sub
 
     ''' <summary>On the load screen: File.Save with the load's window active.</summary>
@@ -127,11 +141,22 @@ Public Class LoadTests
         ClientSession.RunFunction("File.Save")
     End Sub
 
-    ''' <summary>On the load screen: Add Cost, the freight bill of the stops' carrier, then File.Save.</summary>
+    ''' <summary>On the load screen's freight bills: Add Cost, the bill of the stops' carrier with a
+    ''' flat freight cost of 850.00, then File.Save.</summary>
     Private Shared Sub AddCost(ByVal frm As frmLoad)
         AnswerDialog(Of frmLoadInvoice)(Sub(frmBill)
+                                            frmBill.cboAgentCode.SelectedIndex = 0
+                                            Dim dtCosts As DataTable = CType(frmBill.grdCharges.DataSource, DataView).Table
+                                            Dim drCost As DataRow = dtCosts.NewRow
+                                            drCost("ChargeCode") = "FRT"
+                                            drCost("ChargeUnits") = "Flat Charge"
+                                            drCost("UnitCharge") = 850D
+                                            dtCosts.Rows.Add(drCost)
                                         End Sub, Function(frmBill) frmBill.lnkOk)
-        ClientSession.OnUI(Sub() Click(frm.lnkAddCost))
+        DoStep(Sub()
+                   frm.tabMain.SelectedTab = frm.pagInvoices
+                   Click(frm.lnkAddCost)
+               End Sub, "This load has 1 stop with Fast Carriers Inc. as the carrier." & vbNewLine & "Would you like to add this stop to this PRO?")
         SaveLoad(frm)
     End Sub
 
@@ -149,29 +174,30 @@ Public Class LoadTests
         End Try
     End Sub
 
-    ''' <summary>On the load screen: Dispatch, answering its dispatch event (now, first stop).</summary>
+    ''' <summary>On the load screen: Dispatch, answering its dispatch event (now, at the first stop).</summary>
     Private Shared Sub Dispatch(ByVal frm As frmLoad)
         AnswerDialog(Of frmLoadEvent)(Sub(frmEvent) frmEvent.txtComments.Text = "Driver on the way", Function(frmEvent) frmEvent.lnkOk)
+        ClientSession.Messages.Clear()
         ClientSession.OnUI(Sub() Click(frm.lnkDispatch))
     End Sub
 
     ''' <summary>On the load screen: the workflow menu's item of that caption, with the notes given.</summary>
     Private Shared Sub ChangeWorkflowStatus(ByVal frm As frmLoad, ByVal strMenu As String, ByVal strNotes As String)
-        ClientSession.OnUI(Sub()
-                               frm.txtWorkflowStatusNotes.Text = strNotes
-                               frm.lnkUpdateWorkflowStatus.ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = strMenu).PerformClick()
-                           End Sub)
+        DoStep(Sub()
+                   frm.txtWorkflowStatusNotes.Text = strNotes
+                   frm.lnkUpdateWorkflowStatus.ContextMenu.MenuItems.Cast(Of MenuItem).First(Function(m) m.Text = strMenu).PerformClick()
+               End Sub)
     End Sub
 
     ''' <summary>On the load screen: Pickup/POD Info, the pickup time (intTab 0) or proof of delivery
-    ''' (intTab 1) of the first order set to now, then File.Save.</summary>
+    ''' (intTab 1) of the order set to now, then File.Save.</summary>
     Private Shared Sub RecordPickupOrDelivery(ByVal frm As frmLoad, ByVal intTab As Integer)
         AnswerDialog(Of frmLoadPODs)(Sub(frmPODs)
                                          frmPODs.tabMain.SelectedIndex = intTab
                                          Click(If(intTab = 0, frmPODs.lnkPickupNow, frmPODs.lnkPODNow))
                                          Click(frmPODs.lnkUpdate)
                                      End Sub, Function(frmPODs) frmPODs.lnkOk)
-        ClientSession.OnUI(Sub() Click(frm.lnkPOD))
+        DoStep(Sub() Click(frm.lnkPOD))
         SaveLoad(frm)
     End Sub
 
@@ -428,6 +454,7 @@ Public Class LoadTests
             Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
 
             Dispatch(frm)
+            Assert.Empty(ClientSession.Messages)
             Assert.NotNull(TrackedRow("Manage.Track.Dispatched", intLoadID))
             Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Assigned"))
 
@@ -441,10 +468,10 @@ Public Class LoadTests
             Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Dispatched"))
 
             RecordPickupOrDelivery(frm, 1)
+            Assert.Empty(ClientSession.Messages)
             Assert.Equal(CStr(basMain.ConvertDateToInteger(Today)), TrackedRow("Manage.Track.Delivered", intLoadID)("DropoffPODDateTimeInt"))
             Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.InTransit"))
             Assert.Equal("Delivered", ClientSession.OnUI(Function() frm.txtLoadStatus.Text))
-            Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frm.Close())
