@@ -53,9 +53,10 @@ Partial Public Class clsAnswers
     ''' A load's status and summary from what it holds. Status (Canceled and Lost/Returned stay):
     ''' Delivered when every drop-off order has its proof of delivery, In Transit once an order is
     ''' picked up, else with a carrier on a stop and a carrier freight bill Dispatched when its last
-    ''' (un)dispatch event is a dispatch, else Assigned, else Available. Summary: first/last stop,
-    ''' origin (first pickup) and destination (last drop-off) with their dates, stops, weight, the
-    ''' first order, item, customer and freight bills.
+    ''' (un)dispatch event is a dispatch, else Assigned, else Available. Summary (the columns the
+    ''' load search and the Track lists show): first/last stop, origin (first pickup) and destination
+    ''' (last drop-off) with their dates, stops, weight, the first order, item, customer, carrier and
+    ''' PRO numbers.
     ''' </summary>
     Private Sub RefreshLoad(ByVal objLoad As DataRow)
         Dim objData As DataSet = mobjStore.Data
@@ -97,27 +98,20 @@ Partial Public Class clsAnswers
         Dim objItem As DataRow = If(objOrder Is Nothing, Nothing, objData.Tables("LoadOrderItems").Select("LoadOrderID = " & CLng(objOrder("LoadOrderID")), "ItemSequence").FirstOrDefault)
         Dim objPODs As DataRow() = StopOrders(If(objLastDrop Is Nothing, New DataRow() {}, {objLastDrop})).Where(HasPOD).ToArray
         Dim objValues As New Dictionary(Of String, Object) From {
-            {"FirstStop", Location(objStops.FirstOrDefault)}, {"LastStop", Location(objStops.LastOrDefault)},
-            {"Origin", Location(objFirstPick)}, {"FirstPickupLocation", Location(objFirstPick)}, {"OriginName", Cell(objFirstPick, "StopName")},
-            {"Destination", Location(objLastDrop)}, {"LastDropoffLocation", Location(objLastDrop)}, {"DestinationName", Cell(objLastDrop, "StopName")},
-            {"FirstPickupDateInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")}, {"FirstPickupDateTimeInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")},
-            {"ScheduledPickupDateTimeBeginInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")}, {"ScheduledPickupDateTimeInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")},
-            {"PickupIsScheduled", Cell(objFirstPick, "PickupOrDropoffIsScheduled")}, {"PickupBOLOrNotificationSent", Cell(objFirstPick, "BOLOrNotificationSent")},
-            {"ScheduledDropoffDateTimeBeginInt", Cell(objLastDrop, "PickupOrDropoffDateTimeBeginInt")}, {"ScheduledDropoffDateTimeInt", Cell(objLastDrop, "PickupOrDropoffDateTimeBeginInt")},
+            {"FirstStop", Location(objStops.FirstOrDefault)}, {"LastStop", Location(objStops.LastOrDefault)}, {"NumberOfStops", objStops.Length},
+            {"Origin", Location(objFirstPick)}, {"OriginName", Cell(objFirstPick, "StopName")}, {"FirstPickupDateInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")},
+            {"ScheduledPickupDateTimeBeginInt", Cell(objFirstPick, "PickupOrDropoffDateTimeBeginInt")}, {"PickupIsScheduled", Cell(objFirstPick, "PickupOrDropoffIsScheduled")},
+            {"PickupBOLOrNotificationSent", Cell(objFirstPick, "BOLOrNotificationSent")},
+            {"Destination", Location(objLastDrop)}, {"DestinationName", Cell(objLastDrop, "StopName")}, {"ScheduledDropoffDateTimeBeginInt", Cell(objLastDrop, "PickupOrDropoffDateTimeBeginInt")},
             {"DropoffPODDateTimeInt", If(objPODs.Length = 0, DBNull.Value, objPODs.Max(Function(r) CInt(r("PODDateTimeInt"))))},
-            {"NumberOfStops", objStops.Length},
             {"TotalActualWeight", objOrders.Sum(Function(r) If(IsDBNull(r("TotalActualWeight")), 0D, CDec(r("TotalActualWeight"))))},
             {"FirstOrderNumber", Cell(objOrder, "OrderNumber")}, {"FirstOrderNumberWithStatus", Cell(objOrder, "OrderNumberWithStatus")},
             {"FirstOrderContactCode", Cell(objOrder, "OrderContactCode")}, {"FirstOrderContactPersonName", Cell(objOrder, "OrderContactPersonName")},
             {"FirstItem", Cell(objItem, "ItemDescription")},
             {"FirstBillToContactName", If(objCharge Is Nothing, Cell(objOrder, "BillToContactName"), objCharge("BillToContactName"))},
-            {"FirstChargeBillToContactCode", Cell(objCharge, "BillToContactCode")}, {"FirstPRONumber", Cell(objCharge, "PRONumber")},
-            {"FirstChargePaymentTermsDescription", Cell(objCharge, "PaymentTerms")},
-            {"BillableMileage", Cell(If(objCharge, objCost), "BillableMileage")},
+            {"FirstPRONumber", Cell(objCharge, "PRONumber")}, {"BillableMileage", Cell(If(objCharge, objCost), "BillableMileage")},
             {"FirstCarrierDriverContact", If(objCost Is Nothing, Cell(objStops.FirstOrDefault(Function(r) r("AgentContactName").ToString <> ""), "AgentContactName"), If(objCost("CarrierName").ToString = "", objCost("AgentContactName"), objCost("CarrierName")))},
-            {"FirstCostAgentContactCode", Cell(objCost, "AgentContactCode")}, {"FirstCostPRONumber", Cell(objCost, "PRONumber")},
             {"FirstCostPRONumberDisplay", If(objCost Is Nothing, DBNull.Value, If(objCost("CarrierTrackingNumber").ToString = "", objCost("PRONumber"), objCost("CarrierTrackingNumber")))},
-            {"FirstCostBillableMileage", Cell(objCost, "BillableMileage")}, {"FirstCostTotalActualWeight", Cell(objCost, "TotalActualWeight")},
             {"ServiceGuideTransitDays", Cell(objCost, "ServiceGuideTransitDays")}}
         For Each objPair As KeyValuePair(Of String, Object) In objValues
             SetValue(objLoad, objPair.Key, objPair.Value)
