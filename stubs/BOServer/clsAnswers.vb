@@ -70,6 +70,8 @@ Partial Public Class clsAnswers
             Case "ILoads.SaveLoad" : Return SaveLoadRule(objMethod, objArgs)
             Case "ILoads.DispatchLoadStop", "ILoads.UndispatchLoadStop", "ILoads.UpdateLoadStatus" : Return LoadStatusRule(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
+            Case "ILoads.GetLoad" : Return LoadWithStopOrders(objMethod, objArgs)
+            Case "ILoads.ToggleLoadCanceled" : Return ToggleLoadCanceled(objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
