@@ -69,18 +69,17 @@ Public Class LoadTests
     End Function
 
     ''' <summary>
-    ''' Answers the next dialog of type T as the user does: fills it, then clicks its OK link; a dialog
-    ''' that refuses the OK is closed, so that the test fails on what it shows instead of hanging.
+    ''' Answers the next dialog of type T as the user does (fills it and clicks OK); a dialog that
+    ''' stays open after the answer is closed, so that the test fails on what it showed instead of hanging.
     ''' </summary>
-    Private Shared Sub AnswerDialog(Of T As Form)(ByVal objFill As Action(Of T), ByVal objOk As Func(Of T, LinkLabel))
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal objAnswer As Action(Of T))
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmDialog As T = TryCast(dlg, T)
                                      If frmDialog Is Nothing Then Return False
                                      ' Run after this check returns, so that the message boxes it shows are closed meanwhile.
                                      frmDialog.BeginInvoke(New MethodInvoker(Sub()
                                                                                  Try
-                                                                                     objFill(frmDialog)
-                                                                                     Click(objOk(frmDialog))
+                                                                                     objAnswer(frmDialog)
                                                                                  Catch ex As Exception
                                                                                      ClientSession.Messages.Add(ex.Message)
                                                                                  Finally
@@ -98,27 +97,25 @@ Public Class LoadTests
         Assert.Equal(strMessages, ClientSession.Messages)
     End Sub
 
-    ''' <summary>On the load screen: a new order of ACME on the pickup stop, with an item of 2 pallets
-    ''' and 1200 lbs entered in its items grid, which the drop-off stop then takes too.</summary>
+    ''' <summary>On the load screen: a new order of ACME on the pickup stop with two items typed into
+    ''' its items grid (OrderTests.AddItems), which the drop-off stop then takes too.</summary>
     Private Shared Sub AddOrderToStops(ByVal frm As frmLoad, ByVal strOrderNumber As String)
         AnswerDialog(Of frmLoadOrder)(Sub(frmOrder)
                                           frmOrder.txtOrderContactCode.Text = "ACME"
                                           Leave(frmOrder.txtOrderContactCode)
                                           frmOrder.txtOrderNumber.Text = strOrderNumber
                                           frmOrder.cboEquipmentType.SelectedIndex = 0
-                                          Dim dtItems As DataTable = CType(frmOrder.dgvItems.DataSource, DataView).Table
-                                          Dim drItem As DataRow = dtItems.NewRow
-                                          drItem("ItemDescription") = "Steel coils"
-                                          drItem("Pallets") = 2
-                                          drItem("Pieces") = 10
-                                          drItem("ActualWeight") = 1200
-                                          dtItems.Rows.Add(drItem)
-                                      End Sub, Function(frmOrder) frmOrder.lnkOk)
+                                          OrderTests.AddItems(frmOrder.dgvItems)
+                                          Click(frmOrder.lnkOk)
+                                      End Sub)
         DoStep(Sub()
                    frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
                    Click(frm.lnkLoadStopOrdersAddNew)
                End Sub)
-        AnswerDialog(Of frmLoadOrders)(Sub(frmOrders) frmOrders.tflvwLoadOrders.PickItem(0), Function(frmOrders) frmOrders.lnkOk)
+        AnswerDialog(Of frmLoadOrders)(Sub(frmOrders)
+                                           frmOrders.tflvwLoadOrders.PickItem(0)
+                                           Click(frmOrders.lnkOk)
+                                       End Sub)
         DoStep(Sub()
                    frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(1).Tag))
                    Click(frm.lnkLoadStopOrdersAdd)
@@ -152,7 +149,8 @@ Public Class LoadTests
                                             drCost("ChargeUnits") = "Flat Charge"
                                             drCost("UnitCharge") = 850D
                                             dtCosts.Rows.Add(drCost)
-                                        End Sub, Function(frmBill) frmBill.lnkOk)
+                                            Click(frmBill.lnkOk)
+                                        End Sub)
         DoStep(Sub()
                    frm.tabMain.SelectedTab = frm.pagInvoices
                    Click(frm.lnkAddCost)
@@ -176,7 +174,10 @@ Public Class LoadTests
 
     ''' <summary>On the load screen: Dispatch, answering its dispatch event (now, at the first stop).</summary>
     Private Shared Sub Dispatch(ByVal frm As frmLoad)
-        AnswerDialog(Of frmLoadEvent)(Sub(frmEvent) frmEvent.txtComments.Text = "Driver on the way", Function(frmEvent) frmEvent.lnkOk)
+        AnswerDialog(Of frmLoadEvent)(Sub(frmEvent)
+                                          frmEvent.txtComments.Text = "Driver on the way"
+                                          Click(frmEvent.lnkOk)
+                                      End Sub)
         ClientSession.Messages.Clear()
         ClientSession.OnUI(Sub() Click(frm.lnkDispatch))
     End Sub
@@ -196,17 +197,18 @@ Public Class LoadTests
                                          frmPODs.tabMain.SelectedIndex = intTab
                                          Click(If(intTab = 0, frmPODs.lnkPickupNow, frmPODs.lnkPODNow))
                                          Click(frmPODs.lnkUpdate)
-                                     End Sub, Function(frmPODs) frmPODs.lnkOk)
+                                         Click(frmPODs.lnkOk)
+                                     End Sub)
         DoStep(Sub() Click(frm.lnkPOD))
         SaveLoad(frm)
     End Sub
 
-    ''' <summary>The row a tracking function lists for the load (its columns' values as text), Nothing when it does not list it.</summary>
-    Private Shared Function TrackedRow(ByVal strFunction As String, ByVal intLoadID As Integer) As Dictionary(Of String, String)
+    ''' <summary>The row a tracking function lists for the load (order) of that ID, its columns' values as text; Nothing when it does not list it.</summary>
+    Private Shared Function TrackedRow(ByVal strFunction As String, ByVal intID As Integer) As Dictionary(Of String, String)
         Dim frm As frmLoadTracking = CType(ClientSession.RunFunction(strFunction), frmLoadTracking)
         Try
             Return ClientSession.OnUI(Function()
-                                          Dim drLoad As DataRow = frm.tflvwLoads.GetItem(CStr(intLoadID))
+                                          Dim drLoad As DataRow = frm.tflvwLoads.GetItem(CStr(intID))
                                           Return If(drLoad Is Nothing, Nothing, drLoad.Table.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) drLoad(c).ToString))
                                       End Function)
         Finally
@@ -338,7 +340,7 @@ Public Class LoadTests
                                End Sub)
             Assert.Equal({CStr(intLoadID)}, Column(frmSearch.tflvwLoads, "LoadID"))
             Dim drLoad As DataRow = ClientSession.OnUI(Function() frmSearch.tflvwLoads.GetItem(CStr(intLoadID)))
-            Assert.Equal({"Available", "Waco, TX", CStr(basMain.ConvertDateToInteger(Today)), "Houston, TX", "2", "1200", "Acme Manufacturing", "SRCH-1", "admin"},
+            Assert.Equal({"Available", "Waco, TX", CStr(basMain.ConvertDateToInteger(Today)), "Houston, TX", "2", "2100", "Acme Manufacturing", "SRCH-1", "admin"},
                          {"LoadStatusDescription", "FirstStop", "FirstPickupDateInt", "LastStop", "NumberOfStops", "TotalActualWeight", "FirstBillToContactName", "FirstOrderNumber", "CreatedUserName"}.Select(Function(c) drLoad(c).ToString))
             frm = ClientSession.Opened(Of frmLoad)(Sub() Activate(frmSearch.tflvwLoads, CStr(intLoadID)))
             Assert.Equal(intLoadID, ClientSession.OnUI(Function() frm.LoadID))
@@ -445,8 +447,8 @@ Public Class LoadTests
             Assert.Empty(ClientSession.Messages)
             ' A carrier on a stop without its freight bill leaves the load available.
             Dim objRow As Dictionary(Of String, String) = TrackedRow("Manage.Track.Available", intLoadID)
-            Assert.Equal({"Shipper", "Abilene, TX", "Consignee", "Houston, TX", "2", "1200", "TRK-1", "ACME", "admin"},
-                         {"OriginName", "Origin", "DestinationName", "Destination", "NumberOfStops", "TotalActualWeight", "FirstOrderNumberWithStatus", "FirstOrderContactCode", "CreatedUserName"}.Select(Function(c) objRow(c)))
+            Assert.Equal({"Shipper", "Abilene, TX", "Consignee", "Houston, TX", "2", "2100", "TRK-1", "ACME", "Steel coils", "admin"},
+                         {"OriginName", "Origin", "DestinationName", "Destination", "NumberOfStops", "TotalActualWeight", "FirstOrderNumberWithStatus", "FirstOrderContactCode", "FirstItem", "CreatedUserName"}.Select(Function(c) objRow(c)))
             Assert.Equal(Today, CDate(objRow("CreatedDate")).Date)
 
             AddCost(frm)
