@@ -93,6 +93,8 @@ Partial Public Class clsAnswers
             Case "IInvoices.CreateAPTransactionBatch" : Return CreateAPTransactionBatch(objArgs)
             Case "IInvoices.GetAPTransactionPrintBatch" : Return APTransactionPrintBatch(objMethod, objArgs)
             Case "IInvoices.UpdateAPTransactionPrintBatch" : Return UpdateAPTransactionPrintBatch(objArgs)
+            Case "ILoads.SaveLoad" : Return SaveLoadRule(objMethod, objArgs)
+            Case "ILoads.DispatchLoadStop", "ILoads.UndispatchLoadStop", "ILoads.UpdateLoadStatus" : Return LoadStatusRule(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
             Case "ILoads.GetLoad" : Return LoadWithStopOrders(objMethod, objArgs)
             Case "ILoads.ToggleLoadCanceled" : Return ToggleLoadCanceled(objArgs)
