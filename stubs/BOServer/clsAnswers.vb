@@ -67,6 +67,13 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
+            Case "ILoads.AddDriverToLoadStops", "ILoads.AddEquipmentToLoadStops" : Return AssignToLoadStops(objMethod, objArgs)
+            Case "ILoads.GetLoadDriversAndEquipment" : Return LoadDriversAndEquipment(objMethod, objArgs)
+            Case "ILoads.GetOpenLoads" : Return OpenLoads(objMethod, objArgs)
+            Case "ILoads.GetLoadGroup", "ILoads.GetLoadGroupLoads" : Return LoadGroupLoads(objMethod, objArgs)
+            Case "ILoads.GetLoadGroups" : Return LoadGroups(objMethod, objArgs)
+            Case "ILoads.CreateLoadGroup" : Return CreateLoadGroup(objMethod, objArgs)
+            Case "ILoads.GetDispatchBoardLoads" : Return DispatchBoardLoads(objMethod, objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
