@@ -56,6 +56,39 @@ Public Class LoadTests
         End Try
     End Function
 
+    ''' <summary>
+    ''' A load as the load screen saves it when it holds content: a pickup in strCity and a drop-off
+    ''' in Houston, and one order of the customer intCustomerID with two items (2 pallets 400 lbs,
+    ''' 3 pallets 250 lbs) carried on both stops; its ID.
+    ''' </summary>
+    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1) As Integer
+        Dim objLoad As clsLoad = NewLoadObject()
+        Return ClientSession.OnUI(Function()
+                                      Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+                                      objLoad.AddOrderToLoad(drOrder)
+                                      objLoad.SetOrderContactID(drOrder, intCustomerID)
+                                      drOrder("OrderNumber") = "PO-" & strCity
+                                      For Each decItem As Decimal() In {New Decimal() {2, 400}, New Decimal() {3, 250}}
+                                          Dim drItem As DataRow = objLoad.CreateNewOrderItemRow(CInt(drOrder("LoadOrderScreenID")))
+                                          drItem("ItemDescription") = "Steel coils"
+                                          drItem("Pallets") = decItem(0)
+                                          drItem("ActualWeight") = decItem(1)
+                                          objLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drItem)
+                                      Next
+                                      For Each strKind As String In {"P", "D"}
+                                          Dim drStop As DataRow = objLoad.CreateNewStopRow(strKind)
+                                          drStop("StopName") = If(strKind = "P", "Shipper", "Consignee")
+                                          drStop("StopCity") = If(strKind = "P", strCity, "Houston")
+                                          drStop("StopState") = "TX"
+                                          objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
+                                          objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+                                      Next
+                                      objLoad.SyncLoadTotals()
+                                      Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+                                      Return CInt(objLoad.LoadDataRow("LoadID"))
+                                  End Function)
+    End Function
+
     ''' <summary>Opens a load the way the load search does.</summary>
     Friend Shared Function OpenLoad(ByVal intLoadID As Integer) As frmLoad
         ClientSession.Start()
@@ -218,15 +251,20 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsConsolidateListsLoadsNeedingACarrier()
-        Dim intLoadID As Integer = NewLoad("Tyler")
+    Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrier()
+        Dim intAcme As Integer = ContentLoad("Tyler", 1)
+        Dim intBrewCo As Integer = ContentLoad("Tyler", 3)
         Dim frm As frmConsolidation = CType(ClientSession.RunFunction("Manage.Loads.Consolidate"), frmConsolidation)
         Try
             ClientSession.OnUI(Sub()
                                    frm.chkNeedsACarrier.Checked = True
+                                   frm.txtLoadOrderContactCode.Text = "ACME"
+                                   Leave(frm.txtLoadOrderContactCode)
                                    Click(frm.lnkSearchLoads)
                                End Sub)
-            Assert.Contains(CStr(intLoadID), Column(frm.tflvwLoads, "LoadID"))
+            Dim strListed As String() = Column(frm.tflvwLoads, "LoadID")
+            Assert.Contains(CStr(intAcme), strListed)
+            Assert.DoesNotContain(CStr(intBrewCo), strListed)
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -234,8 +272,8 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsRecurringSavesATemplateThroughFileSaveAndDeletesIt()
-        Dim intLoadID As Integer = NewLoad("Lubbock")
+    Public Sub ManageLoadsRecurringSavesATemplateMakesLoadsLikeItAndDeletesIt()
+        Dim intLoadID As Integer = ContentLoad("Lubbock")
         Dim frm As frmRecurringLoads = CType(ClientSession.RunFunction("Manage.Loads.Recurring"), frmRecurringLoads)
         Try
             ClientSession.RunFunction("File.New")
@@ -251,7 +289,28 @@ Public Class LoadTests
             Dim strRow As String = ClientSession.OnUI(Function() CStr(frm.tflvwRecurringLoads.Items.Cast(Of ListViewItem).First(Function(i) frm.tflvwRecurringLoads.GetItem(CStr(i.Tag))("Comments").ToString = "Every Monday").Tag))
             Assert.Equal({CStr(intLoadID), "3"}, ClientSession.OnUI(Function() {CStr(frm.tflvwRecurringLoads.GetItem(strRow)("LoadID")), CStr(frm.tflvwRecurringLoads.GetItem(strRow)("NumberOfLoadsToCreate"))}))
 
-            ClientSession.OnUI(Sub() frm.tflvwRecurringLoads.PickItem(strRow))
+            ' The list's menu on the template: "Create 2 Loads" opens each new load (dates and carrier not copied).
+            Dim frmNew As frmLoad() = ClientSession.OnUI(Function()
+                                                             Dim objBefore As Form() = Application.OpenForms.Cast(Of Form).ToArray
+                                                             frm.tflvwRecurringLoads.PickItem(strRow)
+                                                             GetType(frmRecurringLoads).GetMethod("CreateLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New MenuItem("Create 2 Loads"), EventArgs.Empty})
+                                                             Return Application.OpenForms.OfType(Of frmLoad).Where(Function(f) Not objBefore.Contains(f)).ToArray
+                                                         End Function)
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal(2, frmNew.Length)
+            For Each frmCopy As frmLoad In frmNew
+                Assert.NotEqual(intLoadID, ClientSession.OnUI(Function() frmCopy.LoadID))
+                Assert.Equal({"Lubbock", "Houston"}, Column(frmCopy.tflvwStops, "StopCity"))
+                Assert.Equal({"", ""}, Column(frmCopy.tflvwStops, "PickupOrDropoffDateTimeBeginInt"))
+                Assert.Equal({"PO-Lubbock"}, Column(frmCopy.tflvwOrders, "OrderNumber"))
+                Assert.Equal({650D}, Column(frmCopy.tflvwOrders, "TotalActualWeight").Select(Function(v) CDec(v)).ToArray)
+                ClientSession.OnUI(Sub() frmCopy.Close())
+            Next
+
+            ClientSession.OnUI(Sub()
+                                   frm.Activate()
+                                   frm.tflvwRecurringLoads.PickItem(strRow)
+                               End Sub)
             ClientSession.RunFunction("File.Delete")
             Assert.Equal({"Are you sure you want to delete this recurring load?"}, ClientSession.Messages)
             Assert.DoesNotContain("Every Monday", Column(frm.tflvwRecurringLoads, "Comments"))
@@ -261,8 +320,8 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsLoadGroupsSearchFindsAGroupMadeFromOpenLoads()
-        Dim intLoadID As Integer = NewLoad("Midland")
+    Public Sub ManageLoadsLoadGroupsSearchFindsAGroupByALoadItHoldsAndShowsItsLoads()
+        Dim intLoadID As Integer = ContentLoad("Midland")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Dim intGroupID As Integer
         Try
@@ -278,11 +337,23 @@ Public Class LoadTests
         End Try
         Dim frmSearch As frmLoadGroupSearch = CType(ClientSession.RunFunction("Manage.Loads.LoadGroups.Search"), frmLoadGroupSearch)
         Try
-            ClientSession.OnUI(Sub() Click(frmSearch.lnkFind))
-            Assert.Contains(CStr(intGroupID), Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = intLoadID
+                                   Click(frmSearch.lnkFind)
+                               End Sub)
+            Assert.Equal({CStr(intGroupID)}, Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
+            Assert.Equal({"1"}, Column(frmSearch.tflvwLoadGroups, "NumberOfLoads"))
             Dim frmGroup As frmLoadGroup = ClientSession.Opened(Of frmLoadGroup)(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
             Assert.Equal({CStr(intLoadID)}, Column(frmGroup.tflvwResults, "LoadID"))
+            Assert.Equal({"PO-Midland"}, Column(frmGroup.tflvwResults, "FirstOrderNumber"))
+            Assert.Equal({"Midland, TX"}, Column(frmGroup.tflvwResults, "FirstPickupLocation"))
             ClientSession.OnUI(Sub() frmGroup.Close())
+            ' Another load is in no group.
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = ContentLoad("Odessa")
+                                   Click(frmSearch.lnkFind)
+                               End Sub)
+            Assert.Empty(Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frmSearch.Close())
@@ -372,8 +443,8 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsOpenLoadsListsTheLoadsFound()
-        Dim intLoadID As Integer = NewLoad("Tyler")
+    Public Sub ToolsOpenLoadsListsTheLoadsFoundWithWhatTheyHold()
+        Dim intLoadID As Integer = ContentLoad("Tyler")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Try
             ClientSession.OnUI(Sub()
@@ -382,6 +453,9 @@ Public Class LoadTests
                                End Sub)
             Assert.Equal("Get Open Loads", ClientSession.OnUI(Function() frm.Text))
             Assert.Equal({CStr(intLoadID)}, Column(frm.tflvwResults, "LoadID"))
+            Assert.Equal({"PO-Tyler"}, Column(frm.tflvwResults, "FirstOrderNumber"))
+            Assert.Equal({"Tyler, TX"}, Column(frm.tflvwResults, "FirstPickupLocation"))
+            Assert.Equal({"Houston, TX"}, Column(frm.tflvwResults, "LastDropoffLocation"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -410,6 +484,58 @@ Public Class LoadTests
             Assert.Contains("Dallas, TX", Column(lvw, "OriginLocation"))
             Assert.Empty(ClientSession.Messages)
         Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DriversEquipmentPutsADriverAndATruckOnBothStopsOfTheLoad()
+        Dim intLoadID As Integer = ContentLoad("Brownsville")
+        ClientSession.OnUI(Sub()
+                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IDrivers)), IDrivers).SaveDriver(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "D-70", "Dale", "", "Rivers", "", "TX-70", "", "", 0, 0, 0, 0, 0, "", "", "", "", "US", "", "", True, True, False, False, 0, "", "", "", 0, 0, 0, 0, "", basMain.pobjUser.UserName)
+                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IEquipment)), IEquipment).SaveEquipment(basMain.pRequestSettings, 0, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "English", 0, 0, 0, 0, "TR-70", "Day cab", "", "", 2019, "", "", "", "", "", basMain.pobjUser.UserName)
+                           End Sub)
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim strSeen As New List(Of String())
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' The quick-add boxes take a driver and a truck number (Enter), each on the checked stops (all) with its event.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmEvent As frmGenericEvent = TryCast(dlg, frmGenericEvent)
+                                     If frmEvent IsNot Nothing Then
+                                         frmEvent.txtComments.Text = "Out of Brownsville yard"
+                                         Click(frmEvent.lnkOk)
+                                         Return False
+                                     End If
+                                     Dim frmAssign As frmLoadAssign = TryCast(dlg, frmLoadAssign)
+                                     If frmAssign Is Nothing OrElse bBusy Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     frmAssign.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Dim txtBox As Control = If(intNow = 1, frmAssign.txtDriverNumber, frmAssign.txtEquipmentNumber)
+                                                                                 If intNow = 3 Then
+                                                                                     Dim Rows = Function(lvw As ctlTFListview, strColumns As String()) lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(" ", strColumns.Select(Function(c) CStr(lvw.GetItem(CStr(i.Tag))(c))))).ToArray
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwDrivers, {"StopSequence", "DriverName"}))
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwEquipment, {"StopSequence", "EquipmentNumber"}))
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwLoadStops, {"NumberOfDrivers", "NumberOfEquipment"}))
+                                                                                     frmAssign.Close()
+                                                                                 Else
+                                                                                     txtBox.Text = If(intNow = 1, "D-70", "TR-70")
+                                                                                     GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txtBox, {New KeyPressEventArgs(ChrW(Keys.Return))})
+                                                                                 End If
+                                                                                 bBusy = False
+                                                                             End Sub))
+                                     Return intNow = 3
+                                 End Function
+        Try
+            ClientSession.OnUI(Sub() Click(frm.lnkDriversEquipment))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal({"1 Dale Rivers", "2 Dale Rivers"}, strSeen(0))
+            Assert.Equal({"1 TR-70", "2 TR-70"}, strSeen(1))
+            Assert.Equal({"1 1", "1 1"}, strSeen(2))
+        Finally
+            ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frm.Close())
         End Try
     End Sub

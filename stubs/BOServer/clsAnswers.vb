@@ -74,6 +74,7 @@ Partial Public Class clsAnswers
             Case "ILoads.GetLoadGroups" : Return LoadGroups(objMethod, objArgs)
             Case "ILoads.CreateLoadGroup" : Return CreateLoadGroup(objMethod, objArgs)
             Case "ILoads.GetDispatchBoardLoads" : Return DispatchBoardLoads(objMethod, objArgs)
+            Case "ILoads.CopyLoad" : Return CopyLoad(objMethod, objArgs)
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs

@@ -1,7 +1,8 @@
 ' Stand-in for the product's business-object server: the rules of the load jobs (drivers and
 ' equipment on a load's stops, open loads and load groups with their freight bills, the loads the
-' consolidation screen lists by customer, ...) that the generic answers of clsAnswers.vb do not give.
+' consolidation screen lists by customer, copies of a recurring load's template, ...) that the generic answers of clsAnswers.vb do not give.
 Imports System.Reflection
+Imports System.Text.RegularExpressions
 
 Partial Public Class clsAnswers
 
@@ -261,6 +262,66 @@ Partial Public Class clsAnswers
             objDS.AcceptChanges()
         End If
         Return objDS
+    End Function
+
+#End Region
+
+#Region "Recurring loads"
+
+    ''' <summary>
+    ''' ILoads.CopyLoad: copies the template load intNumberOfCopies times with its stops, orders,
+    ''' items and freight bills (Copy...). Each copy is new: created now by the user, no follow-up
+    ''' status; without bCopyCarrier it has no carrier (on the load, its stops or a carrier bill) and
+    ''' is Available; without bCopyDates its stops and orders have no dates; strOrderNumber, when
+    ''' given, numbers its orders. Answers the copies' IDs.
+    ''' </summary>
+    Private Function CopyLoad(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Integer()
+        Dim intNewIDs() As Integer = Copy(PlanOf(objMethod), objArgs.Where(Function(a) Not {"OrderNumber", "RecurringLoadID", "PRONumberType"}.Contains(a.Name)).ToList)
+        Dim objData As DataSet = mobjStore.Data
+        Dim bCarrier As Boolean = CBool(If(Arg(objArgs, "CopyCarrier"), False))
+        Dim bDates As Boolean = CBool(If(Arg(objArgs, "CopyDates"), False))
+        Dim strOrderNumber As String = CStr(If(Arg(objArgs, "OrderNumber"), ""))
+        For Each intLoadID As Integer In intNewIDs
+            Dim objLoad As DataRow = objData.Tables("Loads").Rows.Find(intLoadID)
+            objLoad("CreatedUserName") = Arg(objArgs, "UserName")
+            objLoad("CreatedDate") = Now
+            For Each strColumn As String In {"WorkflowStatusID", "WorkflowStatusDescription", "WorkflowStatusNotes"}
+                objLoad(strColumn) = DBNull.Value
+            Next
+            Dim objStops As DataRow() = objData.Tables("LoadStops").Select("LoadID = " & intLoadID)
+            Dim objOrders As DataRow() = objData.Tables("LoadOrders").Select("LoadID = " & intLoadID)
+            If Not bCarrier Then
+                For Each objRow As DataRow In {objLoad}.Concat(objStops)
+                    For Each objColumn As DataColumn In objRow.Table.Columns
+                        If Regex.IsMatch(objColumn.ColumnName, "^(Default)?AgentContact|^ParentAgentContactID$") Then objRow(objColumn) = DBNull.Value
+                    Next
+                Next
+                For Each objBill As DataRow In LoadBills(intLoadID, "Cost")
+                    For Each strTable As String In {"LoadInvoiceCharges", "LoadInvoiceOrders", "LoadInvoiceStops"}
+                        For Each objRow As DataRow In objData.Tables(strTable).Select("LoadInvoiceID = " & CLng(objBill("LoadInvoiceID")))
+                            objRow.Delete()
+                        Next
+                    Next
+                    objBill.Delete()
+                Next
+                objLoad("LoadStatusID") = 1
+                objLoad("LoadStatusDescription") = objData.Tables("LoadStatuses").Rows.Find(1)("LoadStatusDescription")
+            End If
+            If Not bDates Then
+                For Each objRow As DataRow In objStops.Concat(objOrders)
+                    For Each objColumn As DataColumn In objRow.Table.Columns
+                        If Regex.IsMatch(objColumn.ColumnName, "^(PickupOrDropoff|PickupRequested|DropoffRequested)DateTime(Begin|End)(Int|Time)?$") Then objRow(objColumn) = DBNull.Value
+                    Next
+                Next
+            End If
+            If strOrderNumber <> "" Then
+                For Each objOrder As DataRow In objOrders
+                    objOrder("OrderNumber") = strOrderNumber
+                Next
+            End If
+        Next
+        mobjStore.Persist()
+        Return intNewIDs
     End Function
 
 #End Region
