@@ -75,6 +75,7 @@ Partial Public Class clsAnswers
             Case "ILoads.CreateLoadGroup" : Return CreateLoadGroup(objMethod, objArgs)
             Case "ILoads.GetDispatchBoardLoads" : Return DispatchBoardLoads(objMethod, objArgs)
             Case "ILoads.CopyLoad" : Return CopyLoad(objMethod, objArgs)
+            Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
