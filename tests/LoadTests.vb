@@ -33,6 +33,11 @@ Public Class LoadTests
         Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) Convert.ToString(lvw.GetItem(CStr(i.Tag))(strColumn))).ToArray)
     End Function
 
+    ''' <summary>The values of columns of the row of that key a list shows, joined by " | ".</summary>
+    Friend Shared Function Cells(ByVal lvw As ctlTFListview, ByVal strKey As String, ParamArray strColumns As String()) As String
+        Return ClientSession.OnUI(Function() String.Join(" | ", strColumns.Select(Function(c) Convert.ToString(lvw.GetItem(strKey)(c)))))
+    End Function
+
     ''' <summary>A new load with a pickup in strCity and a drop-off, saved through File.Save; its ID.</summary>
     Friend Shared Function NewLoad(ByVal strCity As String) As Integer
         Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewClassic"), frmLoad)
@@ -58,10 +63,12 @@ Public Class LoadTests
 
     ''' <summary>
     ''' A load as the load screen saves it when it holds content: a pickup in strCity and a drop-off
-    ''' in Houston, and one order of the customer intCustomerID with two items (2 pallets 400 lbs,
-    ''' 3 pallets 250 lbs) carried on both stops; its ID.
+    ''' in Houston, one order of the customer intCustomerID with two items (2 pallets 400 lbs,
+    ''' 3 pallets 250 lbs) carried on both stops, a customer freight bill to that customer with a
+    ''' $1,200.00 freight charge and, with bCarrier, the carrier FASTCAR assigned on a carrier freight
+    ''' bill with a $900.00 freight cost; its ID.
     ''' </summary>
-    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1) As Integer
+    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal bCarrier As Boolean = False) As Integer
         Dim objLoad As clsLoad = NewLoadObject()
         Return ClientSession.OnUI(Function()
                                       Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
@@ -75,6 +82,7 @@ Public Class LoadTests
                                           drItem("ActualWeight") = decItem(1)
                                           objLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drItem)
                                       Next
+                                      Dim intStops As New List(Of Integer)
                                       For Each strKind As String In {"P", "D"}
                                           Dim drStop As DataRow = objLoad.CreateNewStopRow(strKind)
                                           drStop("StopName") = If(strKind = "P", "Shipper", "Consignee")
@@ -82,6 +90,24 @@ Public Class LoadTests
                                           drStop("StopState") = "TX"
                                           objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
                                           objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+                                          intStops.Add(CInt(drStop("LoadStopScreenID")))
+                                      Next
+                                      ' The bills as Add Charge / Add Cost and Assign Carrier make them (the company, STANDIN, bills as service 2; FASTCAR's service is 1).
+                                      Dim intToday As Integer = CInt(Today.ToString("yyyyMMdd"))
+                                      Dim objBills As New Dictionary(Of Integer, Decimal) From {{objLoad.CreateChargeInvoice(0, intCustomerID, 2, {CInt(drOrder("LoadOrderScreenID"))}, intToday, "PPD", Nothing, 0), 1200D}}
+                                      If bCarrier Then
+                                          Dim intCost As Integer = objLoad.CreateCostInvoice(0, 1, intStops.ToArray, intToday, "", Nothing, 0, "", False)
+                                          objLoad.SetCurrentLoadInvoice(intCost)
+                                          Assert.True(objLoad.AssignCarrier(2, 1, 1, "Standard Truckload", "FSTC", Nothing, intCost, 0, 0, True, ""))
+                                          objBills.Add(intCost, 900D)
+                                      End If
+                                      For Each objBill As KeyValuePair(Of Integer, Decimal) In objBills
+                                          Dim drCharge As DataRow = objLoad.CreateInvoiceChargeRow(objBill.Key, 0)
+                                          drCharge("ChargeID") = 1
+                                          drCharge("ChargeCode") = "FRT"
+                                          drCharge("ChargeDescription") = "Freight"
+                                          drCharge("ChargeAmount") = objBill.Value
+                                          objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCharge)
                                       Next
                                       objLoad.SyncLoadTotals()
                                       Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
@@ -253,6 +279,7 @@ Public Class LoadTests
     <Fact>
     Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrier()
         Dim intAcme As Integer = ContentLoad("Tyler", 1)
+        Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, True)
         Dim intBrewCo As Integer = ContentLoad("Tyler", 3)
         Dim frm As frmConsolidation = CType(ClientSession.RunFunction("Manage.Loads.Consolidate"), frmConsolidation)
         Try
@@ -264,6 +291,7 @@ Public Class LoadTests
                                End Sub)
             Dim strListed As String() = Column(frm.tflvwLoads, "LoadID")
             Assert.Contains(CStr(intAcme), strListed)
+            Assert.DoesNotContain(CStr(intAcmeAssigned), strListed)
             Assert.DoesNotContain(CStr(intBrewCo), strListed)
             Assert.Empty(ClientSession.Messages)
         Finally
@@ -273,7 +301,10 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ManageLoadsRecurringSavesATemplateMakesLoadsLikeItAndDeletesIt()
-        Dim intLoadID As Integer = ContentLoad("Lubbock")
+        Dim intLoadID As Integer = ContentLoad("Lubbock", 1, True)
+        Dim frmTemplate As frmLoad = OpenLoad(intLoadID)
+        Dim strTemplatePRO As String = Column(frmTemplate.tflvwCharges, "PRONumber").Single
+        ClientSession.OnUI(Sub() frmTemplate.Close())
         Dim frm As frmRecurringLoads = CType(ClientSession.RunFunction("Manage.Loads.Recurring"), frmRecurringLoads)
         Try
             ClientSession.RunFunction("File.New")
@@ -304,6 +335,9 @@ Public Class LoadTests
                 Assert.Equal({"", ""}, Column(frmCopy.tflvwStops, "PickupOrDropoffDateTimeBeginInt"))
                 Assert.Equal({"PO-Lubbock"}, Column(frmCopy.tflvwOrders, "OrderNumber"))
                 Assert.Equal({650D}, Column(frmCopy.tflvwOrders, "TotalActualWeight").Select(Function(v) CDec(v)).ToArray)
+                ' Its own customer bill (a new PRO number) and no carrier bill.
+                Assert.NotEqual(strTemplatePRO, Column(frmCopy.tflvwCharges, "PRONumber").Single)
+                Assert.Empty(Column(frmCopy.tflvwCosts, "LoadInvoiceID"))
                 ClientSession.OnUI(Sub() frmCopy.Close())
             Next
 
@@ -321,7 +355,7 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ManageLoadsLoadGroupsSearchFindsAGroupByALoadItHoldsAndShowsItsLoads()
-        Dim intLoadID As Integer = ContentLoad("Midland")
+        Dim intLoadID As Integer = ContentLoad("Midland", 1, True)
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Dim intGroupID As Integer
         Try
@@ -345,8 +379,7 @@ Public Class LoadTests
             Assert.Equal({"1"}, Column(frmSearch.tflvwLoadGroups, "NumberOfLoads"))
             Dim frmGroup As frmLoadGroup = ClientSession.Opened(Of frmLoadGroup)(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
             Assert.Equal({CStr(intLoadID)}, Column(frmGroup.tflvwResults, "LoadID"))
-            Assert.Equal({"PO-Midland"}, Column(frmGroup.tflvwResults, "FirstOrderNumber"))
-            Assert.Equal({"Midland, TX"}, Column(frmGroup.tflvwResults, "FirstPickupLocation"))
+            Assert.Equal("PO-Midland | ACME | FASTCAR | 1200 | 900 | Midland, TX", Cells(frmGroup.tflvwResults, CStr(intLoadID), "FirstOrderNumber", "FirstChargeBillToContactCode", "FirstCostAgentContactCode", "ChargeOpenTotalAmount", "CostOpenTotalAmount", "FirstPickupLocation"))
             ClientSession.OnUI(Sub() frmGroup.Close())
             ' Another load is in no group.
             ClientSession.OnUI(Sub()
@@ -443,19 +476,22 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsOpenLoadsListsTheLoadsFoundWithWhatTheyHold()
-        Dim intLoadID As Integer = ContentLoad("Tyler")
+    Public Sub ToolsOpenLoadsFindsTheLoadsOfACustomerAndCarrierWithTheirOpenBills()
+        Dim intLoadID As Integer = ContentLoad("Tyler", 1, True)
+        Dim intOther As Integer = ContentLoad("Tyler", 3, True)
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Try
             ClientSession.OnUI(Sub()
-                                   frm.tfdecLoadID.Value = intLoadID
+                                   frm.txtBillToContactCode.Text = "ACME"
+                                   Leave(frm.txtBillToContactCode)
+                                   frm.txtAgentContactCode.Text = "FASTCAR"
+                                   Leave(frm.txtAgentContactCode)
                                    Click(frm.lnkGetOpenLoads)
                                End Sub)
             Assert.Equal("Get Open Loads", ClientSession.OnUI(Function() frm.Text))
-            Assert.Equal({CStr(intLoadID)}, Column(frm.tflvwResults, "LoadID"))
-            Assert.Equal({"PO-Tyler"}, Column(frm.tflvwResults, "FirstOrderNumber"))
-            Assert.Equal({"Tyler, TX"}, Column(frm.tflvwResults, "FirstPickupLocation"))
-            Assert.Equal({"Houston, TX"}, Column(frm.tflvwResults, "LastDropoffLocation"))
+            Assert.Contains(CStr(intLoadID), Column(frm.tflvwResults, "LoadID"))
+            Assert.DoesNotContain(CStr(intOther), Column(frm.tflvwResults, "LoadID"))
+            Assert.Equal("PO-Tyler | ACME | FASTCAR | 1200 | 900 | Tyler, TX | Houston, TX", Cells(frm.tflvwResults, CStr(intLoadID), "FirstOrderNumber", "FirstChargeBillToContactCode", "FirstCostAgentContactCode", "ChargeOpenTotalAmount", "CostOpenTotalAmount", "FirstPickupLocation", "LastDropoffLocation"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())

@@ -251,16 +251,17 @@ Partial Public Class clsAnswers
     End Function
 
     ''' <summary>ILoads.GetDispatchBoardLoads (the consolidation's loads): the loads that match the
-    ''' arguments, of an order of intOrderContactID when given.</summary>
+    ''' arguments, of an order of intOrderContactID when given, with no carrier (on the load or a
+    ''' carrier bill) when bOnlyUnassigned.</summary>
     Private Function DispatchBoardLoads(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
-        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "OrderContactID")
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "OrderContactID", "OnlyUnassigned")
         Dim objContactID As Object = Arg(objArgs, "OrderContactID")
-        If Not IsEmpty(objContactID) Then
-            For Each objRow As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
-                If mobjStore.Data.Tables("LoadOrders").Select("LoadID = " & CLng(objRow("LoadID")) & " AND OrderContactID = " & CLng(objContactID)).Length = 0 Then objDS.Tables(0).Rows.Remove(objRow)
-            Next
-            objDS.AcceptChanges()
-        End If
+        Dim bUnassigned As Boolean = CBool(If(Arg(objArgs, "OnlyUnassigned"), False))
+        For Each objRow As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
+            If (Not IsEmpty(objContactID) AndAlso mobjStore.Data.Tables("LoadOrders").Select("LoadID = " & CLng(objRow("LoadID")) & " AND OrderContactID = " & CLng(objContactID)).Length = 0) OrElse
+               (bUnassigned AndAlso (Not IsEmpty(objRow("DefaultAgentContactID")) OrElse LoadBills(objRow("LoadID"), "Cost").Any(Function(b) Not IsEmpty(b("AgentContactID"))))) Then objDS.Tables(0).Rows.Remove(objRow)
+        Next
+        objDS.AcceptChanges()
         Return objDS
     End Function
 
@@ -272,8 +273,9 @@ Partial Public Class clsAnswers
     ''' ILoads.CopyLoad: copies the template load intNumberOfCopies times with its stops, orders,
     ''' items and freight bills (Copy...). Each copy is new: created now by the user, no follow-up
     ''' status; without bCopyCarrier it has no carrier (on the load, its stops or a carrier bill) and
-    ''' is Available; without bCopyDates its stops and orders have no dates; strOrderNumber, when
-    ''' given, numbers its orders. Answers the copies' IDs.
+    ''' is Available; without bCopyDates its stops and orders have no dates; its customer bills get
+    ''' new PRO numbers and its bills are open; strOrderNumber, when given, numbers its orders.
+    ''' Answers the copies' IDs.
     ''' </summary>
     Private Function CopyLoad(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Integer()
         Dim intNewIDs() As Integer = Copy(PlanOf(objMethod), objArgs.Where(Function(a) Not {"OrderNumber", "RecurringLoadID", "PRONumberType"}.Contains(a.Name)).ToList)
@@ -314,6 +316,15 @@ Partial Public Class clsAnswers
                     Next
                 Next
             End If
+            For Each objBill As DataRow In LoadBills(intLoadID, "Charge")
+                Dim objPRO As DataRow = NewPRONumber().Tables(0).Rows(0)
+                For Each strColumn As String In {"PRONumber", "PRODate", "PRODateInt"}
+                    objBill(strColumn) = objPRO(strColumn)
+                Next
+            Next
+            For Each objBill As DataRow In LoadBills(intLoadID)
+                objBill("InvoiceStatus") = "Open"
+            Next
             If strOrderNumber <> "" Then
                 For Each objOrder As DataRow In objOrders
                     objOrder("OrderNumber") = strOrderNumber
