@@ -201,39 +201,63 @@ Public Class LoadTests
         End Try
     End Sub
 
+    ''' <summary>Adds a line to a wizard step's charge grid as the user types one: the description picked, a flat amount.</summary>
+    Private Shared Sub AddChargeLine(ByVal grdCharges As DataGrid, ByVal strDescription As String, ByVal decAmount As Decimal)
+        Dim drvLine As DataRowView = CType(grdCharges.DataSource, DataView).AddNew
+        Dim cboDescription As ComboBox = CType(grdCharges.TableStyles(0).GridColumnStyles("ChargeDescription"), ChargeCodeDataGridComboBoxColumn).ColumnComboBox
+        cboDescription.SelectedItem = cboDescription.Items.Cast(Of Object).First(Function(i) i.ToString = strDescription)
+        drvLine("ChargeDescription") = strDescription
+        drvLine("UnitCharge") = decAmount
+        drvLine("ChargeUnits") = "Flat Charge"
+        drvLine("ChargeUnitQuantity") = 1
+        drvLine.EndEdit()
+    End Sub
+
     <Fact>
-    Public Sub ManageLoadsNewWizardSavesALoadWithItsStopsOrderAndItem()
+    Public Sub ManageLoadsNewWizardSavesALoadWithItsStopsOrderCarrierAndBills()
         Dim strSteps As New List(Of String)
         Dim bBusy As Boolean
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmWizard As frmNewLoadWizard = TryCast(dlg, frmNewLoadWizard)
                                      If frmWizard Is Nothing OrElse bBusy Then Return False
                                      Dim ctlStep As Control = frmWizard.panControl.Controls(0)
-                                     Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
-                                     Dim lnkNext As LinkLabel = frmWizard.lnkNext
                                      strSteps.Add(ctlStep.GetType.Name)
-                                     Select Case ctlStep.GetType.Name
-                                         Case "ctlNewLoadWizard_Stop"
-                                             objFind("txtStopName").Text = "Stop " & strSteps.Count
-                                             objFind("txtStopCity").Text = If(strSteps.Count = 2, "Austin", "El Paso")
-                                             objFind("txtStopState").Text = "TX"
-                                         Case "ctlNewLoadWizard_Order"
-                                             objFind("txtOrderContactCode").Text = "ACME"
-                                             Leave(objFind("txtOrderContactCode"))
-                                             objFind("txtOrderNumber").Text = "WIZ-1"
-                                             objFind("txtItemDescription").Text = "Steel coils"
-                                             CType(objFind("tfdecPallets"), ctlTFDecimal).Value = 2
-                                             CType(objFind("tfdecActualWeight"), ctlTFDecimal).Value = 1500
-                                         Case "ctlNewLoadWizard_Carrier"
-                                             CType(objFind("radNoCarrier"), RadioButton).Checked = True
-                                         Case "ctlNewLoadWizard_Invoice"
-                                             CType(objFind("radNoCharges"), RadioButton).Checked = True
-                                         Case "ctlNewLoadWizard_Finish"
-                                             lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
-                                     End Select
-                                     ' Clicked after this check returns, so that a message box the step shows is closed meanwhile.
+                                     ' Filled in and left after this check returns, so that a message box the step shows is closed meanwhile.
                                      bBusy = True
                                      frmWizard.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
+                                                                                 Dim lnkNext As LinkLabel = frmWizard.lnkNext
+                                                                                 Select Case ctlStep.GetType.Name
+                                                                                     Case "ctlNewLoadWizard_Intro"
+                                                                                         ' The customer is billed as third party: its bill-to is entered on the customer bill.
+                                                                                         CType(objFind("rad3P"), RadioButton).Checked = True
+                                                                                     Case "ctlNewLoadWizard_Stop"
+                                                                                         objFind("txtStopName").Text = "Stop " & strSteps.Count
+                                                                                         objFind("txtStopCity").Text = If(strSteps.Count = 2, "Austin", "El Paso")
+                                                                                         objFind("txtStopState").Text = "TX"
+                                                                                     Case "ctlNewLoadWizard_Order"
+                                                                                         objFind("txtOrderContactCode").Text = "ACME"
+                                                                                         Leave(objFind("txtOrderContactCode"))
+                                                                                         objFind("txtOrderNumber").Text = "WIZ-1"
+                                                                                         objFind("txtItemDescription").Text = "Steel coils"
+                                                                                         CType(objFind("tfdecPallets"), ctlTFDecimal).Value = 2
+                                                                                         CType(objFind("tfdecActualWeight"), ctlTFDecimal).Value = 1500
+                                                                                     Case "ctlNewLoadWizard_Carrier"
+                                                                                         CType(objFind("radSingleCarrier"), RadioButton).Checked = True
+                                                                                         objFind("txtAgentCode").Text = "FASTCAR"
+                                                                                         Leave(objFind("txtAgentCode"))
+                                                                                     Case "ctlNewLoadWizard_Invoice"
+                                                                                         Dim radCharges As RadioButton = CType(objFind("radCharges"), RadioButton)
+                                                                                         Dim bCustomer As Boolean = radCharges.Text.StartsWith("Customer")
+                                                                                         radCharges.Checked = True
+                                                                                         If bCustomer Then
+                                                                                             objFind("txtCode").Text = "ACME"
+                                                                                             Leave(objFind("txtCode"))
+                                                                                         End If
+                                                                                         AddChargeLine(CType(objFind("grdCharges"), DataGrid), "Freight", If(bCustomer, 1200D, 900D))
+                                                                                     Case "ctlNewLoadWizard_Finish"
+                                                                                         lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
+                                                                                 End Select
                                                                                  Click(lnkNext)
                                                                                  bBusy = False
                                                                              End Sub))
@@ -241,7 +265,7 @@ Public Class LoadTests
                                  End Function
         Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewWizard"), frmLoad)
         Try
-            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
+            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
             Assert.Empty(ClientSession.Messages)
             Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
             ClientSession.OnUI(Sub() frm.Close())
@@ -251,6 +275,9 @@ Public Class LoadTests
             ' Both stops carry the order's item (SyncLoadTotals): 2 pallets, 1500 lbs each.
             Assert.Equal({"2", "2"}, Column(frm.tflvwStops, "TotalPallets"))
             Assert.Equal({1500D, 1500D}, Column(frm.tflvwStops, "TotalActualWeight").Select(Function(s) CDec(s)).ToArray)
+            ' Its customer bill to ACME and its carrier bill of FASTCAR, each with its freight line.
+            Assert.Equal({"ACME", "1200"}, {Column(frm.tflvwCharges, "BillToContactCode").Single, CDec(Column(frm.tflvwCharges, "LoadInvoiceAmount").Single).ToString("0")})
+            Assert.Equal({"FASTCAR", "900"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
         Finally
             ClientSession.OnDialog = Nothing
             If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
