@@ -65,10 +65,10 @@ Public Class LoadTests
     ''' A load as the load screen saves it when it holds content: a pickup in strCity and a drop-off
     ''' in Houston, one order of the customer intCustomerID with two items (2 pallets 400 lbs,
     ''' 3 pallets 250 lbs) carried on both stops, a customer freight bill to that customer with a
-    ''' $1,200.00 freight charge and, with bCarrier, the carrier FASTCAR assigned on a carrier freight
-    ''' bill with a $900.00 freight cost; its ID.
+    ''' $1,200.00 freight charge (and another of decSecondCharge when given) and, with bCarrier, the
+    ''' carrier FASTCAR assigned on a carrier freight bill with a $900.00 freight cost; its ID.
     ''' </summary>
-    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal bCarrier As Boolean = False) As Integer
+    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal bCarrier As Boolean = False, Optional ByVal decSecondCharge As Decimal = 0) As Integer
         Dim objLoad As clsLoad = NewLoadObject()
         Return ClientSession.OnUI(Function()
                                       Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
@@ -94,7 +94,10 @@ Public Class LoadTests
                                       Next
                                       ' The bills as Add Charge / Add Cost and Assign Carrier make them (the company, STANDIN, bills as service 2; FASTCAR's service is 1).
                                       Dim intToday As Integer = CInt(Today.ToString("yyyyMMdd"))
-                                      Dim objBills As New Dictionary(Of Integer, Decimal) From {{objLoad.CreateChargeInvoice(0, intCustomerID, 2, {CInt(drOrder("LoadOrderScreenID"))}, intToday, "PPD", Nothing, 0), 1200D}}
+                                      Dim objBills As New Dictionary(Of Integer, Decimal)
+                                      For Each decCharge As Decimal In {1200D, decSecondCharge}.Where(Function(d) d > 0)
+                                          objBills.Add(objLoad.CreateChargeInvoice(0, intCustomerID, 2, {CInt(drOrder("LoadOrderScreenID"))}, intToday, "PPD", Nothing, 0), decCharge)
+                                      Next
                                       If bCarrier Then
                                           Dim intCost As Integer = objLoad.CreateCostInvoice(0, 1, intStops.ToArray, intToday, "", Nothing, 0, "", False)
                                           objLoad.SetCurrentLoadInvoice(intCost)
@@ -546,6 +549,42 @@ Public Class LoadTests
             Assert.Contains(CStr(intBidID), Column(lvw, "BidID"))
             Assert.Contains("Dallas, TX", Column(lvw, "OriginLocation"))
             Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AllocateCostsSharesTheCarrierCostOverTheCustomerBillsAsEnteredAndSavesIt()
+        Dim intLoadID As Integer = ContentLoad("Victoria", 1, True, 600D)
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            ' Saving shared the $900.00 carrier cost out; the user puts $700.00 on the first customer bill and $200.00 on the second.
+            Dim strTotals As String() = Nothing
+            ClientSession.OnDialog = Function(dlg)
+                                         Dim frmAllocate As frmLoadInvoiceCostAllocation = TryCast(dlg, frmLoadInvoiceCostAllocation)
+                                         If frmAllocate Is Nothing Then Return False
+                                         frmAllocate.BeginInvoke(New MethodInvoker(Sub()
+                                                                                       Dim objRows As DataView = CType(frmAllocate.dgvInvoices.DataSource, DataView)
+                                                                                       objRows(0)("AllocatedCostAmount") = 700D
+                                                                                       objRows(1)("AllocatedCostAmount") = 200D
+                                                                                       strTotals = {frmAllocate.lblTotalCosts.Text, frmAllocate.lblAllocatedCosts.Text}
+                                                                                       Click(frmAllocate.lnkOk)
+                                                                                   End Sub))
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub() Click(frm.lnkAllocateCosts))
+            ClientSession.OnUI(Sub() frm.Activate())
+            Assert.Equal({FormatCurrency(900D), FormatCurrency(900D)}, strTotals)
+            ClientSession.RunFunction("File.Save")
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal({"1200 700", "600 200"}, ClientSession.OnUI(Function() frm.LoadDataSet.Tables("LoadInvoices").Select("LoadInvoiceType = 'Charge'", "LoadInvoiceID").Select(Function(r) CDec(r("LoadInvoiceAmount")).ToString("0") & " " & CDec(r("AllocatedCostAmount")).ToString("0")).ToArray))
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try
