@@ -65,10 +65,11 @@ Public Class LoadTests
     ''' A load as the load screen saves it when it holds content: a pickup in strCity and a drop-off
     ''' in Houston, one order of the customer intCustomerID with two items (2 pallets 400 lbs,
     ''' 3 pallets 250 lbs) carried on both stops, a customer freight bill to that customer with a
-    ''' $1,200.00 freight charge (and another of decSecondCharge when given) and, with bCarrier, the
-    ''' carrier FASTCAR assigned on a carrier freight bill with a $900.00 freight cost; its ID.
+    ''' $1,200.00 freight charge (and another of decSecondCharge when given) and, with strCarrier, a
+    ''' carrier freight bill of both stops, the carrier FASTCAR assigned on it with a $900.00 freight
+    ''' cost when strCarrier is "FASTCAR", no carrier yet when it is ""; its ID.
     ''' </summary>
-    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal bCarrier As Boolean = False, Optional ByVal decSecondCharge As Decimal = 0) As Integer
+    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal strCarrier As String = Nothing, Optional ByVal decSecondCharge As Decimal = 0) As Integer
         Dim objLoad As clsLoad = NewLoadObject()
         Return ClientSession.OnUI(Function()
                                       Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
@@ -98,11 +99,13 @@ Public Class LoadTests
                                       For Each decCharge As Decimal In {1200D, decSecondCharge}.Where(Function(d) d > 0)
                                           objBills.Add(objLoad.CreateChargeInvoice(0, intCustomerID, 2, {CInt(drOrder("LoadOrderScreenID"))}, intToday, "PPD", Nothing, 0), decCharge)
                                       Next
-                                      If bCarrier Then
+                                      If strCarrier IsNot Nothing Then
                                           Dim intCost As Integer = objLoad.CreateCostInvoice(0, 1, intStops.ToArray, intToday, "", Nothing, 0, "", False)
-                                          objLoad.SetCurrentLoadInvoice(intCost)
-                                          Assert.True(objLoad.AssignCarrier(2, 1, 1, "Standard Truckload", "FSTC", Nothing, intCost, 0, 0, True, ""))
-                                          objBills.Add(intCost, 900D)
+                                          If strCarrier = "FASTCAR" Then
+                                              objLoad.SetCurrentLoadInvoice(intCost)
+                                              Assert.True(objLoad.AssignCarrier(2, 1, 1, "Standard Truckload", "FSTC", Nothing, intCost, 0, 0, True, ""))
+                                              objBills.Add(intCost, 900D)
+                                          End If
                                       End If
                                       For Each objBill As KeyValuePair(Of Integer, Decimal) In objBills
                                           Dim drCharge As DataRow = objLoad.CreateInvoiceChargeRow(objBill.Key, 0)
@@ -121,6 +124,7 @@ Public Class LoadTests
     ''' <summary>Opens a load the way the load search does.</summary>
     Friend Shared Function OpenLoad(ByVal intLoadID As Integer) As frmLoad
         ClientSession.Start()
+        ClientSession.Messages.Clear()
         Return ClientSession.OnUI(Function()
                                       Dim frm As New frmLoad
                                       frm.MdiParent = basMain.pfrmMDIMain
@@ -309,7 +313,7 @@ Public Class LoadTests
     <Fact>
     Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrier()
         Dim intAcme As Integer = ContentLoad("Tyler", 1)
-        Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, True)
+        Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, "FASTCAR")
         Dim intBrewCo As Integer = ContentLoad("Tyler", 3)
         Dim frm As frmConsolidation = CType(ClientSession.RunFunction("Manage.Loads.Consolidate"), frmConsolidation)
         Try
@@ -331,7 +335,7 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ManageLoadsRecurringSavesATemplateMakesLoadsLikeItAndDeletesIt()
-        Dim intLoadID As Integer = ContentLoad("Lubbock", 1, True)
+        Dim intLoadID As Integer = ContentLoad("Lubbock", 1, "FASTCAR")
         Dim frmTemplate As frmLoad = OpenLoad(intLoadID)
         Dim strTemplatePRO As String = Column(frmTemplate.tflvwCharges, "PRONumber").Single
         ClientSession.OnUI(Sub() frmTemplate.Close())
@@ -385,7 +389,7 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ManageLoadsLoadGroupsSearchFindsAGroupByALoadItHoldsAndShowsItsLoads()
-        Dim intLoadID As Integer = ContentLoad("Midland", 1, True)
+        Dim intLoadID As Integer = ContentLoad("Midland", 1, "FASTCAR")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Dim intGroupID As Integer
         Try
@@ -507,8 +511,8 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ToolsOpenLoadsFindsTheLoadsOfACustomerAndCarrierWithTheirOpenBills()
-        Dim intLoadID As Integer = ContentLoad("Tyler", 1, True)
-        Dim intOther As Integer = ContentLoad("Tyler", 3, True)
+        Dim intLoadID As Integer = ContentLoad("Tyler", 1, "FASTCAR")
+        Dim intOther As Integer = ContentLoad("Tyler", 3, "FASTCAR")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Try
             ClientSession.OnUI(Sub()
@@ -529,34 +533,65 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsPostedLoadsShowsThePosts()
-        ClientSession.Start()
-        Dim intBidID As Integer = ClientSession.OnUI(Function()
-                                                         Dim objBids As IBids = CType(basMain.pobjRemotingHelper.GetObject(GetType(IBids)), IBids)
-                                                         Dim objDS As DataSet = objBids.GetBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1)
-                                                         Dim drPost As DataRow = objDS.Tables("Bids").NewRow
-                                                         drPost("BidID") = 0
-                                                         drPost("BidType") = "Post"
-                                                         drPost("OriginCity") = "Dallas"
-                                                         drPost("OriginState") = "TX"
-                                                         drPost("CommodityDescription") = "Lumber"
-                                                         objDS.Tables("Bids").Rows.Add(drPost)
-                                                         Return objBids.SaveBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, objDS, basMain.pobjUser.UserName)
-                                                     End Function)
-        Dim frm As Form = ClientSession.RunFunction("Tools.PostedLoads")
+    Public Sub ToolsPostedLoadsListsALoadPostedFromItsBidsAndRemovesThePosting()
+        Dim intLoadID As Integer = ContentLoad("Seguin", 1, "")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' On the bids screen: New Posting, to the TFConnect load board, offering $875.00.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmPost As frmBid = Application.OpenForms.OfType(Of frmBid).FirstOrDefault
+                                     Dim frmList As frmBids = TryCast(dlg, frmBids)
+                                     If bBusy OrElse (frmList Is Nothing AndAlso dlg IsNot frmPost) OrElse (frmList IsNot Nothing AndAlso frmPost IsNot Nothing) Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     dlg.BeginInvoke(New MethodInvoker(Sub()
+                                                                           bBusy = False
+                                                                           If frmPost IsNot Nothing Then
+                                                                               frmPost.txtCommodityDescription.Text = "Steel coils"
+                                                                               frmPost.txtEquipmentRequirements.Text = "Flatbed"
+                                                                               frmPost.txtPackageTypeDescription.Text = "Pallets"
+                                                                               frmPost.tfdecBidAmount.Value = 875
+                                                                               Click(frmPost.lnkOk)
+                                                                           ElseIf intNow = 1 Then
+                                                                               frmList.ctlBids.lnkNewPosting.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "To TFConnect Load Board").PerformClick()
+                                                                           Else
+                                                                               Click(frmList.lnkClose)
+                                                                           End If
+                                                                       End Sub))
+                                     Return intNow = 3
+                                 End Function
         Try
-            Dim lvw As ctlTFListview = CType(frm.Controls.Find("tflvwPosts", True)(0), ctlTFListview)
-            Assert.Contains(CStr(intBidID), Column(lvw, "BidID"))
-            Assert.Contains("Dallas, TX", Column(lvw, "OriginLocation"))
-            Assert.Empty(ClientSession.Messages)
+            ClientSession.OnUI(Sub() Click(frm.lnkBids))
         Finally
+            ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        Assert.Empty(ClientSession.Messages)
+
+        Dim frmPosts As Form = ClientSession.RunFunction("Tools.PostedLoads")
+        Try
+            Dim lvw As ctlTFListview = CType(frmPosts.Controls.Find("tflvwPosts", True)(0), ctlTFListview)
+            Dim Posted As Func(Of String()) = Function() ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Where(Function(i) CInt(lvw.GetItem(CStr(i.Tag))("LoadID")) = intLoadID).Select(Function(i) CStr(i.Tag)).ToArray)
+            Dim strPost As String = Posted().Single
+            Assert.Equal("Seguin, TX | Houston, TX | Steel coils | 650 | 875.00", Cells(lvw, strPost, "OriginLocation", "DestinationLocation", "CommodityDescription", "ActualWeight", "BidAmount"))
+            ' The list's Remove Posting takes it off the board.
+            ClientSession.OnUI(Sub()
+                                   lvw.PickItem(strPost)
+                                   lvw.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "Remove Posting").PerformClick()
+                               End Sub)
+            Assert.Equal({"Posting removed."}, ClientSession.Messages)
+            ClientSession.OnUI(Sub() Click(CType(frmPosts.Controls.Find("lnkRefresh", True)(0), LinkLabel)))
+            Assert.Empty(Posted())
+        Finally
+            ClientSession.OnUI(Sub() frmPosts.Close())
         End Try
     End Sub
 
     <Fact>
     Public Sub AllocateCostsSharesTheCarrierCostOverTheCustomerBillsAsEnteredAndSavesIt()
-        Dim intLoadID As Integer = ContentLoad("Victoria", 1, True, 600D)
+        Dim intLoadID As Integer = ContentLoad("Victoria", 1, "FASTCAR", 600D)
         Dim frm As frmLoad = OpenLoad(intLoadID)
         Try
             ' Saving shared the $900.00 carrier cost out; the user puts $700.00 on the first customer bill and $200.00 on the second.
@@ -585,6 +620,63 @@ Public Class LoadTests
         frm = OpenLoad(intLoadID)
         Try
             Assert.Equal({"1200 700", "600 200"}, ClientSession.OnUI(Function() frm.LoadDataSet.Tables("LoadInvoices").Select("LoadInvoiceType = 'Charge'", "LoadInvoiceID").Select(Function(r) CDec(r("LoadInvoiceAmount")).ToString("0") & " " & CDec(r("AllocatedCostAmount")).ToString("0")).ToArray))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BidsRecordsACarriersBidAndAcceptingItAssignsTheCarrierAtItsAmount()
+        Dim intLoadID As Integer = ContentLoad("Beeville", 1, "")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim strBids As String() = Nothing
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' On the bids screen: New Response, a bid of FASTCAR with an $850.00 freight line; then Accept on it.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmOffer As frmBid = Application.OpenForms.OfType(Of frmBid).FirstOrDefault
+                                     Dim frmList As frmBids = TryCast(dlg, frmBids)
+                                     If bBusy OrElse (frmList Is Nothing AndAlso dlg IsNot frmOffer) OrElse (frmList IsNot Nothing AndAlso frmOffer IsNot Nothing) Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     dlg.BeginInvoke(New MethodInvoker(Sub()
+                                                                           bBusy = False
+                                                                           If frmOffer IsNot Nothing Then
+                                                                               frmOffer.txtAgentContactCode.Text = "FASTCAR"
+                                                                               Leave(frmOffer.txtAgentContactCode)
+                                                                               frmOffer.txtCommodityDescription.Text = "Steel coils"
+                                                                               frmOffer.txtEquipmentRequirements.Text = "Flatbed"
+                                                                               frmOffer.txtPackageTypeDescription.Text = "Pallets"
+                                                                               Dim drvLine As DataRowView = CType(frmOffer.grdCharges.DataSource, DataView).AddNew
+                                                                               drvLine("ChargeCode") = "FRT"
+                                                                               drvLine("UnitCharge") = 850D
+                                                                               drvLine("ChargeUnits") = "Flat Charge"
+                                                                               drvLine("ChargeUnitQuantity") = 1
+                                                                               drvLine.EndEdit()
+                                                                               Click(frmOffer.lnkOk)
+                                                                           ElseIf intNow = 1 Then
+                                                                               Click(frmList.ctlBids.lnkNewResponse)
+                                                                           Else
+                                                                               strBids = Column(frmList.ctlBids.tflvwBids, "AgentContactCode").Concat(Column(frmList.ctlBids.tflvwBids, "BidAmount")).ToArray
+                                                                               frmList.ctlBids.tflvwBids.Items(0).Selected = True
+                                                                               Click(frmList.ctlBids.lnkAcceptBid)
+                                                                           End If
+                                                                       End Sub))
+                                     Return intNow = 3
+                                 End Function
+        Try
+            ClientSession.OnUI(Sub() Click(frm.lnkBids))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal({"FASTCAR", "850"}, strBids)
+            Assert.True(ClientSession.OnUI(Function() frm.BidAccepted))
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal({"FASTCAR", "850"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try

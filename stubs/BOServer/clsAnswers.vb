@@ -75,6 +75,8 @@ Partial Public Class clsAnswers
             Case "ILoads.CreateLoadGroup" : Return CreateLoadGroup(objMethod, objArgs)
             Case "ILoads.GetDispatchBoardLoads" : Return DispatchBoardLoads(objMethod, objArgs)
             Case "ILoads.CopyLoad" : Return CopyLoad(objMethod, objArgs)
+            Case "IBids.SaveBid" : Return SaveBidRule(objMethod, objArgs)
+            Case "IBids.GetActivePostings" : Return ActivePostings(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)

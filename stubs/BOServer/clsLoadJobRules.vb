@@ -1,6 +1,7 @@
-' Stand-in for the product's business-object server: the rules of the load jobs (drivers and
-' equipment on a load's stops, open loads and load groups with their freight bills, the loads the
-' consolidation screen lists by customer, copies of a recurring load's template, ...) that the generic answers of clsAnswers.vb do not give.
+' Stand-in for the product's business-object server: the rules of the load jobs that the generic
+' answers of clsAnswers.vb do not give: drivers and equipment on a load's stops, open loads and
+' load groups with their freight bills, the loads the consolidation screen lists, copies of a
+' recurring load's template, bids and load board postings.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -333,6 +334,34 @@ Partial Public Class clsAnswers
         Next
         mobjStore.Persist()
         Return intNewIDs
+    End Function
+
+#End Region
+
+#Region "Bids and postings"
+
+    ''' <summary>IBids.SaveBid: saves the bid and its charges, created now by the user when new.</summary>
+    Private Function SaveBidRule(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Integer
+        Dim intID As Integer = CInt(Save(objMethod, PlanOf(objMethod), objArgs))
+        Dim objBid As DataRow = mobjStore.Data.Tables("Bids").Rows.Find(intID)
+        If objBid IsNot Nothing AndAlso IsDBNull(objBid("CreatedDate")) Then
+            objBid("CreatedUserName") = Arg(objArgs, "UserName")
+            objBid("CreatedDate") = Now
+            mobjStore.Persist()
+        End If
+        Return intID
+    End Function
+
+    ''' <summary>IBids.GetActivePostings: the posts (of strCreatedUserName when given) not canceled
+    ''' and not taken off their load board.</summary>
+    Private Function ActivePostings(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs)
+        For Each objPost As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
+            Dim objBoard As DataRow = If(IsEmpty(objPost("LoadBoardPostingID")), Nothing, mobjStore.Data.Tables("LoadBoardPostings").Rows.Find(objPost("LoadBoardPostingID")))
+            If objPost("BidStatus").ToString = "Canceled" OrElse (objBoard IsNot Nothing AndAlso CompareCell(objBoard("IsActive"), False, GetType(Boolean)) = 0) Then objDS.Tables(0).Rows.Remove(objPost)
+        Next
+        objDS.AcceptChanges()
+        Return objDS
     End Function
 
 #End Region
