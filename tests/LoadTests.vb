@@ -428,11 +428,36 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsSearchLoadInvoicesOpensTheFreightBillSearch()
-        Dim frm As Form = ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices")
+    Public Sub ManageLoadsSearchLoadInvoicesFindsACustomersBillsAndACarriersBillsAndOpensTheLoad()
+        Dim intLoadID As Integer = ContentLoad("Pecos", 1, "FASTCAR")
+        Dim intOther As Integer = ContentLoad("Pecos", 3, "FASTCAR")
+        Dim frm As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices"), frmLoadInvoiceSearch)
         Try
-            Assert.IsType(Of frmLoadInvoiceSearch)(frm)
-            Assert.Equal("Subscriber", CType(frm, frmLoadInvoiceSearch).SearchContext)
+            Assert.Equal("Subscriber", frm.SearchContext)
+            Dim Found As Func(Of Integer, String) = Function(intLoad) ClientSession.OnUI(Function() String.Join(" / ", frm.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) frm.tflvwInvoices.GetItem(CStr(i.Tag))).Where(Function(r) CInt(r("LoadID")) = intLoad).Select(Function(r) String.Join(" | ", {"OrderNumber", "BillToContactName", "AgentContactName", "LoadInvoiceAmount", "OriginLocation", "DestinationLocation"}.Select(Function(c) Convert.ToString(r(c)))))))
+            ClientSession.OnUI(Sub()
+                                   frm.optAuditedAR.Checked = True
+                                   frm.txtBillToCode.Text = "ACME"
+                                   frm.tabMain.SelectedTab = frm.pagResults
+                               End Sub)
+            Assert.Equal("Customer Bills", ClientSession.OnUI(Function() frm.optAuditedAR.Text))
+            Assert.Equal("PO-Pecos | Acme Manufacturing | Stand-in Freight Co. | 1200 | Pecos, TX | Houston, TX", Found(intLoadID))
+            Assert.Equal("", Found(intOther))
+            ClientSession.OnUI(Sub()
+                                   frm.tabMain.SelectedTab = frm.pagFilters
+                                   frm.optAuditedAP.Checked = True
+                                   frm.txtBillToCode.Text = ""
+                                   frm.txtAgentCode.Text = "FASTCAR"
+                                   frm.tabMain.SelectedTab = frm.pagResults
+                               End Sub)
+            Assert.Equal("PO-Pecos | Stand-in Freight Co. | Fast Carriers Inc. | 900 | Pecos, TX | Houston, TX", Found(intLoadID))
+            ' The found bill's Open Load opens its load.
+            Dim frmLoad As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.OnUI(Sub()
+                                                                                                     frm.tflvwInvoices.PickItem(frm.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).First(Function(t) CInt(frm.tflvwInvoices.GetItem(t)("LoadID")) = intLoadID))
+                                                                                                     frm.tflvwInvoices.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "Open Load").PerformClick()
+                                                                                                 End Sub))
+            Assert.Equal(intLoadID, ClientSession.OnUI(Function() frmLoad.LoadID))
+            ClientSession.OnUI(Sub() frmLoad.Close())
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())

@@ -769,8 +769,8 @@ Friend Class frmLoadInvoiceSearch
                 ' 44 shows only the two top options, at y 8 and 23. Label5 at y 41 and the
                 ' unaudited options below it are cut off.
                 Me.fraInvoiceType.Height = 44
-                optAuditedAP.Text = "Customer Bills"
-                optAuditedAR.Text = "Carrier Bills"
+                optAuditedAP.Text = "Carrier Bills"
+                optAuditedAR.Text = "Customer Bills"
                 If optAuditedAP.Enabled Then
                     optAuditedAP.Checked = True
                 Else

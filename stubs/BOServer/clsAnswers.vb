@@ -77,6 +77,7 @@ Partial Public Class clsAnswers
             Case "ILoads.CopyLoad" : Return CopyLoad(objMethod, objArgs)
             Case "IBids.SaveBid" : Return SaveBidRule(objMethod, objArgs)
             Case "IBids.GetActivePostings" : Return ActivePostings(objMethod, objArgs)
+            Case "ILoadInvoices.GetFilteredLoadInvoices" : Return FilteredLoadInvoices(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)

@@ -1,7 +1,7 @@
 ' Stand-in for the product's business-object server: the rules of the load jobs that the generic
 ' answers of clsAnswers.vb do not give: drivers and equipment on a load's stops, open loads and
 ' load groups with their freight bills, the loads the consolidation screen lists, copies of a
-' recurring load's template, bids and load board postings.
+' recurring load's template, bids and load board postings, the freight bill search.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -359,6 +359,67 @@ Partial Public Class clsAnswers
         For Each objPost As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
             Dim objBoard As DataRow = If(IsEmpty(objPost("LoadBoardPostingID")), Nothing, mobjStore.Data.Tables("LoadBoardPostings").Rows.Find(objPost("LoadBoardPostingID")))
             If objPost("BidStatus").ToString = "Canceled" OrElse (objBoard IsNot Nothing AndAlso CompareCell(objBoard("IsActive"), False, GetType(Boolean)) = 0) Then objDS.Tables(0).Rows.Remove(objPost)
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+#End Region
+
+#Region "Freight bill search"
+
+    ''' <summary>
+    ''' ILoadInvoices.GetFilteredLoadInvoices: the freight bills of the filter session's kind
+    ''' ("Customer Invoice": customer bills, "Carrier Invoice": carrier bills) that pass its filters,
+    ''' each filter read for the table its category names: LoadInvoiceBillToContact /
+    ''' LoadInvoiceAgentContact (the bill's bill-to or carrier), LoadOrder (an order of its load),
+    ''' else the bill's own column (PRODate given as a date number tests PRODateInt). Each bill
+    ''' shows its load's first order number and its origin and destination.
+    ''' </summary>
+    Private Function FilteredLoadInvoices(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objData As DataSet = mobjStore.Data
+        Dim objSession As DataRow = objData.Tables("FilterSessions").Rows.Find(If(Arg(objArgs, "FilterSessionID"), 0L))
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "FilterSessionID")
+        Dim objBills As DataTable = objDS.Tables(0)
+        For Each strColumn As String In {"OriginLocation", "DestinationLocation"}
+            If Not objBills.Columns.Contains(strColumn) Then objBills.Columns.Add(strColumn, GetType(String))
+        Next
+        Dim objTests As New List(Of Func(Of DataRow, Boolean))
+        If objSession IsNot Nothing Then
+            For Each strColumn As String In {"CompanyID", "SubscriberID"}
+                Dim objValue As Object = objSession(strColumn)
+                If Not IsEmpty(objValue) Then objTests.Add(Function(r) CompareCell(r(strColumn), objValue, GetType(Integer)) = 0)
+            Next
+            Dim strType As String = If(objSession("QueryFilterContext").ToString = "Customer Invoice", "Charge", If(objSession("QueryFilterContext").ToString = "Carrier Invoice", "Cost", ""))
+            If strType <> "" Then objTests.Add(Function(r) r("LoadInvoiceType").ToString = strType)
+            For Each objRow As DataRow In objData.Tables("FilterSessionFilters").Select("FilterSessionID = " & CLng(objSession("FilterSessionID")), "Sequence")
+                Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(CStr(objRow("FilterXML")))
+                Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
+                Select Case If(objFilter.QueryFilterCategory, "")
+                    Case "LoadInvoiceBillToContact", "LoadInvoiceAgentContact"
+                        Dim strBillColumn As String = objFilter.QueryFilterCategory.Substring(11).Replace("Contact", "") & strColumn
+                        If objBills.Columns.Contains(strBillColumn) Then objTests.Add(Function(r) FilterMatches(r(strBillColumn), GetType(String), objFilter))
+                    Case "LoadOrder"
+                        Dim objOrders As DataTable = objData.Tables("LoadOrders")
+                        If objOrders.Columns.Contains(strColumn) Then objTests.Add(Function(r) objOrders.Select("LoadID = " & CLng(r("LoadID"))).Any(Function(l) FilterMatches(l(strColumn), objOrders.Columns(strColumn).DataType, objFilter)))
+                    Case Else
+                        If strColumn = "PRODate" AndAlso If(objFilter.Value, New Object() {}).All(Function(v) IsNumber(v)) Then strColumn = "PRODateInt"
+                        If objBills.Columns.Contains(strColumn) Then objTests.Add(Function(r) FilterMatches(r(strColumn), objBills.Columns(strColumn).DataType, objFilter))
+                End Select
+            Next
+        End If
+        For Each objBill As DataRow In objBills.Rows.Cast(Of DataRow).ToArray
+            If Not objTests.All(Function(f) f(objBill)) Then
+                objBills.Rows.Remove(objBill)
+                Continue For
+            End If
+            If IsDBNull(objBill("LoadID")) Then Continue For
+            Dim objOrder As DataRow = objData.Tables("LoadOrders").Select("LoadID = " & CLng(objBill("LoadID")), "OrderSequence").FirstOrDefault
+            If objOrder IsNot Nothing AndAlso IsDBNull(objBill("OrderNumber")) Then objBill("OrderNumber") = objOrder("OrderNumber")
+            Dim objStops As DataRow() = objData.Tables("LoadStops").Select("LoadID = " & CLng(objBill("LoadID")), "StopSequence")
+            Dim Location = Function(r As DataRow) If(r Is Nothing, DBNull.Value, CObj(String.Join(", ", {r("StopCity").ToString, r("StopState").ToString}.Where(Function(v) v <> ""))))
+            objBill("OriginLocation") = Location(objStops.FirstOrDefault(Function(s) s("PickupOrDropoff").ToString = "P"))
+            objBill("DestinationLocation") = Location(objStops.LastOrDefault(Function(s) s("PickupOrDropoff").ToString = "D"))
         Next
         objDS.AcceptChanges()
         Return objDS
