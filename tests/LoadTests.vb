@@ -522,15 +522,30 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsDispatchBoardShowsDispatchedLoads()
-        Dim intLoadID As Integer = NewLoad("Temple")
-        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.Dispatched)
+    Public Sub ToolsDispatchBoardListsTheDispatchedLoadsOfTheCustomerAskedFor()
+        Dim intAcme As Integer = ContentLoad("Temple", 1)
+        Dim intBrewCo As Integer = ContentLoad("Temple", 3)
+        SetLoadStatus(intAcme, clsTFEnums.LoadStatusID.Dispatched)
+        SetLoadStatus(intBrewCo, clsTFEnums.LoadStatusID.Dispatched)
         Dim frm As frmDispatchBoard = CType(ClientSession.RunFunction("Tools.DispatchBoard"), frmDispatchBoard)
         Try
-            Assert.Contains(CStr(intLoadID), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.Contains(CStr(intAcme), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.Contains(CStr(intBrewCo), Column(frm.tflvwDispatched, "LoadID"))
+            ' The board's customer box: only the loads with an order of ACME.
+            ClientSession.OnUI(Sub()
+                                   frm.txtLoadOrderContactCode.Text = "ACME"
+                                   Click(frm.lnkRefresh)
+                               End Sub)
+            Assert.Contains(CStr(intAcme), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.DoesNotContain(CStr(intBrewCo), Column(frm.tflvwDispatched, "LoadID"))
             Assert.Empty(ClientSession.Messages)
         Finally
-            ClientSession.OnUI(Sub() frm.Close())
+            ' The board keeps its filters for the next time it opens.
+            ClientSession.OnUI(Sub()
+                                   frm.txtLoadOrderContactCode.Text = ""
+                                   Click(frm.lnkRefresh)
+                                   frm.Close()
+                               End Sub)
         End Try
     End Sub
 

@@ -78,6 +78,7 @@ Partial Public Class clsAnswers
             Case "IBids.SaveBid" : Return SaveBidRule(objMethod, objArgs)
             Case "IBids.GetActivePostings" : Return ActivePostings(objMethod, objArgs)
             Case "ILoadInvoices.GetFilteredLoadInvoices" : Return FilteredLoadInvoices(objMethod, objArgs)
+            Case "ILoads.GetFollowupLoads" : Return FollowupLoads(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
         End Select
         Dim objPlan As clsPlan = PlanOf(objMethod)

@@ -1,7 +1,8 @@
 ' Stand-in for the product's business-object server: the rules of the load jobs that the generic
 ' answers of clsAnswers.vb do not give: drivers and equipment on a load's stops, open loads and
 ' load groups with their freight bills, the loads the consolidation screen lists, copies of a
-' recurring load's template, bids and load board postings, the freight bill search.
+' recurring load's template, bids and load board postings, the freight bill search, the dispatch
+' board's filters.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -420,6 +421,36 @@ Partial Public Class clsAnswers
             Dim Location = Function(r As DataRow) If(r Is Nothing, DBNull.Value, CObj(String.Join(", ", {r("StopCity").ToString, r("StopState").ToString}.Where(Function(v) v <> ""))))
             objBill("OriginLocation") = Location(objStops.FirstOrDefault(Function(s) s("PickupOrDropoff").ToString = "P"))
             objBill("DestinationLocation") = Location(objStops.LastOrDefault(Function(s) s("PickupOrDropoff").ToString = "D"))
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+#End Region
+
+#Region "Dispatch board"
+
+    ''' <summary>
+    ''' ILoads.GetFollowupLoads: the loads the arguments choose (their tracking type, load ID) that
+    ''' pass the clsQueryFilters of strFilters; a filter on a column the load lacks tests its orders,
+    ''' stops and freight bills (OrderContactCode: an order's customer, AgentContactCode: a carrier).
+    ''' </summary>
+    Private Function FollowupLoads(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "Filters")
+        Dim objLoads As DataTable = objDS.Tables(0)
+        Dim objTests As New List(Of Func(Of DataRow, Boolean))
+        For Each strFilter As String In If(CType(Arg(objArgs, "Filters"), String()), New String() {})
+            Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(strFilter)
+            Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
+            If objLoads.Columns.Contains(strColumn) Then
+                objTests.Add(Function(r) FilterMatches(r(strColumn), objLoads.Columns(strColumn).DataType, objFilter))
+            Else
+                Dim objTables As DataTable() = {"LoadOrders", "LoadStops", "LoadInvoices"}.Select(Function(t) mobjStore.Data.Tables(t)).Where(Function(t) t.Columns.Contains(strColumn)).ToArray
+                objTests.Add(Function(r) objTables.Any(Function(t) t.Select("LoadID = " & CLng(r("LoadID"))).Any(Function(c) FilterMatches(c(strColumn), t.Columns(strColumn).DataType, objFilter))))
+            End If
+        Next
+        For Each objLoad As DataRow In objLoads.Rows.Cast(Of DataRow).ToArray
+            If Not objTests.All(Function(f) f(objLoad)) Then objLoads.Rows.Remove(objLoad)
         Next
         objDS.AcceptChanges()
         Return objDS
