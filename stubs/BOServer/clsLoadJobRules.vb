@@ -370,7 +370,7 @@ Partial Public Class clsAnswers
 #Region "Freight bill search"
 
     ''' <summary>
-    ''' ILoadInvoices.GetFilteredLoadInvoices: the freight bills of the filter session's kind
+    ''' ILoadInvoices.GetFilteredLoadInvoices: the freight bills (of a load) of the filter session's kind
     ''' ("Customer Invoice": customer bills, "Carrier Invoice": carrier bills) that pass its filters,
     ''' each filter read for the table its category names: LoadInvoiceBillToContact /
     ''' LoadInvoiceAgentContact (the bill's bill-to or carrier), LoadOrder (an order of its load),
@@ -385,7 +385,7 @@ Partial Public Class clsAnswers
         For Each strColumn As String In {"OriginLocation", "DestinationLocation"}
             If Not objBills.Columns.Contains(strColumn) Then objBills.Columns.Add(strColumn, GetType(String))
         Next
-        Dim objTests As New List(Of Func(Of DataRow, Boolean))
+        Dim objTests As New List(Of Func(Of DataRow, Boolean)) From {Function(r) Not IsDBNull(r("LoadID")) AndAlso objData.Tables("Loads").Rows.Find(r("LoadID")) IsNot Nothing}
         If objSession IsNot Nothing Then
             For Each strColumn As String In {"CompanyID", "SubscriberID"}
                 Dim objValue As Object = objSession(strColumn)
