@@ -33,6 +33,11 @@ Public Class LoadTests
         Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) Convert.ToString(lvw.GetItem(CStr(i.Tag))(strColumn))).ToArray)
     End Function
 
+    ''' <summary>The values of columns of the row of that key a list shows, joined by " | ".</summary>
+    Friend Shared Function Cells(ByVal lvw As ctlTFListview, ByVal strKey As String, ParamArray strColumns As String()) As String
+        Return ClientSession.OnUI(Function() String.Join(" | ", strColumns.Select(Function(c) Convert.ToString(lvw.GetItem(strKey)(c)))))
+    End Function
+
     ''' <summary>A new load with a pickup in strCity and a drop-off, saved through File.Save; its ID.</summary>
     Friend Shared Function NewLoad(ByVal strCity As String) As Integer
         Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewClassic"), frmLoad)
@@ -56,9 +61,70 @@ Public Class LoadTests
         End Try
     End Function
 
+    ''' <summary>
+    ''' A load as the load screen saves it when it holds content: a pickup in strCity and a drop-off
+    ''' in Houston, one order of the customer intCustomerID with two items (2 pallets 400 lbs,
+    ''' 3 pallets 250 lbs) carried on both stops, a customer freight bill to that customer with a
+    ''' $1,200.00 freight charge (and another of decSecondCharge when given) and, with strCarrier, a
+    ''' carrier freight bill of both stops, the carrier FASTCAR assigned on it with a $900.00 freight
+    ''' cost when strCarrier is "FASTCAR", no carrier yet when it is ""; its ID.
+    ''' </summary>
+    Friend Shared Function ContentLoad(ByVal strCity As String, Optional ByVal intCustomerID As Integer = 1, Optional ByVal strCarrier As String = Nothing, Optional ByVal decSecondCharge As Decimal = 0) As Integer
+        Dim objLoad As clsLoad = NewLoadObject()
+        Return ClientSession.OnUI(Function()
+                                      Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+                                      objLoad.AddOrderToLoad(drOrder)
+                                      objLoad.SetOrderContactID(drOrder, intCustomerID)
+                                      drOrder("OrderNumber") = "PO-" & strCity
+                                      For Each decItem As Decimal() In {New Decimal() {2, 400}, New Decimal() {3, 250}}
+                                          Dim drItem As DataRow = objLoad.CreateNewOrderItemRow(CInt(drOrder("LoadOrderScreenID")))
+                                          drItem("ItemDescription") = "Steel coils"
+                                          drItem("Pallets") = decItem(0)
+                                          drItem("ActualWeight") = decItem(1)
+                                          objLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drItem)
+                                      Next
+                                      Dim intStops As New List(Of Integer)
+                                      For Each strKind As String In {"P", "D"}
+                                          Dim drStop As DataRow = objLoad.CreateNewStopRow(strKind)
+                                          drStop("StopName") = If(strKind = "P", "Shipper", "Consignee")
+                                          drStop("StopCity") = If(strKind = "P", strCity, "Houston")
+                                          drStop("StopState") = "TX"
+                                          objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
+                                          objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+                                          intStops.Add(CInt(drStop("LoadStopScreenID")))
+                                      Next
+                                      ' The bills as Add Charge / Add Cost and Assign Carrier make them (the company, STANDIN, bills as service 2; FASTCAR's service is 1).
+                                      Dim intToday As Integer = CInt(Today.ToString("yyyyMMdd"))
+                                      Dim objBills As New Dictionary(Of Integer, Decimal)
+                                      For Each decCharge As Decimal In {1200D, decSecondCharge}.Where(Function(d) d > 0)
+                                          objBills.Add(objLoad.CreateChargeInvoice(0, intCustomerID, 2, {CInt(drOrder("LoadOrderScreenID"))}, intToday, "PPD", Nothing, 0), decCharge)
+                                      Next
+                                      If strCarrier IsNot Nothing Then
+                                          Dim intCost As Integer = objLoad.CreateCostInvoice(0, 1, intStops.ToArray, intToday, "", Nothing, 0, "", False)
+                                          If strCarrier = "FASTCAR" Then
+                                              objLoad.SetCurrentLoadInvoice(intCost)
+                                              Assert.True(objLoad.AssignCarrier(2, 1, 1, "Standard Truckload", "FSTC", Nothing, intCost, 0, 0, True, ""))
+                                              objBills.Add(intCost, 900D)
+                                          End If
+                                      End If
+                                      For Each objBill As KeyValuePair(Of Integer, Decimal) In objBills
+                                          Dim drCharge As DataRow = objLoad.CreateInvoiceChargeRow(objBill.Key, 0)
+                                          drCharge("ChargeID") = 1
+                                          drCharge("ChargeCode") = "FRT"
+                                          drCharge("ChargeDescription") = "Freight"
+                                          drCharge("ChargeAmount") = objBill.Value
+                                          objLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(drCharge)
+                                      Next
+                                      objLoad.SyncLoadTotals()
+                                      Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+                                      Return CInt(objLoad.LoadDataRow("LoadID"))
+                                  End Function)
+    End Function
+
     ''' <summary>Opens a load the way the load search does.</summary>
     Friend Shared Function OpenLoad(ByVal intLoadID As Integer) As frmLoad
         ClientSession.Start()
+        ClientSession.Messages.Clear()
         Return ClientSession.OnUI(Function()
                                       Dim frm As New frmLoad
                                       frm.MdiParent = basMain.pfrmMDIMain
@@ -269,39 +335,63 @@ Public Class LoadTests
         End Try
     End Sub
 
+    ''' <summary>Adds a line to a wizard step's charge grid as the user types one: the description picked, a flat amount.</summary>
+    Private Shared Sub AddChargeLine(ByVal grdCharges As DataGrid, ByVal strDescription As String, ByVal decAmount As Decimal)
+        Dim drvLine As DataRowView = CType(grdCharges.DataSource, DataView).AddNew
+        Dim cboDescription As ComboBox = CType(grdCharges.TableStyles(0).GridColumnStyles("ChargeDescription"), ChargeCodeDataGridComboBoxColumn).ColumnComboBox
+        cboDescription.SelectedItem = cboDescription.Items.Cast(Of Object).First(Function(i) i.ToString = strDescription)
+        drvLine("ChargeDescription") = strDescription
+        drvLine("UnitCharge") = decAmount
+        drvLine("ChargeUnits") = "Flat Charge"
+        drvLine("ChargeUnitQuantity") = 1
+        drvLine.EndEdit()
+    End Sub
+
     <Fact>
-    Public Sub ManageLoadsNewWizardSavesALoadWithItsStopsOrderAndItem()
+    Public Sub ManageLoadsNewWizardSavesALoadWithItsStopsOrderCarrierAndBills()
         Dim strSteps As New List(Of String)
         Dim bBusy As Boolean
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmWizard As frmNewLoadWizard = TryCast(dlg, frmNewLoadWizard)
                                      If frmWizard Is Nothing OrElse bBusy Then Return False
                                      Dim ctlStep As Control = frmWizard.panControl.Controls(0)
-                                     Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
-                                     Dim lnkNext As LinkLabel = frmWizard.lnkNext
                                      strSteps.Add(ctlStep.GetType.Name)
-                                     Select Case ctlStep.GetType.Name
-                                         Case "ctlNewLoadWizard_Stop"
-                                             objFind("txtStopName").Text = "Stop " & strSteps.Count
-                                             objFind("txtStopCity").Text = If(strSteps.Count = 2, "Austin", "El Paso")
-                                             objFind("txtStopState").Text = "TX"
-                                         Case "ctlNewLoadWizard_Order"
-                                             objFind("txtOrderContactCode").Text = "ACME"
-                                             Leave(objFind("txtOrderContactCode"))
-                                             objFind("txtOrderNumber").Text = "WIZ-1"
-                                             objFind("txtItemDescription").Text = "Steel coils"
-                                             CType(objFind("tfdecPallets"), ctlTFDecimal).Value = 2
-                                             CType(objFind("tfdecActualWeight"), ctlTFDecimal).Value = 1500
-                                         Case "ctlNewLoadWizard_Carrier"
-                                             CType(objFind("radNoCarrier"), RadioButton).Checked = True
-                                         Case "ctlNewLoadWizard_Invoice"
-                                             CType(objFind("radNoCharges"), RadioButton).Checked = True
-                                         Case "ctlNewLoadWizard_Finish"
-                                             lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
-                                     End Select
-                                     ' Clicked after this check returns, so that a message box the step shows is closed meanwhile.
+                                     ' Filled in and left after this check returns, so that a message box the step shows is closed meanwhile.
                                      bBusy = True
                                      frmWizard.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
+                                                                                 Dim lnkNext As LinkLabel = frmWizard.lnkNext
+                                                                                 Select Case ctlStep.GetType.Name
+                                                                                     Case "ctlNewLoadWizard_Intro"
+                                                                                         ' The customer is billed as third party: its bill-to is entered on the customer bill.
+                                                                                         CType(objFind("rad3P"), RadioButton).Checked = True
+                                                                                     Case "ctlNewLoadWizard_Stop"
+                                                                                         objFind("txtStopName").Text = "Stop " & strSteps.Count
+                                                                                         objFind("txtStopCity").Text = If(strSteps.Count = 2, "Austin", "El Paso")
+                                                                                         objFind("txtStopState").Text = "TX"
+                                                                                     Case "ctlNewLoadWizard_Order"
+                                                                                         objFind("txtOrderContactCode").Text = "ACME"
+                                                                                         Leave(objFind("txtOrderContactCode"))
+                                                                                         objFind("txtOrderNumber").Text = "WIZ-1"
+                                                                                         objFind("txtItemDescription").Text = "Steel coils"
+                                                                                         CType(objFind("tfdecPallets"), ctlTFDecimal).Value = 2
+                                                                                         CType(objFind("tfdecActualWeight"), ctlTFDecimal).Value = 1500
+                                                                                     Case "ctlNewLoadWizard_Carrier"
+                                                                                         CType(objFind("radSingleCarrier"), RadioButton).Checked = True
+                                                                                         objFind("txtAgentCode").Text = "FASTCAR"
+                                                                                         Leave(objFind("txtAgentCode"))
+                                                                                     Case "ctlNewLoadWizard_Invoice"
+                                                                                         Dim radCharges As RadioButton = CType(objFind("radCharges"), RadioButton)
+                                                                                         Dim bCustomer As Boolean = radCharges.Text.StartsWith("Customer")
+                                                                                         radCharges.Checked = True
+                                                                                         If bCustomer Then
+                                                                                             objFind("txtCode").Text = "ACME"
+                                                                                             Leave(objFind("txtCode"))
+                                                                                         End If
+                                                                                         AddChargeLine(CType(objFind("grdCharges"), DataGrid), "Freight", If(bCustomer, 1200D, 900D))
+                                                                                     Case "ctlNewLoadWizard_Finish"
+                                                                                         lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
+                                                                                 End Select
                                                                                  Click(lnkNext)
                                                                                  bBusy = False
                                                                              End Sub))
@@ -309,7 +399,7 @@ Public Class LoadTests
                                  End Function
         Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewWizard"), frmLoad)
         Try
-            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
+            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
             Assert.Empty(ClientSession.Messages)
             Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
             ClientSession.OnUI(Sub() frm.Close())
@@ -319,6 +409,9 @@ Public Class LoadTests
             ' Both stops carry the order's item (SyncLoadTotals): 2 pallets, 1500 lbs each.
             Assert.Equal({"2", "2"}, Column(frm.tflvwStops, "TotalPallets"))
             Assert.Equal({1500D, 1500D}, Column(frm.tflvwStops, "TotalActualWeight").Select(Function(s) CDec(s)).ToArray)
+            ' Its customer bill to ACME and its carrier bill of FASTCAR, each with its freight line.
+            Assert.Equal({"ACME", "1200"}, {Column(frm.tflvwCharges, "BillToContactCode").Single, CDec(Column(frm.tflvwCharges, "LoadInvoiceAmount").Single).ToString("0")})
+            Assert.Equal({"FASTCAR", "900"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
         Finally
             ClientSession.OnDialog = Nothing
             If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
@@ -353,15 +446,22 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsConsolidateListsLoadsNeedingACarrier()
-        Dim intLoadID As Integer = NewLoad("Tyler")
+    Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrier()
+        Dim intAcme As Integer = ContentLoad("Tyler", 1)
+        Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, "FASTCAR")
+        Dim intBrewCo As Integer = ContentLoad("Tyler", 3)
         Dim frm As frmConsolidation = CType(ClientSession.RunFunction("Manage.Loads.Consolidate"), frmConsolidation)
         Try
             ClientSession.OnUI(Sub()
                                    frm.chkNeedsACarrier.Checked = True
+                                   frm.txtLoadOrderContactCode.Text = "ACME"
+                                   Leave(frm.txtLoadOrderContactCode)
                                    Click(frm.lnkSearchLoads)
                                End Sub)
-            Assert.Contains(CStr(intLoadID), Column(frm.tflvwLoads, "LoadID"))
+            Dim strListed As String() = Column(frm.tflvwLoads, "LoadID")
+            Assert.Contains(CStr(intAcme), strListed)
+            Assert.DoesNotContain(CStr(intAcmeAssigned), strListed)
+            Assert.DoesNotContain(CStr(intBrewCo), strListed)
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -369,8 +469,11 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsRecurringSavesATemplateThroughFileSaveAndDeletesIt()
-        Dim intLoadID As Integer = NewLoad("Lubbock")
+    Public Sub ManageLoadsRecurringSavesATemplateMakesLoadsLikeItAndDeletesIt()
+        Dim intLoadID As Integer = ContentLoad("Lubbock", 1, "FASTCAR")
+        Dim frmTemplate As frmLoad = OpenLoad(intLoadID)
+        Dim strTemplatePRO As String = Column(frmTemplate.tflvwCharges, "PRONumber").Single
+        ClientSession.OnUI(Sub() frmTemplate.Close())
         Dim frm As frmRecurringLoads = CType(ClientSession.RunFunction("Manage.Loads.Recurring"), frmRecurringLoads)
         Try
             ClientSession.RunFunction("File.New")
@@ -386,7 +489,31 @@ Public Class LoadTests
             Dim strRow As String = ClientSession.OnUI(Function() CStr(frm.tflvwRecurringLoads.Items.Cast(Of ListViewItem).First(Function(i) frm.tflvwRecurringLoads.GetItem(CStr(i.Tag))("Comments").ToString = "Every Monday").Tag))
             Assert.Equal({CStr(intLoadID), "3"}, ClientSession.OnUI(Function() {CStr(frm.tflvwRecurringLoads.GetItem(strRow)("LoadID")), CStr(frm.tflvwRecurringLoads.GetItem(strRow)("NumberOfLoadsToCreate"))}))
 
-            ClientSession.OnUI(Sub() frm.tflvwRecurringLoads.PickItem(strRow))
+            ' The list's menu on the template: "Create 2 Loads" opens each new load (dates and carrier not copied).
+            Dim frmNew As frmLoad() = ClientSession.OnUI(Function()
+                                                             Dim objBefore As Form() = Application.OpenForms.Cast(Of Form).ToArray
+                                                             frm.tflvwRecurringLoads.PickItem(strRow)
+                                                             GetType(frmRecurringLoads).GetMethod("CreateLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {New MenuItem("Create 2 Loads"), EventArgs.Empty})
+                                                             Return Application.OpenForms.OfType(Of frmLoad).Where(Function(f) Not objBefore.Contains(f)).ToArray
+                                                         End Function)
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal(2, frmNew.Length)
+            For Each frmCopy As frmLoad In frmNew
+                Assert.NotEqual(intLoadID, ClientSession.OnUI(Function() frmCopy.LoadID))
+                Assert.Equal({"Lubbock", "Houston"}, Column(frmCopy.tflvwStops, "StopCity"))
+                Assert.Equal({"", ""}, Column(frmCopy.tflvwStops, "PickupOrDropoffDateTimeBeginInt"))
+                Assert.Equal({"PO-Lubbock"}, Column(frmCopy.tflvwOrders, "OrderNumber"))
+                Assert.Equal({650D}, Column(frmCopy.tflvwOrders, "TotalActualWeight").Select(Function(v) CDec(v)).ToArray)
+                ' Its own customer bill (a new PRO number) and no carrier bill.
+                Assert.NotEqual(strTemplatePRO, Column(frmCopy.tflvwCharges, "PRONumber").Single)
+                Assert.Empty(Column(frmCopy.tflvwCosts, "LoadInvoiceID"))
+                ClientSession.OnUI(Sub() frmCopy.Close())
+            Next
+
+            ClientSession.OnUI(Sub()
+                                   frm.Activate()
+                                   frm.tflvwRecurringLoads.PickItem(strRow)
+                               End Sub)
             ClientSession.RunFunction("File.Delete")
             Assert.Equal({"Are you sure you want to delete this recurring load?"}, ClientSession.Messages)
             Assert.DoesNotContain("Every Monday", Column(frm.tflvwRecurringLoads, "Comments"))
@@ -396,8 +523,8 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsLoadGroupsSearchFindsAGroupMadeFromOpenLoads()
-        Dim intLoadID As Integer = NewLoad("Midland")
+    Public Sub ManageLoadsLoadGroupsSearchFindsAGroupByALoadItHoldsAndShowsItsLoads()
+        Dim intLoadID As Integer = ContentLoad("Midland", 1, "FASTCAR")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Dim intGroupID As Integer
         Try
@@ -413,11 +540,22 @@ Public Class LoadTests
         End Try
         Dim frmSearch As frmLoadGroupSearch = CType(ClientSession.RunFunction("Manage.Loads.LoadGroups.Search"), frmLoadGroupSearch)
         Try
-            ClientSession.OnUI(Sub() Click(frmSearch.lnkFind))
-            Assert.Contains(CStr(intGroupID), Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = intLoadID
+                                   Click(frmSearch.lnkFind)
+                               End Sub)
+            Assert.Equal({CStr(intGroupID)}, Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
+            Assert.Equal({"1"}, Column(frmSearch.tflvwLoadGroups, "NumberOfLoads"))
             Dim frmGroup As frmLoadGroup = ClientSession.Opened(Of frmLoadGroup)(Sub() Activate(frmSearch.tflvwLoadGroups, CStr(intGroupID)))
             Assert.Equal({CStr(intLoadID)}, Column(frmGroup.tflvwResults, "LoadID"))
+            Assert.Equal("PO-Midland | ACME | FASTCAR | 1200 | 900 | Midland, TX", Cells(frmGroup.tflvwResults, CStr(intLoadID), "FirstOrderNumber", "FirstChargeBillToContactCode", "FirstCostAgentContactCode", "ChargeOpenTotalAmount", "CostOpenTotalAmount", "FirstPickupLocation"))
             ClientSession.OnUI(Sub() frmGroup.Close())
+            ' Another load is in no group.
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = ContentLoad("Odessa")
+                                   Click(frmSearch.lnkFind)
+                               End Sub)
+            Assert.Empty(Column(frmSearch.tflvwLoadGroups, "LoadGroupID"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frmSearch.Close())
@@ -425,11 +563,36 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsSearchLoadInvoicesOpensTheFreightBillSearch()
-        Dim frm As Form = ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices")
+    Public Sub ManageLoadsSearchLoadInvoicesFindsACustomersBillsAndACarriersBillsAndOpensTheLoad()
+        Dim intLoadID As Integer = ContentLoad("Pecos", 1, "FASTCAR")
+        Dim intOther As Integer = ContentLoad("Pecos", 3, "FASTCAR")
+        Dim frm As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices"), frmLoadInvoiceSearch)
         Try
-            Assert.IsType(Of frmLoadInvoiceSearch)(frm)
-            Assert.Equal("Subscriber", CType(frm, frmLoadInvoiceSearch).SearchContext)
+            Assert.Equal("Subscriber", frm.SearchContext)
+            Dim Found As Func(Of Integer, String) = Function(intLoad) ClientSession.OnUI(Function() String.Join(" / ", frm.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) frm.tflvwInvoices.GetItem(CStr(i.Tag))).Where(Function(r) CInt(r("LoadID")) = intLoad).Select(Function(r) String.Join(" | ", {"OrderNumber", "BillToContactName", "AgentContactName", "LoadInvoiceAmount", "OriginLocation", "DestinationLocation"}.Select(Function(c) Convert.ToString(r(c)))))))
+            ClientSession.OnUI(Sub()
+                                   frm.optAuditedAR.Checked = True
+                                   frm.txtBillToCode.Text = "ACME"
+                                   frm.tabMain.SelectedTab = frm.pagResults
+                               End Sub)
+            Assert.Equal("Customer Bills", ClientSession.OnUI(Function() frm.optAuditedAR.Text))
+            Assert.Equal("PO-Pecos | Acme Manufacturing | Stand-in Freight Co. | 1200 | Pecos, TX | Houston, TX", Found(intLoadID))
+            Assert.Equal("", Found(intOther))
+            ClientSession.OnUI(Sub()
+                                   frm.tabMain.SelectedTab = frm.pagFilters
+                                   frm.optAuditedAP.Checked = True
+                                   frm.txtBillToCode.Text = ""
+                                   frm.txtAgentCode.Text = "FASTCAR"
+                                   frm.tabMain.SelectedTab = frm.pagResults
+                               End Sub)
+            Assert.Equal("PO-Pecos | Stand-in Freight Co. | Fast Carriers Inc. | 900 | Pecos, TX | Houston, TX", Found(intLoadID))
+            ' The found bill's Open Load opens its load.
+            Dim frmLoad As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.OnUI(Sub()
+                                                                                                     frm.tflvwInvoices.PickItem(frm.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)).First(Function(t) CInt(frm.tflvwInvoices.GetItem(t)("LoadID")) = intLoadID))
+                                                                                                     frm.tflvwInvoices.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "Open Load").PerformClick()
+                                                                                                 End Sub))
+            Assert.Equal(intLoadID, ClientSession.OnUI(Function() frmLoad.LoadID))
+            ClientSession.OnUI(Sub() frmLoad.Close())
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -481,29 +644,50 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsDispatchBoardShowsDispatchedLoads()
-        Dim intLoadID As Integer = NewLoad("Temple")
-        SetLoadStatus(intLoadID, clsTFEnums.LoadStatusID.Dispatched)
+    Public Sub ToolsDispatchBoardListsTheDispatchedLoadsOfTheCustomerAskedFor()
+        Dim intAcme As Integer = ContentLoad("Temple", 1)
+        Dim intBrewCo As Integer = ContentLoad("Temple", 3)
+        SetLoadStatus(intAcme, clsTFEnums.LoadStatusID.Dispatched)
+        SetLoadStatus(intBrewCo, clsTFEnums.LoadStatusID.Dispatched)
         Dim frm As frmDispatchBoard = CType(ClientSession.RunFunction("Tools.DispatchBoard"), frmDispatchBoard)
         Try
-            Assert.Contains(CStr(intLoadID), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.Contains(CStr(intAcme), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.Contains(CStr(intBrewCo), Column(frm.tflvwDispatched, "LoadID"))
+            ' The board's customer box: only the loads with an order of ACME.
+            ClientSession.OnUI(Sub()
+                                   frm.txtLoadOrderContactCode.Text = "ACME"
+                                   Click(frm.lnkRefresh)
+                               End Sub)
+            Assert.Contains(CStr(intAcme), Column(frm.tflvwDispatched, "LoadID"))
+            Assert.DoesNotContain(CStr(intBrewCo), Column(frm.tflvwDispatched, "LoadID"))
             Assert.Empty(ClientSession.Messages)
         Finally
-            ClientSession.OnUI(Sub() frm.Close())
+            ' The board keeps its filters for the next time it opens.
+            ClientSession.OnUI(Sub()
+                                   frm.txtLoadOrderContactCode.Text = ""
+                                   Click(frm.lnkRefresh)
+                                   frm.Close()
+                               End Sub)
         End Try
     End Sub
 
     <Fact>
-    Public Sub ToolsOpenLoadsListsTheLoadsFound()
-        Dim intLoadID As Integer = NewLoad("Tyler")
+    Public Sub ToolsOpenLoadsFindsTheLoadsOfACustomerAndCarrierWithTheirOpenBills()
+        Dim intLoadID As Integer = ContentLoad("Tyler", 1, "FASTCAR")
+        Dim intOther As Integer = ContentLoad("Tyler", 3, "FASTCAR")
         Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
         Try
             ClientSession.OnUI(Sub()
-                                   frm.tfdecLoadID.Value = intLoadID
+                                   frm.txtBillToContactCode.Text = "ACME"
+                                   Leave(frm.txtBillToContactCode)
+                                   frm.txtAgentContactCode.Text = "FASTCAR"
+                                   Leave(frm.txtAgentContactCode)
                                    Click(frm.lnkGetOpenLoads)
                                End Sub)
             Assert.Equal("Get Open Loads", ClientSession.OnUI(Function() frm.Text))
-            Assert.Equal({CStr(intLoadID)}, Column(frm.tflvwResults, "LoadID"))
+            Assert.Contains(CStr(intLoadID), Column(frm.tflvwResults, "LoadID"))
+            Assert.DoesNotContain(CStr(intOther), Column(frm.tflvwResults, "LoadID"))
+            Assert.Equal("PO-Tyler | ACME | FASTCAR | 1200 | 900 | Tyler, TX | Houston, TX", Cells(frm.tflvwResults, CStr(intLoadID), "FirstOrderNumber", "FirstChargeBillToContactCode", "FirstCostAgentContactCode", "ChargeOpenTotalAmount", "CostOpenTotalAmount", "FirstPickupLocation", "LastDropoffLocation"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())
@@ -511,27 +695,203 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ToolsPostedLoadsShowsThePosts()
-        ClientSession.Start()
-        Dim intBidID As Integer = ClientSession.OnUI(Function()
-                                                         Dim objBids As IBids = CType(basMain.pobjRemotingHelper.GetObject(GetType(IBids)), IBids)
-                                                         Dim objDS As DataSet = objBids.GetBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1)
-                                                         Dim drPost As DataRow = objDS.Tables("Bids").NewRow
-                                                         drPost("BidID") = 0
-                                                         drPost("BidType") = "Post"
-                                                         drPost("OriginCity") = "Dallas"
-                                                         drPost("OriginState") = "TX"
-                                                         drPost("CommodityDescription") = "Lumber"
-                                                         objDS.Tables("Bids").Rows.Add(drPost)
-                                                         Return objBids.SaveBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, objDS, basMain.pobjUser.UserName)
-                                                     End Function)
-        Dim frm As Form = ClientSession.RunFunction("Tools.PostedLoads")
+    Public Sub ToolsPostedLoadsListsALoadPostedFromItsBidsAndRemovesThePosting()
+        Dim intLoadID As Integer = ContentLoad("Seguin", 1, "")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' On the bids screen: New Posting, to the TFConnect load board, offering $875.00.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmPost As frmBid = Application.OpenForms.OfType(Of frmBid).FirstOrDefault
+                                     Dim frmList As frmBids = TryCast(dlg, frmBids)
+                                     If bBusy OrElse (frmList Is Nothing AndAlso dlg IsNot frmPost) OrElse (frmList IsNot Nothing AndAlso frmPost IsNot Nothing) Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     dlg.BeginInvoke(New MethodInvoker(Sub()
+                                                                           bBusy = False
+                                                                           If frmPost IsNot Nothing Then
+                                                                               frmPost.txtCommodityDescription.Text = "Steel coils"
+                                                                               frmPost.txtEquipmentRequirements.Text = "Flatbed"
+                                                                               frmPost.txtPackageTypeDescription.Text = "Pallets"
+                                                                               frmPost.tfdecBidAmount.Value = 875
+                                                                               Click(frmPost.lnkOk)
+                                                                           ElseIf intNow = 1 Then
+                                                                               frmList.ctlBids.lnkNewPosting.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "To TFConnect Load Board").PerformClick()
+                                                                           Else
+                                                                               Click(frmList.lnkClose)
+                                                                           End If
+                                                                       End Sub))
+                                     Return intNow = 3
+                                 End Function
         Try
-            Dim lvw As ctlTFListview = CType(frm.Controls.Find("tflvwPosts", True)(0), ctlTFListview)
-            Assert.Contains(CStr(intBidID), Column(lvw, "BidID"))
-            Assert.Contains("Dallas, TX", Column(lvw, "OriginLocation"))
+            ClientSession.OnUI(Sub() Click(frm.lnkBids))
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        Assert.Empty(ClientSession.Messages)
+
+        Dim frmPosts As Form = ClientSession.RunFunction("Tools.PostedLoads")
+        Try
+            Dim lvw As ctlTFListview = CType(frmPosts.Controls.Find("tflvwPosts", True)(0), ctlTFListview)
+            Dim Posted As Func(Of String()) = Function() ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Where(Function(i) CInt(lvw.GetItem(CStr(i.Tag))("LoadID")) = intLoadID).Select(Function(i) CStr(i.Tag)).ToArray)
+            Dim strPost As String = Posted().Single
+            Assert.Equal("Seguin, TX | Houston, TX | Steel coils | 650 | 875.00", Cells(lvw, strPost, "OriginLocation", "DestinationLocation", "CommodityDescription", "ActualWeight", "BidAmount"))
+            ' The list's Remove Posting takes it off the board.
+            ClientSession.OnUI(Sub()
+                                   lvw.PickItem(strPost)
+                                   lvw.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = "Remove Posting").PerformClick()
+                               End Sub)
+            Assert.Equal({"Posting removed."}, ClientSession.Messages)
+            ClientSession.OnUI(Sub() Click(CType(frmPosts.Controls.Find("lnkRefresh", True)(0), LinkLabel)))
+            Assert.Empty(Posted())
+        Finally
+            ClientSession.OnUI(Sub() frmPosts.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AllocateCostsSharesTheCarrierCostOverTheCustomerBillsAsEnteredAndSavesIt()
+        Dim intLoadID As Integer = ContentLoad("Victoria", 1, "FASTCAR", 600D)
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            ' Saving shared the $900.00 carrier cost out; the user puts $700.00 on the first customer bill and $200.00 on the second.
+            Dim strTotals As String() = Nothing
+            ClientSession.OnDialog = Function(dlg)
+                                         Dim frmAllocate As frmLoadInvoiceCostAllocation = TryCast(dlg, frmLoadInvoiceCostAllocation)
+                                         If frmAllocate Is Nothing Then Return False
+                                         frmAllocate.BeginInvoke(New MethodInvoker(Sub()
+                                                                                       Dim objRows As DataView = CType(frmAllocate.dgvInvoices.DataSource, DataView)
+                                                                                       objRows(0)("AllocatedCostAmount") = 700D
+                                                                                       objRows(1)("AllocatedCostAmount") = 200D
+                                                                                       strTotals = {frmAllocate.lblTotalCosts.Text, frmAllocate.lblAllocatedCosts.Text}
+                                                                                       Click(frmAllocate.lnkOk)
+                                                                                   End Sub))
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub() Click(frm.lnkAllocateCosts))
+            ClientSession.OnUI(Sub() frm.Activate())
+            Assert.Equal({FormatCurrency(900D), FormatCurrency(900D)}, strTotals)
+            ClientSession.RunFunction("File.Save")
             Assert.Empty(ClientSession.Messages)
         Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal({"1200 700", "600 200"}, ClientSession.OnUI(Function() frm.LoadDataSet.Tables("LoadInvoices").Select("LoadInvoiceType = 'Charge'", "LoadInvoiceID").Select(Function(r) CDec(r("LoadInvoiceAmount")).ToString("0") & " " & CDec(r("AllocatedCostAmount")).ToString("0")).ToArray))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BidsRecordsACarriersBidAndAcceptingItAssignsTheCarrierAtItsAmount()
+        Dim intLoadID As Integer = ContentLoad("Beeville", 1, "")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim strBids As String() = Nothing
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' On the bids screen: New Response, a bid of FASTCAR with an $850.00 freight line; then Accept on it.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmOffer As frmBid = Application.OpenForms.OfType(Of frmBid).FirstOrDefault
+                                     Dim frmList As frmBids = TryCast(dlg, frmBids)
+                                     If bBusy OrElse (frmList Is Nothing AndAlso dlg IsNot frmOffer) OrElse (frmList IsNot Nothing AndAlso frmOffer IsNot Nothing) Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     dlg.BeginInvoke(New MethodInvoker(Sub()
+                                                                           bBusy = False
+                                                                           If frmOffer IsNot Nothing Then
+                                                                               frmOffer.txtAgentContactCode.Text = "FASTCAR"
+                                                                               Leave(frmOffer.txtAgentContactCode)
+                                                                               frmOffer.txtCommodityDescription.Text = "Steel coils"
+                                                                               frmOffer.txtEquipmentRequirements.Text = "Flatbed"
+                                                                               frmOffer.txtPackageTypeDescription.Text = "Pallets"
+                                                                               Dim drvLine As DataRowView = CType(frmOffer.grdCharges.DataSource, DataView).AddNew
+                                                                               drvLine("ChargeCode") = "FRT"
+                                                                               drvLine("UnitCharge") = 850D
+                                                                               drvLine("ChargeUnits") = "Flat Charge"
+                                                                               drvLine("ChargeUnitQuantity") = 1
+                                                                               drvLine.EndEdit()
+                                                                               Click(frmOffer.lnkOk)
+                                                                           ElseIf intNow = 1 Then
+                                                                               Click(frmList.ctlBids.lnkNewResponse)
+                                                                           Else
+                                                                               strBids = Column(frmList.ctlBids.tflvwBids, "AgentContactCode").Concat(Column(frmList.ctlBids.tflvwBids, "BidAmount")).ToArray
+                                                                               frmList.ctlBids.tflvwBids.Items(0).Selected = True
+                                                                               Click(frmList.ctlBids.lnkAcceptBid)
+                                                                           End If
+                                                                       End Sub))
+                                     Return intNow = 3
+                                 End Function
+        Try
+            ClientSession.OnUI(Sub() Click(frm.lnkBids))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal({"FASTCAR", "850"}, strBids)
+            Assert.True(ClientSession.OnUI(Function() frm.BidAccepted))
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal({"FASTCAR", "850"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DriversEquipmentPutsADriverAndATruckOnBothStopsOfTheLoad()
+        Dim intLoadID As Integer = ContentLoad("Brownsville")
+        ClientSession.OnUI(Sub()
+                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IDrivers)), IDrivers).SaveDriver(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "D-70", "Dale", "", "Rivers", "", "TX-70", "", "", 0, 0, 0, 0, 0, "", "", "", "", "US", "", "", True, True, False, False, 0, "", "", "", 0, 0, 0, 0, "", basMain.pobjUser.UserName)
+                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IEquipment)), IEquipment).SaveEquipment(basMain.pRequestSettings, 0, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "English", 0, 0, 0, 0, "TR-70", "Day cab", "", "", 2019, "", "", "", "", "", basMain.pobjUser.UserName)
+                           End Sub)
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Dim strSeen As New List(Of String())
+        Dim intStep As Integer
+        Dim bBusy As Boolean
+        ' The quick-add boxes take a driver and a truck number (Enter), each on the checked stops (all) with its event.
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmEvent As frmGenericEvent = TryCast(dlg, frmGenericEvent)
+                                     If frmEvent IsNot Nothing Then
+                                         frmEvent.txtComments.Text = "Out of Brownsville yard"
+                                         Click(frmEvent.lnkOk)
+                                         Return False
+                                     End If
+                                     Dim frmAssign As frmLoadAssign = TryCast(dlg, frmLoadAssign)
+                                     If frmAssign Is Nothing OrElse bBusy Then Return False
+                                     bBusy = True
+                                     intStep += 1
+                                     Dim intNow As Integer = intStep
+                                     frmAssign.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Dim txtBox As Control = If(intNow = 1, frmAssign.txtDriverNumber, frmAssign.txtEquipmentNumber)
+                                                                                 If intNow = 3 Then
+                                                                                     Dim Rows = Function(lvw As ctlTFListview, strColumns As String()) lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(" ", strColumns.Select(Function(c) CStr(lvw.GetItem(CStr(i.Tag))(c))))).ToArray
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwDrivers, {"StopSequence", "DriverName"}))
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwEquipment, {"StopSequence", "EquipmentNumber"}))
+                                                                                     strSeen.Add(Rows(frmAssign.tflvwLoadStops, {"NumberOfDrivers", "NumberOfEquipment"}))
+                                                                                     frmAssign.Close()
+                                                                                 Else
+                                                                                     txtBox.Text = If(intNow = 1, "D-70", "TR-70")
+                                                                                     GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(txtBox, {New KeyPressEventArgs(ChrW(Keys.Return))})
+                                                                                 End If
+                                                                                 bBusy = False
+                                                                             End Sub))
+                                     Return intNow = 3
+                                 End Function
+        Try
+            ClientSession.OnUI(Sub() Click(frm.lnkDriversEquipment))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal({"1 Dale Rivers", "2 Dale Rivers"}, strSeen(0))
+            Assert.Equal({"1 TR-70", "2 TR-70"}, strSeen(1))
+            Assert.Equal({"1 1", "1 1"}, strSeen(2))
+        Finally
+            ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frm.Close())
         End Try
     End Sub

@@ -46,17 +46,6 @@ Partial Public Class clsAnswers
                                               End Sub)
     End Function
 
-    ''' <summary>ILoads.GetFollowupLoads: the tracking type "Last 30 Days" (the quick find) is a period,
-    ''' the loads created in the last 30 days; any other type is a test on TrackingType.</summary>
-    Private Function FollowupLoads(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
-        Dim objPlan As clsPlan = PlanOf(objMethod)
-        If CStr(Arg(objArgs, "TrackingType")) = "Last 30 Days" Then
-            objArgs = objArgs.Where(Function(a) a.Name <> "TrackingType").ToList
-            objArgs.Add(New clsArg With {.Name = "CreatedDateFrom", .Value = Now.AddDays(-30)})
-        End If
-        Return Shape(objMethod, objPlan, Query(objPlan, objArgs, False))
-    End Function
-
     ''' <summary>IWebUsers.SaveWebLogin: a new login takes its e-mail address as its user name.</summary>
     Private Function SaveWebLogin(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim objID As Object = Save(objMethod, PlanOf(objMethod), objArgs)
