@@ -54,6 +54,108 @@ Public Class InvoiceTests
                                   End Function)
     End Function
 
+    ''' <summary>
+    ''' Adds a freight bill through the load screen's Add Charge or Add Cost as a user does: in the
+    ''' dialog picks the first bill-to offered (a charge's: the orders' customers), types each charge
+    ''' line (code, flat units, amount) into the charges grid and OKs; gives the messages shown.
+    ''' </summary>
+    Private Shared Function AddFreightBill(ByVal frm As frmLoad, ByVal lnk As LinkLabel, ByVal ParamArray objLines() As Object) As String()
+        ClientSession.Messages.Clear()
+        ClientSession.Answers.Clear()
+        For intAnswer As Integer = 1 To 3
+            ClientSession.Answers.Enqueue(DialogResult.Yes)
+        Next
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmBill As frmLoadInvoice = TryCast(dlg, frmLoadInvoice)
+                                     If frmBill Is Nothing Then Return False
+                                     frmBill.BeginInvoke(New MethodInvoker(Sub()
+                                                                               If frmBill.LoadInvoiceType = "Charge" Then
+                                                                                   frmBill.cboMethodOfPayment.SelectedItem = "3P"
+                                                                                   frmBill.cboBillToCode.SelectedIndex = 0
+                                                                               Else
+                                                                                   frmBill.cboAgentCode.SelectedIndex = 0
+                                                                               End If
+                                                                               Dim dvCharges As DataView = CType(frmBill.grdCharges.DataSource, DataView)
+                                                                               For intLine As Integer = 0 To objLines.Length - 1 Step 2
+                                                                                   Dim drvLine As DataRowView = dvCharges.AddNew
+                                                                                   drvLine("ChargeCode") = objLines(intLine)
+                                                                                   drvLine("ChargeUnits") = "Flat Charge"
+                                                                                   drvLine("UnitCharge") = objLines(intLine + 1)
+                                                                                   drvLine.EndEdit()
+                                                                               Next
+                                                                               LoadTests.Click(frmBill.lnkOk)
+                                                                               ' A bill the dialog refuses is cancelled (its message is kept), so that the test goes on.
+                                                                               frmBill.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                                         If frmBill.DialogResult <> DialogResult.OK Then frmBill.Close()
+                                                                                                                     End Sub))
+                                                                           End Sub))
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               ' The user opens the tab holding the link (its lists then exist to select in).
+                               Dim ctl As Control = lnk
+                               Do Until TypeOf ctl Is TabPage
+                                   ctl = ctl.Parent
+                               Loop
+                               CType(ctl.Parent, TabControl).SelectedTab = CType(ctl, TabPage)
+                               LoadTests.Click(lnk)
+                           End Sub)
+        Return ClientSession.Messages.ToArray
+    End Function
+
+    ''' <summary>The freight bills of a load screen's list: PRO number, bill-to, carrier, amount and their lines.</summary>
+    Private Shared Function Bills(ByVal frm As frmLoad, ByVal lvw As ctlTFListview) As String()
+        Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) As String
+                                                                                         Dim drBill As DataRow = frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Rows.Find(i.Tag)
+                                                                                         Return drBill("BillToContactCode") & "|" & drBill("AgentContactCode") & "|" & String.Format("{0:0.00}", drBill("LoadInvoiceAmount")) & "|" &
+                                                                                             String.Join(",", drBill.GetChildRows("LoadInvoicesToLoadInvoiceCharges").Select(Function(r) CStr(r("ChargeCode")) & " " & String.Format("{0:0.00}", r("ChargeAmount"))))
+                                                                                     End Function).ToArray)
+    End Function
+
+    <Fact>
+    Public Sub ALoadWithAChargeAndACostAddedOnTheLoadScreenComesBackOnReopeningWithBothBillsAndTheirLines()
+        Dim frm As frmLoad = LoadTests.OpenLoad(LoadTests.NewLoad("Waco"))
+        ClientSession.Answers.Clear()
+        ClientSession.Messages.Clear()
+        ' The carrier on every stop, then an order of ACME on both stops.
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnUI(Sub()
+                               frm.txtDefaultAgentCode.Text = "FASTCAR"
+                               LoadTests.Leave(frm.txtDefaultAgentCode)
+                           End Sub)
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmOrder As frmLoadOrder = TryCast(dlg, frmLoadOrder)
+                                     If frmOrder Is Nothing Then Return False
+                                     frmOrder.txtOrderContactCode.Text = "ACME"
+                                     LoadTests.Leave(frmOrder.txtOrderContactCode)
+                                     frmOrder.txtOrderNumber.Text = "FB-1"
+                                     frmOrder.cboEquipmentType.SelectedIndex = 0
+                                     frmOrder.BeginInvoke(New MethodInvoker(Sub() LoadTests.Click(frmOrder.lnkOk)))
+                                     Return True
+                                 End Function
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnUI(Sub() LoadTests.Click(frm.lnkLoadOrdersAdd))
+        Dim strSetup As String() = ClientSession.Messages.ToArray
+        Dim strChargeMessages As String() = AddFreightBill(frm, frm.lnkAddCharge, "FRT", 400D, "FSC", 50D)
+        Dim strCostMessages As String() = AddFreightBill(frm, frm.lnkAddCost, "FRT", 300D)
+        ClientSession.OnUI(Sub() frm.Activate())
+        ClientSession.RunFunction("File.Save")
+        Dim strSaveMessages As String() = ClientSession.Messages.ToArray
+        Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
+        ClientSession.OnUI(Sub() frm.Close())
+        frm = LoadTests.OpenLoad(intLoadID)
+        Dim strCharges As String() = Bills(frm, frm.tflvwCharges)
+        Dim strCosts As String() = Bills(frm, frm.tflvwCosts)
+        ClientSession.OnUI(Sub() frm.Close())
+
+        Assert.Equal({"Update carrier on all stops?", "Would you like to add this order to the two stops on this load?"}, strSetup)
+        Assert.Equal({"This load has 1 order with an order contact of ACME." & vbCrLf & "Would you like to add this order to this PRO?"}, strChargeMessages)
+        Assert.Equal({"This load has 2 stops with Fast Carriers Inc. as the carrier." & vbCrLf & "Would you like to add these stops to this PRO?"}, strCostMessages)
+        Assert.Empty(strSaveMessages)
+        Assert.Equal({"ACME|STANDIN|450.00|FRT 400.00,FSC 50.00"}, strCharges)
+        Assert.Equal({"STANDIN|FASTCAR|300.00|FRT 300.00"}, strCosts)
+    End Sub
+
     ''' <summary>Gets a close-out window's open freight bills and gives the PRO numbers of those starting with strPRO.</summary>
     Private Shared Function CloseOutList(ByVal f As frmCreateInvoices, ByVal strPRO As String) As String()
         ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkGetLoadInvoices))
