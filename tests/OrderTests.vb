@@ -112,6 +112,7 @@ Public Class OrderTests
             Dim strOrders As String() = LoadTests.Column(frm.tflvwLoads, "LoadOrderID")
             Assert.Equal("Unrouted Orders", ClientSession.OnUI(Function() frm.Text))
             Assert.Contains(CStr(intLoadOrderID), strOrders)
+            Assert.Contains(LoadTests.Column(frm.tflvwLoads, "OrderNumberWithStatus"), Function(s) s.StartsWith("ORD-UNROUTED"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())

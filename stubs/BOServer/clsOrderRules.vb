@@ -43,9 +43,9 @@ Partial Public Class clsAnswers
     End Function
 
     ''' <summary>
-    ''' ILoads.ToggleLoadCanceled: cancels the load (LoadStatusID Canceled), or re-opens a canceled one as
-    ''' Available; with bToggleLoadInvoicesCanceled its open freight bills become Canceled (re-opened:
-    ''' its canceled ones Open). True when the load was found.
+    ''' ILoads.ToggleLoadCanceled: cancels the load (LoadStatusID Canceled), or re-opens a canceled one with
+    ''' the status its content gives; with bToggleLoadInvoicesCanceled its open freight bills become
+    ''' Canceled (re-opened: its canceled ones Open). True when the load was found.
     ''' </summary>
     Private Function ToggleLoadCanceled(ByVal objArgs As List(Of clsArg)) As Boolean
         Dim objLoad As DataRow = mobjStore.Data.Tables("Loads").Rows.Find(Arg(objArgs, "LoadID"))
@@ -59,6 +59,7 @@ Partial Public Class clsAnswers
                 objBill("InvoiceStatus") = If(bCancel, "Canceled", "Open")
             Next
         End If
+        If Not bCancel Then RefreshLoad(objLoad)
         mobjStore.Persist()
         Return True
     End Function
