@@ -896,6 +896,39 @@ Public Class LoadTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AssignRatesTheCarriersInTheRouterAndPuttingOneOnTheLoadGivesItsCarrierBill()
+        Dim intLoadID As Integer = ContentLoad("Kingsville")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            ' The stops' zips (the router rates the lane from them): FASTCAR's rate base holds 78363 to 77002 at $975.00 flat.
+            ClientSession.OnUI(Sub()
+                                   Dim drStops As DataRow() = frm.LoadDataSet.Tables("LoadStops").Select("", "StopSequence")
+                                   drStops(0)("StopZip") = "78363"
+                                   drStops(1)("StopZip") = "77002"
+                               End Sub)
+            ClientSession.Answers.Enqueue(DialogResult.No)
+            Dim frmRouter As frmShipmentRouter = ClientSession.Opened(Of frmShipmentRouter)(Sub() DoStep(Sub() Click(frm.lnkLoadAssign), "Calculate mileage?"))
+            DoStep(Sub() Click(frmRouter.lnkReRoute))
+            Dim ctlCarrier As ctlTFContactService = ClientSession.OnUI(Function() frmRouter.panContactServices.GridMembers.Cast(Of ctlTFContactService).Single(Function(m) m.txtContactCode.Text = "FASTCAR"))
+            Assert.Equal(FormatCurrency(975D), ClientSession.OnUI(Function() ctlCarrier.txtCarrierRate.Text))
+            AnswerDialog(Of frmShipmentRouterInvoice)(Sub(frmBill) Click(frmBill.lnkOk))
+            DoStep(Sub() ctlCarrier.cmdAssign.PerformClick())
+            ClientSession.OnDialog = Nothing
+            SaveLoad(frm)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal({"FASTCAR", "975"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
+            Assert.Equal(CInt(clsTFEnums.LoadStatusID.Assigned), ClientSession.OnUI(Function() CInt(frm.LoadDataSet.Tables("Loads").Rows(0)("LoadStatusID"))))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
 #End Region
 
 #Region "File.Delete and File.Undo"

@@ -107,6 +107,7 @@ Partial Public Class clsAnswers
             Case "ILoadInvoices.GetFilteredLoadInvoices" : Return FilteredLoadInvoices(objMethod, objArgs)
             Case "ILoads.GetFollowupLoads" : Return FollowupLoads(objMethod, objArgs)
             Case "ILoadInvoices.GetNewPRONumber" : Return NewPRONumber()
+            Case "IShipmentRouting.RouteLoadInvoice" : Return RouteLoadInvoice(objArgs)
             Case "ILoads.GetLoad" : Return LoadWithStopOrders(objMethod, objArgs)
             Case "ILoads.ToggleLoadCanceled" : Return ToggleLoadCanceled(objArgs)
         End Select
