@@ -111,6 +111,11 @@ Partial Public Class clsAnswers
             Case "ILoads.GetLoad" : Return LoadWithStopOrders(objMethod, objArgs)
             Case "ILoads.ToggleLoadCanceled" : Return ToggleLoadCanceled(objArgs)
         End Select
+        Return AnswerGenerically(objMethod, objArgs)
+    End Function
+
+    ''' <summary>The answer by the method's name and map line alone (a rule that adds to it calls this too).</summary>
+    Private Function AnswerGenerically(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim objPlan As clsPlan = PlanOf(objMethod)
         For Each objArg As clsArg In objArgs
             If objPlan.Renames.ContainsKey(objArg.Name) Then objArg.Name = objPlan.Renames(objArg.Name)
@@ -146,6 +151,18 @@ Partial Public Class clsAnswers
             If String.Equals(objArg.Name, strName, StringComparison.OrdinalIgnoreCase) Then Return objArg.Value
         Next
         Return Nothing
+    End Function
+
+    ''' <summary>The stored row of the table whose key the cell holds; Nothing when none.</summary>
+    Private Function RowOf(ByVal strTable As String, ByVal objKey As Object) As DataRow
+        If IsEmpty(objKey) Then Return Nothing
+        Return mobjStore.Data.Tables(strTable).Rows.Find(objKey)
+    End Function
+
+    ''' <summary>A column of the stored row of the table whose key the cell holds (DBNull when there is none).</summary>
+    Private Function Lookup(ByVal strTable As String, ByVal objKey As Object, ByVal strColumn As String) As Object
+        Dim objRow As DataRow = RowOf(strTable, objKey)
+        Return If(objRow Is Nothing, DBNull.Value, objRow(strColumn))
     End Function
 
     ''' <summary>

@@ -27,7 +27,7 @@ Partial Public Class clsAnswers
             End If
         Next
         Dim objFirstBatchID As Object = DBNull.Value
-        For Each objCarrier In objAudits.GroupBy(Function(a) If(FreightBill(a) Is Nothing, "", FreightBill(a)("AgentContactID").ToString))
+        For Each objCarrier In objAudits.GroupBy(Function(a) If(RowOf("LoadInvoices", a("LoadInvoiceID")) Is Nothing, "", RowOf("LoadInvoices", a("LoadInvoiceID"))("AgentContactID").ToString))
             Dim objBatch As DataRow = objBatches.NewRow
             objBatch("AuditBatchID") = mobjStore.NextID(objBatches)
             For Each strColumn As String In {"CompanyID", "SubscriberID", "BillToContactID"}
@@ -44,7 +44,7 @@ Partial Public Class clsAnswers
             If IsDBNull(objFirstBatchID) Then objFirstBatchID = objBatch("AuditBatchID")
             For Each objAudit As DataRow In objCarrier
                 objAudit("AuditBatchID") = objBatch("AuditBatchID")
-                If FreightBill(objAudit) IsNot Nothing Then FreightBill(objAudit)("AuditBatchID") = objBatch("AuditBatchID")
+                If RowOf("LoadInvoices", objAudit("LoadInvoiceID")) IsNot Nothing Then RowOf("LoadInvoices", objAudit("LoadInvoiceID"))("AuditBatchID") = objBatch("AuditBatchID")
             Next
         Next
         Dim objMade() As DataRow = objBatches.Select("AuditBatchGroupID = " & intGroupID)
@@ -73,23 +73,17 @@ Partial Public Class clsAnswers
         If Not objAudits.Columns.Contains("LoadID") Then objAudits.Columns.Add("LoadID", GetType(Integer))
         If Not objAudits.Columns.Contains("IsSubscriberLoad") Then objAudits.Columns.Add("IsSubscriberLoad", GetType(Boolean))
         For Each objAudit As DataRow In objAudits.Rows
-            Dim objBill As DataRow = FreightBill(objAudit)
+            Dim objBill As DataRow = RowOf("LoadInvoices", objAudit("LoadInvoiceID"))
             If objBill Is Nothing Then Continue For
             For Each objColumn As DataColumn In objAudits.Columns
                 If IsDBNull(objAudit(objColumn)) AndAlso objBill.Table.Columns.Contains(objColumn.ColumnName) Then SetValue(objAudit, objColumn.ColumnName, objBill(objColumn.ColumnName))
             Next
-            Dim objLoad As DataRow = If(IsDBNull(objBill("LoadID")), Nothing, mobjStore.Data.Tables("Loads").Rows.Find(objBill("LoadID")))
+            Dim objLoad As DataRow = RowOf("Loads", objBill("LoadID"))
             If objLoad IsNot Nothing Then objAudit("IsSubscriberLoad") = objLoad("IsSubscriberLoad")
             objAudit("DisplayPayAmount") = CollectAmount(objAudit)
         Next
         objDS.AcceptChanges()
         Return objDS
-    End Function
-
-    ''' <summary>The freight bill an audit is of, or Nothing.</summary>
-    Private Function FreightBill(ByVal objAudit As DataRow) As DataRow
-        If IsDBNull(objAudit("LoadInvoiceID")) Then Return Nothing
-        Return mobjStore.Data.Tables("LoadInvoices").Rows.Find(objAudit("LoadInvoiceID"))
     End Function
 
     ''' <summary>What an audit collects from its bill-to: its DisplayPayAmount, else its PayAmount.</summary>

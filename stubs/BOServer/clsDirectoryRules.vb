@@ -15,12 +15,6 @@ Partial Public Class clsAnswers
         Return Shape(objMethod, objPlan, objDS)
     End Function
 
-    ''' <summary>The stored row of the table whose key the cell holds; Nothing when none.</summary>
-    Private Function RowOf(ByVal strTable As String, ByVal objKey As Object) As DataRow
-        If IsEmpty(objKey) Then Return Nothing
-        Return mobjStore.Data.Tables(strTable).Rows.Find(objKey)
-    End Function
-
     ''' <summary>IContacts.FindDistributionLists: each list with its number of recipients.</summary>
     Private Function FindDistributionLists(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim objRecipients As DataTable = mobjStore.Data.Tables("DistributionListRecipients")

@@ -247,8 +247,7 @@ Partial Public Class clsAnswers
 
     ''' <summary>The name of the contact of that ID, else "".</summary>
     Private Function ContactName(ByVal objContactID As Object) As String
-        Dim objContact As DataRow = If(IsDBNull(objContactID), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objContactID))
-        Return If(objContact Is Nothing, "", objContact("ContactName").ToString)
+        Return Lookup("Contacts", objContactID, "ContactName").ToString
     End Function
 
     ''' <summary>The number intOffset places after strFirst: its last digits counted up, as wide as

@@ -42,16 +42,11 @@ Partial Public Class clsAnswers
                 If objUnit Is Nothing Then Throw New Exception("Equipment not found.")
                 AddStopAssignment("LoadStopEquipment", objStop, objArgs, "Equipment " & objUnit("EquipmentNumber").ToString & " assigned",
                                   {"EquipmentID", objUnit("EquipmentID")}, {"EquipmentNumber", objUnit("EquipmentNumber")}, {"EquipmentDescription", objUnit("EquipmentDescription")},
-                                  {"Category1Name", CategoryName(objUnit("EquipmentCategoryID1"))}, {"Category2Name", CategoryName(objUnit("EquipmentCategoryID2"))})
+                                  {"Category1Name", Lookup("EquipmentCategories", objUnit("EquipmentCategoryID1"), "CategoryName")}, {"Category2Name", Lookup("EquipmentCategories", objUnit("EquipmentCategoryID2"), "CategoryName")})
             Next
         Next
         mobjStore.Persist()
         Return True
-    End Function
-
-    Private Function CategoryName(ByVal objID As Object) As Object
-        Dim objCategory As DataRow = If(IsEmpty(objID), Nothing, mobjStore.Data.Tables("EquipmentCategories").Rows.Find(objID))
-        Return If(objCategory Is Nothing, DBNull.Value, objCategory("CategoryName"))
     End Function
 
     ''' <summary>One assignment row of strTable on the stop (with the values given as {column, value})
@@ -358,7 +353,7 @@ Partial Public Class clsAnswers
     Private Function ActivePostings(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         Dim objDS As DataSet = QueryWithout(objMethod, objArgs)
         For Each objPost As DataRow In objDS.Tables(0).Rows.Cast(Of DataRow).ToArray
-            Dim objBoard As DataRow = If(IsEmpty(objPost("LoadBoardPostingID")), Nothing, mobjStore.Data.Tables("LoadBoardPostings").Rows.Find(objPost("LoadBoardPostingID")))
+            Dim objBoard As DataRow = RowOf("LoadBoardPostings", objPost("LoadBoardPostingID"))
             If objPost("BidStatus").ToString = "Canceled" OrElse (objBoard IsNot Nothing AndAlso CompareCell(objBoard("IsActive"), False, GetType(Boolean)) = 0) Then objDS.Tables(0).Rows.Remove(objPost)
         Next
         objDS.AcceptChanges()

@@ -119,10 +119,4 @@ Partial Public Class clsAnswers
         mobjStore.Persist()
     End Sub
 
-    ''' <summary>A column of the row of a lookup table with that key (DBNull when there is none).</summary>
-    Private Function Lookup(ByVal strTable As String, ByVal objKey As Object, ByVal strColumn As String) As Object
-        Dim objRow As DataRow = If(IsDBNull(objKey), Nothing, mobjStore.Data.Tables(strTable).Rows.Find(objKey))
-        Return If(objRow Is Nothing, DBNull.Value, objRow(strColumn))
-    End Function
-
 End Class

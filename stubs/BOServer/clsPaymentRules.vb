@@ -64,19 +64,6 @@ Partial Public Class clsAnswers
         Return RowAnswer(objPayment)
     End Function
 
-    ''' <summary>The generic answer to a call (as AnswerCall gives it after its own rules), for a rule that adds to it.</summary>
-    Private Function Generic(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
-        Dim objPlan As clsPlan = PlanOf(objMethod)
-        For Each objArg As clsArg In objArgs
-            If objPlan.Renames.ContainsKey(objArg.Name) Then objArg.Name = objPlan.Renames(objArg.Name)
-        Next
-        Select Case objPlan.Verb
-            Case "Save" : Return Save(objMethod, objPlan, objArgs)
-            Case "Delete" : Return Delete(objMethod, objPlan, objArgs)
-        End Select
-        Return Shape(objMethod, objPlan, Query(objPlan, objArgs, False))
-    End Function
-
     Private Shared Function Amount(ByVal objValue As Object) As Decimal
         Return If(objValue Is Nothing OrElse IsDBNull(objValue), 0D, CDec(objValue))
     End Function
@@ -86,7 +73,7 @@ Partial Public Class clsAnswers
     ''' less those with nothing left (a remaining balance or an invoice balance of 0).
     ''' </summary>
     Private Function OpenRows(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
-        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
         Dim strColumn As String = If(objDS.Tables(0).Columns.Contains("InvoiceBalance"), "InvoiceBalance", "RemainingBalance")
         For Each objRow As DataRow In objDS.Tables(0).Select(strColumn & " = 0")
             objDS.Tables(0).Rows.Remove(objRow)
@@ -101,7 +88,7 @@ Partial Public Class clsAnswers
     ''' </summary>
     Private Function SaveTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim strSide As String = objMethod.Name.Substring(4, 2)
-        Dim objID As Object = Generic(objMethod, objArgs)
+        Dim objID As Object = AnswerGenerically(objMethod, objArgs)
         Dim objRow As DataRow = mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objID)
         objRow("AppliedAmount") = Amount(objRow("AppliedAmount"))
         objRow("RemainingBalance") = Amount(objRow(If(strSide = "AR", "ReceiptAmount", "PaymentAmount"))) - Amount(objRow("AppliedAmount"))
@@ -117,11 +104,11 @@ Partial Public Class clsAnswers
     ''' </summary>
     Private Function SaveTransactionDetail(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim strSide As String = objMethod.Name.Substring(4, 2)
-        Dim objID As Object = Generic(objMethod, objArgs)
+        Dim objID As Object = AnswerGenerically(objMethod, objArgs)
         Dim objDetail As DataRow = mobjStore.Data.Tables(strSide & "TransactionDetails").Rows.Find(objID)
         Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID"))
-        Dim objBill As DataRow = If(IsDBNull(objDetail("LoadInvoiceID")), Nothing, mobjStore.Data.Tables("LoadInvoices").Rows.Find(objDetail("LoadInvoiceID")))
-        Dim objGLCode As DataRow = If(IsDBNull(objDetail("GLCodeID")), Nothing, mobjStore.Data.Tables("GLCodes").Rows.Find(objDetail("GLCodeID")))
+        Dim objBill As DataRow = RowOf("LoadInvoices", objDetail("LoadInvoiceID"))
+        Dim objGLCode As DataRow = RowOf("GLCodes", objDetail("GLCodeID"))
         For Each objSource As DataRow In {objInvoice, objBill, objGLCode}.Where(Function(r) r IsNot Nothing)
             For Each strColumn As String In {"InvoiceNumber", "LoadID", "PRONumber", "PRODateInt", "GLCode"}
                 If objSource.Table.Columns.Contains(strColumn) AndAlso IsDBNull(objDetail(strColumn)) Then objDetail(strColumn) = objSource(strColumn)
@@ -149,7 +136,7 @@ Partial Public Class clsAnswers
         End If
         Dim objInvoice As DataRow = mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID"))
         If objInvoice IsNot Nothing Then objInvoice("InvoiceBalance") = If(IsDBNull(objInvoice("InvoiceBalance")), Amount(objInvoice("InvoiceAmount")), Amount(objInvoice("InvoiceBalance"))) - decAmount
-        Dim objBill As DataRow = If(IsDBNull(objDetail("LoadInvoiceID")), Nothing, mobjStore.Data.Tables("LoadInvoices").Rows.Find(objDetail("LoadInvoiceID")))
+        Dim objBill As DataRow = RowOf("LoadInvoices", objDetail("LoadInvoiceID"))
         If objBill IsNot Nothing Then objBill("LoadInvoiceBalance") = If(IsDBNull(objBill("LoadInvoiceBalance")), Amount(objBill("LoadInvoiceAmount")), Amount(objBill("LoadInvoiceBalance"))) - decAmount
     End Sub
 
@@ -164,7 +151,7 @@ Partial Public Class clsAnswers
         For Each objDetail As DataRow In mobjStore.Data.Tables(strSide & "TransactionDetails").Rows
             If Not IsEmpty(objID) AndAlso CompareCell(objDetail(strKey), objID, GetType(Integer)) = 0 Then Apply(strSide, objDetail, -1)
         Next
-        Return Generic(objMethod, objArgs)
+        Return AnswerGenerically(objMethod, objArgs)
     End Function
 
     ''' <summary>
@@ -173,7 +160,7 @@ Partial Public Class clsAnswers
     ''' </summary>
     Private Function GetTransaction(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         Dim strSide As String = objMethod.Name.Substring(3, 2)
-        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
         Dim objInvoices As DataTable = objDS.Tables(strSide & "TransactionInvoices")
         objInvoices.Clear()
         For Each objGroup In objDS.Tables(strSide & "TransactionDetails").Rows.Cast(Of DataRow).GroupBy(Function(r) r("InvoiceID").ToString)
@@ -205,7 +192,7 @@ Partial Public Class clsAnswers
             objOut.Columns.Add(strColumn, GetType(Decimal))
         Next
         If objInvoice IsNot Nothing Then
-            Dim objLines = mobjStore.Data.Tables("InvoiceCharges").Select("InvoiceID = " & CInt(objInvoice("InvoiceID"))).Select(Function(r) New With {.Line = r, .Charge = If(IsDBNull(r("LoadInvoiceChargeID")), Nothing, mobjStore.Data.Tables("LoadInvoiceCharges").Rows.Find(r("LoadInvoiceChargeID")))})
+            Dim objLines = mobjStore.Data.Tables("InvoiceCharges").Select("InvoiceID = " & CInt(objInvoice("InvoiceID"))).Select(Function(r) New With {.Line = r, .Charge = RowOf("LoadInvoiceCharges", r("LoadInvoiceChargeID"))})
             For Each objGroup In objLines.Where(Function(l) l.Charge IsNot Nothing).GroupBy(Function(l) CInt(l.Charge("LoadInvoiceID")))
                 Dim decCharged As Decimal = objGroup.Sum(Function(l) Amount(l.Line("ChargeAmount")))
                 Dim decApplied As Decimal = mobjStore.Data.Tables(strSide & "TransactionDetails").Select("InvoiceID = " & CInt(objInvoice("InvoiceID")) & " AND LoadInvoiceID = " & objGroup.Key).Sum(Function(r) Amount(r("PaymentAmount")))
@@ -233,7 +220,7 @@ Partial Public Class clsAnswers
     ''' their payment's or receipt's type, number, bank account, payer and post date.
     ''' </summary>
     Private Function ToExport(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
-        Dim objDS As DataSet = CType(Generic(objMethod, objArgs), DataSet)
+        Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
         Dim objRows As DataTable = objDS.Tables(0)
         Dim strSide As String = If(objRows.TableName = "Invoices", "", objRows.TableName.Substring(0, 2))
         Dim strKey As String = If(strSide = "", "InvoiceID", strSide & "TransactionDetailID")
@@ -256,10 +243,10 @@ Partial Public Class clsAnswers
                 For Each strColumn As String In {"PaymentType", "PaymentNumber", "ReceiptType", "ReceiptNumber"}
                     If objTransaction.Table.Columns.Contains(strColumn) Then objRow(strColumn) = objTransaction(strColumn)
                 Next
-                Dim objAccount As DataRow = If(IsDBNull(objTransaction("BankAccountID")), Nothing, mobjStore.Data.Tables("BankAccounts").Rows.Find(objTransaction("BankAccountID")))
+                Dim objAccount As DataRow = RowOf("BankAccounts", objTransaction("BankAccountID"))
                 objRow(If(strSide = "AP", "FundingAccountName", "CreditAccountName")) = If(objAccount Is Nothing, DBNull.Value, objAccount("AccountName"))
                 If strSide = "AR" Then
-                    Dim objPayer As DataRow = If(IsDBNull(objTransaction("BillToContactID")), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objTransaction("BillToContactID")))
+                    Dim objPayer As DataRow = RowOf("Contacts", objTransaction("BillToContactID"))
                     If objPayer IsNot Nothing Then objRow("ARTxnBillToContactCode") = objPayer("ContactCode")
                 End If
             Next
@@ -304,7 +291,7 @@ Partial Public Class clsAnswers
                     Dim objTransaction As DataRow = If(objDetail Is Nothing, Nothing, mobjStore.Data.Tables(strSide & "Transactions").Rows.Find(objDetail(strSide & "TransactionID")))
                     Dim objInvoice As DataRow = If(objDetail Is Nothing, Nothing, mobjStore.Data.Tables("Invoices").Rows.Find(objDetail("InvoiceID")))
                     If objTransaction Is Nothing OrElse objInvoice Is Nothing Then Continue For
-                    Dim objAccount As DataRow = If(IsDBNull(objTransaction("BankAccountID")), Nothing, mobjStore.Data.Tables("BankAccounts").Rows.Find(objTransaction("BankAccountID")))
+                    Dim objAccount As DataRow = RowOf("BankAccounts", objTransaction("BankAccountID"))
                     Dim strBank As String = If(objAccount Is Nothing, "Undeposited Funds", objAccount("AccountName").ToString)
                     objLines.Add(AddRow("InvoiceExportDetails", "InvoiceExportID", objExport("InvoiceExportID"), "InvoiceID", objInvoice("InvoiceID"), "InvoiceType", objInvoice("InvoiceType"), "InvoiceNumber", objInvoice("InvoiceNumber"),
                                         "GLCode", objDetail("GLCode"), "ReferenceNumber", objTransaction(If(strSide = "AP", "PaymentNumber", "ReceiptNumber")),
@@ -331,7 +318,7 @@ Partial Public Class clsAnswers
                        If(strSide = "AP", "PaymentDate", "ReceiptDate"), objDate, If(strSide = "AP", "PaymentAmount", "ReceiptAmount"), objGroup.Sum(Function(r) Amount(r("Amount"))))
             Next
             For Each objContactID As Object In objLines.Select(Function(r) r(If(strSide = "AP", "AgentContactID", "BillToContactID"))).Distinct
-                Dim objContact As DataRow = If(IsDBNull(objContactID), Nothing, mobjStore.Data.Tables("Contacts").Rows.Find(objContactID))
+                Dim objContact As DataRow = RowOf("Contacts", objContactID)
                 If objContact Is Nothing Then Continue For
                 Dim objRow As DataRow = AddRow("InvoiceExportContacts", "InvoiceExportID", objExport("InvoiceExportID"), "NameOnCheck", objContact("ContactName"))
                 For Each objColumn As DataColumn In objRow.Table.Columns
