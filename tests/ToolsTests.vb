@@ -142,6 +142,8 @@ Public Class ToolsTests
         Dim frmImport As frmImportData = ClientSession.RunFunction("Tools.SystemIntegration.ImportData")
         Dim strImports As String = ClientSession.OnUI(Function()
                                                           frmImport.btnBrowse.PerformClick()
+                                                          frmImport.tflvwImportData.Items(0).Selected = True
+                                                          frmImport.btnUpload.PerformClick()
                                                           Return String.Join(",", frmImport.tflvwImportData.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text))
                                                       End Function)
         ' The file dialog, answered as a user does: the file's path typed into its name box, then Open.
@@ -165,7 +167,7 @@ Public Class ToolsTests
         Assert.Equal("Customer order file,Carrier status file", strImports)
         Assert.Equal(strFile, strChosen)
         Assert.Equal("1|" & IO.Path.GetFileName(strFile) & "|Uploaded|admin", objHistory("DataImportID") & "|" & objHistory("DataImportFileName") & "|" & objHistory("DataImportStatus") & "|" & objHistory("CreatedBy"))
-        Assert.Equal({"You must pick a data import type to upload a file", "Customer order file uploaded (import " & objHistory("DataImportHistoryID") & ")."}, ClientSession.Messages)
+        Assert.Equal({"You must pick a data import type to upload a file", "You must pick a data import type and a file to upload", "Customer order file uploaded (import " & objHistory("DataImportHistoryID") & ")."}, ClientSession.Messages)
     End Sub
 
     <Fact>

@@ -228,7 +228,7 @@ Public Class frmImportData
 
         Try
             'validates that a file of a data import type was picked
-            If Nz(mintDataImportID).ToString = "0" Or Nz(mstrDataImportFileLocation) = "" Then
+            If Nz(mintDataImportID).ToString = "0" Or mstrDataImportFileLocation = "" Then
                 Throw New Exception("You must pick a data import type and a file to upload")
             End If
 
