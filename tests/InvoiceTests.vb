@@ -226,10 +226,14 @@ Public Class InvoiceTests
                      "BillToContactID", 1, "InvoiceAmount", 812.4D, "InvoiceBalance", 812.4D)
         AddServerRow("Invoices", "InvoiceID", 91100 + strType.Length, "InvoiceType", If(strType = "Cost", "Charge", "Cost"), "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240301,
                      "BillToContactID", 3, "InvoiceAmount", 5D, "InvoiceBalance", 5D)
+        ' Paid in full: Balance Due Only leaves it out.
+        AddServerRow("Invoices", "InvoiceID", 91200 + strType.Length, "InvoiceType", strType, "InvoiceNumber", "SI-" & strType, "InvoiceDateInt", 20240302,
+                     "BillToContactID", 3, "InvoiceAmount", 70D, "InvoiceBalance", 0D)
 
         Dim f As frmInvoiceSearch = CType(ClientSession.RunFunction(strFunction), frmInvoiceSearch)
         ClientSession.OnUI(Sub()
                                f.txtInvoiceNumber.Text = "SI-" & strType
+                               f.chkBalanceDueOnly.Checked = True
                                ClaimTests.ClickLink(f.lnkFind)
                            End Sub)
         Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(3).Text).ToArray)
@@ -330,6 +334,10 @@ Public Class InvoiceTests
         Dim strChecks As String() = ClientSession.OnUI(Function() g.tflvwAPTransactions.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text).ToArray)
         Dim strCreateMessages As String() = ClientSession.Messages.ToArray
         ClientSession.OnUI(Sub() g.Close())
+        Dim strLeft As String() = ClientSession.OnUI(Function()
+                                                         ClaimTests.ClickLink(f.lnkGetInvoices)
+                                                         Return f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray
+                                                     End Function)
 
         Dim p As frmAPTransactionFollowUp = CType(ClientSession.RunFunction("Manage.Payables.PrintChecks"), frmAPTransactionFollowUp)
         Dim strListed As Func(Of String()) = Function() ClientSession.OnUI(Function() p.tflvwAPTransactions.Items.Cast(Of ListViewItem).Where(Function(i) i.SubItems(4).Text = "Check Run Carrier").Select(Function(i) i.SubItems(1).Text & "|" & (i.SubItems(7).Text <> "")).ToArray)
@@ -351,6 +359,7 @@ Public Class InvoiceTests
         Assert.Equal(1001D, decCheckNumber)
         Assert.Equal({"You are about to create 2 checks for " & Format(450D, "Currency") & ". Are you sure you want to continue?"}, strCreateMessages)
         Assert.Equal({"1001|Check Run Carrier|" & Format(300D, "Currency"), "1002|Check Run Carrier|" & Format(150D, "Currency")}, strChecks)
+        Assert.Empty(strLeft)
         Assert.Equal({"1001|False", "1002|False"}, strToPrint)
         Assert.Equal({"Preview first?", "The checks in this batch already have check numbers.  Would you like to update the check numbers?", "Would you like to update the print date for these checks?"}, ClientSession.Messages)
         Assert.Equal(2, strPages.Length)

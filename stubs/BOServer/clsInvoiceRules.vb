@@ -7,8 +7,12 @@ Partial Public Class clsAnswers
     ''' <summary>
     ''' IInvoices.GetLoadInvoicesToCloseout, GetInvoices, GetInvoiceBatches: the rows their map line
     ''' or name selects, of the sides asked for (bCharges/bReturnCharges: the customers',
-    ''' bCosts/bReturnCosts: the carriers'); GetInvoices' intIsPrinted -1 keeps the printed invoices,
-    ''' 0 the ones not printed.
+    ''' bCosts/bReturnCosts: the carriers'), and the criteria no column of the row holds, tested on
+    ''' what it holds: GetInvoices' intIsPrinted -1 keeps the printed invoices, 0 the ones not printed,
+    ''' bBalanceDueOnly those with a balance (else their amount) left, intLoadID/strPRONumber those
+    ''' with a line of that load or PRO number; a batch is found by one of its invoices (intInvoiceID,
+    ''' intBillToContactID, strInvoiceNumber) and by the days it was created (yyyymmdd); a freight
+    ''' bill by its load being in the load group or on the invoice it is closed out from.
     ''' </summary>
     Private Function OfSides(ByVal objMethod As Reflection.MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim objPlan As clsPlan = PlanOf(objMethod)
@@ -19,14 +23,30 @@ Partial Public Class clsAnswers
         If CBool(If(Arg(objArgs, "Charges"), Arg(objArgs, "ReturnCharges"))) Then strTypes.Add("Charge")
         If CBool(If(Arg(objArgs, "Costs"), Arg(objArgs, "ReturnCosts"))) Then strTypes.Add("Cost")
         objArgs.Add(New clsArg With {.Name = If(objPlan.Tables(0).Columns.Contains("LoadInvoiceType"), "LoadInvoiceTypes", "InvoiceTypes"), .Value = If(strTypes.Count = 0, {""}, strTypes.ToArray)})
+        For Each objArg As clsArg In objArgs.Where(Function(a) (a.Name = "CreatedDateFrom" OrElse a.Name = "CreatedDateTo") AndAlso Not IsEmpty(a.Value))
+            Dim datDay As Date = Date.ParseExact(objArg.Value.ToString, "yyyyMMdd", Nothing)
+            objArg.Value = If(objArg.Name = "CreatedDateTo", datDay.AddDays(1).AddTicks(-1), datDay)
+        Next
         Dim objDS As DataSet = Query(objPlan, objArgs, False)
+        Dim objTests As New List(Of Func(Of DataRow, Boolean))
         Dim objPrinted As Object = Arg(objArgs, "IsPrinted")
-        If objPrinted IsNot Nothing AndAlso CInt(objPrinted) <= 0 Then
-            For Each objRow As DataRow In objDS.Tables(0).Select()
-                If IsDBNull(objRow("InvoicePrintBatchDate")) = (CInt(objPrinted) = -1) Then objRow.Delete()
-            Next
-            objDS.AcceptChanges()
-        End If
+        If objPrinted IsNot Nothing AndAlso CInt(objPrinted) <= 0 Then objTests.Add(Function(r) IsDBNull(r("InvoicePrintBatchDate")) <> (CInt(objPrinted) = -1))
+        If CBool(If(Arg(objArgs, "BalanceDueOnly"), False)) Then objTests.Add(Function(r) Amount(If(IsDBNull(r("InvoiceBalance")), r("InvoiceAmount"), r("InvoiceBalance"))) <> 0)
+        For Each strName As String In {"LoadID", "PRONumber", "InvoiceID", "BillToContactID", "InvoiceNumber", "LoadGroupID", "CloseoutFromInvoiceID"}
+            Dim objValue As Object = Arg(objArgs, strName)
+            If IsEmpty(objValue) Then Continue For
+            Select Case objDS.Tables(0).TableName & "." & strName
+                Case "Invoices.LoadID", "Invoices.PRONumber" : objTests.Add(Function(r) InvoiceLines(r("InvoiceID")).Any(Function(l) CompareCell(l(strName), objValue, GetType(String)) = 0))
+                Case "InvoiceBatches.InvoiceID", "InvoiceBatches.BillToContactID", "InvoiceBatches.InvoiceNumber"
+                    objTests.Add(Function(r) mobjStore.Data.Tables("Invoices").Select("InvoiceBatchID = " & CInt(r("InvoiceBatchID"))).Any(Function(i) CompareCell(i(strName), objValue, GetType(String)) = 0))
+                Case "LoadInvoices.LoadGroupID" : objTests.Add(Function(r) mobjStore.Data.Tables("LoadGroupLoads").Select("LoadGroupID = " & CInt(objValue)).Any(Function(l) CompareCell(l("LoadID"), r("LoadID"), GetType(Integer)) = 0))
+                Case "LoadInvoices.CloseoutFromInvoiceID" : objTests.Add(Function(r) InvoiceLines(objValue).Any(Function(l) CompareCell(l("LoadID"), r("LoadID"), GetType(Integer)) = 0))
+            End Select
+        Next
+        For Each objRow As DataRow In objDS.Tables(0).Select()
+            If Not objTests.All(Function(t) t(objRow)) Then objRow.Delete()
+        Next
+        objDS.AcceptChanges()
         Return Shape(objMethod, objPlan, objDS)
     End Function
 
@@ -243,6 +263,11 @@ Partial Public Class clsAnswers
         Dim objTable As DataTable = mobjStore.Data.Tables(strTable)
         Dim strKey As String = clsStore.IDColumn(objTable).ColumnName
         Return mobjStore.Data.Tables(strListTable).Rows.Cast(Of DataRow).Where(Function(r) r(strBatchColumn).Equals(objBatchID)).Select(Function(r) objTable.Rows.Find(r(strKey))).Where(Function(r) r IsNot Nothing).ToArray
+    End Function
+
+    ''' <summary>The charge and adjustment lines of the invoice of that ID.</summary>
+    Private Function InvoiceLines(ByVal objInvoiceID As Object) As DataRow()
+        Return mobjStore.Data.Tables("InvoiceCharges").Select("InvoiceID = " & CInt(objInvoiceID)).Concat(mobjStore.Data.Tables("InvoiceAdjustments").Select("InvoiceID = " & CInt(objInvoiceID))).ToArray
     End Function
 
     ''' <summary>The name of the contact of that ID, else "".</summary>

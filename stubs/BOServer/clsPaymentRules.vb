@@ -216,8 +216,9 @@ Partial Public Class clsAnswers
 
     ''' <summary>
     ''' IInvoices.GetInvoicesToExport, GetAP/ARTransactionDetailsToExport: the invoices of the type,
-    ''' or the amounts applied from payments or receipts, that no export holds yet; the amounts with
-    ''' their payment's or receipt's type, number, bank account, payer and post date.
+    ''' or the amounts applied from payments or receipts, that no export holds yet (of a check set,
+    ''' intAPTransactionBatchID: the amounts its checks applied and the invoices they paid); the
+    ''' amounts with their payment's or receipt's type, number, bank account, payer and post date.
     ''' </summary>
     Private Function ToExport(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
@@ -226,7 +227,10 @@ Partial Public Class clsAnswers
         Dim strKey As String = If(strSide = "", "InvoiceID", strSide & "TransactionDetailID")
         Dim objExported As New HashSet(Of String)(mobjStore.Data.Tables("InvoiceExportDetails").Rows.Cast(Of DataRow).
             Where(Function(r) strSide <> "" OrElse (IsDBNull(r("APTransactionDetailID")) AndAlso IsDBNull(r("ARTransactionDetailID")))).Select(Function(r) r(strKey).ToString))
-        For Each objRow As DataRow In objRows.Rows.Cast(Of DataRow).Where(Function(r) objExported.Contains(r(strKey).ToString)).ToArray
+        Dim objSetID As Object = Arg(objArgs, "APTransactionBatchID")
+        Dim objPaid As New HashSet(Of String)(mobjStore.Data.Tables("APTransactionDetails").Rows.Cast(Of DataRow).
+            Where(Function(r) strSide <> "AR" AndAlso CompareCell(Lookup("APTransactions", r("APTransactionID"), "APTransactionBatchID"), objSetID, GetType(Integer)) = 0).Select(Function(r) r(If(strSide = "", "InvoiceID", "APTransactionDetailID")).ToString))
+        For Each objRow As DataRow In objRows.Rows.Cast(Of DataRow).Where(Function(r) objExported.Contains(r(strKey).ToString) OrElse Not (IsEmpty(objSetID) OrElse objPaid.Contains(r(strKey).ToString))).ToArray
             objRows.Rows.Remove(objRow)
         Next
         If strSide <> "" Then
