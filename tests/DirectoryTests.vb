@@ -262,31 +262,42 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
-    <Fact>
-    Public Sub NewFleetEquipmentIsFoundBySearchAvailableInItsCategoryAndOpensAsSaved()
+    ''' <summary>Saves a new unit (model T680 of 2019) through Directory.Fleet.New, as the user fills its window, and closes it.</summary>
+    Friend Shared Sub SaveUnit(ByVal strNumber As String, ByVal strDescription As String, ByVal strCategory As String, ByVal strSubCategory As String, ByVal strMake As String, ByVal strVIN As String)
         Dim f As frmEquipment = CType(ClientSession.RunFunction("Directory.Fleet.New"), frmEquipment)
         ClientSession.OnUI(Sub()
-                               f.txtEquipmentNumber.Text = "T-101"
-                               f.txtEquipmentDescription.Text = "Day cab"
-                               f.cboEquipmentCategory1.SelectedIndex = f.cboEquipmentCategory1.FindStringExact("Tractor")
-                               f.txtEquipmentMake.Text = "Kenworth"
+                               f.txtEquipmentNumber.Text = strNumber
+                               f.txtEquipmentDescription.Text = strDescription
+                               f.cboEquipmentCategory1.SelectedIndex = f.cboEquipmentCategory1.FindStringExact(strCategory)
+                               f.cboEquipmentCategory2.SelectedIndex = f.cboEquipmentCategory2.FindStringExact(strSubCategory)
+                               f.txtEquipmentMake.Text = strMake
                                f.txtEquipmentModel.Text = "T680"
                                f.tfdecEquipmentYear.Value = 2019
-                               f.txtVIN.Text = "1XKYD49X0KJ000001"
+                               f.txtVIN.Text = strVIN
                            End Sub)
         Run("File.Save")
         Assert.Empty(ClientSession.Messages)
         ClientSession.OnUI(Sub() f.Close())
+    End Sub
+
+    <Fact>
+    Public Sub NewFleetEquipmentIsFoundBySearchAvailableInItsCategoryAndOpensAsSaved()
+        SaveUnit("T-101", "Day cab", "Tractor", "Sleeper", "Kenworth", "1XKYD49X0KJ000001")
 
         Dim s As frmEquipmentSearch = CType(ClientSession.RunFunction("Directory.Fleet.Search"), frmEquipmentSearch)
-        ClientSession.OnUI(Sub() s.txtEquipmentNumber.Text = "T-1")
+        ClientSession.OnUI(Sub()
+                               s.txtEquipmentNumber.Text = "T-1"
+                               s.cboEquipmentCategory1.SelectedIndex = s.cboEquipmentCategory1.FindStringExact("Tractor")
+                               s.cboEquipmentCategory2.SelectedIndex = s.cboEquipmentCategory2.FindStringExact("Sleeper")
+                           End Sub)
         Click(s.lnkFind)
         Assert.True(Pick(s.tflvwResults, 0, "T-101"))
-        Assert.Equal("Tractor||Available", ClientSession.OnUI(Function() String.Join("|", {1, 2, 4}.Select(Function(n) s.tflvwResults.SelectedItems(0).SubItems(n).Text))))
+        Assert.Equal("Tractor|Sleeper|Available", ClientSession.OnUI(Function() String.Join("|", {1, 2, 4}.Select(Function(n) s.tflvwResults.SelectedItems(0).SubItems(n).Text))))
         Dim e As frmEquipment = ClientSession.Opened(Of frmEquipment)(Sub() Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
                                Assert.Equal("Day cab", e.txtEquipmentDescription.Text)
                                Assert.Equal("Tractor", e.cboEquipmentCategory1.Text)
+                               Assert.Equal("Sleeper", e.cboEquipmentCategory2.Text)
                                Assert.Equal("Kenworth", e.txtEquipmentMake.Text)
                                Assert.Equal(2019D, e.tfdecEquipmentYear.Value)
                                Assert.Equal("1XKYD49X0KJ000001", e.txtVIN.Text)

@@ -69,6 +69,7 @@ Partial Public Class clsAnswers
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
             Case "IContacts.FindDistributionLists" : Return FindDistributionLists(objMethod, objArgs)
             Case "IEquipment.FindEquipment" : Return FindEquipment(objMethod, objArgs)
+            Case "IEquipment.GetEquipmentCategories" : Return EquipmentCategories(objMethod, objArgs)
             Case "IRateBases.FindRateBaseRates" : Return FindRateBaseRates(objMethod, objArgs)
             Case "IWebUsers.SaveWebLogin" : Return SaveWebLogin(objMethod, objArgs)
             Case "IClaims.SaveClaim" : Return SaveClaim(objMethod, objArgs)

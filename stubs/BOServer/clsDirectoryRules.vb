@@ -31,6 +31,16 @@ Partial Public Class clsAnswers
                                               End Sub)
     End Function
 
+    ''' <summary>IEquipment.GetEquipmentCategories: the categories under the parent given (0: those of the top level).</summary>
+    Private Function EquipmentCategories(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
+        For Each objRow As DataRow In objDS.Tables(0).Select("ISNULL(ParentEquipmentCategoryID, 0) <> " & CInt(Arg(objArgs, "ParentEquipmentCategoryID")))
+            objRow.Delete()
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
     ''' <summary>IRateBases.FindRateBaseRates: each rate with the name of its rate base's carrier.</summary>
     Private Function FindRateBaseRates(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Return GetFilled(objMethod, objArgs, Sub(r)
