@@ -847,15 +847,26 @@ Public Class LoadTests
     <Fact>
     Public Sub DriversEquipmentPutsADriverAndATruckOnBothStopsOfTheLoad()
         Dim intLoadID As Integer = ContentLoad("Brownsville")
+        ' The driver as Directory.Employees makes one (an employee with driver details), the truck a unit of Directory.Fleet.
+        Dim e As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
         ClientSession.OnUI(Sub()
-                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IDrivers)), IDrivers).SaveDriver(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "D-70", "Dale", "", "Rivers", "", "TX-70", "", "", 0, 0, 0, 0, 0, "", "", "", "", "US", "", "", True, True, False, False, 0, "", "", "", 0, 0, 0, 0, "", basMain.pobjUser.UserName)
-                               CType(basMain.pobjRemotingHelper.GetObject(GetType(IEquipment)), IEquipment).SaveEquipment(basMain.pRequestSettings, 0, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "English", 0, 0, 0, 0, "TR-70", "Day cab", "", "", 2019, "", "", "", "", "", basMain.pobjUser.UserName)
+                               e.txtFirstName.Text = "Dale"
+                               e.txtLastName.Text = "Rivers"
+                               e.txtTaxIDNumber.Text = "555-70-7070"
+                               e.chkIsDriver.Checked = True
                            End Sub)
+        DirectoryTests.Run("File.Save")
+        Dim d As frmDriver = ClientSession.Opened(Of frmDriver)(Sub() Click(e.lnkEditDriverDetails))
+        ClientSession.OnUI(Sub() d.txtDriverNumber.Text = "D-70")
+        DirectoryTests.Run("File.Save")
+        ClientSession.OnUI(Sub() d.Close())
+        DirectoryTests.SaveUnit("TR-70", "Day cab", "Tractor", "Day Cab", "Freightliner", "1FUJGLDR0KL000070")
         Dim frm As frmLoad = OpenLoad(intLoadID)
         Dim strSeen As New List(Of String())
         Dim intStep As Integer
         Dim bBusy As Boolean
-        ' The quick-add boxes take a driver and a truck number (Enter), each on the checked stops (all) with its event.
+        ' The quick-add boxes take a driver and a truck number (Enter), each on the checked stops (all) with its event;
+        ' the window is closed, then seen again on the load reopened.
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmEvent As frmGenericEvent = TryCast(dlg, frmGenericEvent)
                                      If frmEvent IsNot Nothing Then
@@ -870,11 +881,13 @@ Public Class LoadTests
                                      Dim intNow As Integer = intStep
                                      frmAssign.BeginInvoke(New MethodInvoker(Sub()
                                                                                  Dim txtBox As Control = If(intNow = 1, frmAssign.txtDriverNumber, frmAssign.txtEquipmentNumber)
-                                                                                 If intNow = 3 Then
+                                                                                 If intNow >= 3 Then
                                                                                      Dim Rows = Function(lvw As ctlTFListview, strColumns As String()) lvw.Items.Cast(Of ListViewItem).Select(Function(i) String.Join(" ", strColumns.Select(Function(c) CStr(lvw.GetItem(CStr(i.Tag))(c))))).ToArray
-                                                                                     strSeen.Add(Rows(frmAssign.tflvwDrivers, {"StopSequence", "DriverName"}))
-                                                                                     strSeen.Add(Rows(frmAssign.tflvwEquipment, {"StopSequence", "EquipmentNumber"}))
-                                                                                     strSeen.Add(Rows(frmAssign.tflvwLoadStops, {"NumberOfDrivers", "NumberOfEquipment"}))
+                                                                                     If intNow = 4 Then
+                                                                                         strSeen.Add(Rows(frmAssign.tflvwDrivers, {"StopSequence", "DriverNumber", "DriverName"}))
+                                                                                         strSeen.Add(Rows(frmAssign.tflvwEquipment, {"StopSequence", "EquipmentNumber", "EquipmentDescription"}))
+                                                                                         strSeen.Add(Rows(frmAssign.tflvwLoadStops, {"NumberOfDrivers", "NumberOfEquipment"}))
+                                                                                     End If
                                                                                      frmAssign.Close()
                                                                                  Else
                                                                                      txtBox.Text = If(intNow = 1, "D-70", "TR-70")
@@ -882,13 +895,17 @@ Public Class LoadTests
                                                                                  End If
                                                                                  bBusy = False
                                                                              End Sub))
-                                     Return intNow = 3
+                                     Return intNow = 4
                                  End Function
         Try
             ClientSession.OnUI(Sub() Click(frm.lnkDriversEquipment))
             Assert.Empty(ClientSession.Messages)
-            Assert.Equal({"1 Dale Rivers", "2 Dale Rivers"}, strSeen(0))
-            Assert.Equal({"1 TR-70", "2 TR-70"}, strSeen(1))
+            ClientSession.OnUI(Sub() frm.Close())
+            frm = OpenLoad(intLoadID)
+            ClientSession.OnUI(Sub() Click(frm.lnkDriversEquipment))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal({"1 D-70 Dale Rivers", "2 D-70 Dale Rivers"}, strSeen(0))
+            Assert.Equal({"1 TR-70 Day cab", "2 TR-70 Day cab"}, strSeen(1))
             Assert.Equal({"1 1", "1 1"}, strSeen(2))
         Finally
             ClientSession.OnDialog = Nothing

@@ -11,7 +11,8 @@ Partial Public Class clsAnswers
 #Region "Drivers and equipment on a load's stops"
 
     ''' <summary>
-    ''' ILoads.AddDriverToLoadStops / AddEquipmentToLoadStops: puts the driver (the equipment, with
+    ''' ILoads.AddDriverToLoadStops / AddEquipmentToLoadStops: puts the driver (named as its employee
+    ''' where the driver has no name of its own; the equipment, with
     ''' its default driver and linked equipment when asked) on each stop of intLoadStopIDs, each with
     ''' an "Assigned" load event of the date, time and comments given.
     ''' </summary>
@@ -33,7 +34,7 @@ Partial Public Class clsAnswers
             For Each objID As Object In objDrivers
                 Dim objDriver As DataRow = mobjStore.Data.Tables("Drivers").Rows.Find(objID)
                 If objDriver Is Nothing Then Throw New Exception("Driver not found.")
-                Dim strName As String = If(objDriver("DriverName").ToString.Trim <> "", objDriver("DriverName").ToString, (objDriver("FirstName").ToString & " " & objDriver("LastName").ToString).Trim)
+                Dim strName As String = If(objDriver("DriverName").ToString.Trim <> "", objDriver("DriverName").ToString, (Lookup("Employees", objDriver("EmployeeID"), "FirstName").ToString & " " & Lookup("Employees", objDriver("EmployeeID"), "LastName").ToString).Trim)
                 AddStopAssignment("LoadStopDrivers", objStop, objArgs, "Driver " & objDriver("DriverNumber").ToString & " assigned",
                                   {"DriverID", objDriver("DriverID")}, {"DriverNumber", objDriver("DriverNumber")}, {"DriverName", strName})
             Next
