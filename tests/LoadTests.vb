@@ -1,4 +1,4 @@
-Imports System.Windows.Forms
+﻿Imports System.Windows.Forms
 Imports PRILAVEX
 Imports BridaLin
 Imports BridaLin.ClientObjects
@@ -912,9 +912,15 @@ Public Class LoadTests
             DoStep(Sub() Click(frmRouter.lnkReRoute))
             Dim ctlCarrier As ctlTFContactService = ClientSession.OnUI(Function() frmRouter.panContactServices.GridMembers.Cast(Of ctlTFContactService).Single(Function(m) m.txtContactCode.Text = "FASTCAR"))
             Assert.Equal(FormatCurrency(975D), ClientSession.OnUI(Function() ctlCarrier.txtCarrierRate.Text))
-            AnswerDialog(Of frmShipmentRouterInvoice)(Sub(frmBill) Click(frmBill.lnkOk))
+            Dim strBill As String() = Nothing
+            AnswerDialog(Of frmShipmentRouterInvoice)(Sub(frmBill)
+                                                          strBill = {frmBill.lblCarrierAgentContactName.Text, frmBill.lblCarrierFirstPickupAddress.Text, frmBill.lblCarrierLastDropoffAddress.Text, frmBill.lblCarrierLoadInvoiceAmount.Text}
+                                                          Click(frmBill.lnkOk)
+                                                      End Sub)
             DoStep(Sub() ctlCarrier.cmdAssign.PerformClick())
             ClientSession.OnDialog = Nothing
+            ' The Freight Bills confirmation shows the carrier's new bill.
+            Assert.Equal({"Fast Carriers Inc.", "Kingsville, TX 78363", "Houston, TX 77002", FormatCurrency(975D)}, strBill)
             SaveLoad(frm)
             Assert.Empty(ClientSession.Messages)
         Finally
