@@ -1,4 +1,4 @@
-Imports System.Windows.Forms
+﻿Imports System.Windows.Forms
 Imports PRILAVEX
 
 ''' <summary>
@@ -149,8 +149,17 @@ Public Class OrderTests
             Assert.Equal({"Please enter a load id.", "Import Successful"}, ClientSession.Messages)
             ' The closed carrier bill comes over open with its carrier mapped and without its fuel charge, and is billed on to CNT with it.
             Assert.Equal({"Toledo", "Detroit"}, LoadTests.Column(frm.tflvwStops, "StopCity"))
-            Assert.Equal({"Charge|Open|CNT|1250", "Cost|Open|31|1100"}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("", "LoadInvoiceType").Select(Function(r) r("LoadInvoiceType").ToString & "|" & r("InvoiceStatus").ToString & "|" & If(r("LoadInvoiceType").ToString = "Cost", r("AgentContactID").ToString, r("BillToContactCode").ToString) & "|" & CDec(r("LoadInvoiceAmount")).ToString).ToArray))
+            Assert.Equal({"Charge|Open|CNT|1250", "Cost|Open|31 Roadrunner Freight|1100"}, ClientSession.OnUI(Function() frm.LoadObject.LoadDataSet.Tables("LoadInvoices").Select("", "LoadInvoiceType").Select(Function(r) r("LoadInvoiceType").ToString & "|" & r("InvoiceStatus").ToString & "|" & If(r("LoadInvoiceType").ToString = "Cost", r("AgentContactID").ToString & " " & r("AgentContactName").ToString, r("BillToContactCode").ToString) & "|" & CDec(r("LoadInvoiceAmount")).ToString).ToArray))
             Assert.Equal("Imported from Subscriber 30, Load 24001", ClientSession.OnUI(Function() frm.txtWorkflowStatusNotes.Text))
+            ' Manage.Loads.Search finds it by its load ID.
+            Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
+            Dim frmSearch As frmLoadSearch = CType(ClientSession.RunFunction("Manage.Loads.Search"), frmLoadSearch)
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tfdecLoadID.Value = intLoadID
+                                   frmSearch.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Equal({CStr(intLoadID)}, LoadTests.Column(frmSearch.tflvwLoads, "LoadID"))
+            ClientSession.OnUI(Sub() frmSearch.Close())
         Finally
             If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
             Assert.True(ClientSession.Login("admin", "admin"))
