@@ -89,6 +89,9 @@ Public Class LoadTests
                                           drStop("StopName") = If(strKind = "P", "Shipper", "Consignee")
                                           drStop("StopCity") = If(strKind = "P", strCity, "Houston")
                                           drStop("StopState") = "TX"
+                                          ' As the stop screen leaves what it was not given (no contact, no street, zip or airport).
+                                          drStop("StopContactID") = 0
+                                          drStop("StopStreet") = "" : drStop("StopZip") = "" : drStop("StopAirportCode") = ""
                                           objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
                                           objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
                                           intStops.Add(CInt(drStop("LoadStopScreenID")))
@@ -446,7 +449,7 @@ Public Class LoadTests
     End Sub
 
     <Fact>
-    Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrier()
+    Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrierAndPutsAQuoteDroppedOnOneOnIt()
         Dim intAcme As Integer = ContentLoad("Tyler", 1)
         Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, "FASTCAR")
         Dim intBrewCo As Integer = ContentLoad("Tyler", 3)
@@ -463,6 +466,27 @@ Public Class LoadTests
             Assert.DoesNotContain(CStr(intAcmeAssigned), strListed)
             Assert.DoesNotContain(CStr(intBrewCo), strListed)
             Assert.Empty(ClientSession.Messages)
+            ' A quote not on a load, dropped onto the load (as the quotes list drags it), is on it: listed on that load, which holds its order.
+            Dim intQuoteID As Integer = QuoteTests.NewQuote("Q-CONSOLIDATE")
+            Dim Quotes As Func(Of Boolean, String()) = Function(bOnALoad) ClientSession.OnUI(Function()
+                                                                                                   frm.radLoaded.Checked = bOnALoad
+                                                                                                   frm.radNotLoaded.Checked = Not bOnALoad
+                                                                                                   Click(frm.lnkSearchQuotes)
+                                                                                                   Return frm.tflvwQuotes.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag) & "@" & Val(Convert.ToString(frm.tflvwQuotes.GetItem(CStr(i.Tag))("LoadID")))).ToArray
+                                                                                               End Function)
+            Assert.Contains(intQuoteID & "@0", Quotes(False))
+            ClientSession.Answers.Enqueue(DialogResult.Yes)
+            Dim frmLoad As frmLoad = ClientSession.Opened(Of frmLoad)(Sub() ClientSession.OnUI(Sub()
+                                                                                                     frm.tflvwLoads.PickItem(CStr(intAcme))
+                                                                                                     GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.tflvwLoads, {New DragEventArgs(New DataObject("CustomerOrderDragDropFormat", New clsQuoteDragDrop With {.QuoteID = intQuoteID}), 0, 0, 0, DragDropEffects.Move, DragDropEffects.Move)})
+                                                                                                 End Sub))
+            ClientSession.OnUI(Sub() frmLoad.Close())
+            Assert.Equal({"Are you sure you want to add this quote to this load?"}, ClientSession.Messages)
+            Assert.DoesNotContain(Quotes(False), Function(q) q.StartsWith(intQuoteID & "@"))
+            Assert.Contains(intQuoteID & "@" & intAcme, Quotes(True))
+            frmLoad = OpenLoad(intAcme)
+            Assert.Equal({"PO-Tyler", "Q-CONSOLIDATE"}, Column(frmLoad.tflvwOrders, "OrderNumber"))
+            ClientSession.OnUI(Sub() frmLoad.Close())
         Finally
             ClientSession.OnUI(Sub() frm.Close())
         End Try
@@ -839,7 +863,18 @@ Public Class LoadTests
         frm = OpenLoad(intLoadID)
         Try
             Assert.Equal({"FASTCAR", "850"}, {Column(frm.tflvwCosts, "AgentContactCode").Single, CDec(Column(frm.tflvwCosts, "LoadInvoiceAmount").Single).ToString("0")})
+            ' The bids screen shows the bid accepted.
+            ClientSession.OnDialog = Function(dlg)
+                                         Dim frmList As frmBids = TryCast(dlg, frmBids)
+                                         If frmList Is Nothing Then Return False
+                                         strBids = Column(frmList.ctlBids.tflvwBids, "BidState")
+                                         Click(frmList.lnkClose)
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub() Click(frm.lnkBids))
+            Assert.Equal({"Accepted"}, strBids)
         Finally
+            ClientSession.OnDialog = Nothing
             ClientSession.OnUI(Sub() frm.Close())
         End Try
     End Sub

@@ -113,6 +113,7 @@ Public Class OrderTests
             Assert.Equal("Unrouted Orders", ClientSession.OnUI(Function() frm.Text))
             Assert.Contains(CStr(intLoadOrderID), strOrders)
             Assert.Contains(LoadTests.Column(frm.tflvwLoads, "OrderNumberWithStatus"), Function(s) s.StartsWith("ORD-UNROUTED"))
+            Assert.Equal("Steel coils", LoadTests.Cells(frm.tflvwLoads, CStr(intLoadOrderID), "FirstItem"))
             Assert.Empty(ClientSession.Messages)
         Finally
             ClientSession.OnUI(Sub() frm.Close())

@@ -12,7 +12,7 @@ Public Class QuoteTests
 
     ''' <summary>A new quote requested by, shipped from and billed to the seed contact ACME, billed as STANDIN, with two items and a
     ''' flat freight charge of 850 entered in its grids, saved through File.Save; its ID.</summary>
-    Private Shared Function NewQuote(ByVal strOrderNumber As String) As Integer
+    Friend Shared Function NewQuote(ByVal strOrderNumber As String) As Integer
         Dim frm As frmQuote = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
         Try
             ClientSession.OnUI(Sub()

@@ -101,6 +101,8 @@ Partial Public Class clsAnswers
             Case "ILoads.GetLoadGroups" : Return LoadGroups(objMethod, objArgs)
             Case "ILoads.CreateLoadGroup" : Return CreateLoadGroup(objMethod, objArgs)
             Case "ILoads.GetDispatchBoardLoads" : Return DispatchBoardLoads(objMethod, objArgs)
+            Case "ICustomerOrders.GetDispatchBoardOrders" : Return DispatchBoardOrders(objMethod, objArgs)
+            Case "ILoadOrders.SaveLoadOrder" : Return SaveLoadOrderRule(objMethod, objArgs)
             Case "ILoads.CopyLoad" : Return CopyLoad(objMethod, objArgs)
             Case "IBids.SaveBid" : Return SaveBidRule(objMethod, objArgs)
             Case "IBids.GetActivePostings" : Return ActivePostings(objMethod, objArgs)

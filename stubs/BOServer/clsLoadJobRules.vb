@@ -1,6 +1,6 @@
 ' Stand-in for the product's business-object server: the rules of the load jobs that the generic
 ' answers of clsAnswers.vb do not give: drivers and equipment on a load's stops, open loads and
-' load groups with their freight bills, the loads the consolidation screen lists, copies of a
+' load groups with their freight bills, the loads and quotes the consolidation screen lists, copies of a
 ' recurring load's template, bids and load board postings, the freight bill search, the dispatch
 ' board's filters.
 Imports System.Reflection
@@ -261,6 +261,31 @@ Partial Public Class clsAnswers
         objDS.AcceptChanges()
         Return objDS
     End Function
+
+    ''' <summary>ICustomerOrders.GetDispatchBoardOrders (the consolidation's quotes): the quotes that
+    ''' match the other arguments, on a load when bOnALoad, else not on one.</summary>
+    Private Function DispatchBoardOrders(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "OnALoad")
+        For Each objRow As DataRow In objDS.Tables(0).Select("OnALoad <> '" & CStr(CBool(If(Arg(objArgs, "OnALoad"), False))) & "'")
+            objDS.Tables(0).Rows.Remove(objRow)
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+    ''' <summary>ILoads.SaveLoad, once saved: each quote an order of the load was made from
+    ''' (its CustomerOrderID) is on the load (LoadID, status Load), and each bid a freight bill of
+    ''' the load carries is accepted (BidState).</summary>
+    Private Sub TakeQuotesAndBids(ByVal objLoadID As Object)
+        For Each objQuote As DataRow In mobjStore.Data.Tables("LoadOrders").Select("LoadID = " & CLng(objLoadID)).Select(Function(o) RowOf("CustomerOrders", o("CustomerOrderID"))).Where(Function(q) q IsNot Nothing)
+            objQuote("LoadID") = objLoadID
+            objQuote("CustomerOrderStatusID") = BridaLin.clsTFEnums.CustomerOrderStatusID.Load
+            objQuote("CustomerOrderStatusDescription") = Lookup("CustomerOrderStatuses", objQuote("CustomerOrderStatusID"), "CustomerOrderStatusDescription")
+        Next
+        For Each objBid As DataRow In LoadBills(objLoadID).Select(Function(b) RowOf("Bids", b("BidID"))).Where(Function(b) b IsNot Nothing)
+            objBid("BidState") = "Accepted"
+        Next
+    End Sub
 
 #End Region
 

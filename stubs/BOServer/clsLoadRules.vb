@@ -16,6 +16,7 @@ Partial Public Class clsAnswers
                 objLoad("CreatedDate") = Now
             End If
             objLoad("LastEditUserName") = Arg(objArgs, "UserName")
+            TakeQuotesAndBids(objID)
             RefreshLoad(objLoad)
         End If
         Return objID

@@ -21,6 +21,19 @@ Partial Public Class clsAnswers
         Return objDS
     End Function
 
+    ''' <summary>ILoadOrders.SaveLoadOrder: saves the order, then gives it its first item's description
+    ''' (FirstItem, which the Unrouted Orders list shows).</summary>
+    Private Function SaveLoadOrderRule(ByVal objMethod As Reflection.MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objID As Object = Save(objMethod, PlanOf(objMethod), objArgs)
+        Dim objOrder As DataRow = RowOf("LoadOrders", objID)
+        If objOrder IsNot Nothing Then
+            Dim objItem As DataRow = mobjStore.Data.Tables("LoadOrderItems").Select("LoadOrderID = " & CLng(objID), "ItemSequence, LoadOrderItemID").FirstOrDefault
+            objOrder("FirstItem") = If(objItem Is Nothing, DBNull.Value, objItem("ItemDescription"))
+            mobjStore.Persist()
+        End If
+        Return objID
+    End Function
+
     ''' <summary>
     ''' ILoads.GetLoad: the load as its map line gives it, each stop order with its stop's StopSequence,
     ''' StopName and StopCity and its order's OrderNumber (the Pickup/POD Info lists show them).
