@@ -72,15 +72,24 @@ Public Class AuditTests
 
     <Fact>
     Public Sub TheFreightBillSearchFindsAFreightBillByItsPRONumberAndOpensIt()
+        ' An audit's freight bill is of no subscriber load: the loads' freight bill search leaves it out.
         SaveNewAudit("FB-PRO-7", "ORD-FB-7")
+        Dim frmLoad As frmLoad = LoadTests.OpenLoad(LoadTests.ContentLoad("Bryan"))
+        Dim strPRO As String = LoadTests.Column(frmLoad.tflvwCharges, "PRONumber").Single
+        ClientSession.OnUI(Sub() frmLoad.Close())
 
         Dim f As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices"), frmLoadInvoiceSearch)
-        ClientSession.OnUI(Sub()
-                               f.optUnauditedBrokerageAP.Checked = True
-                               f.txtPRONumber.Text = "FB-PRO-7"
-                               f.tabMain.SelectedTab = f.pagResults
-                           End Sub)
-        Dim strRows As String() = ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(4).Text).ToArray)
+        Dim strRows As New List(Of String)
+        For Each strSearch As String In {"FB-PRO-7", strPRO}
+            ClientSession.OnUI(Sub()
+                                   f.tabMain.SelectedTab = f.pagFilters
+                                   f.optUnauditedBrokerageAR.Checked = strSearch = strPRO
+                                   f.optUnauditedBrokerageAP.Checked = strSearch <> strPRO
+                                   f.txtPRONumber.Text = strSearch
+                                   f.tabMain.SelectedTab = f.pagResults
+                               End Sub)
+            strRows.AddRange(ClientSession.OnUI(Function() f.tflvwInvoices.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(4).Text).ToArray))
+        Next
         Dim g As frmLoadInvoice = ClientSession.OnUI(Function()
                                                           InvoiceTests.OpenFirstRow(f.tflvwInvoices)
                                                           Return Application.OpenForms.OfType(Of frmLoadInvoice).Single
@@ -92,8 +101,8 @@ Public Class AuditTests
                            End Sub)
 
         Assert.Empty(ClientSession.Messages)
-        Assert.Equal({"FB-PRO-7|Acme Manufacturing"}, strRows)
-        Assert.Equal("FB-PRO-7|Carrier Freight Bill - Open", strOpened)
+        Assert.Equal({strPRO & "|Acme Manufacturing"}, strRows)
+        Assert.Equal(strPRO & "|Customer Freight Bill - Open", strOpened)
     End Sub
 
     ''' <summary>Puts an audit of a FASTCAR freight bill billed to ACME into the server, priced as the audit engine leaves it (pay amount = carrier amount).</summary>

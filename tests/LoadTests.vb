@@ -427,11 +427,16 @@ Public Class LoadTests
         ClientSession.OnUI(Sub() frm.Close())
         Dim frmSearch As frmLoadSearch = CType(ClientSession.RunFunction("Manage.Loads.Search"), frmLoadSearch)
         Try
-            ClientSession.OnUI(Sub()
-                                   frmSearch.tfdecLoadID.Value = intLoadID
-                                   frmSearch.tabMain.SelectedIndex = 1
-                               End Sub)
-            Assert.Equal({CStr(intLoadID)}, Column(frmSearch.tflvwLoads, "LoadID"))
+            ' Picked up in Texas: left out by the pickup state IL, found by TX.
+            For Each strState As String In {"IL", "TX"}
+                ClientSession.OnUI(Sub()
+                                       frmSearch.tabMain.SelectedIndex = 0
+                                       frmSearch.tfdecLoadID.Value = intLoadID
+                                       frmSearch.txtPickState.Text = strState
+                                       frmSearch.tabMain.SelectedIndex = 1
+                                   End Sub)
+                Assert.Equal(If(strState = "TX", {CStr(intLoadID)}, {}), Column(frmSearch.tflvwLoads, "LoadID"))
+            Next
             Dim drLoad As DataRow = ClientSession.OnUI(Function() frmSearch.tflvwLoads.GetItem(CStr(intLoadID)))
             Assert.Equal({"Available", "Waco, TX", CStr(basMain.ConvertDateToInteger(Today)), "Houston, TX", "2", "2100", "Acme Manufacturing", "SRCH-1", "admin"},
                          {"LoadStatusDescription", "FirstStop", "FirstPickupDateInt", "LastStop", "NumberOfStops", "TotalActualWeight", "FirstBillToContactName", "FirstOrderNumber", "CreatedUserName"}.Select(Function(c) drLoad(c).ToString))

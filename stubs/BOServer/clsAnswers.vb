@@ -270,6 +270,7 @@ Partial Public Class clsAnswers
     Private Shared Function CompareCell(ByVal objCell As Object, ByVal objValue As Object, ByVal objType As Type) As Integer
         If objCell Is Nothing OrElse IsDBNull(objCell) Then objCell = If(objType Is GetType(String) OrElse Not objType.IsValueType, "", Activator.CreateInstance(objType))
         Try
+            If TypeOf objCell Is Date AndAlso IsNumber(objValue) Then Return Decimal.Compare(CDec(CDate(objCell).ToString("yyyyMMdd")), Convert.ToDecimal(objValue))
             If TypeOf objCell Is Date OrElse TypeOf objValue Is Date Then Return Date.Compare(CDate(objCell), CDate(objValue))
             If TypeOf objCell Is Boolean OrElse TypeOf objValue Is Boolean Then Return CBool(objCell).CompareTo(CBool(objValue))
             If IsNumber(objCell) OrElse IsNumber(objValue) Then Return Decimal.Compare(Convert.ToDecimal(objCell), Convert.ToDecimal(objValue))
@@ -287,9 +288,7 @@ Partial Public Class clsAnswers
     End Function
 
     Private Shared Function FilterMatches(ByVal objCell As Object, ByVal objType As Type, ByVal objFilter As BridaLin.clsQueryFilter) As Boolean
-        Dim objValues() As Object = If(objFilter.Value, New Object() {})
-        ' A blank date box gives the date 0: no test.
-        If objValues.Length = 0 OrElse (objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate AndAlso objValues.All(Function(v) IsEmpty(v))) Then Return True
+        Dim objValues() As Object = objFilter.Value
         Select Case UCase(Trim(objFilter.Operator))
             Case "", "=", "IN" : Return objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
             Case "!=", "<>", "NOT IN" : Return Not objValues.Any(Function(v) CompareCell(objCell, v, objType) = 0)
@@ -321,8 +320,9 @@ Partial Public Class clsAnswers
     ''' The tests a row of objTable must pass for these arguments: equal to each non-empty argument
     ''' whose name is a column (from the start, for a search; a search's true IsX arguments are
     ''' alternatives: IsShipper or IsBillTo), XOnly = True, XFrom/XTo ranges, lists,
-    ''' an argument that is a column of the table a key column points at, the filters of a filter
-    ''' session, and the fixed values of the map line.
+    ''' an argument that is a column of the table a key column points at (else the ID of a row of
+    ''' another table that belongs to the row, see QueryFilterTest), the filters of a filter
+    ''' session and the clsQueryFilters of strFilters, and the fixed values of the map line.
     ''' </summary>
     Private Function Filters(ByVal objTable As DataTable, ByVal objArgs As List(Of clsArg), ByVal objFixed As Dictionary(Of String, String), ByVal bSearch As Boolean) As List(Of Func(Of DataRow, Boolean))
         Dim objFilters As New List(Of Func(Of DataRow, Boolean))
@@ -333,6 +333,11 @@ Partial Public Class clsAnswers
             If IsEmpty(objValue) OrElse Not (IsScalar(objValue) OrElse TypeOf objValue Is Array) OrElse TypeOf objValue Is Byte() Then Continue For
             If strName = "FilterSessionID" Then
                 objFilters.AddRange(SessionFilters(objTable, objValue))
+            ElseIf strName = "Filters" AndAlso TypeOf objValue Is String() Then
+                For Each strFilter As String In CType(objValue, String())
+                    Dim objTest As Func(Of DataRow, Boolean) = QueryFilterTest(objTable, BridaLin.clsQueryFilter.CreateFromXML(strFilter))
+                    If objTest IsNot Nothing Then objFilters.Add(objTest)
+                Next
             ElseIf TypeOf objValue Is Array Then
                 Dim strColumn As String = If(strName.EndsWith("s"), strName.Substring(0, strName.Length - 1), strName)
                 Dim objList() As Object = CType(objValue, Array).Cast(Of Object).ToArray
@@ -361,6 +366,7 @@ Partial Public Class clsAnswers
                 Dim objType As Type = objTable.Columns(strColumn).DataType
                 objFilters.Add(Function(r) CompareCell(r(strColumn), objValue, objType) <= 0)
             Else
+                Dim intCount As Integer = objFilters.Count
                 For Each objKey As DataColumn In objTable.Columns
                     Dim objParent As DataTable = If(objKey.ColumnName.EndsWith("ID"), mobjStore.TableWithKey(objKey.ColumnName), Nothing)
                     If objParent Is Nothing OrElse objParent Is objTable OrElse Not objParent.Columns.Contains(strName) Then Continue For
@@ -372,6 +378,10 @@ Partial Public Class clsAnswers
                                    End Function)
                     Exit For
                 Next
+                ' Else the ID of another table: one of its rows that belongs to the row (GetAuditBatchGroups' intAuditBatchID).
+                Dim objKeyed As DataTable = mobjStore.TableWithKey(strName)
+                Dim objTest As Func(Of DataRow, Boolean) = If(objFilters.Count > intCount OrElse objKeyed Is Nothing, Nothing, QueryFilterTest(objTable, New BridaLin.clsQueryFilter With {.QueryFilterCategory = objKeyed.TableName, .ColumnName = strName, .Operator = "=", .Value = {objValue}}))
+                If objTest IsNot Nothing Then objFilters.Add(objTest)
             End If
         Next
         If objAnyOf.Count > 0 Then objFilters.Add(Function(r) objAnyOf.Any(Function(c) CompareCell(r(c), True, GetType(Boolean)) = 0))
@@ -399,13 +409,70 @@ Partial Public Class clsAnswers
             objFilters.Add(Function(r) CompareCell(r(strName), objValue, GetType(Integer)) = 0)
         Next
         For Each objRow As DataRow In mobjStore.Data.Tables("FilterSessionFilters").Select("FilterSessionID = " & CLng(objSessionID), "Sequence")
-            Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(CStr(objRow("FilterXML")))
-            Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
-            If Not objTable.Columns.Contains(strColumn) Then Continue For
-            Dim objType As Type = objTable.Columns(strColumn).DataType
-            objFilters.Add(Function(r) FilterMatches(r(strColumn), objType, objFilter))
+            Dim objTest As Func(Of DataRow, Boolean) = QueryFilterTest(objTable, BridaLin.clsQueryFilter.CreateFromXML(CStr(objRow("FilterXML"))))
+            If objTest IsNot Nothing Then objFilters.Add(objTest)
         Next
         Return objFilters
+    End Function
+
+    ''' <summary>Categories of clsQueryFilters that name rows of one kind: {table, column, value}.</summary>
+    Private Shared ReadOnly mstrFilterKinds As New Dictionary(Of String, String()) From {
+        {"Pickup", {"LoadStops", "PickupOrDropoff", "P"}}, {"Dropoff", {"LoadStops", "PickupOrDropoff", "D"}}, {"Stop", {"LoadStops"}},
+        {"CustomerInvoice", {"LoadInvoices", "LoadInvoiceType", "Charge"}}, {"CarrierInvoice", {"LoadInvoices", "LoadInvoiceType", "Cost"}}}
+
+    ''' <summary>
+    ''' The test of a clsQueryFilter on a row of objTable, Nothing where no table holds its column.
+    ''' The first words of its category name the table whose rows hold the column (or a kind of
+    ''' them: Pickup, Dropoff, Stop stops, CustomerInvoice, CarrierInvoice bills): objTable's own row,
+    ''' or the rows of another that carry its ID, that it points at (none: no test) or that share its
+    ''' parent (the orders of a freight bill's load); without a category, objTable's or those of the
+    ''' tables the store relates to it. The words after the table's name name the column with it
+    ''' (StopContact\ContactCode: StopContactCode, CarrierInvoiceAgent\ContactCode: AgentContactCode,
+    ''' else a column ending so: CostAgentContactCode); a date tests its ...Int column where there is one.
+    ''' </summary>
+    Private Function QueryFilterTest(ByVal objTable As DataTable, ByVal objFilter As BridaLin.clsQueryFilter) As Func(Of DataRow, Boolean)
+        Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
+        Dim bDate As Boolean = objFilter.ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtDate
+        ' A blank date box gives the date 0: no test.
+        If If(objFilter.Value, New Object() {}).All(Function(v) bDate AndAlso IsEmpty(v)) Then Return Nothing
+        Dim strWords() As String = Regex.Matches(If(objFilter.QueryFilterCategory, ""), "[A-Z][a-z0-9]*").Cast(Of Match).Select(Function(m) m.Value).ToArray
+        Dim objTables() As DataTable = {objTable}
+        Dim strKind() As String = Nothing
+        Dim intNamed As Integer
+        For intNamed = strWords.Length To 1 Step -1
+            Dim strName As String = String.Concat(strWords.Take(intNamed))
+            strKind = If(mstrFilterKinds.ContainsKey(strName), mstrFilterKinds(strName), Nothing)
+            Dim objNamed As DataTable = If(strKind Is Nothing, mobjStore.FindTable(strName), mobjStore.Data.Tables(strKind(0)))
+            If objNamed IsNot Nothing Then
+                objTables = {objNamed}
+                Exit For
+            End If
+        Next
+        If strWords.Length = 0 AndAlso Not objTable.Columns.Contains(strColumn) Then objTables = objTable.ChildRelations.Cast(Of DataRelation).Select(Function(r) r.ChildTable).Concat(objTable.ParentRelations.Cast(Of DataRelation).Select(Function(r) r.ParentTable)).ToArray
+        Dim strNames As New List(Of String)
+        For intFrom As Integer = 0 To intNamed
+            If intNamed < strWords.Length Then strNames.Add(Regex.Replace(String.Concat(strWords.Skip(intFrom)) & "|" & strColumn, "([A-Z][a-z0-9]*)\|\1|\|", "$1"))
+        Next
+        If strNames.Count = 0 Then strNames.Add(strColumn)
+        Dim objTests As New List(Of Func(Of DataRow, Boolean))
+        For Each objOther As DataTable In objTables
+            Dim objColumns As String() = objOther.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).ToArray
+            Dim strCell As String = strNames.Select(Function(n) If(objColumns.FirstOrDefault(Function(c) bDate AndAlso c.StartsWith(n) AndAlso c.EndsWith("Int")), objColumns.Where(Function(c) c = n OrElse (n <> strColumn AndAlso c.EndsWith(n))).OrderBy(Function(c) c <> n).FirstOrDefault)).FirstOrDefault(Function(c) c IsNot Nothing)
+            Dim strLink As String = {clsStore.IDColumn(objTable), clsStore.IDColumn(objOther)}.Concat(objTable.ParentRelations.Cast(Of DataRelation).SelectMany(Function(r) r.ChildColumns)).Where(Function(c) c IsNot Nothing AndAlso objTable.Columns.Contains(c.ColumnName) AndAlso objOther.Columns.Contains(c.ColumnName)).Select(Function(c) c.ColumnName).FirstOrDefault
+            If strCell Is Nothing OrElse (objOther IsNot objTable AndAlso strLink Is Nothing) Then Continue For
+            Dim objRows As DataTable = objOther
+            Dim objType As Type = objOther.Columns(strCell).DataType
+            Dim bParent As Boolean = clsStore.IDColumn(objOther) IsNot Nothing AndAlso clsStore.IDColumn(objOther).ColumnName = strLink
+            Dim strTest() As String = strKind
+            Dim Matches As Func(Of DataRow, Boolean) = Function(o) (strTest Is Nothing OrElse strTest.Length = 1 OrElse o(strTest(1)).ToString = strTest(2)) AndAlso FilterMatches(o(strCell), objType, objFilter)
+            If objOther Is objTable Then
+                objTests.Add(Matches)
+            Else
+                objTests.Add(Function(r) If(IsEmpty(r(strLink)), bParent, objRows.Select(strLink & " = " & CLng(r(strLink))).Any(Matches)))
+            End If
+        Next
+        If objTests.Count = 0 Then Return Nothing
+        Return Function(r) objTests.Any(Function(f) f(r))
     End Function
 
     ''' <summary>

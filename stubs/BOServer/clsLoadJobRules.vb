@@ -2,7 +2,7 @@
 ' answers of clsAnswers.vb do not give: drivers and equipment on a load's stops, open loads and
 ' load groups with their freight bills, the loads the consolidation screen lists, copies of a
 ' recurring load's template, bids and load board postings, the freight bill search, the dispatch
-' board's filters.
+' board's quick-find period.
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 
@@ -366,43 +366,21 @@ Partial Public Class clsAnswers
 
     ''' <summary>
     ''' ILoadInvoices.GetFilteredLoadInvoices: the freight bills (of a load) of the filter session's kind
-    ''' ("Customer Invoice": customer bills, "Carrier Invoice": carrier bills) that pass its filters,
-    ''' each filter read for the table its category names: LoadInvoiceBillToContact /
-    ''' LoadInvoiceAgentContact (the bill's bill-to or carrier), LoadOrder (an order of its load),
-    ''' else the bill's own column (PRODate given as a date number tests PRODateInt). Each bill
-    ''' shows its load's first order number and its origin and destination.
+    ''' ("Customer Invoice": customer bills, "Carrier Invoice": carrier bills) that pass its filters.
+    ''' Each bill shows its load's first order number and its origin and destination.
     ''' </summary>
     Private Function FilteredLoadInvoices(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         Dim objData As DataSet = mobjStore.Data
         Dim objSession As DataRow = objData.Tables("FilterSessions").Rows.Find(If(Arg(objArgs, "FilterSessionID"), 0L))
-        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "FilterSessionID")
+        Dim objDS As DataSet = QueryWithout(objMethod, objArgs)
         Dim objBills As DataTable = objDS.Tables(0)
         For Each strColumn As String In {"OriginLocation", "DestinationLocation"}
             If Not objBills.Columns.Contains(strColumn) Then objBills.Columns.Add(strColumn, GetType(String))
         Next
         Dim objTests As New List(Of Func(Of DataRow, Boolean)) From {Function(r) Not IsDBNull(r("LoadID")) AndAlso objData.Tables("Loads").Rows.Find(r("LoadID")) IsNot Nothing}
         If objSession IsNot Nothing Then
-            For Each strColumn As String In {"CompanyID", "SubscriberID"}
-                Dim objValue As Object = objSession(strColumn)
-                If Not IsEmpty(objValue) Then objTests.Add(Function(r) CompareCell(r(strColumn), objValue, GetType(Integer)) = 0)
-            Next
             Dim strType As String = If(objSession("QueryFilterContext").ToString = "Customer Invoice", "Charge", If(objSession("QueryFilterContext").ToString = "Carrier Invoice", "Cost", ""))
             If strType <> "" Then objTests.Add(Function(r) r("LoadInvoiceType").ToString = strType)
-            For Each objRow As DataRow In objData.Tables("FilterSessionFilters").Select("FilterSessionID = " & CLng(objSession("FilterSessionID")), "Sequence")
-                Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(CStr(objRow("FilterXML")))
-                Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
-                Select Case If(objFilter.QueryFilterCategory, "")
-                    Case "LoadInvoiceBillToContact", "LoadInvoiceAgentContact"
-                        Dim strBillColumn As String = objFilter.QueryFilterCategory.Substring(11).Replace("Contact", "") & strColumn
-                        If objBills.Columns.Contains(strBillColumn) Then objTests.Add(Function(r) FilterMatches(r(strBillColumn), GetType(String), objFilter))
-                    Case "LoadOrder"
-                        Dim objOrders As DataTable = objData.Tables("LoadOrders")
-                        If objOrders.Columns.Contains(strColumn) Then objTests.Add(Function(r) objOrders.Select("LoadID = " & CLng(r("LoadID"))).Any(Function(l) FilterMatches(l(strColumn), objOrders.Columns(strColumn).DataType, objFilter)))
-                    Case Else
-                        If strColumn = "PRODate" AndAlso If(objFilter.Value, New Object() {}).All(Function(v) IsNumber(v)) Then strColumn = "PRODateInt"
-                        If objBills.Columns.Contains(strColumn) Then objTests.Add(Function(r) FilterMatches(r(strColumn), objBills.Columns(strColumn).DataType, objFilter))
-                End Select
-            Next
         End If
         For Each objBill As DataRow In objBills.Rows.Cast(Of DataRow).ToArray
             If Not objTests.All(Function(f) f(objBill)) Then
@@ -426,34 +404,16 @@ Partial Public Class clsAnswers
 #Region "Dispatch board"
 
     ''' <summary>
-    ''' ILoads.GetFollowupLoads: the loads the arguments choose (their tracking type, load ID; the
-    ''' tracking type "Last 30 Days", the quick find's, is a period: the loads created in the last 30
-    ''' days) that pass the clsQueryFilters of strFilters; a filter on a column the load lacks tests its orders,
-    ''' stops and freight bills (OrderContactCode: an order's customer, AgentContactCode: a carrier).
+    ''' ILoads.GetFollowupLoads: the loads the arguments (their tracking type, load ID, the
+    ''' clsQueryFilters of strFilters) choose; the tracking type "Last 30 Days", the quick find's,
+    ''' is a period: the loads created in the last 30 days.
     ''' </summary>
     Private Function FollowupLoads(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         If CStr(Arg(objArgs, "TrackingType")) = "Last 30 Days" Then
             objArgs = objArgs.Where(Function(a) a.Name <> "TrackingType").ToList
             objArgs.Add(New clsArg With {.Name = "CreatedDateFrom", .Value = Now.AddDays(-30)})
         End If
-        Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "Filters")
-        Dim objLoads As DataTable = objDS.Tables(0)
-        Dim objTests As New List(Of Func(Of DataRow, Boolean))
-        For Each strFilter As String In If(CType(Arg(objArgs, "Filters"), String()), New String() {})
-            Dim objFilter As BridaLin.clsQueryFilter = BridaLin.clsQueryFilter.CreateFromXML(strFilter)
-            Dim strColumn As String = If(objFilter.ColumnName, "").Split("."c).Last.Trim("[]".ToCharArray)
-            If objLoads.Columns.Contains(strColumn) Then
-                objTests.Add(Function(r) FilterMatches(r(strColumn), objLoads.Columns(strColumn).DataType, objFilter))
-            Else
-                Dim objTables As DataTable() = {"LoadOrders", "LoadStops", "LoadInvoices"}.Select(Function(t) mobjStore.Data.Tables(t)).Where(Function(t) t.Columns.Contains(strColumn)).ToArray
-                objTests.Add(Function(r) objTables.Any(Function(t) t.Select("LoadID = " & CLng(r("LoadID"))).Any(Function(c) FilterMatches(c(strColumn), t.Columns(strColumn).DataType, objFilter))))
-            End If
-        Next
-        For Each objLoad As DataRow In objLoads.Rows.Cast(Of DataRow).ToArray
-            If Not objTests.All(Function(f) f(objLoad)) Then objLoads.Rows.Remove(objLoad)
-        Next
-        objDS.AcceptChanges()
-        Return objDS
+        Return QueryWithout(objMethod, objArgs)
     End Function
 
 #End Region
