@@ -424,8 +424,9 @@ Partial Public Class clsAnswers
     ''' The test of a clsQueryFilter on a row of objTable, Nothing where no table holds its column.
     ''' The first words of its category name the table whose rows hold the column (or a kind of
     ''' them: Pickup, Dropoff, Stop stops, CustomerInvoice, CarrierInvoice bills): objTable's own row,
-    ''' or the rows of another that carry its ID, that it points at (none: no test) or that share its
-    ''' parent (the orders of a freight bill's load); without a category, objTable's or those of the
+    ''' or the rows of another that carry its ID, that it points at (a parent of the store's relations
+    ''' it has none of, an order's load: no test) or that share its parent (the orders of a freight
+    ''' bill's load); without a category, objTable's or those of the
     ''' tables the store relates to it. The words after the table's name name the column with it
     ''' (StopContact\ContactCode: StopContactCode, CarrierInvoiceAgent\ContactCode: AgentContactCode,
     ''' else a column ending so: CostAgentContactCode); a date tests its ...Int column where there is one.
@@ -462,7 +463,7 @@ Partial Public Class clsAnswers
             If strCell Is Nothing OrElse (objOther IsNot objTable AndAlso strLink Is Nothing) Then Continue For
             Dim objRows As DataTable = objOther
             Dim objType As Type = objOther.Columns(strCell).DataType
-            Dim bParent As Boolean = clsStore.IDColumn(objOther) IsNot Nothing AndAlso clsStore.IDColumn(objOther).ColumnName = strLink
+            Dim bParent As Boolean = objTable.ParentRelations.Cast(Of DataRelation).Any(Function(r) r.ParentTable Is objRows)
             Dim strTest() As String = strKind
             Dim Matches As Func(Of DataRow, Boolean) = Function(o) (strTest Is Nothing OrElse strTest.Length = 1 OrElse o(strTest(1)).ToString = strTest(2)) AndAlso FilterMatches(o(strCell), objType, objFilter)
             If objOther Is objTable Then
