@@ -423,6 +423,7 @@ Public Class LoadTests
 
     <Fact>
     Public Sub ManageLoadsSearchShowsASavedLoadWithItsSummaryAndOpensIt()
+        Dim intCoils As Integer = ContentLoad("Waco")
         Dim intLoadID As Integer = NewLoad("Waco")
         Dim frm As frmLoad = OpenLoad(intLoadID)
         AddOrderToStops(frm, "SRCH-1")
@@ -440,6 +441,21 @@ Public Class LoadTests
                                    End Sub)
                 Assert.Equal(If(strState = "TX", {CStr(intLoadID)}, {}), Column(frmSearch.tflvwLoads, "LoadID"))
             Next
+            ' More Filters, Item Info: the item description Paint drums finds the load, not one of steel coils only.
+            AnswerDialog(Of frmQueryFilter)(Sub(frmFilter)
+                                                frmFilter.cboQueryFilter.SelectedIndex = frmFilter.cboQueryFilter.FindStringExact("Item - Description")
+                                                frmFilter.cboOperator.SelectedIndex = frmFilter.cboOperator.FindStringExact("Equals")
+                                                frmFilter.txtValue1.Text = "Paint drums"
+                                                Click(frmFilter.lnkOk)
+                                            End Sub)
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tabMain.SelectedIndex = 0
+                                   Click(frmSearch.lnkAddOrderItemFilter)
+                                   frmSearch.tfdecLoadID.Value = 0
+                                   frmSearch.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Contains(CStr(intLoadID), Column(frmSearch.tflvwLoads, "LoadID"))
+            Assert.DoesNotContain(CStr(intCoils), Column(frmSearch.tflvwLoads, "LoadID"))
             Dim drLoad As DataRow = ClientSession.OnUI(Function() frmSearch.tflvwLoads.GetItem(CStr(intLoadID)))
             Assert.Equal({"Available", "Waco, TX", CStr(basMain.ConvertDateToInteger(Today)), "Houston, TX", "2", "2100", "Acme Manufacturing", "SRCH-1", "admin"},
                          {"LoadStatusDescription", "FirstStop", "FirstPickupDateInt", "LastStop", "NumberOfStops", "TotalActualWeight", "FirstBillToContactName", "FirstOrderNumber", "CreatedUserName"}.Select(Function(c) drLoad(c).ToString))
