@@ -40,6 +40,17 @@ Public Class ContactTests
                                Assert.False(c.chkIsConsignee.Checked)
                                Assert.Equal("Dock 4", c.txtComments.Text)
                                Assert.Equal({"Hank Scorpio"}, c.tflvwNames.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+                               c.chkIsInactive.Checked = True
+                               c.Activate()
+                           End Sub)
+        ' Made inactive, it is left out while Active Only (checked at first) is.
+        DirectoryTests.Run("File.Save")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
+        ClientSession.OnUI(Sub() s.chkActiveOnly.Checked = False)
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
+        ClientSession.OnUI(Sub()
                                c.Close()
                                s.Close()
                            End Sub)
@@ -76,23 +87,45 @@ Public Class ContactTests
                                      Return True
                                  End Function
         DirectoryTests.Click(f.lnkAddManual)
+        ' A person found by its contact's code (from its start) shows that contact and is added with it.
+        Dim strFound As String = Nothing
+        ClientSession.OnDialog = Function(d)
+                                     Dim p As frmContactPersonSearch = TryCast(d, frmContactPersonSearch)
+                                     If p Is Nothing Then Return False
+                                     p.chkIsAgent.Checked = False
+                                     p.txtCode.Text = "AC"
+                                     DirectoryTests.Click(p.lnkFind)
+                                     strFound = String.Join(";", p.tflvwContactPersons.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(1).Text & "|" & i.SubItems(2).Text))
+                                     p.tflvwContactPersons.Items.Cast(Of ListViewItem).ToList.ForEach(Sub(i) i.Checked = True)
+                                     DirectoryTests.Click(p.lnkOk)
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub() f.lnkAddFromSearch.ContextMenu.MenuItems(0).PerformClick())
+        Assert.Equal("ACME|Acme Manufacturing|Pat Shipping", strFound)
         DirectoryTests.Run("File.Save")
         Assert.Empty(ClientSession.Messages)
         ClientSession.OnUI(Sub() f.Close())
 
+        ' Recipient Info: a list with a recipient of that name, e-mail, fax or phone.
         Dim s As frmDistributionListSearch = CType(ClientSession.RunFunction("Directory.DistributionLists.Search"), frmDistributionListSearch)
-        ClientSession.OnUI(Sub() s.txtListName.Text = "Dispatch")
+        ClientSession.OnUI(Sub()
+                               s.txtListName.Text = "Dispatch"
+                               s.txtRecipientInfo.Text = "Day desk"
+                           End Sub)
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
+        ClientSession.OnUI(Sub() s.txtRecipientInfo.Text = "pat@")
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "Dispatch alerts"))
         ClientSession.OnUI(Sub()
                                Dim i As ListViewItem = s.tflvwResults.SelectedItems(0)
-                               Assert.Equal("1|admin", i.SubItems(1).Text & "|" & i.SubItems(2).Text)
+                               Assert.Equal("2|admin", i.SubItems(1).Text & "|" & i.SubItems(2).Text)
                                Assert.Equal(Today, CDate(i.SubItems(3).Text).Date)
                            End Sub)
         Dim l As frmDistributionList = ClientSession.Opened(Of frmDistributionList)(Sub() DirectoryTests.Activate(s.tflvwResults))
         ClientSession.OnUI(Sub()
                                Assert.Equal("Dispatch alerts", l.txtListName.Text)
-                               Assert.Equal({"Email|Night desk|night@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
+                               Assert.Equal({"Email|Night desk|night@example.com", "Email|Pat Shipping|pat@example.com"}, l.tflvwRecipients.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(3).Text & "|" & i.SubItems(4).Text).ToArray)
                                l.Close()
                                s.Close()
                            End Sub)
@@ -128,8 +161,21 @@ Public Class ContactTests
                                Assert.Equal("BREWCO", w.txtDefaultOrderedByContactCode.Text)
                                Assert.Equal("STANDIN", w.cboBillAsContacts.Text)
                                Assert.True(w.chkShowCarrierRate.Checked)
+                               w.chkIsActive.Checked = False
                                w.Activate()
                            End Sub)
+        ' Made inactive, it is left out while Active Only (checked at first) is; a customer is one of its default contacts.
+        DirectoryTests.Run("File.Save")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwResults, 0, "wanda@example.com"))
+        ClientSession.OnUI(Sub() s.chkActiveOnly.Checked = False)
+        DirectoryTests.PickContact(s.lnkGetCustomerCode, "STANDIN")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwResults, 0, "wanda@example.com"))
+        DirectoryTests.PickContact(s.lnkGetCustomerCode, "ACME")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwResults, 0, "wanda@example.com"))
+        ClientSession.OnUI(Sub() w.Activate())
         DirectoryTests.Run("File.Delete")
         Assert.Equal({"Are you sure you want to delete this web user?"}, ClientSession.Messages)
         DirectoryTests.Click(s.lnkFind)

@@ -338,9 +338,32 @@ Public Class DirectoryTests
                                Assert.Equal("IL-H123", d.txtDriversLicense.Text)
                                Assert.Equal("Mile", d.cboPayType.Text)
                                Assert.Equal(0.55D, d.tfdecPayRate1.Value)
+                           End Sub)
+        ' The driver search (a fleet unit's Default Driver) finds it by its employee's name and shows
+        ' that name; by its number not with Physical Expired, as its physical has no expiration.
+        Dim strFound As New List(Of String)
+        ClientSession.OnDialog = Function(f)
+                                     Dim s As frmDriverSearch = TryCast(f, frmDriverSearch)
+                                     If s Is Nothing Then Return False
+                                     For Each bExpired As Boolean In {False, True}
+                                         s.txtLastName.Text = If(bExpired, "", "Haul")
+                                         s.txtDriverNumber.Text = If(bExpired, "D-7", "")
+                                         s.chkPhysicalExpired.Checked = bExpired
+                                         s.Search()
+                                         strFound.Add(String.Join(";", s.tflvwDrivers.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(3).Text)))
+                                     Next
+                                     Click(s.lnkCancel)
+                                     Return True
+                                 End Function
+        Dim u As frmEquipment = CType(ClientSession.RunFunction("Directory.Fleet.New"), frmEquipment)
+        Click(u.lnkDefaultDriver)
+        Assert.Equal({"D-7|Hauler|Sam", ""}, strFound)
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnUI(Sub()
+                               u.Close()
                                d.Close()
                            End Sub)
-        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"Abandon changes?"}, ClientSession.Messages)
     End Sub
 
 End Class

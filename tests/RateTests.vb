@@ -81,7 +81,20 @@ Public Class RateTests
         ClientSession.OnUI(Sub() f.Close())
 
         Dim s As frmRateProfileSearch = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.Search"), frmRateProfileSearch)
-        ClientSession.OnUI(Sub() s.txtRateProfileDescription.Text = "Fast TL")
+        ' Valid on the date (not on one after its range) and Blanket Pricing Only (it has none).
+        ClientSession.OnUI(Sub()
+                               s.txtRateProfileDescription.Text = "Fast TL"
+                               s.datValidDate.Value = #1/1/2025#
+                           End Sub)
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
+        ClientSession.OnUI(Sub()
+                               s.datValidDate.Value = #6/1/2024#
+                               s.chkBlanketPricingOnly.Checked = True
+                           End Sub)
+        DirectoryTests.Click(s.lnkFind)
+        Assert.False(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
+        ClientSession.OnUI(Sub() s.chkBlanketPricingOnly.Checked = False)
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwResults, 5, "Fast TL 2024"))
         Dim p As frmRateProfile = ClientSession.Opened(Of frmRateProfile)(Sub() DirectoryTests.Activate(s.tflvwResults))

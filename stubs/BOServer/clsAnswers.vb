@@ -67,7 +67,7 @@ Partial Public Class clsAnswers
             Case "IReports.RunReport", "IReports.RunDataExtract" : Return RunReport(objMethod, objArgs)
             Case "ISystemUtilities.CalculateMileage" : Return CalculateMileage(objArgs)
             Case "ISystemUtilities.GetFormattedAddress", "ISystemUtilities.GetFormattedAddressWithContactPerson" : Return FormattedAddress(objArgs)
-            Case "IContacts.FindDistributionLists" : Return FindDistributionLists(objMethod, objArgs)
+            Case "IContacts.FindContacts", "IContacts.FindContactPersons", "IContacts.FindDistributionLists", "IDrivers.FindDrivers", "IWebUsers.FindWebLogins", "IRateProfiles.FindRateProfiles" : Return FindDirectory(objMethod, objArgs)
             Case "IEquipment.FindEquipment" : Return FindEquipment(objMethod, objArgs)
             Case "IEquipment.GetEquipmentCategories" : Return EquipmentCategories(objMethod, objArgs)
             Case "IRateBases.FindRateBaseRates" : Return FindRateBaseRates(objMethod, objArgs)

@@ -4,21 +4,81 @@ Imports System.Reflection
 
 Partial Public Class clsAnswers
 
-    ''' <summary>A Get as the generic rule answers it, each row of its first table then completed by objFill.</summary>
-    Private Function GetFilled(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg), ByVal objFill As Action(Of DataRow)) As Object
+    ''' <summary>
+    ''' A Get as the generic rule answers it, less the criteria objTests applies instead: each row of
+    ''' its first table is completed by objFill, then kept when it passes the test of each of those
+    ''' criteria that is given (not empty), called with its value.
+    ''' </summary>
+    Private Function GetFilled(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg), ByVal objFill As Action(Of DataRow), Optional ByVal objTests As Dictionary(Of String, Func(Of DataRow, Object, Boolean)) = Nothing) As Object
         Dim objPlan As clsPlan = PlanOf(objMethod)
+        For Each objArg As clsArg In objArgs
+            If objPlan.Renames.ContainsKey(objArg.Name) Then objArg.Name = objPlan.Renames(objArg.Name)
+        Next
+        Dim objTaken() As clsArg = objArgs.Where(Function(a) objTests IsNot Nothing AndAlso objTests.ContainsKey(a.Name)).ToArray
+        objArgs.RemoveAll(Function(a) objTaken.Contains(a))
         Dim objDS As DataSet = Query(objPlan, objArgs, objMethod.Name.StartsWith("Find"))
-        For Each objRow As DataRow In objDS.Tables(0).Rows
-            objFill(objRow)
+        For Each objRow As DataRow In objDS.Tables(0).Select()
+            If objFill IsNot Nothing Then objFill(objRow)
+            If Not objTaken.All(Function(a) IsEmpty(a.Value) OrElse objTests(a.Name)(objRow, a.Value)) Then objRow.Delete()
         Next
         objDS.AcceptChanges()
         Return Shape(objMethod, objPlan, objDS)
     End Function
 
-    ''' <summary>IContacts.FindDistributionLists: each list with its number of recipients.</summary>
-    Private Function FindDistributionLists(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
-        Dim objRecipients As DataTable = mobjStore.Data.Tables("DistributionListRecipients")
-        Return GetFilled(objMethod, objArgs, Sub(r) r("NumberOfRecipients") = objRecipients.Select("DistributionListID = " & CInt(r("DistributionListID"))).Length)
+    ''' <summary>Whether a row of strTable carrying objKey in strKey holds the value in strColumn (text from its start).</summary>
+    Private Function Holds(ByVal strTable As String, ByVal strKey As String, ByVal objKey As Object, ByVal strColumn As String, ByVal objValue As Object) As Boolean
+        Return mobjStore.Data.Tables(strTable).Rows.Cast(Of DataRow).Any(Function(o) CompareCell(o(strKey), objKey, GetType(Integer)) = 0 AndAlso
+            If(TypeOf objValue Is String, TextMatches(o(strColumn), CStr(objValue)), CompareCell(o(strColumn), objValue, o.Table.Columns(strColumn).DataType) = 0))
+    End Function
+
+    ''' <summary>
+    ''' The Directory searches, with the criteria no column of the row holds applied from what it
+    ''' holds (see README.md): a contact person's on its contact, whose code and name it shows; a
+    ''' driver's name is its employee's where it has none (map line); intIsActive -1 active, 0
+    ''' inactive, 1 all. A distribution list also shows its number of recipients.
+    ''' </summary>
+    Private Function FindDirectory(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objTests As New Dictionary(Of String, Func(Of DataRow, Object, Boolean))
+        Dim objFill As Action(Of DataRow) = Nothing
+        Select Case objMethod.Name
+            Case "FindContacts", "FindContactPersons"
+                For Each strTest As String In {"Contacts.ContactCode", "Contacts.ContactName", "Contacts.ContactCity", "Contacts.ContactState", "ContactGroupContacts.ContactGroupID",
+                                               "ContactEquipmentTypes.EquipmentTypeID", "ContactServices.ServiceModeID", "ContactServices.ServiceDescription", "ContactServices.IsExpedited"}
+                    Dim strPart() As String = strTest.Split("."c)
+                    objTests(strPart(1)) = Function(r, v) Holds(strPart(0), "ContactID", r("ContactID"), strPart(1), v)
+                Next
+                objTests("ActiveOnly") = Function(r, v) Not Holds("Contacts", "ContactID", r("ContactID"), "IsInactive", True)
+                objTests("ParentBillToContactCode") = Function(r, v) Holds("Contacts", "ContactID", Lookup("Contacts", r("ContactID"), "ParentContactID"), "ContactCode", v)
+                objTests("DistributionListID") = Function(r, v) mobjStore.Data.Tables("DistributionListRecipients").Select("DistributionListID = " & CInt(v)).Any(
+                    Function(o) CompareCell(o("RecipientContactID"), r("ContactID"), GetType(Integer)) = 0 AndAlso CompareCell(o("RecipientName"), r("ContactPersonName"), GetType(String)) = 0)
+                If objMethod.Name = "FindContactPersons" Then objFill = Sub(r)
+                                                                           For Each strColumn As String In {"ContactCode", "ContactName"}
+                                                                               If Not r.Table.Columns.Contains(strColumn) Then r.Table.Columns.Add(strColumn)
+                                                                               r(strColumn) = Lookup("Contacts", r("ContactID"), strColumn)
+                                                                           Next
+                                                                       End Sub
+            Case "FindDrivers"
+                For Each strColumn As String In {"FirstName", "LastName", "TaxIDNumber"}
+                    Dim strName As String = strColumn
+                    objTests(strName) = Function(r, v) TextMatches(r(strName), CStr(v))
+                Next
+                objTests("PhysicalExpired") = Function(r, v) Not IsEmpty(r("PhysicalExpDateInt")) AndAlso CInt(r("PhysicalExpDateInt")) < CInt(Today.ToString("yyyyMMdd"))
+            Case "FindWebLogins"
+                Dim objActive As clsArg = objArgs.Find(Function(a) a.Name = "IsActive")
+                Dim intActive As Integer = CInt(objActive.Value)
+                objActive.Value = intActive <> 1
+                objTests("IsActive") = Function(r, v) CompareCell(r("IsActive"), intActive = -1, GetType(Boolean)) = 0
+                objTests("CustomerContactID") = Function(r, v) {"DefaultOrderedByContactID", "DefaultBillToContactID", "DefaultShipperContactID", "DefaultConsigneeContactID"}.Any(Function(c) CompareCell(r(c), v, GetType(Integer)) = 0) OrElse
+                    mobjStore.Data.Tables("WebUserContactGroups").Select("WebLoginID = " & CInt(r("WebLoginID"))).Any(Function(g) Holds("ContactGroupContacts", "ContactGroupID", g("ContactGroupID"), "ContactID", v))
+            Case "FindRateProfiles"
+                objTests("BlanketPricingOnly") = Function(r, v) CompareCell(r("IsBlanketPricing"), True, GetType(Boolean)) = 0
+                objTests("ValidDate") = Function(r, v) CompareCell(r("ValidFromDateInt"), v, GetType(Integer)) <= 0 AndAlso (IsEmpty(r("ValidToDateInt")) OrElse CompareCell(r("ValidToDateInt"), v, GetType(Integer)) >= 0)
+            Case "FindDistributionLists"
+                Dim objRecipients As DataTable = mobjStore.Data.Tables("DistributionListRecipients")
+                objFill = Sub(r) r("NumberOfRecipients") = objRecipients.Select("DistributionListID = " & CInt(r("DistributionListID"))).Length
+                objTests("RecipientInfo") = Function(r, v) {"RecipientName", "RecipientEmail", "RecipientFax", "RecipientPhone", "RecipientContactCode"}.Any(Function(c) Holds("DistributionListRecipients", "DistributionListID", r("DistributionListID"), c, v))
+        End Select
+        Return GetFilled(objMethod, objArgs, objFill, objTests)
     End Function
 
     ''' <summary>IEquipment.FindEquipment: each unit with the names of its category and sub-category.</summary>
