@@ -65,25 +65,45 @@ Public Class ClaimTests
     Public Sub TheClaimSearchFindsAClaimByItsNumberAndOpensIt()
         ClientSession.Start()
         Dim objClaims As BridaLin.IClaims = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IClaims)), BridaLin.IClaims)
-        Dim objDS As DataSet = objClaims.GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0)
-        Dim objRow As DataRow = objDS.Tables("Claims").NewRow
-        With objRow
-            .Item("ClaimID") = objClaims.GetNewClaimID(basMain.pRequestSettings)
-            .Item("CompanyID") = basMain.pobjUser.CompanyID
-            .Item("SubscriberID") = basMain.pobjUser.SubscriberID
-            .Item("ClaimStatusID") = 2
-            .Item("ClaimNumber") = "SRCH-42"
-            .Item("ClaimTotalAmount") = 75D
-        End With
-        objDS.Tables("Claims").Rows.Add(objRow)
-        Dim intClaimID As Integer = objClaims.SaveClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, True, objDS, "admin", New Integer() {})
+        Dim intClaimID As Integer = 0
+        ' SRCH-42 of the claimant Acme Manufacturing, SRCH-43 of another.
+        For Each strClaimant As String In {"Acme Manufacturing", "Lakeside Parts"}
+            Dim objDS As DataSet = objClaims.GetClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0)
+            Dim objRow As DataRow = objDS.Tables("Claims").NewRow
+            With objRow
+                .Item("ClaimID") = objClaims.GetNewClaimID(basMain.pRequestSettings)
+                .Item("CompanyID") = basMain.pobjUser.CompanyID
+                .Item("SubscriberID") = basMain.pobjUser.SubscriberID
+                .Item("ClaimStatusID") = 2
+                .Item("ClaimNumber") = If(intClaimID = 0, "SRCH-42", "SRCH-43")
+                .Item("ClaimContactName") = strClaimant
+                .Item("ClaimTotalAmount") = 75D
+            End With
+            objDS.Tables("Claims").Rows.Add(objRow)
+            Dim intSaved As Integer = objClaims.SaveClaim(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, True, objDS, "admin", New Integer() {})
+            If intClaimID = 0 Then intClaimID = intSaved
+        Next
 
         Dim f As frmClaimSearch = CType(ClientSession.RunFunction("Manage.Claims.Search"), frmClaimSearch)
+        Dim Rows = Function() ClientSession.OnUI(Function() f.tflvwClaims.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(3).Text).ToArray)
         ClientSession.OnUI(Sub()
                                f.txtClaimNumber.Text = "SRCH"
                                f.tabMain.SelectedTab = f.tabResults
                            End Sub)
-        Dim strRow As String() = ClientSession.OnUI(Function() f.tflvwClaims.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(3).Text).ToArray)
+        Dim strBoth As String() = Rows()
+        ' More Filters, Claimant: the claimant's name Acme Manufacturing leaves out SRCH-43.
+        LoadTests.AnswerDialog(Of frmQueryFilter)(Sub(frmFilter)
+                                                      frmFilter.cboQueryFilter.SelectedIndex = frmFilter.cboQueryFilter.FindStringExact("Claimant - Name")
+                                                      frmFilter.cboOperator.SelectedIndex = frmFilter.cboOperator.FindStringExact("Equals")
+                                                      frmFilter.txtValue1.Text = "Acme Manufacturing"
+                                                      ClickLink(frmFilter.lnkOk)
+                                                  End Sub)
+        ClientSession.OnUI(Sub()
+                               f.tabMain.SelectedTab = f.tabFilters
+                               ClickLink(f.lnkAddClaimContactFilter)
+                               f.tabMain.SelectedTab = f.tabResults
+                           End Sub)
+        Dim strRow As String() = Rows()
         Dim g As frmClaim = ClientSession.OnUI(Function()
                                                     f.tflvwClaims.Items(0).Selected = True
                                                     GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.tflvwClaims, {EventArgs.Empty})
@@ -91,6 +111,7 @@ Public Class ClaimTests
                                                 End Function)
 
         Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"SRCH-42/Filed", "SRCH-43/Filed"}, strBoth.OrderBy(Function(r) r))
         Assert.Equal({"SRCH-42/Filed"}, strRow)
         Assert.Equal(intClaimID, ClientSession.OnUI(Function() g.ClaimID))
         Assert.Equal("SRCH-42", ClientSession.OnUI(Function() g.txtClaimNumber.Text))

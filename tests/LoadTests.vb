@@ -141,7 +141,7 @@ Public Class LoadTests
     ''' Answers the next dialog of type T as the user does (fills it and clicks OK); a dialog that
     ''' stays open after the answer is closed, so that the test fails on what it showed instead of hanging.
     ''' </summary>
-    Private Shared Sub AnswerDialog(Of T As Form)(ByVal objAnswer As Action(Of T))
+    Friend Shared Sub AnswerDialog(Of T As Form)(ByVal objAnswer As Action(Of T))
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmDialog As T = TryCast(dlg, T)
                                      If frmDialog Is Nothing Then Return False
