@@ -1,7 +1,7 @@
 Imports System.Windows.Forms
 Imports PRILAVEX
 
-''' <summary>Contacts: a new contact with a contact person saved through File.Save, found by the search and opened; contact groups; distribution lists; web users; routing guides.</summary>
+''' <summary>Contacts: a new contact with a contact person and an equipment type saved through File.Save, found by the search (by the equipment type) and opened; contact groups; distribution lists; web users; routing guides.</summary>
 <Collection("Client")>
 Public Class ContactTests
 
@@ -13,6 +13,8 @@ Public Class ContactTests
                                f.txtName.Text = "Globex Corporation"
                                f.chkIsShipper.Checked = True
                                f.chkIsBillTo.Checked = True
+                               f.chkIsAgent.Checked = True
+                               f.tflvwEquipmentTypes.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Flatbed 48'").Checked = True
                                f.txtComments.Text = "Dock 4"
                            End Sub)
         ClientSession.OnDialog = Function(d)
@@ -29,7 +31,10 @@ Public Class ContactTests
         ClientSession.OnUI(Sub() f.Close())
 
         Dim s As frmContactSearch = CType(ClientSession.RunFunction("Directory.Contacts.Search"), frmContactSearch)
-        ClientSession.OnUI(Sub() s.txtCode.Text = "GLOB")
+        ClientSession.OnUI(Sub()
+                               s.txtCode.Text = "GLOB"
+                               s.EquipmentTypeID = 2
+                           End Sub)
         DirectoryTests.Click(s.lnkFind)
         Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "GLOBEX"))
         Dim c As frmContact = ClientSession.Opened(Of frmContact)(Sub() DirectoryTests.Activate(s.tflvwContacts))
@@ -40,6 +45,7 @@ Public Class ContactTests
                                Assert.False(c.chkIsConsignee.Checked)
                                Assert.Equal("Dock 4", c.txtComments.Text)
                                Assert.Equal({"Hank Scorpio"}, c.tflvwNames.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+                               Assert.Equal({"Flatbed 48'"}, c.tflvwEquipmentTypes.CheckedItems.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
                                c.chkIsInactive.Checked = True
                                c.Activate()
                            End Sub)

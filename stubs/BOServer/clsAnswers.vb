@@ -72,6 +72,8 @@ Partial Public Class clsAnswers
             Case "IEquipment.GetEquipmentCategories" : Return EquipmentCategories(objMethod, objArgs)
             Case "IRateBases.FindRateBaseRates" : Return FindRateBaseRates(objMethod, objArgs)
             Case "IWebUsers.SaveWebLogin" : Return SaveWebLogin(objMethod, objArgs)
+            Case "IContacts.GetContact" : Return GetContactRule(objMethod, objArgs)
+            Case "IContacts.SaveContact" : Return SaveContact(objMethod, objArgs)
             Case "IClaims.SaveClaim" : Return SaveClaim(objMethod, objArgs)
             Case "IMessageServer.SendMessage" : Return SendMessage(objArgs)
             Case "IAudits.CreateAuditBatchGroup" : Return CreateAuditBatchGroup(objMethod, objArgs)

@@ -121,6 +121,36 @@ Partial Public Class clsAnswers
         Return objID
     End Function
 
+    ''' <summary>IContacts.GetContact: the company's every equipment type, the contact's own (its rows) available (checked).</summary>
+    Private Function GetContactRule(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objDS As DataSet = CType(AnswerGenerically(objMethod, objArgs), DataSet)
+        Dim objOwn As DataTable = objDS.Tables("ContactEquipmentTypes")
+        For Each objRow As DataRow In objOwn.Rows
+            objRow("IsAvailable") = True
+        Next
+        For Each objType As DataRow In mobjStore.Data.Tables("EquipmentTypes").Select("CompanyID = " & CInt(Arg(objArgs, "CompanyID")))
+            If objOwn.Select("EquipmentTypeID = " & CInt(objType("EquipmentTypeID"))).Length = 0 Then objOwn.Rows.Add(If(Arg(objArgs, "ContactID"), 0), objType("EquipmentTypeID"), objType("EquipmentTypeDescription"), False)
+        Next
+        objDS.AcceptChanges()
+        Return objDS
+    End Function
+
+    ''' <summary>IContacts.SaveContact: the contact's equipment types are those of intEquipmentTypeIDs (its DataSet lists every type).</summary>
+    Private Function SaveContact(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Dim objDS As DataSet = CType(Arg(objArgs, "DS"), DataSet)
+        If objDS.Tables.Contains("ContactEquipmentTypes") Then objDS.Tables("ContactEquipmentTypes").Clear()
+        Dim objID As Object = Save(objMethod, PlanOf(objMethod), objArgs)
+        Dim objOwn As DataTable = mobjStore.Data.Tables("ContactEquipmentTypes")
+        For Each objRow As DataRow In objOwn.Select("ContactID = " & CInt(objID))
+            objRow.Delete()
+        Next
+        For Each intID As Integer In If(CType(Arg(objArgs, "EquipmentTypeIDs"), Integer()), {})
+            objOwn.Rows.Add(objID, intID, Lookup("EquipmentTypes", intID, "EquipmentTypeDescription"), True)
+        Next
+        mobjStore.Persist()
+        Return objID
+    End Function
+
     ''' <summary>IClaims.SaveClaim: a claim saved without a claim date is dated the day it was created.</summary>
     Private Function SaveClaim(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
         Dim objID As Object = Save(objMethod, PlanOf(objMethod), objArgs)
