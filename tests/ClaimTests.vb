@@ -92,12 +92,7 @@ Public Class ClaimTests
                            End Sub)
         Dim strBoth As String() = Rows()
         ' More Filters, Claimant: the claimant's name Acme Manufacturing leaves out SRCH-43.
-        LoadTests.AnswerDialog(Of frmQueryFilter)(Sub(frmFilter)
-                                                      frmFilter.cboQueryFilter.SelectedIndex = frmFilter.cboQueryFilter.FindStringExact("Claimant - Name")
-                                                      frmFilter.cboOperator.SelectedIndex = frmFilter.cboOperator.FindStringExact("Equals")
-                                                      frmFilter.txtValue1.Text = "Acme Manufacturing"
-                                                      ClickLink(frmFilter.lnkOk)
-                                                  End Sub)
+        LoadTests.AnswerQueryFilter("Claimant - Name", "Acme Manufacturing")
         ClientSession.OnUI(Sub()
                                f.tabMain.SelectedTab = f.tabFilters
                                ClickLink(f.lnkAddClaimContactFilter)

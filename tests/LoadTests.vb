@@ -28,6 +28,16 @@ Public Class LoadTests
         GetType(ListView).GetMethod("OnItemActivate", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lvw, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Answers the More Filters dialog that the next link opens: that column equals that value.</summary>
+    Friend Shared Sub AnswerQueryFilter(ByVal strColumn As String, ByVal strValue As String)
+        AnswerDialog(Of frmQueryFilter)(Sub(frmFilter)
+                                            frmFilter.cboQueryFilter.SelectedIndex = frmFilter.cboQueryFilter.FindStringExact(strColumn)
+                                            frmFilter.cboOperator.SelectedIndex = frmFilter.cboOperator.FindStringExact("Equals")
+                                            frmFilter.txtValue1.Text = strValue
+                                            Click(frmFilter.lnkOk)
+                                        End Sub)
+    End Sub
+
     ''' <summary>The values of a column of the rows a list shows.</summary>
     Friend Shared Function Column(ByVal lvw As ctlTFListview, ByVal strColumn As String) As String()
         Return ClientSession.OnUI(Function() lvw.Items.Cast(Of ListViewItem).Select(Function(i) Convert.ToString(lvw.GetItem(CStr(i.Tag))(strColumn))).ToArray)
@@ -141,7 +151,7 @@ Public Class LoadTests
     ''' Answers the next dialog of type T as the user does (fills it and clicks OK); a dialog that
     ''' stays open after the answer is closed, so that the test fails on what it showed instead of hanging.
     ''' </summary>
-    Friend Shared Sub AnswerDialog(Of T As Form)(ByVal objAnswer As Action(Of T))
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal objAnswer As Action(Of T))
         ClientSession.OnDialog = Function(dlg)
                                      Dim frmDialog As T = TryCast(dlg, T)
                                      If frmDialog Is Nothing Then Return False
@@ -442,12 +452,7 @@ Public Class LoadTests
                 Assert.Equal(If(strState = "TX", {CStr(intLoadID)}, {}), Column(frmSearch.tflvwLoads, "LoadID"))
             Next
             ' More Filters, Item Info: the item description Paint drums finds the load, not one of steel coils only.
-            AnswerDialog(Of frmQueryFilter)(Sub(frmFilter)
-                                                frmFilter.cboQueryFilter.SelectedIndex = frmFilter.cboQueryFilter.FindStringExact("Item - Description")
-                                                frmFilter.cboOperator.SelectedIndex = frmFilter.cboOperator.FindStringExact("Equals")
-                                                frmFilter.txtValue1.Text = "Paint drums"
-                                                Click(frmFilter.lnkOk)
-                                            End Sub)
+            AnswerQueryFilter("Item - Description", "Paint drums")
             ClientSession.OnUI(Sub()
                                    frmSearch.tabMain.SelectedIndex = 0
                                    Click(frmSearch.lnkAddOrderItemFilter)
