@@ -107,7 +107,7 @@ Public Class AuditTests
 
     ''' <summary>Puts an audit of a FASTCAR freight bill billed to ACME into the server, priced as the audit engine leaves it (pay amount = carrier amount).</summary>
     Private Shared Sub AddPricedAudit(ByVal intID As Integer, ByVal strPRO As String, ByVal decPayAmount As Decimal)
-        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", intID, "LoadInvoiceType", "Cost", "PRONumber", strPRO, "BillToContactID", 1, "BillToContactCode", "ACME", "AgentContactID", 2, "AgentContactCode", "FASTCAR", "LoadInvoiceAmount", decPayAmount)
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", intID, "LoadInvoiceType", "Cost", "PRONumber", strPRO, "BillToContactID", 1, "BillToContactCode", "ACME", "AgentContactID", 2, "AgentContactCode", "FASTCAR", "LoadInvoiceAmount", decPayAmount, "CloseoutAmount", decPayAmount, "InvoiceStatus", "Open")
         InvoiceTests.AddServerRow("Audits", "AuditID", intID, "LoadInvoiceID", intID, "PayAmount", decPayAmount, "CarrierAmount", decPayAmount)
     End Sub
 
@@ -161,8 +161,19 @@ Public Class AuditTests
                                ClaimTests.ClickLink(f.lnkSearch)
                            End Sub)
         Dim strRows As String() = Rows(f.tflvwResults, 0, 1, 2, 3, 4, 5)
+        ' Not Closed Out Only: listed until its bills are closed out, then left out.
+        Dim Unclosed = Function() ClientSession.OnUI(Function()
+                                                          f.chkNotClosedOutOnly.Checked = True
+                                                          ClaimTests.ClickLink(f.lnkSearch)
+                                                          f.chkNotClosedOutOnly.Checked = False
+                                                          Return f.tflvwResults.Items.Count
+                                                      End Function)
+        Dim intBeforeCloseOut As Integer = Unclosed()
+        CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IInvoices)), BridaLin.IInvoices).CreateInvoiceBatch(basMain.pRequestSettings, 1, 1, "Cost", 20240501, {97011, 97012}, True, "SBG-1", "admin")
+        Dim intAfterCloseOut As Integer = Unclosed()
+        ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkSearch))
         Dim g As frmAuditBatchGroup = ClientSession.Opened(Of frmAuditBatchGroup)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(f.tflvwResults)))
-        Dim strGroup As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text & "|" & g.tfdecTotalAuditBatches.Value & "|" & g.txtTotalPayAmount.Text)
+        Dim strGroup As String = ClientSession.OnUI(Function() g.tfdecAuditBatchGroupID.Value & "|" & g.txtBillToName.Text & "|" & g.tfdecTotalAuditBatches.Value & "|" & g.txtTotalPayAmount.Text & "|" & (g.txtClosedOut.Text <> ""))
         Dim strBatches As String() = Rows(g.tflvwResults, 1, 2, 3, 4, 5)
         Dim h As frmAuditBatch = ClientSession.Opened(Of frmAuditBatch)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(g.tflvwResults)))
         Dim strAudits As String() = Rows(h.tflvwResults, 0, 5)
@@ -178,7 +189,8 @@ Public Class AuditTests
         Assert.Empty(ClientSession.Messages)
         Dim strTotal As String = Format(1500D, "Currency")
         Assert.Equal({intGroupID & "|Acme Manufacturing|" & strTotal & "|" & strTotal & "|1|2"}, strRows)
-        Assert.Equal(intGroupID & "|Acme Manufacturing|1|" & strTotal, strGroup)
+        Assert.Equal({1, 0}, {intBeforeCloseOut, intAfterCloseOut})
+        Assert.Equal(intGroupID & "|Acme Manufacturing|1|" & strTotal & "|True", strGroup)
         Assert.Equal({"ACME|FASTCAR|" & strTotal & "|" & strTotal & "|2"}, strBatches)
         Assert.Equal({"SBG-PRO-1|" & Format(1000D, "Currency"), "SBG-PRO-2|" & Format(500D, "Currency")}, strAudits.OrderBy(Function(a) a))
         Assert.StartsWith("Payment Batch Group", Assert.Single(strPages))

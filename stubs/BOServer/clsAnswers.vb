@@ -78,6 +78,7 @@ Partial Public Class clsAnswers
             Case "IMessageServer.SendMessage" : Return SendMessage(objArgs)
             Case "IAudits.CreateAuditBatchGroup" : Return CreateAuditBatchGroup(objMethod, objArgs)
             Case "IAudits.GetAuditsToBatch", "IAudits.GetAuditBatchExt" : Return AuditsWithFreightBills(objMethod, objArgs)
+            Case "IAudits.GetAuditBatchGroups" : Return AuditBatchGroups(objMethod, objArgs)
             Case "ISalesReps.GetSalesRepCommissionsToPay" : Return SalesRepCommissions(objArgs)
             Case "ISalesReps.CreateSalesRepPayments" : Return CreateSalesRepPayment(objArgs)
             Case "IInvoices.GetOpenARTransactions", "IInvoices.GetOpenAPTransactions", "IInvoices.GetOpenInvoices" : Return OpenRows(objMethod, objArgs)

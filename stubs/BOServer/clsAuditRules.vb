@@ -86,6 +86,12 @@ Partial Public Class clsAnswers
         Return objDS
     End Function
 
+    ''' <summary>IAudits.GetAuditBatchGroups: bNotClosedOutOnly keeps the groups no close-out batch holds.</summary>
+    Private Function AuditBatchGroups(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
+        Return GetFilled(objMethod, objArgs, Nothing, New Dictionary(Of String, Func(Of DataRow, Object, Boolean)) From {
+            {"NotClosedOutOnly", Function(r, v) IsDBNull(r("ChargeInvoiceBatchID")) AndAlso IsDBNull(r("CostInvoiceBatchID"))}})
+    End Function
+
     ''' <summary>What an audit collects from its bill-to: its DisplayPayAmount, else its PayAmount.</summary>
     Private Shared Function CollectAmount(ByVal objAudit As DataRow) As Decimal
         If Not IsDBNull(objAudit("DisplayPayAmount")) Then Return CDec(objAudit("DisplayPayAmount"))

@@ -55,8 +55,9 @@ Partial Public Class clsAnswers
     ''' per bill-to and carrier (bGroupByBillToAgent) or per bill, numbered on from the first number
     ''' (its last digits counted up; none given: the first bill's PRO number), with the bills'
     ''' charges and adjustments and their close-out amount; the bills are closed and carry the
-    ''' invoice's ID, as their charges do. A bill that is not open is an error of the batch. Answers
-    ''' the batch row with its counts and first invoice.
+    ''' invoice's ID, as their charges do. A bill that is not open is an error of the batch. The audit
+    ''' batch groups of the bills keep the batch of their side, its date and its invoice count (closed
+    ''' out). Answers the batch row with its counts and first invoice.
     ''' </summary>
     Private Function CreateInvoiceBatch(ByVal objArgs As List(Of clsArg)) As DataSet
         Dim strType As String = CStr(Arg(objArgs, "InvoiceType"))
@@ -112,6 +113,11 @@ Partial Public Class clsAnswers
             objBatch("FirstInvoiceType") = strType
             objBatch("FirstBillToContactName") = ContactName(objInvoices.First()("BillToContactID"))
         End If
+        For Each objGroup As DataRow In objBills.Select(Function(b) RowOf("AuditBatches", b("AuditBatchID"))).Where(Function(b) b IsNot Nothing).Select(Function(b) RowOf("AuditBatchGroups", b("AuditBatchGroupID"))).Where(Function(g) g IsNot Nothing).Distinct
+            objGroup(strType & "InvoiceBatchID") = objBatch("InvoiceBatchID")
+            objGroup(strType & "InvoiceBatchCreatedDate") = objBatch("CreatedDate")
+            objGroup(strType & "Invoices") = objInvoices.Count
+        Next
         mobjStore.Persist()
         Return RowAnswer(objBatch)
     End Function
