@@ -37,7 +37,10 @@ Public Class ReportTests
     Public Sub AReportOfTheReportsMenuShowsItsRowsInTheViewer()
         ClientSession.Start()
         Dim objDS As New DataSet
-        Table(objDS, "Loads", "LoadID", "LoadNumber").Rows.Add(-1, "RPT-4711")
+        With Table(objDS, "Loads", "LoadID", "LoadNumber", "Comments")
+            .Rows.Add(-1, "RPT-4711", "Kept")
+            .Rows.Add(-2, "RPT-4712", "Left out")
+        End With
         CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ILoads)), BridaLin.ILoads).SaveLoad(basMain.pRequestSettings, 1, 1, True, objDS, 0, "admin")
         ClientSession.Messages.Clear()
 
@@ -46,6 +49,10 @@ Public Class ReportTests
                                                              mnuReports.DropDownItems.Cast(Of ToolStripMenuItem).SelectMany(Function(c) c.DropDownItems.Cast(Of ToolStripMenuItem)).First(Function(i) i.Text = "Load Activity").PerformClick()
                                                              Return Application.OpenForms.OfType(Of frmRptBase).Single
                                                          End Function)
+        ' Add Filter offers the report's filter groups (General of context Load first).
+        LoadTests.AnswerQueryFilter("Load - Comments", "Kept")
+        ClientSession.OnUI(Sub() ClickLink(frmReport.lnkAddFilter))
+        ClientSession.OnDialog = Nothing
         ClientSession.OnUI(Sub() ClickLink(frmReport.lnkPrint))
 
         Dim strPages As String() = Pages(Viewers.Single.ctlViewer)
@@ -53,6 +60,7 @@ Public Class ReportTests
         Assert.Empty(ClientSession.Messages)
         Assert.StartsWith("Load Activity", strPages(0))
         Assert.Contains(strPages, Function(p) p.Contains("LoadNumber: RPT-4711"))
+        Assert.DoesNotContain(strPages, Function(p) p.Contains("LoadNumber: RPT-4712"))
     End Sub
 
     ''' <summary>Stores the DataSet's rows through a save of the server (its tables merge by name); returns the first row's new ID.</summary>
