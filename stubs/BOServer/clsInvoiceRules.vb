@@ -11,7 +11,7 @@ Partial Public Class clsAnswers
     ''' what it holds: GetInvoices' intIsPrinted -1 keeps the printed invoices, 0 the ones not printed,
     ''' bBalanceDueOnly those with a balance (else their amount) left, intLoadID/strPRONumber those
     ''' with a line of that load or PRO number; a batch is found by one of its invoices (intInvoiceID,
-    ''' intBillToContactID, strInvoiceNumber) and by the days it was created (yyyymmdd); a freight
+    ''' intBillToContactID, strInvoiceNumber); a freight
     ''' bill by its load being in the load group or on the invoice it is closed out from.
     ''' </summary>
     Private Function OfSides(ByVal objMethod As Reflection.MethodInfo, ByVal objArgs As List(Of clsArg)) As Object
@@ -23,10 +23,6 @@ Partial Public Class clsAnswers
         If CBool(If(Arg(objArgs, "Charges"), Arg(objArgs, "ReturnCharges"))) Then strTypes.Add("Charge")
         If CBool(If(Arg(objArgs, "Costs"), Arg(objArgs, "ReturnCosts"))) Then strTypes.Add("Cost")
         objArgs.Add(New clsArg With {.Name = If(objPlan.Tables(0).Columns.Contains("LoadInvoiceType"), "LoadInvoiceTypes", "InvoiceTypes"), .Value = If(strTypes.Count = 0, {""}, strTypes.ToArray)})
-        For Each objArg As clsArg In objArgs.Where(Function(a) (a.Name = "CreatedDateFrom" OrElse a.Name = "CreatedDateTo") AndAlso Not IsEmpty(a.Value))
-            Dim datDay As Date = Date.ParseExact(objArg.Value.ToString, "yyyyMMdd", Nothing)
-            objArg.Value = If(objArg.Name = "CreatedDateTo", datDay.AddDays(1).AddTicks(-1), datDay)
-        Next
         Dim objDS As DataSet = Query(objPlan, objArgs, False)
         Dim objTests As New List(Of Func(Of DataRow, Boolean))
         Dim objPrinted As Object = Arg(objArgs, "IsPrinted")

@@ -96,7 +96,7 @@ Partial Public Class clsAnswers
         Dim objFirstPick As DataRow = If(objPicks.FirstOrDefault, objStops.FirstOrDefault)
         Dim objLastDrop As DataRow = If(objDrops.LastOrDefault, objStops.LastOrDefault)
         Dim objOrder As DataRow = objOrders.FirstOrDefault
-        Dim objItem As DataRow = If(objOrder Is Nothing, Nothing, objData.Tables("LoadOrderItems").Select("LoadOrderID = " & CLng(objOrder("LoadOrderID")), "ItemSequence").FirstOrDefault)
+        Dim objItem As DataRow = If(objOrder Is Nothing, Nothing, FirstItemOf(objOrder("LoadOrderID")))
         Dim objPODs As DataRow() = StopOrders(If(objLastDrop Is Nothing, New DataRow() {}, {objLastDrop})).Where(HasPOD).ToArray
         Dim objValues As New Dictionary(Of String, Object) From {
             {"FirstStop", Location(objStops.FirstOrDefault)}, {"LastStop", Location(objStops.LastOrDefault)}, {"NumberOfStops", objStops.Length},

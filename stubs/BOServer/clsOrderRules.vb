@@ -27,11 +27,16 @@ Partial Public Class clsAnswers
         Dim objID As Object = Save(objMethod, PlanOf(objMethod), objArgs)
         Dim objOrder As DataRow = RowOf("LoadOrders", objID)
         If objOrder IsNot Nothing Then
-            Dim objItem As DataRow = mobjStore.Data.Tables("LoadOrderItems").Select("LoadOrderID = " & CLng(objID), "ItemSequence, LoadOrderItemID").FirstOrDefault
+            Dim objItem As DataRow = FirstItemOf(objID)
             objOrder("FirstItem") = If(objItem Is Nothing, DBNull.Value, objItem("ItemDescription"))
             mobjStore.Persist()
         End If
         Return objID
+    End Function
+
+    ''' <summary>The first item of the order of that ID (by ItemSequence), else Nothing.</summary>
+    Private Function FirstItemOf(ByVal objOrderID As Object) As DataRow
+        Return mobjStore.Data.Tables("LoadOrderItems").Select("LoadOrderID = " & CLng(objOrderID), "ItemSequence, LoadOrderItemID").FirstOrDefault
     End Function
 
     ''' <summary>
