@@ -217,17 +217,21 @@ Public Class LoadTests
         ClientSession.RunFunction("File.Save")
     End Sub
 
+    ''' <summary>Types the line FRT, Flat Charge, 850.00 into the table of a charges grid.</summary>
+    Friend Shared Sub AddFlatFreight(ByVal dtCharges As DataTable)
+        Dim drCharge As DataRow = dtCharges.NewRow
+        drCharge("ChargeCode") = "FRT"
+        drCharge("ChargeUnits") = "Flat Charge"
+        drCharge("UnitCharge") = 850D
+        dtCharges.Rows.Add(drCharge)
+    End Sub
+
     ''' <summary>On the load screen's freight bills: Add Cost, the bill of the stops' carrier with a
     ''' flat freight cost of 850.00, then File.Save.</summary>
     Private Shared Sub AddCost(ByVal frm As frmLoad)
         AnswerDialog(Of frmLoadInvoice)(Sub(frmBill)
                                             frmBill.cboAgentCode.SelectedIndex = 0
-                                            Dim dtCosts As DataTable = CType(frmBill.grdCharges.DataSource, DataView).Table
-                                            Dim drCost As DataRow = dtCosts.NewRow
-                                            drCost("ChargeCode") = "FRT"
-                                            drCost("ChargeUnits") = "Flat Charge"
-                                            drCost("UnitCharge") = 850D
-                                            dtCosts.Rows.Add(drCost)
+                                            AddFlatFreight(CType(frmBill.grdCharges.DataSource, DataView).Table)
                                             Click(frmBill.lnkOk)
                                         End Sub)
         DoStep(Sub()

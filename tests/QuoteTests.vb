@@ -26,12 +26,7 @@ Public Class QuoteTests
                                    frm.txtSpecialInstructions.Text = "Liftgate at delivery"
                                    ' The items and the charge as rows typed into their grids.
                                    OrderTests.AddItems(frm.dgvItems)
-                                   Dim objCharges As DataTable = CType(frm.grdCharges.DataSource, DataView).Table
-                                   Dim drCharge As DataRow = objCharges.NewRow
-                                   drCharge("ChargeCode") = "FRT"
-                                   drCharge("ChargeUnits") = "Flat Charge"
-                                   drCharge("UnitCharge") = 850D
-                                   objCharges.Rows.Add(drCharge)
+                                   LoadTests.AddFlatFreight(CType(frm.grdCharges.DataSource, DataView).Table)
                                    frm.txtOrderNumber.Text = strOrderNumber
                                    frm.ActiveControl = frm.txtOrderNumber
                                End Sub)
