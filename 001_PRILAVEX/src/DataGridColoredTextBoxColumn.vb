@@ -57,6 +57,8 @@ Public Class DataGridColoredTextBoxColumn
         backBrush = New SolidBrush(BackColor)
         foreBrush = New SolidBrush(ForeColor)
         PaintText(g, bounds, strText, backBrush, foreBrush, alignToRight)
+        backBrush.Dispose()
+        foreBrush.Dispose()
     End Sub
 
     Public Overrides Property [ReadOnly]() As Boolean
