@@ -4,7 +4,7 @@ Module basErrorHandler
             Call basErrorHandler.LogException(plngSessionID, Exc)
 
             If TypeOf (Exc) Is System.Web.Services.Protocols.SoapException Then
-                Return MessageBox.Show(DirectCast(Exc, System.Web.Services.Protocols.SoapException).Detail.SelectSingleNode("ExceptionMessage").InnerText, pstrMsgBoxTitle, MessageBoxButtons.OK)
+                Return MessageBox.Show(basErrorHandler.GetErrorMsgText(Exc), pstrMsgBoxTitle, MessageBoxButtons.OK)
             End If
 
             If basErrorHandler.IsConnectionException(Exc) Then
