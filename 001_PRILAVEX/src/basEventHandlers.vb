@@ -27,12 +27,12 @@ Module basEventHandlers
                         e.Handled = True
                         Exit Do
                     End If
-                    If x < DirectCast(sender, Windows.Forms.TextBox).SelectionStart Or x > DirectCast(sender, Windows.Forms.TextBox).SelectionStart + DirectCast(sender, Windows.Forms.TextBox).SelectionLength Then
+                    If x <= DirectCast(sender, Windows.Forms.TextBox).SelectionStart Or x > DirectCast(sender, Windows.Forms.TextBox).SelectionStart + DirectCast(sender, Windows.Forms.TextBox).SelectionLength Then
                         e.Handled = True
                         Exit Do
                     End If
                 Loop
-            ElseIf IsNumeric(e.KeyChar) = False Then
+            ElseIf IsNumeric(e.KeyChar) = False AndAlso Not Char.IsControl(e.KeyChar) Then
                 e.Handled = True
             End If
 
