@@ -283,6 +283,8 @@ Module basFormUtilities
             End If
             frm.Left = pntPosition.X
             frm.Top = pntPosition.Y
+            ' A form closed while minimized reopens in its own state, not as an icon.
+            If intFormState <> FormWindowState.Minimized Then frm.WindowState = CType(intFormState, FormWindowState)
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
