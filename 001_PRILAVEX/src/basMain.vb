@@ -231,6 +231,7 @@ Module basMain
                            & "the application with Administrative Privileges.", , "FenvaLixStart")
                     Environment.ExitCode = 3
                     Application.Exit()
+                    Return False
                 End If
 
                 objStore.Close()
@@ -256,6 +257,7 @@ Module basMain
                                MsgBoxResult.Ok Then
                             Environment.ExitCode = 3
                             Application.Exit()
+                            Return False
                         Else
                             Throw New Exception("Could not install security certificate. 'Run as Administrator' option must be used.")
                         End If
@@ -330,7 +332,7 @@ Module basMain
         Catch ex As Exception
             Throw ex
         Finally
-
+            If frmPasswd IsNot Nothing Then frmPasswd.Dispose()
         End Try
     End Function
     Public Function GetUserPreferences() As Boolean
@@ -768,6 +770,7 @@ Module basMain
         s = objAssembly.GetManifestResourceStream("PRILAVEX.tfconn.cer")
         ReDim data(s.Length)
         s.Read(data, 0, s.Length)
+        s.Close()
         clientCertificate = New X509Certificate(data)
 
         proxy.ClientCertificates.Add(clientCertificate)
