@@ -1229,7 +1229,7 @@ Public Class clsUser
                 objPolicy = mobjUserInfo.GetPolicy("A/P Transaction")
                 frmToInit.CanDeleteAPTransaction = objPolicy.CanDelete
 
-                objPolicy = mobjUserInfo.GetPolicy("A/R Transaction Detail")
+                objPolicy = mobjUserInfo.GetPolicy("A/P Transaction Detail")
                 frmToInit.CanDeleteAPTransactionDetails = objPolicy.CanDelete
 
                 objPolicy = mobjUserInfo.GetPolicy("Print A/P Check")
@@ -1853,7 +1853,7 @@ Public Class clsUser
                     frmToUpdate.lnkOk.Enabled = frmToUpdate.lnkOk.Enabled And objPolicy.Allow
 
                 Case "frmContactRoutingGuides"
-                    With frmContactRoutingGuides
+                    With CType(frm, frmContactRoutingGuides)
                         objPolicy = mobjUserInfo.GetPolicy("Routing Guides")
                         .lnkAddRoutingGuide.Enabled = .lnkAddRoutingGuide.Enabled And objPolicy.CanCreate
                         .lnkEditRoutingGuide.Enabled = .lnkEditRoutingGuide.Enabled And objPolicy.CanEdit
