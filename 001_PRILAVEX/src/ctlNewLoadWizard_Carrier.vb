@@ -242,6 +242,8 @@ Public Class ctlNewLoadWizard_Carrier
                         dt = objContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, False).Tables(0)
                         If dt.Rows.Count = 0 Then
                             MsgBox("Contact record not found.", , pstrMsgBoxTitle)
+                            Me.AgentContactID = 0
+                            Exit Property
                         Else
                             txtAgentCode.Text = dt.Rows(0)("ContactCode")
                             txtAgentName.Text = dt.Rows(0)("ContactName")
