@@ -246,10 +246,8 @@ Public Class ctlNewLoadWizard_Invoice
                     'We need to delete the invoice
                     'if the user hit back, wiping out the info but then clicked no charges info
                     Me.mobjDRInvoice.Delete()
-                    ' AcceptChanges runs on the whole LoadDataSet, so it commits every pending
-                    ' change in the load, not just this deletion. It also drops the deleted row
-                    ' from LoadInvoices.
-                    Me.mobjLoad.LoadDataSet.AcceptChanges()
+                    ' The deletion stays pending in LoadDataSet, and SetLoadObject skips the
+                    ' deleted row.
                     Me.mobjDRInvoice = Nothing
                 End If
 
@@ -566,7 +564,7 @@ Public Class ctlNewLoadWizard_Invoice
 
                 'if the user changed the value of the charge units then we will automatically reset the unitquantity
                 'based on the current load record -- if not then don't touch the quantity!
-                If e.ProposedValue <> e.Row.Item("ChargeUnits") Then
+                If Nz(e.ProposedValue) <> Nz(e.Row.Item("ChargeUnits")) Then
                     ' The quantity is the order's raw total, whatever the unit. For example, "Per
                     ' CWT" on an order with TotalActualWeight 1500 sets the quantity to 1500. "Per
                     ' Stop", the percentage units and any unlisted unit all get 0.
@@ -629,12 +627,12 @@ Public Class ctlNewLoadWizard_Invoice
         Dim bFound As Boolean = False
         Dim objDRTemp As DataRow
 
-        Try
+        ' Setting ChargeAmount, ChargeID and dependent charges below raises RowChanged again
+        ' on this table. The flag turns those nested calls into no-ops.
+        If mbPopulating Then Exit Sub
+        mbPopulating = True
 
-            ' Setting ChargeAmount, ChargeID and dependent charges below raises RowChanged again
-            ' on this table. The flag turns those nested calls into no-ops.
-            If mbPopulating Then Exit Sub
-            mbPopulating = True
+        Try
 
             bRecalc = False
 
@@ -721,6 +719,8 @@ Public Class ctlNewLoadWizard_Invoice
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            mbPopulating = False
         End Try
 
     End Sub
@@ -802,8 +802,8 @@ Public Class ctlNewLoadWizard_Invoice
             If Me.radNoCharges.Checked Then
                 If Not Me.mobjDRInvoice Is Nothing Then
                     Me.mobjDRInvoice.Delete()
-                    Exit Sub
                 End If
+                Exit Sub
             ElseIf Me.mobjDRInvoice Is Nothing Then
                 Throw New Exception("No invoice row found.")
             End If
@@ -819,8 +819,13 @@ Public Class ctlNewLoadWizard_Invoice
 
             objLoadForm = CType(Me.WizardForm, frmNewLoadWizard).LoadForm
 
-            ' Rows deleted in the grid are skipped, so their counterparts in LoadDataSet are left
-            ' as they are.
+            ' Charges of this invoice that are no longer in the grid are deleted from LoadDataSet.
+            For Each objDRTemp In Me.mobjDRInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
+                If objDRTemp.RowState <> DataRowState.Deleted AndAlso Me.mobjDTLoadInvoiceCharges.Rows.Find(objDRTemp.Item("LoadInvoiceChargeScreenID")) Is Nothing Then
+                    objDRTemp.Delete()
+                End If
+            Next
+
             For Each objDRTemp In Me.mobjDTLoadInvoiceCharges.Rows
                 If objDRTemp.RowState <> DataRowState.Deleted Then
 
@@ -855,7 +860,7 @@ Public Class ctlNewLoadWizard_Invoice
 
 
         Catch ex As Exception
-            ShowErrorMsg(ex, False)
+            Throw ex
         End Try
 
     End Sub
@@ -1212,6 +1217,7 @@ Public Class ctlNewLoadWizard_Invoice
                 SetupChargesTableStyle()
 
             End If
+            frmLoadInvoiceMarkupForm.Dispose()
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
