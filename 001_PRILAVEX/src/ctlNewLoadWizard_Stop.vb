@@ -171,6 +171,8 @@ Public Class ctlNewLoadWizard_Stop
             ElseIf bBeginTimeAssigned = False And bEndTimeAssigned Then
                 txtShippingTimes.Text = "Ending at " & _
                         mobjDRStop("StopContactShippingTimeEndTime")
+            Else
+                txtShippingTimes.Text = ""
             End If
 
         Catch ex As Exception
@@ -513,10 +515,9 @@ Public Class ctlNewLoadWizard_Stop
 
         Try
 
-            ' Cleared on every leave, even with no edit. Only a failed lookup below sets it again.
-            mbContactCodeError = False
-
+            ' Cleared only when the code was edited. Only a failed lookup below sets it again.
             If mbStopCodeModified = True Then
+                mbContactCodeError = False
 
                 If Trim(txtStopCode.Text) = "" Then
                     Me.StopContactID = 0
@@ -630,6 +631,9 @@ Public Class ctlNewLoadWizard_Stop
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+
+        Finally
+            frmMain.Dispose()
 
         End Try
 
