@@ -137,6 +137,7 @@ Public Class ctlReportViewerActiveReports
         Catch e As Exception
             ' The flag is set on failure too. Without it the polling loop in RunReport would spin
             ' until the user cancels.
+            mstrTempFileURL = Nothing
             ShowErrorMsg(e, False)
             mbReportComplete = True
         End Try
@@ -216,6 +217,7 @@ Public Class ctlReportViewerActiveReports
                     Me.ctlViewer.Document = DocReport
                     Me.ctlViewer.ReportViewer.Zoom = -1   'Sets the AutoFit Zoom, since this is a new report
                 End If
+                RunReport = True
             End If
 
 
@@ -378,33 +380,35 @@ Public Class ctlReportViewerActiveReports
             objRequest.Credentials = System.Net.CredentialCache.DefaultCredentials
 
             objResponse = objRequest.GetResponse()
+            Try
 
-            ' Read the report data from the Request's
-            ' response stream.  This is the stream that contains
-            ' report data.
+                ' Read the report data from the Request's
+                ' response stream.  This is the stream that contains
+                ' report data.
 
-            myStream = objResponse.GetResponseStream()
+                myStream = objResponse.GetResponseStream()
 
-            ' Reading stops when Read returns 0, at the end of the response stream. Short reads
-            ' are allowed, so only iByteSize bytes of each block are written.
-            iByteSize = myStream.Read(byBuffer, 0, 4096)
-            iCount = 0
-            While iByteSize > 0
-
-                ' Count the blocks read...
-                iCount += 1
-
-                ' Write the block of bytes to the memory stream
-                msgStream.Write(byBuffer, 0, iByteSize)
-
-                ' Read again...
+                ' Reading stops when Read returns 0, at the end of the response stream. Short reads
+                ' are allowed, so only iByteSize bytes of each block are written.
                 iByteSize = myStream.Read(byBuffer, 0, 4096)
+                iCount = 0
+                While iByteSize > 0
 
-            End While
+                    ' Count the blocks read...
+                    iCount += 1
 
-            ' The response holds its connection to the server (shared with the remoting calls)
-            ' until it is closed.
-            objResponse.Close()
+                    ' Write the block of bytes to the memory stream
+                    msgStream.Write(byBuffer, 0, iByteSize)
+
+                    ' Read again...
+                    iByteSize = myStream.Read(byBuffer, 0, 4096)
+
+                End While
+            Finally
+                ' The response holds its connection to the server (shared with the remoting calls)
+                ' until it is closed.
+                objResponse.Close()
+            End Try
 
             ' Once all the bytes have been parsed from the report datastream
             ' Dump it to an array...
