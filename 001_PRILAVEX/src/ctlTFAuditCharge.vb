@@ -144,8 +144,8 @@ Public Class ctlTFAuditCharge
             ' be deleted, is editable, and the load invoice is not read-only.
             Me.lnkDelete.Enabled = (Not Me.IsNewRow And (CanDelete And (Not IsReadOnly) And Not blnLoadInvoiceReadOnly))
 
-            Me.txtChargeCode.Enabled = (Not Me.IsReadOnly Or blnLoadInvoiceReadOnly)
-            Me.cboChargeDescription.Enabled = ((Not Me.IsReadOnly) Or blnLoadInvoiceReadOnly)
+            Me.txtChargeCode.Enabled = (Not (Me.IsReadOnly Or blnLoadInvoiceReadOnly))
+            Me.cboChargeDescription.Enabled = ((Not Me.IsReadOnly) And (Not blnLoadInvoiceReadOnly))
             Me.tfdecPayChargeAmount.ReadOnly = Me.IsReadOnly
             ' Only the carrier amount also follows the load invoice's read-only state; the other
             ' amounts follow IsReadOnly alone.
