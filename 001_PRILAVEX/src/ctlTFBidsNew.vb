@@ -1085,6 +1085,7 @@ Public Class ctlTFBidsNew
                ofrmEmail.ReportExportFormat = BridaLin.IReports.ReportExportFormat.AdobePDF
                ' Display the email form.
                eDialogResult = ofrmEmail.ShowDialog(pfrmMDIMain)
+               ofrmEmail.Dispose()
                ofrmEmail = Nothing
             End If
          Catch ex As Exception
@@ -1652,6 +1653,7 @@ Public Class ctlTFBidsNew
                   ' email rows are then counted at once.
                   intSuccessfulMessageSent = intSuccessfulMessageSent + objNewDataSet.Tables(0).Rows.Count()
                End If
+               objForm.Dispose()
                objForm = Nothing
             End If
          Catch objEx As Exception
@@ -1721,6 +1723,7 @@ Public Class ctlTFBidsNew
          ' "#3-1520".
          objFormSendEmail.SetSubject("Invitation to TFC Load Posting #" & dsBid.Tables(0).Rows(0).Item("CompanyID").ToString & "-" & dsBid.Tables(0).Rows(0).Item("BidID").ToString)
          objFormSendEmail.ShowDialog(pfrmMDIMain)
+         objFormSendEmail.Dispose()
       Catch objEx As Exception
          ShowErrorMsg(objEx, False)
       Finally
