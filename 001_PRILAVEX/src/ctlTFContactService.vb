@@ -184,7 +184,7 @@ Public Class ctlTFContactService
             ' their width. Example: at 872 wide with no carrier rate,
             ' 872-3-65-3-64-3-64-3-3-193-65-3 = 403, and 403/2 = 201.5, which is stored as 202.
             txtContactName.Width = ((panControls.Width - 3 _
-                                    - IIf(mbShowCarrierRate, txtCarrierRate.Width - 3, 0) _
+                                    - IIf(mbShowCarrierRate, txtCarrierRate.Width + 3, 0) _
                                     - txtCustomerRate.Width - 3 _
                                     - txtClaimPercentage.Width - 3 _
                                     - txtOnTimePercentage.Width - 3 - 3 _
