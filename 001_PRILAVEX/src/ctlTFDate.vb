@@ -140,9 +140,12 @@ Public Class ctlTFDate
                     mbPopulating = True
                     ' The picker throws for dates outside its MinDate to MaxDate range. The text
                     ' is formatted from the picker value, not from the raw argument.
-                    datDate.Value = CDate(Value)
-                    txtDate.Text = Format$(datDate.Value, DateFormat)
-                    mbPopulating = False
+                    Try
+                        datDate.Value = CDate(Value)
+                        txtDate.Text = Format$(datDate.Value, DateFormat)
+                    Finally
+                        mbPopulating = False
+                    End Try
                 End If
             End If
 
@@ -436,7 +439,7 @@ Public Class ctlTFDate
                 ' ", and the caret moves to 1. A "2" there gives "12.  .    ", and the caret skips
                 ' the separator to 3.
                 .Text = Strings.Left(.Text, intCurrentPosition) & strPressedChar & Mid$(.Text, intCurrentPosition + 2)
-                If .Text <> strOldValue Then
+                If .Text <> strOldValue AndAlso Not (IsDate(.Text) AndAlso .Text <> .Tag) Then
                     RaiseEvent TFValueChanged(Me, New System.EventArgs)
                 End If
 
