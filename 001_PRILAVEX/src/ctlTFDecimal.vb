@@ -80,7 +80,7 @@ Public Class ctlTFDecimal
                 If Me.SelectionLength = 0 Then
                     e.Handled = True
                     Exit Sub
-                ElseIf intPos < Me.SelectionStart Or intPos > Me.SelectionStart + Me.SelectionLength Then
+                ElseIf intPos <= Me.SelectionStart Or intPos > Me.SelectionStart + Me.SelectionLength Then
                     e.Handled = True
                     Exit Sub
                 End If
@@ -93,6 +93,7 @@ Public Class ctlTFDecimal
             ' Every other character, control keys included, is dropped.
             e.Handled = True
         End If
+        If Not e.Handled AndAlso e.KeyChar <> Chr(Keys.Back) AndAlso e.KeyChar <> Chr(Keys.Enter) Then MyBase.OnKeyPress(e)
 
     End Sub
 
