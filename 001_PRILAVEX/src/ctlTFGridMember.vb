@@ -310,6 +310,7 @@ Protected Overrides Sub OnEnter(ByVal e As System.EventArgs)
     ' Entering a valid row clears the modified flag without calling UpdateUI.
     mbModified = False
   End If
+  MyBase.OnEnter(e)
 End Sub
 
 Protected Overridable Sub SetControlsReadOnly(ByVal objContainer As Object, ByVal bReadOnly As Boolean)
