@@ -447,7 +447,7 @@ Public Class ctlTFGridPanel
                                 End If
                             Next
                             If Not bChargeIDFound Then
-                                tblCharge = objLookups.GetCharge(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberLoginID, intChargeID).Tables(0)
+                                tblCharge = objLookups.GetCharge(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intChargeID).Tables(0)
                                 If tblCharge.Rows.Count = 0 Then
                                     ' A charge that cannot be fetched shows one message for that
                                     ' row, and loading continues with the next row.
