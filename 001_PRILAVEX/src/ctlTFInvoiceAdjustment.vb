@@ -89,6 +89,7 @@ Public Class ctlTFInvoiceAdjustment
 
         Catch ex As Exception
         End Try
+        MyBase.OnResize(e)
     End Sub
 
     Friend Overrides ReadOnly Property MinimumWidth() As Integer
@@ -291,11 +292,13 @@ Public Class ctlTFInvoiceAdjustment
     Friend Overrides Sub UpdateDataRow()
         Dim drFilter() As DataRow
         Dim intLookupID As Integer
+        Dim intReasonID As Integer
 
         Try
             ' If either combo has no selection, the exception is shown and assignment stops.
-            ' Fields already written stay written.
+            ' Both selections are read before any field is written.
             intLookupID = CType(cboChargeDescription.SelectedItem, ComboItem).ID
+            intReasonID = CType(cboAdjustmentReason.SelectedItem, ComboItem).ID
             drFilter = GridPanel.LookupTables(0).Select("ChargeID=" & intLookupID.ToString)
             If drFilter.Length = 0 Then
                 Throw New Exception("Could not find selected charge code in underlying charge codes table.")
@@ -307,7 +310,7 @@ Public Class ctlTFInvoiceAdjustment
                 .Item("ChargeType") = drFilter(0).Item("ChargeType")
                 .Item("ChargeDescription") = drFilter(0).Item("ChargeDescription")
                 .Item("AdjustmentAmount") = tfdecAdjustmentAmount.Value
-                .Item("AdjustmentReasonID") = CType(cboAdjustmentReason.SelectedItem, ComboItem).ID
+                .Item("AdjustmentReasonID") = intReasonID
                 .Item("AdjustmentReason") = CType(cboAdjustmentReason.SelectedItem, ComboItem).Value
             End With
 
