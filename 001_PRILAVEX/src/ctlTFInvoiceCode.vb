@@ -260,11 +260,11 @@ Public Class ctlTFInvoiceCode
         'Update database record
         With MemberDataRow
             .Item("CodeName") = txtCodeName.Text
-            ' Visibility set in PopulateMemberValues decides which control is saved, so these
-            ' branches must match the validation rule cases there.
-            If cboCodeValue.Visible Then
+            ' The value control chosen in PopulateMemberValues decides which control is saved, so
+            ' these branches must match the validation rule cases there.
+            If mctlCodeValue Is cboCodeValue Then
                 .Item("CodeValue") = cboCodeValue.Text
-            ElseIf cboCodeValueList.Visible Then
+            ElseIf mctlCodeValue Is cboCodeValueList Then
                 .Item("CodeValue") = cboCodeValueList.Text
             Else
                 .Item("CodeValue") = txtCodeValue.Text
@@ -276,6 +276,7 @@ Public Class ctlTFInvoiceCode
         cboCodeValue.Visible = False
         cboCodeValueList.Visible = False
         txtCodeValue.Visible = True
+        mctlCodeValue = txtCodeValue
     End Sub
 
     Protected Overrides Sub TFInitializeControl()
