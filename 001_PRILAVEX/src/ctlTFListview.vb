@@ -25,7 +25,7 @@ Public Class ctlTFListview
     Private mstrKeyColumnNames() As String
     Private mstrCheckedColumnName As String
     Private mstrColWidths As String
-    Private maryDefaultColWidthsArray() As Int32
+    Private maryDefaultColWidthsArray() As Int32 = New Int32() {}
     Public Event ListViewRefreshed(ByVal sender As ctlTFListview)
 
 #Region " Public Contstructors "
@@ -312,7 +312,7 @@ Public Class ctlTFListview
             ' An empty array resets the backing table to Nothing but keeps the key names, so a
             ' later AddRow can rebuild the table with them. Items already in the listview are left
             ' as they are.
-            If objDR.Length = 0 Then
+            If objDR Is Nothing OrElse objDR.Length = 0 Then
                 If mobjDTItems IsNot Nothing Then mobjDTItems.Dispose()
                 mobjDTItems = Nothing
                 mstrKeyColumnNames = strKeyColumnNames
@@ -322,7 +322,9 @@ Public Class ctlTFListview
             ' Clone copies the schema without rows. The rows are added below by value, so the
             ' caller's rows are never attached to this table.
             mobjDTItems = objDR(0).Table.Clone
+            Dim aryClonedKey() As DataColumn = mobjDTItems.PrimaryKey
             mobjDTItems.Constraints.Clear()
+            mobjDTItems.PrimaryKey = aryClonedKey
 
             '  Set the primary key to enable finding of rows
             Dim i As Integer
@@ -824,6 +826,7 @@ Public Class ctlTFListview
                     End If
                 Next
             End If
+            mintCheckedCount = MyBase.CheckedItems.Count
         Catch ex As Exception
             Throw ex
         Finally
