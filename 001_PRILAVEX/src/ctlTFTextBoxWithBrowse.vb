@@ -108,6 +108,7 @@ Public Class ctlTFTextBoxWithBrowse
                 ' The search opens modally, owned by pfrmMDIMain, and receives ReturnForm as set
                 ' on this control.
                 Call objContactSearch.ShowDialog(pfrmMDIMain)
+                objContactSearch.Dispose()
             End If
  
         Catch ex As Exception
