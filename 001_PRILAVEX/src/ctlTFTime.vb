@@ -141,7 +141,7 @@ Partial Public Class ctlTFTime
 
     ''' <summary>
     ''' Builds the text as it would read once the key replaces the selection, and rejects the key
-    ''' unless that text is a number from 1 to 24. Backspace always passes.
+    ''' unless that text is a number from 0 to 23. Backspace always passes.
     ''' </summary>
     Private Sub txtHour_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtHour.KeyPress
         Dim varNewValue As Object
@@ -158,7 +158,7 @@ Partial Public Class ctlTFTime
                 e.Handled = True
                 Exit Sub
             Else
-                If CInt(varNewValue) <= 0 Or CInt(varNewValue) > 24 Then e.Handled = True
+                If CInt(varNewValue) < 0 Or CInt(varNewValue) > 23 Then e.Handled = True
             End If
         End If
     End Sub
@@ -213,6 +213,7 @@ Partial Public Class ctlTFTime
     Protected Overrides Sub OnLeave(ByVal e As System.EventArgs)
         ' Rewrites the boxes from the stored value, or clears both when it is not a valid time.
         Value = mstrValue
+        MyBase.OnLeave(e)
     End Sub
 
     Private Sub lnkClock_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkClock.LinkClicked
