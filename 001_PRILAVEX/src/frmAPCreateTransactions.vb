@@ -320,6 +320,9 @@ Partial Public Class frmAPCreateTransactions
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
             frmAPTransaction.MdiParent = basMain.pfrmMDIMain
             frmAPTransaction.Show()
+            If Me.ReturnForm Is Nothing Then
+                Call lnkGetInvoices_LinkClicked(Nothing, Nothing)
+            End If
 
         Catch exc As Exception
             basErrorHandler.ShowErrorMsg(exc, False)
