@@ -199,9 +199,11 @@ Partial Public Class frmAPTransaction
 
         Try
             objInvoices = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-            ' An empty void status deletes the payment. Any non-empty status sends a void request
-            ' instead.
-            If txtIsVoided.Text = "" Then
+            ' A voided payment is refused. An unprinted payment is deleted, and a printed one is
+            ' sent a void request instead.
+            If txtIsVoided.Text <> "" Then
+                Throw (New Exception("This check has already been voided."))
+            ElseIf txtPrintedDate.Text = "" Then
                 If MsgBox("Are you sure you want to delete this " & txtPaymentType.Text.ToLower & "?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
                 If objInvoices.DeleteAPTransaction(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintAPTransactionID, basMain.pobjUser.UserName) Then
                     ' The form closes only when the server reports the delete succeeded. A False
