@@ -197,7 +197,7 @@ Public Class frmAPTransactionPrintBatch
         End With
 
         ' The remove item shows only with delete permission and exactly one selected check.
-        mmnuDeleteAPTransactionFromPrintBatch.Visible = CanDeleteAPTransactionPrintBatch And tflvwAPTransactions.SelectedItems.Count = 1
+        mmnuDeleteAPTransactionFromPrintBatch.Visible = CanDeleteAPTransactionPrintBatch And Not IsReadOnly And tflvwAPTransactions.SelectedItems.Count = 1
 
         MyBase.UpdateUI()
     End Sub
