@@ -292,7 +292,7 @@ Public Class frmAPTransactions
 					.TFAddColumn("PaymentAmount", "Amount", 80, HorizontalAlignment.Center, "Currency")
 					.TFAddColumn("AppliedAmount", "Applied", 80, HorizontalAlignment.Center, "Currency")
 					.TFAddColumn("RemainingBalance", "Remaining", 80, HorizontalAlignment.Center, "Currency")
-					.TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "Currency")
+					.TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "")
 					.TFAddColumn("LoadID", "Load ID", 100, HorizontalAlignment.Left, "ID")
 					.TFAddColumn("PRONumber", "PRO #", 100, HorizontalAlignment.Left, "")
 					.TFAddColumn("OriginalAPTransactionID", "Orig. Tran.", 80, HorizontalAlignment.Center, "ID")
@@ -415,7 +415,7 @@ Public Class frmAPTransactions
 					If .Rows.Count = 0 Then
 						MsgBox("Invalid contact code.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
 
-						mintAgentContactID = 0
+						Me.AgentContactID = 0
 						txtAgentCode.Text = ""
 						txtAgentName.Text = ""
 
@@ -921,7 +921,8 @@ Public Class frmAPTransactions
 	''' edits.
 	''' </summary>
 	Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
-		If e.KeyCode = Keys.Delete Then
+		MyBase.OnKeyDown(e)
+		If e.KeyCode = Keys.Delete AndAlso Not Me.Modified AndAlso Not TypeOf Me.ActiveControl Is TextBoxBase Then
 			If mintAgentContactID <> 0 Then Me.AgentContactID = mintAgentContactID
 		End If
 	End Sub
