@@ -195,6 +195,8 @@ Public Class frmARTransactionSearch
                     Else
                         Me.Text = Me.Text & ", " & intMaxResults & " max)"
                     End If
+                Else
+                    Me.Text = "Search A/R Transactions (0 transactions found)"
                 End If
             End With
 
