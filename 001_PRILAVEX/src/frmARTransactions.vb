@@ -324,7 +324,7 @@ Public Class frmARTransactions
                     objData = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SearchContextSubscriberID, txtBillToCode.Text).Tables(0)
                     If objData.Rows.Count = 0 Then
                         MsgBox("Invalid contact code.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
-                        mintBillToContactID = 0
+                        BillToContactID = 0
                         txtBillToCode.Text = ""
                         txtBillToName.Text = ""
                         txtBillToCode.Focus()
@@ -650,7 +650,7 @@ Public Class frmARTransactions
                 ' no more than that balance. The balance is read from the row, not the field.
                 If Nz(.Item("RemainingBalance"), 0) = 0 Then Throw New Exception("There is no remaining balance on the selected receipt.")
                 If Nz(.Item("OriginalARTransactionID"), 0) <> 0 Then Throw New Exception("Cannot create a credit memo from another credit memo.")
-                If tfdecAmountToApply.Value = 0 Then Throw New Exception("Please specify amount of payment to be applied.")
+                If tfdecAmountToApply.Value <= 0 Then Throw New Exception("Please specify amount of payment to be applied.")
                 If tfdecAmountToApply.Value > Nz(.Item("RemainingBalance"), 0) Then Throw New Exception("Amount to apply must be equal or less than remaining balance.")
 
                 ' The source receipt's ID goes where a new receipt passes 0, and the bank account
@@ -748,9 +748,10 @@ Public Class frmARTransactions
     End Sub
 
     Protected Overrides Sub OnKeyDown(ByVal e As System.Windows.Forms.KeyEventArgs)
-        ' KeyPreview is on, so Delete pressed in any control reaches here. It reloads the current
-        ' bill-to and clears the receipt fields.
-        If e.KeyCode = Keys.Delete AndAlso mintBillToContactID <> 0 Then
+        MyBase.OnKeyDown(e)
+        ' KeyPreview is on, so Delete pressed in any control reaches here. When no edit is
+        ' pending, it reloads the current bill-to and clears the receipt fields.
+        If e.KeyCode = Keys.Delete AndAlso mintBillToContactID <> 0 AndAlso Not Modified Then
             BillToContactID = mintBillToContactID
         End If
     End Sub
