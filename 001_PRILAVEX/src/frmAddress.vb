@@ -437,11 +437,16 @@ Public Class frmAddress
             frmZCS.ShowDialog(pfrmMDIMain)
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            frmZCS.Dispose()
         End Try
     End Sub
 
     Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
         Set(ByVal Value As String)
+            If strCountry <> "" Then
+                tfcouCountry.Value = strCountry
+            End If
             txtZip.Text = Value
             ' The lookup runs only if TextChanged set the flag. Assigning the same zip again
             ' raises no TextChanged, so no lookup happens.
