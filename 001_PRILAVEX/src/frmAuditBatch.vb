@@ -29,7 +29,7 @@ Public Class frmAuditBatch
     ''' Zero-based subitem index into the columns added in SetupColumnHeaders. Adding, removing or
     ''' reordering columns there changes which column UpdateTotals sums.
     ''' </summary>
-    Private Const SUBITEM_PAYAMOUNT As Integer = 4
+    Private Const SUBITEM_PAYAMOUNT As Integer = 5
     Private mintAuditBatchID As Integer
 #Region " Public Properties "
 
