@@ -82,13 +82,16 @@ Partial Public Class frmAuditBatchGroup
                         dtCostInvoiceCreatedDate = CType(drAuditBatchGroup.Item("CostInvoiceBatchCreatedDate"), Date)
                     End If
                     ' An unset Date equals Nothing, so a null column counts as "not closed out".
-                    ' When both dates are present no branch matches and the box keeps its previous
-                    ' text.
+                    ' When both dates are present the later one is shown.
                     If dtChargeInvoiceCreatedDate = Nothing And dtCostInvoiceCreatedDate = Nothing Then
                         Me.txtClosedOut.Text = ""
                     ElseIf dtChargeInvoiceCreatedDate <> Nothing And dtCostInvoiceCreatedDate = Nothing Then
                         Me.txtClosedOut.Text = dtChargeInvoiceCreatedDate
                     ElseIf dtCostInvoiceCreatedDate <> Nothing And dtChargeInvoiceCreatedDate = Nothing Then
+                        Me.txtClosedOut.Text = dtCostInvoiceCreatedDate
+                    ElseIf dtChargeInvoiceCreatedDate > dtCostInvoiceCreatedDate Then
+                        Me.txtClosedOut.Text = dtChargeInvoiceCreatedDate
+                    Else
                         Me.txtClosedOut.Text = dtCostInvoiceCreatedDate
                     End If
                     ' Null counts become 0; mintChargeInvoices decides whether close-out asks for
@@ -283,10 +286,10 @@ Partial Public Class frmAuditBatchGroup
             ' The invoice options dialog only appears when the group has charge invoices; Cancel
             ' leaves the group untouched.
             If mintChargeInvoices > 0 Then
-                With New frmCreateInvoicesOptions
-                    .ReturnForm = Me
-                    If .ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Exit Sub
-                End With
+                Using frmOptions As New frmCreateInvoicesOptions
+                    frmOptions.ReturnForm = Me
+                    If frmOptions.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Exit Sub
+                End Using
             Else
                 ' With no charge invoices, today's date and "0" are used instead of asking.
                 mintInvoiceDate = ConvertDateToInteger(Today)
