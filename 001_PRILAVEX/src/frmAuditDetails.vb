@@ -571,9 +571,9 @@ Public Class frmAuditDetails
         Dim bIsFenviraFood As Boolean = False
 
         Try
-            ' This walks every AuditCharges row in the table, not just this audit's, and acts only
+            ' This walks this audit's current (not deleted) AuditCharges rows and acts only
             ' on the first Freight row it finds.
-            For Each objDRAuditCharge In mobjLoad.LoadDataSet.Tables("AuditCharges").Rows
+            For Each objDRAuditCharge In mobjLoad.LoadDataSet.Tables("AuditCharges").Select("AuditScreenID=" & mobjDRAudit("AuditScreenID").ToString)
                 If objDRAuditCharge("ChargeType").ToString = "Freight" Then
                     'HARD CODE ALERT
                     If pobjUser.CompanyID = 1 AndAlso mobjDRInvoice("AgentContactCode") = "ASFS" Then bIsFenviraFood = True
@@ -641,7 +641,7 @@ Public Class frmAuditDetails
             ' Each differing charge gets a new adjustment of pay minus carrier, e.g. carrier 600
             ' and pay 500 give -100. Existing adjustments are not checked, so clicking again adds
             ' them again.
-            For Each objDRAuditCharge In mobjLoad.LoadDataSet.Tables("AuditCharges").Rows
+            For Each objDRAuditCharge In mobjLoad.LoadDataSet.Tables("AuditCharges").Select("AuditScreenID=" & mobjDRAudit("AuditScreenID").ToString)
                 decCarrierRate = Nz(objDRAuditCharge("CarrierChargeAmount"), 0)
                 decPayRate = Nz(objDRAuditCharge("PayChargeAmount"), 0)
                 If decCarrierRate <> decPayRate Then
