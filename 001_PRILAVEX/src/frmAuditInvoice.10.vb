@@ -377,10 +377,10 @@ Partial Public Class frmAuditInvoice
             lobjDS = Nothing
             lobjIntegration = Nothing
             Cursor.Current = Cursors.Default
-            ' Modified is overwritten here on every exit, including the early Exit Sub paths, so
-            ' it ends False whenever neither stop was newly mapped. An existing contact ID on a
+            ' Modified is set here on every exit, including the early Exit Sub paths, and keeps
+            ' its earlier value when neither stop was newly mapped. An existing contact ID on a
             ' stop does not count as a change.
-            Modified = (lbOriginContactModified Or lbDestinationContactModified)
+            Modified = Modified Or (lbOriginContactModified Or lbDestinationContactModified)
             Populating = lbPopulating
             Call UpdateUI()
         End Try
@@ -443,10 +443,10 @@ Partial Public Class frmAuditInvoice
             ' address leaves StopCountry filled in.
             If CStr(Nz(objDRStop.Item("StopCountry"))) = "" Then objDRStop.Item("StopCountry") = pobjUser.DefaultCountry
 
-            ' Lines are split on carriage return only. With CRLF text, every line after the first
-            ' keeps a leading line feed. For example, "ACME<CR><LF>12 MAIN ST<CR><LF>DALLAS, TX
-            ' 75201" gives three parts: "ACME", "<LF>12 MAIN ST" and "<LF>DALLAS, TX 75201".
-            larStrings = strAddress.Split(CChar(Chr(13)))
+            ' Lines are split on CR+LF or on a lone carriage return. For example, "ACME<CR><LF>12
+            ' MAIN ST<CR><LF>DALLAS, TX 75201" gives three parts: "ACME", "12 MAIN ST" and
+            ' "DALLAS, TX 75201".
+            larStrings = strAddress.Split(New String() {vbCrLf, vbCr}, StringSplitOptions.None)
 
             ''If there are multiple lines in the variable, the 1st one is the name and the last one is the city/state/zip.
             ''Everything in between is the street.
