@@ -150,14 +150,14 @@ Partial Public Class frmAuditInvoice
 				Dim bSelectContactService As Boolean
 				bSelectContactService = False
 
-				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
-				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
-
 				' Save the caller's Populating state and force it on, so that control changes made
 				' here do not trigger their own update handlers. Finally restores the saved value
 				' even when the lookup fails.
 				bPopulating = Populating
 				Populating = True
+
+				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
+				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
 
 				If dt.Rows.Count = 0 Then
 					mobjDRInvoice.Item("AgentContactID") = 0
@@ -314,11 +314,11 @@ Partial Public Class frmAuditInvoice
 
 				Dim oContacts As IContacts
 
-				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
-				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
-
 				bPopulating = Populating
 				Populating = True
+
+				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
+				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
 
 				If dt.Rows.Count = 0 Then
 					For Each dr In mobjDROrders
@@ -517,6 +517,8 @@ Partial Public Class frmAuditInvoice
 			' the accepted baseline too.
 			mobjLoad.SyncLoadTotals(True)
 			mobjLoad.LoadDataSet.AcceptChanges()
+
+			Return True
 
 		Catch ex As Exception
 			ShowErrorMsg(ex, False)
