@@ -52,7 +52,7 @@ Partial Public Class frmAuditInvoice
             ' This must run before the stop rows are copied into the date and time controls. A
             ' new load starts with the pickup window on the PRO date, no dropoff date, blank
             ' times and both stops on time.
-            If mbIsNewLoad Then
+            If mbIsNewLoad AndAlso Not bRefreshOnly Then
                 mobjDRPickup("AgentContactID") = Nz(mobjDRInvoice("AgentContactID"), 0)
                 mobjDRDropoff("AgentContactID") = Nz(mobjDRInvoice("AgentContactID"), 0)
                 mobjDRPickup("PickupOrDropoffDateTimeBeginInt") = Nz(mobjDRInvoice("PRODateInt"), 0)
