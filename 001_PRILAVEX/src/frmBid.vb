@@ -269,6 +269,8 @@ Public Class frmBid
 
                 End If
 
+                mstrAgentContactCode = txtAgentContactCode.Text
+
                 If blnGetPerson Then
                     ' Get Services for this Contact.
 
@@ -283,7 +285,7 @@ Public Class frmBid
                             .Items.Add(New basStringUtils.ComboItem(CType(objDR("ServiceDescription"), _
                                 String), CType(objDR("ContactServiceID"), Integer)))
                         Next
-                        If .Items.Count = 0 Then
+                        If objDT.Rows.Count = 0 Then
                             MsgBox("Warning! The specified carrier does not have any services.", _
                                 MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
                         End If
