@@ -18,7 +18,7 @@ Public Class frmBidRecipient
     Private mobjDRBidRecipient As DataRow
     Private mbCodeModified As Boolean
     ''' <summary>
-    ''' This is set only by the ContactID setter. SetBidRecipientRow leaves it as it is, and OK
+    ''' This is set by the ContactID setter and by SetBidRecipientRow, and OK
     ''' reads it for CONNECT!.
     ''' </summary>
     Private mstrTFConnector As String
@@ -207,6 +207,9 @@ Public Class frmBidRecipient
             If iContactID = 0 Then
                 cboService.Items.Clear()
             Else
+                Dim objDTContact As DataTable = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, iContactID, False).Tables(0)
+                If objDTContact.Rows.Count = 0 Then mstrTFConnector = "" Else mstrTFConnector = Nz(objDTContact.Rows(0).Item("TFConnector"))
+                objDTContact.Dispose()
                 objDS = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContactServices(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, iContactID)
                 With cboService
                     .Items.Clear()
