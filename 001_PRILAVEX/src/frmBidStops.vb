@@ -206,6 +206,9 @@ Public Class frmBidStops
             Dim decCube As Decimal = 0
 
             intLoadStopScreenIDs = GetLoadStopScreenIDs()
+            If intLoadStopScreenIDs Is Nothing OrElse intLoadStopScreenIDs.Length = 0 Then
+                Return False
+            End If
 
             ' Without a bid row, only the stop range and mileage are handed to ReturnForm. None of
             ' the copying, totals or comments below run.
