@@ -48,13 +48,14 @@ Partial Public Class frmClaim
             Dim blnPopulating As Boolean
 
             Try
+                ' The caller's Populating value is saved so Finally can restore it. A nested set
+                ' then does not clear an outer caller's flag.
+                blnPopulating = Me.Populating
+
                 objContact = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin"))
                 objDTContact = objContact.GetContact(pRequestSettings, pobjUser.CompanyID, _
                                     pobjUser.SubscriberID, Value, False).Tables(0)
 
-                ' The caller's Populating value is saved so Finally can restore it. A nested set
-                ' then does not clear an outer caller's flag.
-                blnPopulating = Me.Populating
                 Me.Populating = True
 
                 ' No matching contact, including when Value is 0, clears every agent column and
