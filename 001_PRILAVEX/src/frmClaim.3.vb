@@ -28,6 +28,7 @@ Partial Public Class frmClaim
         Dim strPickupOrDropoff As String
         Dim intStops As Integer
         Dim drLoadStopToUse As DataRow
+        Dim drChosenStop As DataRow
         Dim drAgentsCtc As DataRow
         Dim drLoadStopOrder As DataRow
         Dim drLoadStopOrderItem As DataRow
@@ -160,6 +161,7 @@ Partial Public Class frmClaim
                 .Item("WasReconsigned") = False
 
                 intStops = 0
+                drChosenStop = drLoadStop
                 For Each drLoadStop In objDSLoad.Tables("LoadStops").Rows
                     ' Option Compare Text makes this comparison case-insensitive. Any value that
                     ' differs from the chosen stop's own code counts as the other kind.
@@ -196,7 +198,7 @@ Partial Public Class frmClaim
                         .Item("ShipperAddressFormatted") = objISystemUtils.GetFormattedAddressWithContactPerson(pRequestSettings, Trim(Nz(drLoadStopToUse.Item("StopName"))), "", Trim(Nz(drLoadStopToUse.Item("StopStreet"))), Trim(Nz(drLoadStopToUse.Item("StopCity"))), Trim(Nz(drLoadStopToUse.Item("StopState"))), Trim(Nz(drLoadStopToUse.Item("StopZip"))), Trim(Nz(drLoadStopToUse.Item("StopCountry"))), False, Trim(Nz(drLoadStopToUse.Item("StopContactPersonName"))), Trim(Nz(drLoadStopToUse.Item("StopContactPersonPhone"))), Trim(Nz(drLoadStopToUse.Item("StopContactPersonFax"))))
                     End If
 
-                    For Each drLoadStopOrder In drLoadStop.GetChildRows("LoadStopsToLoadStopOrders")
+                    For Each drLoadStopOrder In drChosenStop.GetChildRows("LoadStopsToLoadStopOrders")
                         ' Rows.Find needs a primary key on the table it searches. When no row
                         ' matches it returns Nothing, and the reads below fail into the Catch
                         ' block.
