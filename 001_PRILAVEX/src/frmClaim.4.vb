@@ -666,9 +666,8 @@ Partial Public Class frmClaim
             mobjDSClaim.AcceptChanges()
 
         Catch ex As System.Exception
-            ' Errors are shown and not rethrown, so SaveClaim continues with whatever values were
-            ' copied.
-            ShowErrorMsg(ex, False)
+            ' Errors are passed up to the caller, so SaveClaim stops and reports the failure.
+            Throw
         End Try
     End Sub
 
