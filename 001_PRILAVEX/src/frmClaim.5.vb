@@ -70,7 +70,7 @@ Partial Public Class frmClaim
             ShowErrorMsg(excpThrown, False)
         Finally
             objSystemUtilities = Nothing
-            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             If blnClosing = True Then
                 Me.Modified = False
                 Me.Close()
