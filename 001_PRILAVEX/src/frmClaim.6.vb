@@ -75,9 +75,9 @@ Partial Public Class frmClaim
                     .Item("StopContactPersonPhone") = mobjDRClaim.Item("ShipperContactPersonPhone")
                     .Item("StopContactPersonFax") = mobjDRClaim.Item("ShipperContactPersonFax")
                     'Do we want to default to the default contacts shipping times?  Don't think we need to carry these over...would be a bit confusing to see a 7:00A-5:00P default...
-                    .Item("StopContactShippingTimeBeginTime") = mobjDRClaim.Item("ShipperContactPersonFax")
-                    .Item("StopContactShippingTimeEndTime") = mobjDRClaim.Item("ShipperContactPersonFax")
-                    .Item("StopContactShippingSpecialInstructions") = mobjDRClaim.Item("ShipperContactPersonFax")
+                    .Item("StopContactShippingTimeBeginTime") = DBNull.Value
+                    .Item("StopContactShippingTimeEndTime") = DBNull.Value
+                    .Item("StopContactShippingSpecialInstructions") = DBNull.Value
                 End With
 
                 'Copy everything into this temporary datarow
@@ -131,7 +131,7 @@ Partial Public Class frmClaim
                     .Item("StopState") = mobjDRClaim.Item("ConsigneeState")
                     .Item("StopZip") = mobjDRClaim.Item("ConsigneeZip")
                     .Item("StopCountry") = mobjDRClaim.Item("ConsigneeCountry")
-                    .Item("PickupOrDropoff") = "P"
+                    .Item("PickupOrDropoff") = "D"
 
                     .Item("StopContactID") = mobjDRClaim.Item("ConsigneeContactID")
                     .Item("StopContactCode") = mobjDRClaim.Item("ConsigneeContactCode")
