@@ -61,13 +61,13 @@ Public Class frmClaimLineItem
             ' UpdateUI is skipped.
             Throw excError
         Finally
-            'do not update the screen if there was an error
-            If Not blnErr Then Me.UpdateUI()
-
             '=====================================================================
             'Set populating to false - we are done.
             '=====================================================================
             Me.Populating = False
+
+            'do not update the screen if there was an error
+            If Not blnErr Then Me.UpdateUI()
         End Try
 
     End Sub
