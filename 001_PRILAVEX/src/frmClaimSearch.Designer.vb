@@ -562,7 +562,7 @@ Partial Class frmClaimSearch
         Me.txtConsigneeCode.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtConsigneeCode.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtConsigneeCode.Location = New System.Drawing.Point(88, 30)
-        Me.txtConsigneeCode.MaxLength = 2
+        Me.txtConsigneeCode.MaxLength = 0
         Me.txtConsigneeCode.Name = "txtConsigneeCode"
         Me.txtConsigneeCode.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtConsigneeCode.Size = New System.Drawing.Size(88, 19)
