@@ -547,6 +547,7 @@ Public Class frmClaimSearch
             ' This is reset before BeginInvoke because the callback may finish first. A flag left
             ' True from the last search would end the wait loop at once.
             mbSearchComplete = False
+            mobjDSSearch = Nothing
             delAsyncGetFilteredClaims = New clsAsyncBOCalls.GetFilteredClaimsDelegate(AddressOf (New clsAsyncBOCalls).GetFilteredClaims)
             objCallBackResults = New AsyncCallback(AddressOf Me.SearchComplete)
             delAsyncGetFilteredClaims.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngRowCount, objCallBackResults, Nothing)
@@ -570,7 +571,7 @@ Public Class frmClaimSearch
 
             ' On cancel the server call keeps running, but its result is ignored and the previous
             ' results list stays.
-            If mbSearchComplete = False Then Exit Sub
+            If mbSearchComplete = False OrElse mobjDSSearch Is Nothing Then Exit Sub
 
             tblResults = mobjDSSearch.Tables(0)
 
@@ -641,6 +642,7 @@ Public Class frmClaimSearch
             mcolMoreFilters.Remove(1)
         Next
 
+        Modified = True
         PopulateFilterList()
 
     End Sub
