@@ -84,10 +84,10 @@ Public Class frmClaimWorkflow
             L_booNoRefresh = True
             Throw ex
         Finally
+            Populating = False
             If Not L_booNoRefresh Then
                 UpdateUI()
             End If
-            Populating = False
         End Try
 
     End Sub
