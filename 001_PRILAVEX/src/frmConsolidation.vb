@@ -101,7 +101,7 @@ Partial Public Class frmConsolidation
                 For Each drow In dtbl.Rows
                     .Items.Add(New ComboItem(CStr(drow("LoadTypeDescription")), CInt(drow("LoadTypeID"))))
                 Next
-                If .Items.Count = 0 Then
+                If dtbl.Rows.Count = 0 Then
                     Throw New Exception("There are no load types in the Load Types table.  Please contact a system administrator.")
                 End If
             End With
@@ -155,10 +155,10 @@ Partial Public Class frmConsolidation
             For Each litem In tflvwQuotes.SelectedItems
                 i = i + 1
                 intQuoteID = CInt(litem.Tag)
-                ' The first selected quote is added with load ID 0, meaning a new load, and its
-                ' returned ID is used for every later quote in the selection. All selected quotes
-                ' therefore end up on one load.
-                If i = 1 Then
+                ' The first selected quote that loads is added with load ID 0, meaning a new load,
+                ' and its returned ID is used for every later quote in the selection. All selected
+                ' quotes therefore end up on one load.
+                If intLoadID = 0 Then
                     frmTemp = New frmQuote()
                     frmTemp.MdiParent = pfrmMDIMain
                     frmTemp.SetQuoteID(intQuoteID, False)
@@ -166,6 +166,7 @@ Partial Public Class frmConsolidation
                     ' Comparing the IDs decides whether to use the form or discard it.
                     If frmTemp.QuoteID = intQuoteID Then
                         intLoadID = frmTemp.AddQuoteToLoad(0)
+                        frmTemp.Dispose()
                     Else
                         frmTemp.Dispose()
                     End If
@@ -175,6 +176,7 @@ Partial Public Class frmConsolidation
                     frmTemp.SetQuoteID(intQuoteID, False)
                     If frmTemp.QuoteID = intQuoteID Then
                         frmTemp.AddQuoteToLoad(intLoadID)
+                        frmTemp.Dispose()
                     Else
                         frmTemp.Dispose()
                     End If
