@@ -254,8 +254,8 @@ Partial Friend Class frmContact
                 .SetDataTable(mobjDSContact.Tables("ContactNotifications"), "ContactNotificationScreenID")
             End With
 
-            ' Bill-as details are optional. Without a row, the invoice controls keep whatever they
-            ' showed before.
+            ' Bill-as details are optional. Without a row, the invoice controls are reset so values
+            ' from a previously loaded contact do not remain.
             If mobjDSContact.Tables("ContactBillAsDetails").Rows.Count > 0 Then
                 With mobjDSContact.Tables("ContactBillAsDetails").Rows(0)
                     ' A zero or null report ID selects the first entry. A nonzero ID that matches
@@ -292,6 +292,12 @@ Partial Friend Class frmContact
                     txtInvoiceRemitTo.Text = basMain.Nz(.Item("InvoiceRemitTo"))
                     txtFinanceCharge.Text = basMain.Nz(.Item("FinanceChargeText"))
                 End With
+            Else
+                If cboInvoiceReport.Items.Count > 0 Then cboInvoiceReport.SelectedIndex = 0
+                If cboLoadInvoiceReport.Items.Count > 0 Then cboLoadInvoiceReport.SelectedIndex = 0
+                txtInvoiceHeaderText.Text = ""
+                txtInvoiceRemitTo.Text = ""
+                txtFinanceCharge.Text = ""
             End If
 
             ' Logo errors are handled here so that a bad image does not stop the rest of the
@@ -315,7 +321,9 @@ Partial Friend Class frmContact
                             'Create memory stream to put image in
                             memStream = New System.IO.MemoryStream(mbytContactLogo, 0, lngStreamLength)
                             'Show image on form
-                            picContactLogo.Image = System.Drawing.Image.FromStream(memStream)
+                            Using imgLogo As System.Drawing.Image = System.Drawing.Image.FromStream(memStream)
+                                picContactLogo.Image = New System.Drawing.Bitmap(imgLogo)
+                            End Using
                             memStream.Close()
                         End If
                     End With
@@ -427,7 +435,7 @@ Partial Friend Class frmContact
             If mobjDRContact Is Nothing Then
                 ParentContactID = 0
             Else
-                ParentContactID = mobjDRContact.Item("ParentContactID")
+                ParentContactID = basMain.Nz(mobjDRContact.Item("ParentContactID"), 0)
             End If
         End Get
         Set(Value As Integer)
