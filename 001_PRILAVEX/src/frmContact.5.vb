@@ -215,7 +215,7 @@ Partial Friend Class frmContact
                     .Item("DefaultMethodOfPayment") = CType(cboMethodOfPayment.SelectedItem, basStringUtils.ComboItem).Value
                 End If
 
-                For Each lvwItem In tflvwServices.Items
+                For Each lvwItem In tflvwItems.Items
                     If lvwItem.Checked Then
                         .Item("ContactItemID") = CInt(lvwItem.Tag)
                     End If
