@@ -43,7 +43,7 @@ Partial Friend Class frmContact
 				For Each dr In dt.Rows
 					.Items.Add(New ComboItem(dr("LoadTypeDescription"), dr("LoadTypeID")))
 				Next dr
-				If .Items.Count = 0 Then
+				If dt.Rows.Count = 0 Then
 					Throw New Exception( _
 									"There are no load types in the Load Types table.  Please contact a system administrator.")
 				End If
