@@ -402,7 +402,7 @@ Partial Friend Class frmContact
             strmReader = New System.IO.FileStream(opDlg.FileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Read)
             ' The whole file is read into memory and kept in mbytContactLogo. The picture box is
             ' loaded from those same bytes.
-            Dim bytResult(CInt(strmReader.Length)) As Byte
+            Dim bytResult(CInt(strmReader.Length) - 1) As Byte
             strmReader.Read(bytResult, 0, CInt(strmReader.Length))
             mbytContactLogo = bytResult
 
