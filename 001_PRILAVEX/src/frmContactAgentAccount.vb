@@ -189,6 +189,10 @@ Public Class frmContactAgentAccount
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            If Not objfrmContactAgentPRONumber Is Nothing Then
+                objfrmContactAgentPRONumber.Dispose()
+            End If
         End Try
     End Sub
 End Class
