@@ -107,7 +107,7 @@ Public Class frmContactAgents
             Else
                 intContactAgentID = tflvwContactAgents.GetItem(CStr(tflvwContactAgents.SelectedItems(0).Tag))("ContactAgentID")
             End If
-            Dim frm = New frmContactAgent
+            Using frm As New frmContactAgent
             frm.SetContactID(mintContactID)
             frm.ContactAgentID = intContactAgentID
 
@@ -115,6 +115,7 @@ Public Class frmContactAgents
             If frm.ShowDialog(basMain.pfrmMDIMain) = DialogResult.OK Then
                 Me.ContactID = mintContactID
             End If
+            End Using
 
         Catch exp As Exception
 
