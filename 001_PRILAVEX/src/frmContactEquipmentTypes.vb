@@ -103,21 +103,21 @@ Public Class frmContactEquipmentTypes
         Try
             objDT = mobjDSContact.Tables("ContactEquipmentTypes")
 
-            ' Every existing row is marked deleted and one new row is added per checked item. With
-            ' nothing checked, the table ends with only deleted rows.
-            For Each objDR In objDT.Rows
+            ' Every existing row is marked deleted and one new row is added per list item, with
+            ' IsAvailable taken from the item's check state.
+            For Each objDR In objDT.Select()
                 objDR.Delete()
             Next
 
             For Each objLVItem In tflvwEquipmentTypes.Items
 
-                If objLVItem.Checked Then
-                    objDR = objDT.NewRow()
+                objDR = objDT.NewRow()
 
-                    ' Only EquipmentTypeID is filled in, and other columns keep their defaults.
-                    objDR("EquipmentTypeID") = objLVItem.Tag
-                    objDT.Rows.Add(objDR)
-                End If
+                ' EquipmentTypeID, description and availability are filled in, and other columns keep their defaults.
+                objDR("EquipmentTypeID") = objLVItem.Tag
+                objDR("EquipmentTypeDescription") = objLVItem.Text
+                objDR("IsAvailable") = objLVItem.Checked
+                objDT.Rows.Add(objDR)
             Next
 
             Modified = False
