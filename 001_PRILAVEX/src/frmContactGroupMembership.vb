@@ -237,6 +237,7 @@ Public Class frmContactGroupMembership
 #Region " OnActivated "
 
 	Protected Overrides Sub OnActivated(ByVal e As System.EventArgs)
+		MyBase.OnActivated(e)
 		Activate()
 
 		If Not mbActivated Then
