@@ -92,8 +92,9 @@ Public Class frmContactPerson
     End Sub
 
     Private Sub tfcouCountry_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tfcouCountry.SelectedIndexChanged
-        ' Keeps the phone and fax fields on the selected country.
+        ' Keeps the phone, fax and mobile fields on the selected country.
         tfphoFax.Country = tfcouCountry.Value
+        tfphoMobile.Country = tfcouCountry.Value
         tfphoPhone.Country = tfcouCountry.Value
     End Sub
 End Class
