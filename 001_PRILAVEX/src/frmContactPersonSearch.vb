@@ -173,7 +173,7 @@ Partial Public Class frmContactPersonSearch
 
             Dim iDistributionListID As Integer
             If cboDistributionList.Enabled = True Then
-                iDistributionListID = CType(IIf(chkIsAgent.Checked, DirectCast(cboDistributionList.SelectedItem, basStringUtils.ComboItem).ID, 0), Integer)
+                iDistributionListID = DirectCast(cboDistributionList.SelectedItem, basStringUtils.ComboItem).ID
             Else
                 iDistributionListID = 0
             End If
