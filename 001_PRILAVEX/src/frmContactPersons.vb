@@ -253,9 +253,9 @@ Public Class frmContactPersons
                     mobjDSContact.Tables("Contacts").Rows(0).Item("ContactPersonID") = 0
                     mobjDSContact.Tables("Contacts").Rows(0).Item("ContactPersonName") = ""
                     mobjDSContact.Tables("Contacts").Rows(0).Item("ContactPersonEmail") = ""
-
-                    DisplayContactPersons()
                 End If
+
+                DisplayContactPersons()
             Else
                 ' Save changes
                 Dim objContact As IContacts
