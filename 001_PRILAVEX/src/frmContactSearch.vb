@@ -15,7 +15,7 @@ Friend Class frmContactSearch
     ''' Sub-item index read as the connector value for each recipient handed back in
     ''' lnkReturnSelectedRecipients.
     ''' </summary>
-    Private SUBITEM_TFCONNECTOR As Integer = 6
+    Private SUBITEM_TFCONNECTOR As Integer = 8
     Private mmnuEditContact As System.Windows.Forms.MenuItem
 #Region " Windows Form Designer generated code "
 
@@ -350,7 +350,9 @@ Friend Class frmContactSearch
             End If
 
         Catch ex As Exception
-
+            If tflvwContacts.SelectedItems.Count > 0 Then
+                ShowErrorMsg(ex, False)
+            End If
         Finally
             pfrmContact = Nothing
         End Try
@@ -363,7 +365,7 @@ Friend Class frmContactSearch
 			Me.AcceptButton = IIf(Me.Modified, Me.lnkFind, Nothing)
 			' Cancel is shown only when the form is not an MDI child.
 			Me.lnkCancel.Visible = (Me.MdiParent Is Nothing)
-			Me.lnkAddNewContact.Visible = CanAddContact
+			Me.lnkAddNewContact.Visible = CanAddContact AndAlso Not (Me.ReturnForm IsNot Nothing AndAlso Me.ReturnForm.Name = "frmMessageTo")
 			' Equipment types are loaded for the user's subscriber, so this filter also requires
 			' subscriber scope.
 			Me.cboEquipmentType.Enabled = Me.chkIsAgent.Checked And Me.optSearchInSubscriber.Checked
