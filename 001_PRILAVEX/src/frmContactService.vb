@@ -165,6 +165,8 @@ Public Class frmContactService
 
                 End If
 
+                mstrAgentContactCode = txtAgentContactCode.Text
+
                 If bContactFound Then
 
                     ' objContacts is set here because bContactFound is only True when the
@@ -304,6 +306,7 @@ Public Class frmContactService
                 .Item("ServiceGuideDescription") = CType(cboServiceGuide.SelectedItem, basStringUtils.ComboItem).Value
 
                 'Agent contacts services
+                .Item("MapToContactID") = mintAgentContactID
                 If Me.cboAgentContactService.SelectedItem Is Nothing Then
                     ' The combo is empty when no carrier is mapped, which saves 0.
                     .Item("MapToContactServiceID") = 0
