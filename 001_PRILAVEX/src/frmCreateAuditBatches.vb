@@ -11,6 +11,7 @@ Public Class frmCreateAuditBatches
 
     Private mbCanCreate As Boolean
     Private mintBillToContactID As Integer
+    Private mintResultsBillToContactID As Integer
     Private mstrContactType As String
     Private mbBillToCodeModified As Boolean
     Private mmnuOpenAudit As MenuItem
@@ -401,6 +402,7 @@ Public Class frmCreateAuditBatches
             ' A new search is the only place that re-enables Create Batches after batches were
             ' created.
             mbCanCreate = True
+            mintResultsBillToContactID = mintBillToContactID
             ' lnkCreateBatches reads each item's Tag as an audit ID, so the key column given here
             ' must stay AuditID.
             Me.tflvwResults.SetDataTable(dstAudits.Tables(0), New String() {"AuditID"})
@@ -452,7 +454,7 @@ Public Class frmCreateAuditBatches
             ' it fails, Finally disables Create Batches until the next search, so the same audits
             ' cannot be submitted again.
             blnBatchGroupEntered = True
-            lngAuditBatchGroupID = objAudits.CreateAuditBatchGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintBillToContactID, lngAuditIDs, basMain.pobjUser.UserName)
+            lngAuditBatchGroupID = objAudits.CreateAuditBatchGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintResultsBillToContactID, lngAuditIDs, basMain.pobjUser.UserName)
 
             ' A group ID of 0 means the group was not created.
             If lngAuditBatchGroupID = 0 Then
