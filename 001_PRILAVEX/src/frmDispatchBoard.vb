@@ -520,6 +520,7 @@ Public Class frmDispatchBoard
             Next
 
         Catch excep As Exception
+            If objTFForm IsNot Nothing AndAlso Not objTFForm.IsDisposed AndAlso Not objTFForm.Visible Then objTFForm.Dispose()
             ShowErrorMsg(excep, False)
         Finally
             objListViewItem = Nothing
@@ -785,7 +786,7 @@ Public Class frmDispatchBoard
 
     End Sub
 
-    Private Sub tflvw_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles tflvwDispatched.ItemActivate, tflvwWaitingOnRateConf.ItemActivate, tflvwConfirmPayment.ItemActivate, tflvwReadyForDispatch.ItemActivate, tflvwAssigned.ItemActivate
+    Private Sub tflvw_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles tflvwDispatched.ItemActivate, tflvwWaitingOnRateConf.ItemActivate, tflvwConfirmPayment.ItemActivate, tflvwReadyForDispatch.ItemActivate, tflvwAssigned.ItemActivate, tflvwNeedsReview.ItemActivate, tflvwOnHold.ItemActivate
         ' Passing this tab's Open Load item keeps the caption test in OpenLoad from taking the
         ' bids path.
         Call OpenLoad(mmnuOpenLoad(tabTracking.SelectedIndex), New EventArgs)
@@ -996,8 +997,8 @@ Public Class frmDispatchBoard
             Dim intLoads As Integer
             ' Locations and load IDs are parallel arrays. The same index pairs a row's destination
             ' with its load ID, in list order.
-            ReDim strLocations(mtflvwActiveListView.Items.Count)
-            ReDim strLoadIDs(mtflvwActiveListView.Items.Count)
+            ReDim strLocations(mtflvwActiveListView.Items.Count - 1)
+            ReDim strLoadIDs(mtflvwActiveListView.Items.Count - 1)
             intLoads = 0
             For Each objListViewItem In mtflvwActiveListView.Items
                 drListItem = mtflvwActiveListView.GetItem(CStr(objListViewItem.Tag))
