@@ -184,6 +184,7 @@ Public Class frmDistributionList
             objRow("RecipientContactID") = intContactID
             objRow("RecipientContactCode") = strContactCode
             objRow("RecipientContactServiceID") = intContactServiceID
+            objRow("RecipientContactServiceDescription") = strServiceDescription
             objRow("RecipientName") = strName
             objRow("RecipientEmail") = strEmail
             objRow("RecipientFax") = strFax
@@ -395,6 +396,7 @@ Public Class frmDistributionList
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         Finally
+            If Not frmRecipient Is Nothing Then frmRecipient.Dispose()
             objRow = Nothing
         End Try
     End Sub
@@ -426,6 +428,7 @@ Public Class frmDistributionList
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         Finally
+            If Not frmSearch Is Nothing Then frmSearch.Dispose()
         End Try
     End Sub
 
