@@ -124,7 +124,7 @@ Public Class frmDriverSearch
         Dim frmDriver As frmDriver
 
         Try
-            ' With no selected row, Item(0) throws and the catch leaves the method without opening
+            ' With no selected row, Item(0) throws and the catch reports the error without opening
             ' anything.
             intDriverID = tflvwDrivers.SelectedItems.Item(0).Tag
 
@@ -150,6 +150,7 @@ Public Class frmDriverSearch
                 DialogResult = System.Windows.Forms.DialogResult.OK
             End If
         Catch ex As Exception
+            ShowErrorMsg(ex, False)
 
         Finally
             frmDriver = Nothing
