@@ -95,13 +95,14 @@ Public Class frmEmployee
 					chkIsDriver.Checked = basMain.Nz(drowEmployee("DriverID"), 0) <> 0
 					' An employee without a driver record cannot be ticked here. The role is
 					' created through the Edit Driver Details link instead.
-					If chkIsDriver.Checked = False Then chkIsDriver.Enabled = False
+					chkIsDriver.Enabled = chkIsDriver.Checked
 
 					chkIsSalesRep.Checked = basMain.Nz(drowEmployee("SalesRepID"), 0) <> 0
-					If chkIsSalesRep.Checked = False Then chkIsSalesRep.Enabled = False
+					chkIsSalesRep.Enabled = chkIsSalesRep.Checked
 
 				Else
 					'WE are adding a new record.
+					mintEmployeeID = 0
 					drowEmployee = dtabEmployee.NewRow
 					dtabEmployee.Rows.Add(drowEmployee)
 				End If
