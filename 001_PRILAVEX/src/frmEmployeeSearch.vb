@@ -96,8 +96,8 @@ Public Class frmEmployeeSearch
 
         Try
 
-            ' With nothing selected this index throws, and the empty Catch turns the call into a
-            ' no-op.
+            ' With nothing selected this index throws, and the Catch reports the error to the
+            ' user.
             lngEmployeeID = CType(tflvwEmployees.SelectedItems(0).Tag, Integer)
 
             If Me.ReturnForm Is Nothing Then
@@ -125,7 +125,7 @@ Public Class frmEmployeeSearch
             End If
 
         Catch ex As Exception
-
+            ShowErrorMsg(ex, False)
         Finally
 
             frm = Nothing
