@@ -93,6 +93,9 @@ Partial Public Class frmEquipment
                 If Value = 0 Then
                     ' Clear controls because we're adding a new record.
                     ClearFields(Me)
+                    mintEquipmentID = 0
+                    mintDefaultDriverID = 0
+                    mintLinkedEquipmentID = 0
                     mstrSystemOfMeasurement = basMain.pobjUser.DefaultSystemOfMeasurement
                     txtLocationCountry.Text = basMain.pobjUser.DefaultCountry
                     GetEquipmentAttributes(False)
@@ -832,13 +835,13 @@ Partial Public Class frmEquipment
 
             ' Event links save against the stored ID and then reload the record, which would
             ' discard unsaved edits. They stay off while the record is new or modified.
-            lnkChangeLocation.Enabled = Not AddNew And Not Modified
-            lnkDrop.Enabled = Not AddNew And Not Modified
-            lnkOutOfService.Enabled = Not AddNew And Not Modified
-            lnkAvailable.Enabled = Not AddNew And Not Modified
+            lnkChangeLocation.Enabled = mintEquipmentID <> 0 And Not Modified
+            lnkDrop.Enabled = mintEquipmentID <> 0 And Not Modified
+            lnkOutOfService.Enabled = mintEquipmentID <> 0 And Not Modified
+            lnkAvailable.Enabled = mintEquipmentID <> 0 And Not Modified
 
             ' Event history needs a saved record, but it can be viewed while edits are pending.
-            lnkEvents.Enabled = Not AddNew
+            lnkEvents.Enabled = mintEquipmentID <> 0
 
             MyBase.UpdateUI()
         Catch ex As Exception
@@ -998,11 +1001,16 @@ Partial Public Class frmEquipment
 #Region " Default Driver "
     Private Sub lnkDefaultDriver_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDefaultDriver.LinkClicked
         Dim fDriverSearch As frmDriverSearch
+        Dim intPreviousDriverID As Integer
 
         Try
+            intPreviousDriverID = mintDefaultDriverID
             fDriverSearch = New frmDriverSearch()
             fDriverSearch.ReturnForm = Me
             fDriverSearch.ShowDialog(Me)
+            If mintDefaultDriverID <> intPreviousDriverID Then
+                Me.Modify()
+            End If
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         Finally
@@ -1041,6 +1049,8 @@ Partial Public Class frmEquipment
         ' Zero still goes through the remote lookup, which leaves the name blank unless exactly
         ' one row comes back.
         DriverID = 0
+        Me.Modify()
+        Me.UpdateUI()
     End Sub
 
     Protected Overrides Sub OnActivated(ByVal e As System.EventArgs)
@@ -1088,6 +1098,8 @@ Partial Public Class frmEquipment
 
     Private Sub lnkClearLinkedEquipment_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkClearLinkedEquipment.LinkClicked
         LinkedEquipmentID = 0
+        Me.Modify()
+        Me.UpdateUI()
     End Sub
 #End Region
 
