@@ -475,6 +475,7 @@ Partial Public Class frmEquipmentTypes
             Else
 
                 ClearFields(Me)
+                mintEquipmentTypeID = 0
 
             End If
 
