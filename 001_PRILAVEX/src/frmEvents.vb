@@ -630,6 +630,7 @@ Public Class frmEvents
                 ' column by that name.
                 .DisplayNote(Nz(dr("EventDescription")))
                 .ShowDialog(pfrmMDIMain)
+                .Dispose()
 
             End With
 
