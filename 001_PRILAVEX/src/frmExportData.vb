@@ -174,7 +174,9 @@ Public Class frmExportData
                 Else
                     ' Only the base name of the temp file is reused, so "tmp1A2B.tmp" gives the
                     ' folder plus "tmp1A2B", and the extension is added below.
-                    strWorking = strFolder & IO.Path.GetFileNameWithoutExtension(IO.Path.GetTempFileName)
+                    strWorking = IO.Path.GetTempFileName
+                    IO.File.Delete(strWorking)
+                    strWorking = strFolder & IO.Path.GetFileNameWithoutExtension(strWorking)
                 End If
 
                 If (Me.optFileTypeTXT.Checked) Then
@@ -243,12 +245,12 @@ Public Class frmExportData
                                 ' is the first row. For example, headers A,B with one row 1,2 in
                                 ' CSV give "A","B" CrLf "1","2".
                                 If (strContent = "") Then
-                                    strContent = strQuote & objRow(intLooper).ToString & strQuote
+                                    strContent = strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
                                 Else
-                                    strContent = strContent & strNewRow & strQuote & objRow(intLooper).ToString & strQuote
+                                    strContent = strContent & strNewRow & strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
                                 End If
                             Else
-                                strContent = strContent & strSeparator & strQuote & objRow(intLooper).ToString & strQuote
+                                strContent = strContent & strSeparator & strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
                             End If
                         Next intLooper
                     Next objRow
@@ -336,6 +338,12 @@ Public Class frmExportData
 
             'Dispose of variables
             objRow = Nothing
+            If (Not objFileStream Is Nothing) Then
+                Try
+                    objFileStream.Close()
+                Catch
+                End Try
+            End If
             objFileStream = Nothing
             ' Forms shown with ShowDialog are not disposed on close, so the ones created here are
             ' disposed here.
