@@ -366,6 +366,7 @@ Public Class frmGLCodes
             Else
 
                 ClearFields(Me.panGLCode)
+                mintGLCodeID = 0
 
             End If
 
