@@ -27,7 +27,7 @@ Public Class frmImages
 	Private mintImageResourceTypeID As Integer
 	Private mintImageSourceTypeID As Integer
 	Private mintImageID As Integer
-	Private mlngMaxFileSize As Long
+	Private mlngMaxFileSize As Long = MAXFILESIZE
 
 #End Region
 
@@ -104,6 +104,10 @@ Public Class frmImages
 		MyBase.ClearFields(objContainer)
 
 		Me.mbytImage = New Byte(0) {}
+		Me.mstrImageResourceLocation = ""
+		Me.mlngImageFileSize = 0
+		Me.mintImageResourceTypeID = 0
+		Me.mintImageSourceTypeID = 0
 
 	End Sub
 
@@ -371,6 +375,7 @@ Public Class frmImages
 				fs = New IO.FileStream(strTempFile, IO.FileMode.Create)
 				fs.Write(dimBytes, 0, dimBytes.Length)
 				fs.Close()
+				If strTempFile <> objFileInfo.FullName Then System.IO.File.Delete(objFileInfo.FullName)
 
 			ElseIf Me.mintImageResourceTypeID = 2 Then
 
@@ -438,6 +443,11 @@ Public Class frmImages
 
 				If intImageTypeID = 0 Then
 					Throw New Exception("Please select an image type.")
+
+				End If
+
+				If Me.mintImageID = 0 And Me.mstrImageResourceLocation = "" Then
+					Throw New Exception("Please upload a file.")
 
 				End If
 
