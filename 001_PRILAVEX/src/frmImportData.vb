@@ -168,6 +168,8 @@ Public Class frmImportData
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            objFileExplorer.Dispose()
         End Try
     End Sub
 
