@@ -203,6 +203,7 @@ Public Class frmInvoice
             basErrorHandler.ShowErrorMsg(ex, False)
         Finally
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            If Not frmPrint Is Nothing Then frmPrint.Dispose()
             UpdateUI()
         End Try
 
