@@ -191,8 +191,10 @@ Partial Public Class frmInvoiceExport
                 ' The session is closed only if a ticket was obtained. EndSession must come before
                 ' CloseConnection. Errors are swallowed so they do not replace the exception
                 ' already propagating.
-                If Not objRP Is Nothing AndAlso strSessionTicket <> "" Then
-                    objRP.EndSession(strSessionTicket)
+                If Not objRP Is Nothing Then
+                    If strSessionTicket <> "" Then
+                        objRP.EndSession(strSessionTicket)
+                    End If
                     objRP.CloseConnection()
                 End If
             Catch ex As Exception
@@ -373,14 +375,16 @@ Partial Public Class frmInvoiceExport
             Try
                 ' The session is ended only if a ticket exists, and EndSession comes before
                 ' CloseConnection. Errors are ignored so they do not hide the original exception.
-                If Not objRP Is Nothing AndAlso strSessionTicket <> "" Then
-                    objRP.EndSession(strSessionTicket)
+                If Not objRP Is Nothing Then
+                    If strSessionTicket <> "" Then
+                        objRP.EndSession(strSessionTicket)
+                    End If
                     objRP.CloseConnection()
                 End If
             Catch ex As Exception
             End Try
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Me.Text = strOrigTitle
         End Try
-        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-        Me.Text = strOrigTitle
     End Sub
 End Class
