@@ -160,7 +160,7 @@ Partial Public Class frmInvoiceExport
                     strOutputLine &= strQuotes & drExportInsert("ContactName") & strQuotes & strSeparatorChar
                     ' CR+LF pairs become spaces so a multi-line street stays on a single record
                     ' line.
-                    strOutputLine += strQuotes & Replace(drExportInsert("ContactStreet"), ControlChars.CrLf, " ") & strQuotes & strSeparatorChar
+                    strOutputLine += strQuotes & Replace(drExportInsert("ContactStreet").ToString(), ControlChars.CrLf, " ") & strQuotes & strSeparatorChar
                     ' ADDR2 is left empty, so city, state, zip and country land in ADDR3 through
                     ' ADDR6. The phone, WATTS and fax values follow as PHONE1, PHONE2 and FAXNUM.
                     strOutputLine += strQuotes & strQuotes & strSeparatorChar
@@ -349,6 +349,9 @@ Partial Public Class frmInvoiceExport
         Catch ex As Exception
             Throw ex
         Finally
+            If objOutputStreamWriter IsNot Nothing Then
+                objOutputStreamWriter.Close()
+            End If
             objOutputStreamWriter = Nothing
             ' The dataset is disposed whether or not writing succeeded.
             If dsExportInsert IsNot Nothing Then
