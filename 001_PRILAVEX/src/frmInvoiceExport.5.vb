@@ -118,7 +118,7 @@ Partial Public Class frmInvoiceExport
                     'Name
                     strCSV = strCSV & strStringQualifier & dr("ContactName") & strStringQualifier & strDelimiter
                     'Company Name
-                    strCSV = strCSV & strStringQualifier & Replace(dr("ContactStreet"), vbCrLf, " ") & strStringQualifier & strDelimiter
+                    strCSV = strCSV & strStringQualifier & Replace(Nz(dr("ContactStreet")), vbCrLf, " ") & strStringQualifier & strDelimiter
                     'BADDR2
                     strCSV = strCSV & strStringQualifier & strStringQualifier & strDelimiter
                     'BADDR3
@@ -271,7 +271,7 @@ Partial Public Class frmInvoiceExport
                     'Write Are you Taxable
                     strCSV = strCSV & strStringQualifier & "N" & strStringQualifier & strDelimiter
 
-                    strCSV = strCSV & strStringQualifier & drInvoice("MemoText") & strStringQualifier
+                    strCSV = strCSV & strStringQualifier & Replace(Replace(Replace(Replace(Nz(drInvoice("MemoText")), strStringQualifier, strStringQualifier & strStringQualifier), vbCrLf, " "), vbCr, " "), vbLf, " ") & strStringQualifier
 
                     oCurrentFile.WriteLine(strCSV)
 
@@ -283,13 +283,14 @@ Partial Public Class frmInvoiceExport
                 oCurrentFile.WriteLine(strCSV)
             Next
 
-            ' Flush and Close are reached only when every row was written.
+            ' Flush is reached only when every row was written; the Finally block always closes the file.
             oCurrentFile.Flush()
             oCurrentFile.Close()
         Catch ex As Exception
             Throw ex
         Finally
 
+            If Not oCurrentFile Is Nothing Then oCurrentFile.Close()
             oCurrentFile = Nothing
 
             ' The DataSet is disposed whether or not the export succeeded.
