@@ -129,7 +129,7 @@ Partial Public Class frmInvoiceExport
                     strRecord = strRecord & strQuote & drIC.Item("CreditAccount") & strQuote & strDelimiter
                     ' Quantity is fixed at 1, so Unit Price and Amount below carry the same value.
                     strRecord = strRecord & strQuote & "1" & strQuote & strDelimiter
-                    strRecord = strRecord & strQuote & drA.Item("MemoText") & strQuote & strDelimiter
+                    strRecord = strRecord & strQuote & Replace(Nz(drA.Item("MemoText")), strQuote, strQuote & strQuote) & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("DebitAccount") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drA.Item("Amount") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drA.Item("Amount") & strQuote & strDelimiter
@@ -196,8 +196,8 @@ Partial Public Class frmInvoiceExport
                     strRecord = strRecord & strQuote & "FALSE" & strQuote & strDelimiter
 
                     ' Line breaks in the street are turned into spaces so a multi-line address
-                    ' stays in one CSV record. CStr needs a non-null street.
-                    strRecord = strRecord & strQuote & Replace(CStr(drIC.Item("ContactStreet")), vbCrLf, " ") & strQuote & strDelimiter
+                    ' stays in one CSV record. A null street is written as empty.
+                    strRecord = strRecord & strQuote & Replace(CStr(Nz(drIC.Item("ContactStreet"))), vbCrLf, " ") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactCity") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactState") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactZip") & strQuote & strDelimiter
@@ -242,6 +242,7 @@ Partial Public Class frmInvoiceExport
 
         Finally
 
+            If Not objOutputFileTransactions Is Nothing Then objOutputFileTransactions.Close()
             objOutputFileTransactions = Nothing
 
             ' The check guards the case where the service call throws before the dataset is
@@ -407,6 +408,7 @@ Partial Public Class frmInvoiceExport
 
         Finally
 
+            If Not objOutputFileTransactions Is Nothing Then objOutputFileTransactions.Close()
             objOutputFileTransactions = Nothing
 
             If Not dsInvoiceExport Is Nothing Then dsInvoiceExport.Dispose()
