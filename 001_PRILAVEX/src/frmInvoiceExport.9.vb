@@ -380,6 +380,11 @@ Partial Public Class frmInvoiceExport
                 ' sent as given.
                 objXMLDocument.SelectSingleNode("QBXML/QBXMLMsgsRq/AccountAddRq/AccountAdd/AccountType").InnerText = strAccountType 'AccountType
                 strResponse = SendMessage_QuickbooksXML(objStream, objXMLDocument, strQBTicket, objQBXMLRP)
+                objXMLDocument.LoadXml(strResponse)
+                strStatusCode = CType(objXMLDocument.SelectSingleNode("QBXML/QBXMLMsgsRs/AccountAddRs"), XmlElement).GetAttribute("statusCode")
+                If strStatusCode <> "0" Then
+                    Throw New Exception("Unknown status code returned: " & strStatusCode)
+                End If
             ElseIf strStatusCode <> "0" Then
                 Throw New Exception("Unknown status code returned: " & strStatusCode)
             End If
