@@ -153,7 +153,7 @@ Partial Public Class frmInvoiceExport
 
 			' All per-invoice errors are raised together as one exception once every invoice has
 			' been attempted.
-			If intTotalInvoicesProcessed <> intTotalInvoices Then
+			If arlErrors.Count > 0 Then
 				strText = ""
 				For Each strMsg In arlErrors
 					strText = strText & strMsg & vbNewLine
@@ -161,7 +161,7 @@ Partial Public Class frmInvoiceExport
 				strText = "Errors occured while exporting these bills to QuickBooks. " & intTotalInvoices & " of " & intTotalInvoicesProcessed & " bills were exported successfully.  The following errors occured:" & vbNewLine & strText
 				Throw New Exception(strText)
 			ElseIf mbSupressMessages = False Then
-				MsgBox(intTotalInvoicesProcessed & " bills were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
+				MsgBox(intTotalInvoices & " bills were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
 			End If
 
 			stmOutput.Flush()
@@ -189,8 +189,10 @@ Partial Public Class frmInvoiceExport
 			Try
 				' The session is ended only if BeginSession returned a ticket. Cleanup errors are
 				' swallowed so they never replace the exception already in flight.
-				If dscRequestProcessor IsNot Nothing AndAlso strSessionTicket <> "" Then
-					dscRequestProcessor.EndSession(strSessionTicket)
+				If dscRequestProcessor IsNot Nothing Then
+					If strSessionTicket <> "" Then
+						dscRequestProcessor.EndSession(strSessionTicket)
+					End If
 					dscRequestProcessor.CloseConnection()
 				End If
 			Catch ex As Exception
@@ -325,7 +327,7 @@ Partial Public Class frmInvoiceExport
 				End Try
 			Next drTemp
 
-			If intTotalChecksProcessed <> intTotalChecks Then
+			If arlErrors.Count > 0 Then
 				strText = ""
 				For Each strMsg In arlErrors
 					strText = strText & strMsg & vbNewLine
@@ -333,7 +335,7 @@ Partial Public Class frmInvoiceExport
 				strText = "Errors occured while exporting these bill payments to QuickBooks. " & intTotalChecks & " of " & intTotalChecksProcessed & " bill payments were exported successfully.  The following errors occured:" & vbNewLine & strText
 				Throw New Exception(strText)
 			ElseIf mbSupressMessages = False Then
-				MsgBox(intTotalChecksProcessed & " bill payments were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
+				MsgBox(intTotalChecks & " bill payments were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
 			End If
 
 			stmOutput.Flush()
@@ -357,8 +359,10 @@ Partial Public Class frmInvoiceExport
 			drTemp = Nothing
 
 			Try
-				If dscRequestProcessor IsNot Nothing AndAlso strSessionTicket <> "" Then
-					dscRequestProcessor.EndSession(strSessionTicket)
+				If dscRequestProcessor IsNot Nothing Then
+					If strSessionTicket <> "" Then
+						dscRequestProcessor.EndSession(strSessionTicket)
+					End If
 					dscRequestProcessor.CloseConnection()
 				End If
 			Catch ex As Exception
