@@ -195,16 +195,19 @@ Partial Public Class frmInvoiceFollowUp
             lngBatchID = objInvoice.CreateInvoicePrintBatch(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, _
                 lngInvoiceIDs, pobjUser.UserName)
 
-            pfrmMDIMain.PrintInvoicePrintBatch(lngBatchID, mbPrintConsolidatedInvoice, mbPrintPreview, True, False)
-
-            objInvoice.DeleteInvoicePrintBatch(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, _
-                lngBatchID, pobjUser.UserName)
+            Try
+                pfrmMDIMain.PrintInvoicePrintBatch(lngBatchID, mbPrintConsolidatedInvoice, mbPrintPreview, True, False)
+            Finally
+                objInvoice.DeleteInvoicePrintBatch(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, _
+                    lngBatchID, pobjUser.UserName)
+            End Try
 
         Catch ex As Exception
             ShowErrorMsg(ex)
 
         Finally
             Cursor.Current = Cursors.Default
+            frmPrintInvoice.Dispose()
             UpdateUI()
         End Try
 
@@ -355,6 +358,7 @@ Partial Public Class frmInvoiceFollowUp
         Finally
             objInvoice = Nothing
             itmInvoice = Nothing
+            frmPrintInvoice.Dispose()
             Cursor.Current = Cursors.Default
             UpdateUI()
         End Try
