@@ -258,6 +258,7 @@ Public Class frmInvoicePrintBatch
             ShowErrorMsg(exc, False)
         Finally
             Cursor.Current = Cursors.Default
+            objPrintInvoice.Dispose()
             UpdateUI()
         End Try
 
