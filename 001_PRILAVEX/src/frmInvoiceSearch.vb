@@ -24,6 +24,7 @@ Public Class frmInvoiceSearch
     ''' Search.
     ''' </summary>
     Private mbSearchComplete As Boolean
+    Private mobjSearchToken As Object
 
     Private mbPrintConsolidatedInvoice As Boolean
     Private mbPrintPreview As Boolean
@@ -179,14 +180,18 @@ Public Class frmInvoiceSearch
             )
 
             'our variable is now equal to the retrieved dataset
-            mobjDSSearch = DeleMethod.EndInvoke(ar)
+            Dim objDS As DataSet = DeleMethod.EndInvoke(ar)
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
+            mobjDSSearch = objDS
 
             mbSearchComplete = True
 
 
         Catch ex As Exception
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
             ShowErrorMsg(ex, False)
 
+            mobjDSSearch = Nothing
             mbSearchComplete = True
 
         End Try
@@ -222,6 +227,7 @@ Public Class frmInvoiceSearch
 
             'Get Invoice record
             mbSearchComplete = False
+            mobjSearchToken = New Object
 
             ' A fresh clsAsyncBOCalls instance is used for each search.
             Dim DeleMethod As New clsAsyncBOCalls.GetInvoicesDelegate(AddressOf (New clsAsyncBOCalls).GetInvoices)
@@ -237,7 +243,7 @@ Public Class frmInvoiceSearch
                 chkReturnCosts.Checked, mintBillToContactID, mintBillAsContactID, datInvoiceDateFrom.IntValue, _
                 datInvoiceDateTo.IntValue, txtInvoiceNumber.Text, _
                 0, 0, chkBalanceDueOnly.Checked, intBalanceDue, _
-                tfdecLoadID.Value, txtPRONumber.Text, pobjUser.UserName, AsynchCallback, Nothing)
+                tfdecLoadID.Value, txtPRONumber.Text, pobjUser.UserName, AsynchCallback, mobjSearchToken)
 
             'set its window parent
             With frmProgress
@@ -258,8 +264,8 @@ Public Class frmInvoiceSearch
                 .Close()
             End With
 
-            'make sure it wasn't cancelled
-            If mbSearchComplete = False Then Exit Sub
+            'make sure it wasn't cancelled and did not fail
+            If mbSearchComplete = False OrElse mobjDSSearch Is Nothing Then Exit Sub
 
             DT = mobjDSSearch.Tables(0)
 
@@ -611,6 +617,7 @@ Public Class frmInvoiceSearch
 
             objInvoice = Nothing
             lvwitem = Nothing
+            If frmPrintInvoice IsNot Nothing Then frmPrintInvoice.Dispose()
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
             UpdateUI()
