@@ -18,6 +18,7 @@ Public Class frmInvoiceTransactionDetail
     ''' to that one load invoice.
     ''' </summary>
     Private mintLoadInvoiceID As Integer
+    Private mlstSavedRows As New System.Collections.Generic.List(Of DataRow)
 
     Public Sub New()
 
@@ -127,7 +128,7 @@ Public Class frmInvoiceTransactionDetail
                     ' An exact balance match wins over list order. Example: 150 over balances 100,
                     ' 50, 80 applies 100, then 50 by exact match, leaving 80 at 0. It skips only
                     ' rows with an amount, not rows marked applied.
-                    arrRows = dtbInvoices.Select("Balance = " & decNeedToApply & " AND AmountToApply = 0")
+                    arrRows = dtbInvoices.Select("Balance = " & decNeedToApply.ToString(System.Globalization.CultureInfo.InvariantCulture) & " AND AmountToApply = 0")
                     If arrRows.Length > 0 Then
                         drwFreightBill = arrRows(0)
                     End If
@@ -313,7 +314,7 @@ Public Class frmInvoiceTransactionDetail
             ' Save the amounts for all the load invoices
             For Each drwLoadInvoice In Me.panLoadInvoices.MemberTable.Rows
                 ' Rows left at 0 create no entry.
-                If drwLoadInvoice.Item("AmountToApply") <> 0 Then
+                If drwLoadInvoice.Item("AmountToApply") <> 0 AndAlso Not Me.mlstSavedRows.Contains(drwLoadInvoice) Then
                     ' Option Compare Text makes this case-insensitive. Every other invoice type is
                     ' saved as receivable.
                     If mstrInvoiceType = "Cost" Then
@@ -321,6 +322,7 @@ Public Class frmInvoiceTransactionDetail
                     Else
                         lbo.SaveARTransactionDetail(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, 0, Me.mintTransactionID, drwLoadInvoice.Item("InvoiceID"), drwLoadInvoice.Item("LoadInvoiceID"), Nz(drwLoadInvoice.Item("GLCodeID"), 0), drwLoadInvoice.Item("AmountToApply"), ConvertDateToInteger(Me.mdatPostDate), pobjUser.UserName)
                     End If
+                    Me.mlstSavedRows.Add(drwLoadInvoice)
                 End If
             Next
 
