@@ -112,7 +112,7 @@ Partial Public Class frmLoad
             End If
 
             'If only two stops exist and no orders add this one
-            If mobjLoad.LoadDataSet.Tables("LoadStops").Rows.Count = 2 AndAlso mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Count = 1 And mobjLoad.LoadDataSet.Tables("LoadStopOrders").Rows.Count = 0 Then
+            If dRowOrder.RowState <> DataRowState.Detached AndAlso mobjLoad.LoadDataSet.Tables("LoadStops").Rows.Count = 2 AndAlso mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Count = 1 And mobjLoad.LoadDataSet.Tables("LoadStopOrders").Rows.Count = 0 Then
                 If MsgBox("Would you like to add this order to the two stops on this load?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.Yes Then
                     For Each dRow As DataRow In mobjLoad.LoadDataSet.Tables("LoadStops").Rows 'add load Stop Orders
                         ' Despite its name, this variable holds the stop's screen ID here.
@@ -396,7 +396,7 @@ Partial Public Class frmLoad
                 .Item("InvoiceStatus") = "Open"
                 .Item("PRODateInt") = ConvertDateToInteger(Today)
                 .Item("LoadInvoiceAmount") = 0
-                strParentPRONumber = strParentPRONumber 'hold it for now
+                .Item("PRONumber") = strParentPRONumber
                 ' The dialog type is re-read from the copied row, so it follows the parent bill's
                 ' data.
                 strInvoiceType = Nz(.Item("LoadInvoiceType"))
