@@ -269,6 +269,7 @@ Partial Public Class frmLoad
 
 				'Validate to see if this order is already on this stop
 				For Each drLoadStopOrder In mobjLoad.LoadDataSet.Tables("LoadStopOrders").Rows
+					If drLoadStopOrder.RowState = DataRowState.Deleted Then Continue For
 					' An order may appear only once on a given stop. The match is on both screen
 					' IDs.
 					If drLoadStopOrder("LoadStopScreenID") = intLoadStopScreenID And drLoadStopOrder("LoadOrderScreenID") = intLoadOrderScreenID Then
@@ -395,6 +396,7 @@ Partial Public Class frmLoad
 		Dim drHeader As System.Data.DataRow
 		Dim intDateInt As Integer
 		Dim strTime As String
+		Dim objfrm As frmLoadOrder
 		Try
 			'get data from screen
 			AcceptScreenValues()
@@ -426,14 +428,14 @@ Partial Public Class frmLoad
 			' The stop's begin time is copied to both pickup and dropoff. An empty time leaves
 			' both columns untouched.
 			If timPickupOrDropoffTimeBegin.Value <> "" Then
-				drHeader("PickupRequestedDateTimeBegin") = timPickupOrDropoffTimeBegin.Value
+				drHeader("PickupRequestedDateTimeBeginTime") = timPickupOrDropoffTimeBegin.Value
 			End If
 
 			If timPickupOrDropoffTimeBegin.Value <> "" Then
-				drHeader("DropoffRequestedDateTimeBegin") = timPickupOrDropoffTimeBegin.Value
+				drHeader("DropoffRequestedDateTimeBeginTime") = timPickupOrDropoffTimeBegin.Value
 			End If
 
-			Dim objfrm As New frmLoadOrder
+			objfrm = New frmLoadOrder
 
 			objfrm.ReturnForm = Me
 			objfrm.SetOrderDataRow(drHeader, mobjLoad)
@@ -469,6 +471,7 @@ Partial Public Class frmLoad
 		Catch ex As Exception
 			basErrorHandler.ShowErrorMsg(ex, False)
 		Finally
+			If Not (objfrm Is Nothing) Then objfrm.Dispose()
 			UpdateUI()
 			drHeader = Nothing
 		End Try
