@@ -328,10 +328,10 @@ Partial Public Class frmLoad
 
         Try
             If sender Is lnkGetChargeImages Then
-                If tflvwCharges Is Nothing Then Exit Sub
+                If tflvwCharges.SelectedItems.Count = 0 Then Exit Sub
                 intLoadInvoiceID = Nz(tflvwCharges.GetItem(CStr(tflvwCharges.SelectedItems(0).Tag))("LoadInvoiceID"), 0)
             Else
-                If tflvwCosts Is Nothing Then Exit Sub
+                If tflvwCosts.SelectedItems.Count = 0 Then Exit Sub
                 intLoadInvoiceID = Nz(tflvwCosts.GetItem(CStr(tflvwCosts.SelectedItems(0).Tag))("LoadInvoiceID"), 0)
             End If
             ' Images are attached to the saved LoadInvoiceID, so a bill that has not been saved
