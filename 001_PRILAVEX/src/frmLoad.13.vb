@@ -139,8 +139,8 @@ Partial Public Class frmLoad
             ' On release, the assignment columns are cleared, but the name the server returned is
             ' still stored.
             If intSubscriberLoginID > 0 Then
-                mobjLoad.LoadDataRow("AssignedToSubscriberLoginID") = pobjUser.SubscriberLoginID
-                mobjLoad.LoadDataRow("AssignedToUserName") = pobjUser.UserName
+                mobjLoad.LoadDataRow("AssignedToSubscriberLoginID") = intSubscriberLoginID
+                mobjLoad.LoadDataRow("AssignedToUserName") = If(intSubscriberLoginID = pobjUser.SubscriberLoginID, pobjUser.UserName, "")
                 mobjLoad.LoadDataRow("AssignedToName") = strUserName
             Else
                 mobjLoad.LoadDataRow("AssignedToSubscriberLoginID") = 0
