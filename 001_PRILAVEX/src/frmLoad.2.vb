@@ -382,6 +382,9 @@ Partial Public Class frmLoad : Inherits frmTFBase
             Try
                 If intContactPersonID = 0 Then
                     strAgentContactPersonName = ""
+                    strAgentContactPersonPhone = ""
+                    strAgentContactPersonFax = ""
+                    strAgentContactPersonEmail = ""
                 Else
                     dt = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContactPerson(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intContactPersonID).Tables(0)
                     If dt.Rows.Count = 0 Then
