@@ -150,7 +150,7 @@ Partial Public Class frmLoad
             RefreshScreenFromLoadObject(True, True)
 
             '---Save the Load.
-            SaveLoad(True)
+            If Not SaveLoad(True) Then bShowRouterLoad = False
 
             objNewLoadWizard = Nothing
 
@@ -299,6 +299,9 @@ Partial Public Class frmLoad
 
                             If Result = MsgBoxResult.Yes Then
                                 '--Show the POD form.
+                                If Not objPODForm Is Nothing Then
+                                    objPODForm.Dispose()
+                                End If
                                 objPODForm = New frmLoadPODs
                                 objPODForm.Text = "Please enter a delivery date for each order."
                                 objPODForm.IsReadOnly = IsReadOnly
@@ -385,7 +388,7 @@ Partial Public Class frmLoad
             ShowErrorMsg(ex, False)
 
         Finally
-            System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            System.Windows.Forms.Cursor.Current = Cursors.Default
             If bDeleteResult Then
                 ' Clearing Modified stops Close from asking to save a load that has been deleted.
                 Me.Modified = False  '--No changes to prompt to save
