@@ -177,6 +177,8 @@ Partial Public Class frmLoad
 
                     .SetDataTable(dtPseudoLoadInvoices, "LoadInvoiceScreenID")
 
+                Else
+                    .Items.Clear()
                 End If 'drsLoadInvoices.Length>0
             End With 'tflvwCurrent
 
@@ -421,6 +423,7 @@ Partial Public Class frmLoad
                     txtAppointmentNumber.Text = Nz(.Item("AppointmentNumber"))
 
                     'Set equipment type
+                    cboEquipmentType.SelectedItem = Nothing
                     For Each objComboItem In cboEquipmentType.Items
                         If objComboItem.ID = Nz(.Item("EquipmentTypeID"), 0) Then
                             cboEquipmentType.SelectedItem = objComboItem
