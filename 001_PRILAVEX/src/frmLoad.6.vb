@@ -435,7 +435,7 @@ Partial Public Class frmLoad
             ' The first LoadInvoices row for the same carrier that passes the read-only check is
             ' used. Read-only invoices for that carrier are skipped, not offered.
             For Each drLoadInvoice In mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows
-                If drLoadInvoice("AgentContactID") = intAgentContactID Then
+                If drLoadInvoice.RowState <> DataRowState.Deleted AndAlso CInt(Nz(drLoadInvoice("AgentContactID"), 0)) = intAgentContactID Then
                     'Check read only status by screen id
                     Dim CheckRowReadOnly As String = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, CInt(drLoadInvoice("LoadInvoiceScreenID")), "LoadInvoice", pobjUser.UserInfo)
                     If CheckRowReadOnly = "" Then
