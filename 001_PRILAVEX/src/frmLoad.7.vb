@@ -39,7 +39,7 @@ Partial Public Class frmLoad
             'Loop through invoices to see if bill customer freight bill exists
             intInvoiceScreenID = 0
             For Each objDRInv In mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows
-                If objDRInv("BillToContactID") = intOrderContactID Then
+                If objDRInv.RowState <> DataRowState.Deleted AndAlso objDRInv("BillToContactID") = intOrderContactID Then
                     ' An empty read-only status means the invoice row may be edited.
                     If clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, CInt(objDRInv("LoadInvoiceScreenID")), "LoadInvoice", pobjUser.UserInfo) = "" Then
                         'Found one
@@ -597,6 +597,7 @@ Partial Public Class frmLoad
             objDRInvoice = Nothing
             objDRInvStops = Nothing
             If frmLoadInvoices IsNot Nothing Then frmLoadInvoices.Dispose()
+            If objSelectFrm IsNot Nothing Then objSelectFrm.Dispose()
         End Try
     End Function
 
