@@ -234,7 +234,7 @@ Partial Public Class frmLoad
 
             lstrEmailBody = lstrEmailBody & "Please see attached document for explanation of additional charges incurred for shipment " & lobjInvoiceDR("LoadID").ToString & "." & vbCrLf & vbCrLf
 
-            lstrEmailBody = lstrEmailBody & "We appreciate your business and hope you will use " & pobjUser.UserInfo.CompanyPhone & " for future shipments." & vbCrLf & vbCrLf
+            lstrEmailBody = lstrEmailBody & "We appreciate your business and hope you will use " & pobjUser.UserInfo.CompanyName & " for future shipments." & vbCrLf & vbCrLf
 
             lstrEmailBody = lstrEmailBody & pobjUser.UserInfo.CompanyName & vbCrLf
 
@@ -278,6 +278,9 @@ Partial Public Class frmLoad
         Catch loopException As System.Exception
             ShowErrorMsg(loopException, False)
         Finally
+            If Not lfrmSendEmail Is Nothing Then
+                lfrmSendEmail.Dispose()
+            End If
             lobjInvoiceDR = Nothing
         End Try
     End Sub
