@@ -189,6 +189,7 @@ Public Class frmLoadDriverLog
 		Catch ex As Exception
 			Call ShowErrorMsg(ex, False)
 		Finally
+			If Not objLoadDriverLog Is Nothing Then objLoadDriverLog.Dispose()
 			Call UpdateUI()
 		End Try
 	End Sub
