@@ -370,7 +370,8 @@ Public Class frmLoadGroup
             ' selected row.
             Me.tflvwResults.MultiSelect = True
 
-        Catch
+        Catch ex As Exception
+            ShowErrorMsg(ex, False)
         Finally
             objLookups = Nothing
             If Not dsLookups Is Nothing Then dsLookups.Dispose()
@@ -552,6 +553,7 @@ Public Class frmLoadGroup
                         End If
                     ElseIf CType(sender, MenuItem).Text = "Print BOL" Then
                         If CType(frmTemp, frmLoad).tflvwCosts.Items.Count = 0 Then
+                            frmTemp.Dispose()
                             Throw New Exception("There are no carrier freight bills on this load.")
                         End If
 
@@ -562,6 +564,7 @@ Public Class frmLoadGroup
                         CType(frmTemp, frmLoad).PrintBOL(CInt(CType(frmTemp, frmLoad).tflvwCosts.Items(0).Tag))
                     ElseIf CType(sender, MenuItem).Text = "Print Carrier Rate Conf" Then
                         If CType(frmTemp, frmLoad).tflvwCosts.Items.Count = 0 Then
+                            frmTemp.Dispose()
                             Throw New Exception("There are no carrier freight bills on this load.")
                         End If
 
@@ -1131,8 +1134,8 @@ Public Class frmLoadGroup
         mbAgentCodeModified = False
     End Sub
     ''' <summary>
-    ''' Runs a lookup only when the code was typed since Enter. An empty code goes through ContactID
-    ''' with 0. An unknown code clears the filter and returns focus. The lookup by code uses
+    ''' Runs a lookup only when the code was typed since Enter. An empty code clears the filter
+    ''' without a lookup. An unknown code clears the filter and returns focus. The lookup by code uses
     ''' SearchContextSubscriberID, while the reload by ID uses SubscriberID.
     ''' </summary>
     Private Sub txtBillToContactCode_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
@@ -1144,7 +1147,8 @@ Public Class frmLoadGroup
 
             If Trim(txtBillToContactCode.Text) = "" Then
                 Me.mstrContactType = "BillTo"
-                Me.ContactID = 0
+                mintBillToContactID = 0
+                txtBillToContactName.Text = ""
             Else
                 dt = DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), _
                     BridaLin.IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, _
@@ -1212,7 +1216,8 @@ Public Class frmLoadGroup
 
             If Trim(txtAgentContactCode.Text) = "" Then
                 Me.mstrContactType = "Agent"
-                Me.ContactID = 0
+                mintAgentContactID = 0
+                txtAgentContactName.Text = ""
             Else
                 dt = DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), _
                     BridaLin.IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, _
@@ -1310,7 +1315,7 @@ Public Class frmLoadGroup
             Dim dr As DataRow = Me.tflvwResults.GetItem(CStr(Me.tflvwResults.SelectedItems(0).Tag))
             Dim intLoadID As Integer = CInt(dr.Item("LoadID"))
 
-            If CInt(dr.Item("AuditID")) = 0 Then
+            If CInt(Nz(dr.Item("AuditID"), 0)) = 0 Then
                 result = MsgBox("Are you sure you want to cancel this load and all associated invoices?", _
                     MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
             Else
@@ -1466,9 +1471,10 @@ Public Class frmLoadGroup
                 If File.Exists(strTargetFileName) Then
                     File.Delete(strTargetFileName)
                 End If
-                Dim fs As New FileStream(strTargetFileName, FileMode.Create)
-                fs.Write(arrBytes, 0, arrBytes.Length)
-                fs.Close()
+                Using fs As New FileStream(strTargetFileName, FileMode.Create)
+                    fs.Write(arrBytes, 0, arrBytes.Length)
+                    fs.Close()
+                End Using
                 intImageCount += 1
             Next dr
 
