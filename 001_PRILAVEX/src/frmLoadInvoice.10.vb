@@ -378,7 +378,7 @@ Partial Public Class frmLoadInvoice
                 objDTCarrierCharges.Rows.Add(objDRTarget)
             Next
 
-            Dim frmARates As New frmLoadInvoiceMarkup
+            Using frmARates As New frmLoadInvoiceMarkup
 
             frmARates.SetLoadInvoiceCharges(objDTCarrierCharges)
             frmARates.ReturnForm = Me
@@ -450,6 +450,7 @@ Partial Public Class frmLoadInvoice
                 Next
 
             End If
+            End Using
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
@@ -490,13 +491,14 @@ Partial Public Class frmLoadInvoice
             ' current edits from mobjLoad.
             UpdateDataSetValues()
 
-            Dim objRateComparisonForm As New frmLoadRateComparison
+            Using objRateComparisonForm As New frmLoadRateComparison
 
             objRateComparisonForm.ReturnForm = Me
 
             objRateComparisonForm.RateShopLoadInvoice(mobjLoad, CInt(mobjDRInvoice("LoadInvoiceScreenID")))
 
             objRateComparisonForm.ShowDialog(pfrmMDIMain)
+            End Using
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
