@@ -252,10 +252,10 @@ Public Class ChargesDataGridTextBoxColumn
             Else
                 objDataGrid = Me.DataGridTableStyle.DataGrid
                 Try
-                    ' The grid's CurrentRowIndex is used to pick a row from the underlying table.
+                    ' The grid's CurrentRowIndex is used to pick a row from the grid's view.
                     ' If that lookup throws, the error is swallowed, objDRCurrent stays Nothing
                     ' and the edit goes ahead.
-                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView).Table.Rows(objDataGrid.CurrentRowIndex)
+                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView)(objDataGrid.CurrentRowIndex).Row
                 Catch ex As Exception
 
                 End Try
@@ -298,7 +298,7 @@ Public Class ChargesDataGridComboBoxColumn
                 Try
                     ' The lookup follows the same rule as the text column: a failure is swallowed
                     ' and editing is allowed.
-                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView).Table.Rows(objDataGrid.CurrentRowIndex)
+                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView)(objDataGrid.CurrentRowIndex).Row
                 Catch ex As Exception
 
                 End Try
@@ -338,7 +338,7 @@ Public Class GLCodeDataGridComboBoxColumn
                 Try
                     ' The lookup follows the same rule as the text column: a failure is swallowed
                     ' and editing is allowed.
-                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView).Table.Rows(objDataGrid.CurrentRowIndex)
+                    objDRCurrent = DirectCast(objDataGrid.DataSource, DataView)(objDataGrid.CurrentRowIndex).Row
                 Catch ex As Exception
 
                 End Try
