@@ -189,6 +189,8 @@ Partial Public Class frmLoadInvoice
             frmSearch.ShowDialog(basMain.pfrmMDIMain)
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
+        Finally
+            frmSearch.Dispose()
         End Try
 
     End Sub
