@@ -281,8 +281,8 @@ Partial Public Class frmLoadInvoice
             ' Copy the loadinvoicecharges to our dataview dataset, because it's all for this loadinvoice
             mobjDSInvoiceCharges.Tables.Add(mobjLoad.LoadDataSet.Tables("LoadInvoiceCharges").Clone())
 
-            For Each objDR In mobjDRInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
-                mobjDSInvoiceCharges.Tables("LoadInvoiceCharges").Rows.Add(objDR.ItemArray)
+            For Each objChargeDR As DataRow In mobjDRInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
+                mobjDSInvoiceCharges.Tables("LoadInvoiceCharges").Rows.Add(objChargeDR.ItemArray)
             Next
 
             SetupTableStyle()
