@@ -377,6 +377,7 @@ Partial Public Class frmLoadInvoice
             If intContactID = 0 Then
                 'No sense in asking the server when there is no contact selected.
                 If mobjDTChargeGLCodes IsNot Nothing Then mobjDTChargeGLCodes.Dispose()
+                mobjDTChargeGLCodes = Nothing
 
             Else
 
