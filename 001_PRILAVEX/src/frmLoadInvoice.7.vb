@@ -54,6 +54,7 @@ Partial Public Class frmLoadInvoice
                 ' Each link is placed 5 pixels right of the one before it. lnkAutoRate must be
                 ' moved before lnkCreateTransaction, because the latter reads lnkAutoRate's
                 ' new position.
+                lnkAutoRate.Left = lnkMarkupCarrierRate.Left
                 lnkCreateTransaction.Left = lnkAutoRate.Left + lnkAutoRate.Width + 5
             Else
                 pagTransactions.Text = "Receipts"
@@ -134,6 +135,7 @@ Partial Public Class frmLoadInvoice
         Finally
             ' UpdateUI runs in Finally so the controls' enabled state is set even if a lookup
             ' fails.
+            Populating = False
             UpdateUI()
         End Try
     End Sub
