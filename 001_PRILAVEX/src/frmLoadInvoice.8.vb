@@ -258,11 +258,15 @@ Partial Public Class frmLoadInvoice
 	Private Sub lnkOk_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOk.LinkClicked
 		' The row is written only after validation. If UpdateDataSetValues throws, DialogResult
 		' stays unset and the form remains open.
-		If ValidateInvoice() Then
-			UpdateDataSetValues()
-			MyBase.Modified = False
-			Me.DialogResult = Windows.Forms.DialogResult.OK
-		End If
+		Try
+			If ValidateInvoice() Then
+				UpdateDataSetValues()
+				MyBase.Modified = False
+				Me.DialogResult = Windows.Forms.DialogResult.OK
+			End If
+		Catch ex As Exception
+			basErrorHandler.ShowErrorMsg(ex, False)
+		End Try
 	End Sub
 
 	Public Sub AddOrderToInvoice(ByVal objDR As DataRow)
@@ -335,6 +339,8 @@ Partial Public Class frmLoadInvoice
 			basErrorHandler.ShowErrorMsg(ex, False)
 		Finally
 			drStop = Nothing
+			frmNewOrder?.Dispose()
+			frmNewStop?.Dispose()
 			UpdateUI()
 		End Try
 	End Sub
