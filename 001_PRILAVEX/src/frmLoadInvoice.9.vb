@@ -103,6 +103,7 @@ Partial Public Class frmLoadInvoice : Inherits frmTFBase
                             objMasterDR("ChargeID") = objDT.Rows(0)("ChargeID")
                             objMasterDR("ChargeCode") = strChargeCode
                             objMasterDR("ChargeDescription") = objDT.Rows(0)("ChargeDescription")
+                            objMasterDR("ChargeType") = objDT.Rows(0)("ChargeType")
 
                             'Add it to the current datatable of charge codes for the grids
                             mobjDTChargeCodes.Rows.Add(objMasterDR)
@@ -215,6 +216,7 @@ Partial Public Class frmLoadInvoice : Inherits frmTFBase
         Finally
 
             objGLCodesServer = Nothing
+            If e.Column.ColumnName = "ChargeCode" Then mbInColumnChangingChargeCodeEvent = False
             If Not objDT Is Nothing Then objDT.Dispose()
             objDT = Nothing
             If Not objForm Is Nothing Then objForm.Dispose()
