@@ -4,6 +4,7 @@ Public Class frmLoadInvoiceCostAllocation
     Inherits PRILAVEX.frmTFBase
 
     Private mobjLoad As BridaLin.ClientObjects.clsLoad
+    Private mdtInvoices As System.Data.DataTable
 
     Public Sub SetLoadObject(ByRef objLoad As BridaLin.ClientObjects.clsLoad)
 
@@ -61,7 +62,9 @@ Public Class frmLoadInvoiceCostAllocation
 
             ' The handler is on the whole LoadInvoices table, so a change to any row, Cost rows
             ' included, recomputes the allocated total.
-            AddHandler CType(dgvInvoices.DataSource, System.Data.DataView).Table.RowChanged, AddressOf Invoices_RowChanged
+            If mdtInvoices IsNot Nothing Then RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
+            mdtInvoices = CType(dgvInvoices.DataSource, System.Data.DataView).Table
+            AddHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
             CType(dgvInvoices.DataSource, System.Data.DataView).AllowNew = False
             CType(dgvInvoices.DataSource, System.Data.DataView).AllowEdit = Not (IsReadOnly)
             CType(dgvInvoices.DataSource, System.Data.DataView).AllowDelete = False
@@ -144,6 +147,23 @@ Public Class frmLoadInvoiceCostAllocation
             ' Runs in Finally so the UI is refreshed even when summing fails.
             UpdateUI()
         End Try
+
+    End Sub
+
+    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+
+        MyBase.OnVisibleChanged(e)
+        If Me.Visible AndAlso mdtInvoices IsNot Nothing Then
+            RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
+            AddHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
+        End If
+
+    End Sub
+
+    Protected Overrides Sub OnFormClosed(ByVal e As System.Windows.Forms.FormClosedEventArgs)
+
+        If mdtInvoices IsNot Nothing Then RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
+        MyBase.OnFormClosed(e)
 
     End Sub
 
