@@ -2,11 +2,14 @@ Public Class frmLoadInvoicePRONumberSearch
     Private mobjDRLoadInvoice As DataRow
     Private mbIsReadOnly As Boolean
     Private mbActivated As Boolean = False
+    Private mnLinkBottomMargin As Integer = -1
 
     Public Sub New()
         MyBase.New()
 
         InitializeComponent()
+
+        mnLinkBottomMargin = Me.ClientSize.Height - lnkOk.Top
 
         InitializeForm()
     End Sub
@@ -77,6 +80,8 @@ Public Class frmLoadInvoicePRONumberSearch
             End If
 
             If ResizeFormHeight >= MinimumSize.Height Then
+                If mnLinkBottomMargin >= 0 Then lnkOk.Top = Me.ClientSize.Height - mnLinkBottomMargin
+
                 ' e.g. lnkOk.Top 233 and fraMain.Top 0 give 230.
                 fraMain.Height = lnkOk.Top - (fraMain.Top * 2) - 3
 
