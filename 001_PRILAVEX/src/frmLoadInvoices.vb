@@ -645,7 +645,7 @@ Public Class frmLoadInvoices
 
                 For Each objTempRow In mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows
                     If objTempRow("LoadInvoiceType") = Me.mstrLoadInvoiceType _
-                        AndAlso objTempRow("PRONumber") = strErrMsg Then
+                        AndAlso Nz(objTempRow("PRONumber"), "") = strErrMsg Then
                         fInvalidProNum = True
                         Exit For
                     End If
@@ -827,6 +827,8 @@ Public Class frmLoadInvoices
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch excError As Exception
             Call ShowErrorMsg(excError, False)
+        Finally
+            If Not frmBidStops Is Nothing Then frmBidStops.Dispose()
         End Try
     End Sub
 
