@@ -504,7 +504,9 @@ Partial Public Class frmLoadOrder
 
                     objSystemUtilities = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities)
                     Try
-                        objSystemUtilities.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID)
+                        If objSystemUtilities.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID) = False Then
+                            Throw New Exception("Renew write lock failed.")
+                        End If
                     Catch ex As Exception
                         Throw New Exception("Unfortunately your changes could not be saved for the following reason:" & vbCrLf & ex.Message)
                     End Try
