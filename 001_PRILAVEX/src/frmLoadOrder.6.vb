@@ -112,14 +112,16 @@ Partial Public Class frmLoadOrder
                     For Each drCurrentItem In dtbCurrentItems.Rows
                         ' Items.Contains uses object equality, not Option Compare Text, so
                         ' descriptions that differ only in case are listed separately.
-                        If Not dataGridComboBoxColumn2.Items.Contains(drCurrentItem("ItemDescription").ToString) Then
+                        If drCurrentItem.RowState <> DataRowState.Deleted AndAlso Not dataGridComboBoxColumn2.Items.Contains(drCurrentItem("ItemDescription").ToString) Then
                             .Items.Add(drCurrentItem("ItemDescription").ToString)
                         End If
                     Next
                 Else
                     ' get the descriptions of the current items
                     For Each drCurrentItem In dtbCurrentItems.Rows
-                        .Items.Add(drCurrentItem("ItemDescription").ToString)
+                        If drCurrentItem.RowState <> DataRowState.Deleted Then
+                            .Items.Add(drCurrentItem("ItemDescription").ToString)
+                        End If
                     Next
                 End If
 
@@ -511,6 +513,7 @@ Partial Public Class frmLoadOrder
             Finally
                 ' This sits in Finally, so the UI refreshes even when a calculation or the delete
                 ' tracking throws.
+                Populating = False
                 UpdateUI()
             End Try
 
