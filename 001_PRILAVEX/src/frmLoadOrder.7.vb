@@ -125,8 +125,9 @@ Partial Public Class frmLoadOrder
                 frmCont = New frmContactSearch
             End If
 
-            ' A form that is an MDI child cannot be shown with ShowDialog, so a reused search form
-            ' is detached from the MDI parent first.
+            ' A form that is an MDI child or visible cannot be shown with ShowDialog, so a reused
+            ' search form is hidden and detached from the MDI parent first.
+            frmCont.Hide()
             frmCont.MdiParent = Nothing
             frmCont.ReturnForm = Me
             frmCont.ContactType = "Customer"
@@ -533,6 +534,7 @@ Partial Public Class frmLoadOrder
     End Sub
 
     Protected Overrides Sub OnActivated(e As EventArgs)
+        MyBase.OnActivated(e)
         Activate()
         ' Focus moves to the order contact code only on the first activation, so returning to the
         ' form keeps the user's place.
