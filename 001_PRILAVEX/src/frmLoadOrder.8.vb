@@ -279,6 +279,7 @@ Partial Public Class frmLoadOrder
                 ' A failed save restores the dataset to the state accepted above, and this screen
                 ' stays open.
                 mobjLoad.LoadDataSet.RejectChanges()
+                MsgBox(If(strError = "", "Failed to save load for an unknown reason.", strError), MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
                 Exit Sub
             End If
 
