@@ -98,7 +98,7 @@ Public Class frmLoadOrderAddress
                         txtContactCode.Text = ""
                     Else
                         mintContactID = Value
-                        mintParentContactID = Nz(dtTable.Rows(0).Item("ParentContactID"))
+                        mintParentContactID = Nz(dtTable.Rows(0).Item("ParentContactID"), 0)
                         mstrContactCode = Nz(dtTable.Rows(0).Item("ContactCode"))
                         txtContactCode.Text = mstrContactCode
                         txtName.Text = Nz(dtTable.Rows(0).Item("ContactName"))
@@ -351,6 +351,8 @@ Public Class frmLoadOrderAddress
             frmZC.ShowDialog(pfrmMDIMain)
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            frmZC.Dispose()
         End Try
     End Sub
 
