@@ -441,6 +441,7 @@ Public Class frmLoadOrderDownload
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         Finally
+            If frmSearch Is Nothing = False Then frmSearch.Dispose()
             frmSearch = Nothing
         End Try
     End Sub
@@ -499,10 +500,10 @@ Public Class frmLoadOrderDownload
             Try
 
                 'Get the contact information
-                dtContact = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, False).Tables(0)
+                If Value <> 0 Then dtContact = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, False).Tables(0)
 
                 'Check to see if the contact is found
-                If dtContact.Rows.Count = 0 Then Value = 0
+                If dtContact Is Nothing OrElse dtContact.Rows.Count = 0 Then Value = 0
 
                 'Setup the UI
                 Select Case mstrContactType
@@ -633,6 +634,8 @@ Public Class frmLoadOrderDownload
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+        Finally
+            If frmSearch Is Nothing = False Then frmSearch.Dispose()
         End Try
     End Sub
 
@@ -805,7 +808,7 @@ Public Class frmLoadOrderDownload
             For intItem = 1 To intItemCount
                 objDRLoadOrderItem = objDS.Tables("LoadOrderItems").NewRow()
                 With objDRLoadOrderItem
-                    .Item("ItemSequence") = intItem + 1 + objDS.Tables("LoadOrderItems").Rows.Count
+                    .Item("ItemSequence") = objDS.Tables("LoadOrderItems").Rows.Count + 1
                     .Item("LoadOrderScreenID") = objDRLoadOrder("LoadOrderScreenID")
                     .Item("LoadID") = objDRLoad("LoadID")
                     .Item("LoadOrderID") = 0
@@ -971,7 +974,7 @@ Public Class frmLoadOrderDownload
                 With objDRLoadInvoiceStop
                     .Item("LoadInvoiceScreenID") = intLoadInvoiceScreenID
                     .Item("LoadOrderScreenID") = intLoadOrderScreenID
-                    .Item("OrderSequence") = objDS.Tables("LoadInvoiceOrders").Rows.Count
+                    .Item("OrderSequence") = objDS.Tables("LoadInvoiceOrders").Rows.Count + 1
                 End With
                 objDS.Tables("LoadInvoiceOrders").Rows.Add(objDRLoadInvoiceStop)
             End If
@@ -1172,7 +1175,7 @@ Public Class frmLoadOrderDownload
                     With grdItems.TableStyles(0)
                         ' Description takes the width left after the row header and the other
                         ' listed columns, with a minimum of 50. For example, 352 − 35 − 250 = 67.
-                        intColumnWidth = grdItems.Width - grdItems.RowHeaderWidth - .GridColumnStyles("Length").Width - .GridColumnStyles("Width").Width - .GridColumnStyles("Height").Width - .GridColumnStyles("Weight").Width - .GridColumnStyles("FreightClass").Width - .GridColumnStyles("Pieces").Width - .GridColumnStyles("ScheduleBNumber").Width
+                        intColumnWidth = grdItems.Width - grdItems.RowHeaderWidth - .GridColumnStyles("Length").Width - .GridColumnStyles("Width").Width - .GridColumnStyles("Height").Width - .GridColumnStyles("Weight").Width - .GridColumnStyles("FreightClass").Width - .GridColumnStyles("Pallets").Width - .GridColumnStyles("Pieces").Width - .GridColumnStyles("ScheduleBNumber").Width
                         If intColumnWidth > 50 Then
                             .GridColumnStyles("Description").Width = intColumnWidth
                         Else
