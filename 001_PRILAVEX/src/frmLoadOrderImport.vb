@@ -675,7 +675,7 @@ Public Class frmLoadOrderImport
                 ' Only Cost bills whose AgentContactID is 185 survive this pass. Every Charge bill
                 ' and every other Cost bill is dropped along with its children.
                 If drow("LoadInvoiceType") = "Charge" _
-                        Or (drow("LoadInvoiceType") = "Cost" And drow("AgentContactID") <> 185) Then
+                        OrElse (drow("LoadInvoiceType") = "Cost" AndAlso drow("AgentContactID") <> 185) Then
                     ' Child charge and order rows are deleted before the parent invoice, so no
                     ' child is left pointing at a deleted invoice.
                     Dim drowsCharges As DataRow() = drow.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
