@@ -612,15 +612,26 @@ Public Class frmLoadOrderSearch
             ' The delegate is recovered from the AsyncResult so EndInvoke can be called. EndInvoke
             ' rethrows any error from the server call.
             Dim dlgt As clsAsyncBOCalls.GetFilteredLoadOrdersDelegate = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, clsAsyncBOCalls.GetFilteredLoadOrdersDelegate)
-            mobjDSSearch = dlgt.EndInvoke(ar)
+            Dim dsResult As DataSet = dlgt.EndInvoke(ar)
 
+            ' Results from an earlier search that is no longer current are dropped.
+            If Not ar.AsyncState Is mobjSearchToken Then
+                If Not dsResult Is Nothing Then
+                    dsResult.Dispose()
+                End If
+                Exit Sub
+            End If
+
+            mobjDSSearch = dsResult
             mbSearchComplete = True
 
         Catch ex As Exception
 
             ShowErrorMsg(ex, False)
             ' The flag is set even on failure, so the wait loop in Search always ends.
-            mbSearchComplete = True
+            If ar.AsyncState Is mobjSearchToken Then
+                mbSearchComplete = True
+            End If
 
         End Try
 
@@ -632,6 +643,7 @@ Public Class frmLoadOrderSearch
     ''' </summary>
     Private mobjDSSearch As DataSet
     Private mbSearchComplete As Boolean
+    Private mobjSearchToken As Object
     Public Sub Search()
 
         Dim l_colQueryFilters As New Collection
@@ -822,11 +834,13 @@ Public Class frmLoadOrderSearch
 
             ' The flag must be cleared before BeginInvoke. If it were cleared after, a fast
             ' callback could set it first, and the wait loop would never end.
+            mobjDSSearch = Nothing
+            mobjSearchToken = New Object
             mbSearchComplete = False
 
             Dim dlgtGetFilteredOrders As New clsAsyncBOCalls.GetFilteredLoadOrdersDelegate(AddressOf (New clsAsyncBOCalls).GetFilteredLoadOrders)
             objAsyncCallback = New AsyncCallback(AddressOf SearchComplete)
-            dlgtGetFilteredOrders.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, l_lngSessionID, objAsyncCallback, Nothing)
+            dlgtGetFilteredOrders.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, l_lngSessionID, objAsyncCallback, mobjSearchToken)
 
             With frmProgress
                 .MdiParent = pfrmMDIMain
@@ -844,6 +858,7 @@ Public Class frmLoadOrderSearch
             ' On cancel, the results are ignored. The server call still completes later and sets
             ' mobjDSSearch.
             If Not mbSearchComplete Then Exit Sub
+            If mobjDSSearch Is Nothing Then Exit Sub
 
             ' Set the results to the list view control:
             ds = mobjDSSearch
@@ -1124,6 +1139,7 @@ Public Class frmLoadOrderSearch
             ' removed.
             mcolMoreFilters.Remove(1)
         Next
+        Modified = True
         PopulateFilterList()
     End Sub
 
