@@ -200,7 +200,7 @@ Public Class frmLoadPODs
 
     Private Sub CreateClaimFromPOD(ByVal sender As Object, ByVal e As EventArgs)
 
-        ' Reads the selected item's Tag as the LoadStops key. It refuses with a message when the
+        ' Reads the selected item's Tag as the LoadStopOrders key and takes that order's stop. It refuses with a message when the
         ' form has unsaved changes or the stop's LoadStopID is 0. On success it opens the claim
         ' form under the main MDI window with the same dataset and closes this dialog.
         Dim lngLoadStopScreenID As Integer
@@ -214,7 +214,8 @@ Public Class frmLoadPODs
             If tflvwPODs.SelectedItems.Count <> 1 Then Return
 
             ' Get the stop screen ID
-            lngLoadStopScreenID = CType(tflvwPODs.SelectedItems(0).Tag, Integer)
+            lngLoadStopScreenID = CType(mobjDSLoad.Tables("LoadStopOrders").Rows.Find( _
+                tflvwPODs.SelectedItems(0).Tag)("LoadStopScreenID"), Integer)
 
             ' Must not be modified
             If Modified Then Throw New Exception(
