@@ -89,7 +89,7 @@ Public Class frmLoadRateComparison
 
                 ' Drop this invoice's existing charges so the rating builds them from scratch.
                 ' Charges of other invoices on the load share this table and are kept.
-                For Each dr2 In objLoadNew.LoadDataSet.Tables("LoadInvoiceCharges").Rows
+                For Each dr2 In objLoadNew.LoadDataSet.Tables("LoadInvoiceCharges").Select()
 
                     If dr2("LoadInvoiceScreenID") = intLoadInvoiceScreenID Then dr2.Delete()
 
@@ -179,6 +179,8 @@ Public Class frmLoadRateComparison
                             End If
                         Next
                     End With
+                Else
+                    Throw New Exception("Could not rate freight bill.")
                 End If
 
             Else
