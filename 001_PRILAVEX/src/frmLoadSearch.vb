@@ -1025,6 +1025,7 @@ Public Class frmLoadSearch
         '************************************************************************
         'Repopulate the list
         '************************************************************************
+        Modified = True
         PopulateFilterList()
 
     End Sub
