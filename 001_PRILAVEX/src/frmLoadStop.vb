@@ -865,6 +865,7 @@ Public Class frmLoadStop
         Set(ByVal Value As String)
             ' Setting Text raises TextChanged, which marks the zip as modified unless the form is
             ' populating. The Leave call below then performs the lookup.
+            If Trim(strCountry) <> "" Then Me.tfcouStopCountry.Value = strCountry
             Me.txtStopZipCode.Text = Value
             Me.txtStopZipCode_Leave(Nothing, Nothing)
         End Set
@@ -880,6 +881,8 @@ Public Class frmLoadStop
         Catch ex As Exception
             ShowErrorMsg(ex, False)
 
+        Finally
+            frmZips.Dispose()
         End Try
     End Sub
     Public Sub SetRecentStop(ByVal objRecentStop As clsRecentLoadStop)
