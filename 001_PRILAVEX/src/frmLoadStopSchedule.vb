@@ -94,7 +94,7 @@ Public Class frmLoadStopSchedule
                     chkBOLOrNotificationSent.Text = "Notification sent to destination?"
                 End If
 
-                If .Item("AgentContactName") = "" Then
+                If Nz(.Item("AgentContactName")) = "" Then
                     lblCarrierContactHeader.Text = "Carrier Contact Information"
                 Else
                     lblCarrierContactHeader.Text = "Carrier Contact Information (" & mobjDRStop.Item("AgentContactName").ToString & ")"
