@@ -83,8 +83,8 @@ Partial Public Class frmLoadStops
       dtDest = mobjDSLoadSet.Tables("LoadStops").Clone
       For Each drStopSet In mobjDSLoadSet.Tables("Loads").Rows(0).GetChildRows("LoadsToLoadStops")
 
+        booIsAssignedToInvoice = False
         If drStopSet("AgentContactID") = mintAgentContactID Then
-          booIsAssignedToInvoice = False
           For Each drInvoice In mobjDSLoadSet.Tables("LoadInvoiceStops").Rows
             ' Reading a field of a deleted row throws, so deleted invoice-stop links are skipped
             ' and their stops show again.
