@@ -117,6 +117,7 @@ Public Class frmLoadTracking
             Dim objRadioButton As RadioButton
             Dim objBitmap As Bitmap
             Dim objGraphics As Graphics
+            Dim objOldImage As Image
             Dim intYPos As Integer
             Dim intWidth As Integer
             Dim intLineY As Integer
@@ -217,11 +218,15 @@ Public Class frmLoadTracking
                         ' unselected style.
                         If strText = mstrTrackingType Then
                             objColor = SystemColors.Highlight
-                            objGraphics.DrawString(strLabel, New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 5, 10)
+                            Using objFont As New Font("Arial", 9, FontStyle.Bold)
+                                objGraphics.DrawString(strLabel, objFont, Brushes.Black, 5, 10)
+                            End Using
                             CType(obj, RadioButton).BackColor = SystemColors.InactiveCaption
                         Else
                             objColor = SystemColors.ControlDark
-                            objGraphics.DrawString(strLabel, New Font("Arial", 9), Brushes.Black, 5, 10)
+                            Using objFont As New Font("Arial", 9)
+                                objGraphics.DrawString(strLabel, objFont, Brushes.Black, 5, 10)
+                            End Using
                             CType(obj, RadioButton).BackColor = SystemColors.ControlDark
                         End If
 
@@ -230,10 +235,17 @@ Public Class frmLoadTracking
                         ' The band is a 15-pixel-wide pen stroke centred on y = 52. It covers
                         ' about y 44.5 to 59.5 of the 62-pixel-high button, under the label drawn
                         ' at y 10.
-                        objGraphics.DrawLine(New Pen(objColor, intLineY), 0, intYPos, intWidth, intYPos)
-                        objGraphics.DrawString(strLabel, New Font("Arial", 8, FontStyle.Bold), objBrush, 2, intLineWidth)
+                        Using objPen As New Pen(objColor, intLineY)
+                            objGraphics.DrawLine(objPen, 0, intYPos, intWidth, intYPos)
+                        End Using
+                        Using objFont As New Font("Arial", 8, FontStyle.Bold)
+                            objGraphics.DrawString(strLabel, objFont, objBrush, 2, intLineWidth)
+                        End Using
+                        objGraphics.Dispose()
 
+                        objOldImage = objRadioButton.Image
                         objRadioButton.Image = objBitmap
+                        If objOldImage IsNot Nothing Then objOldImage.Dispose()
                     End If
                 Next
 
@@ -511,6 +523,7 @@ Public Class frmLoadTracking
             mbSearchComplete = True
         Catch ex As Exception
             ShowErrorMsg(ex, False)
+            mobDSConsolidated = Nothing
             mbSearchComplete = True
         End Try
     End Sub
@@ -613,6 +626,7 @@ Public Class frmLoadTracking
                 ' A canceled wait leaves the list as it was and does not set mblnLoadsPopulated.
                 ' The callback can still finish later and replace mobDSConsolidated.
                 If Not mbSearchComplete Then Exit Sub
+                If mobDSConsolidated Is Nothing Then Exit Sub
 
                 dtGrid = mobDSConsolidated.Tables(0)
 
@@ -879,10 +893,12 @@ Public Class frmLoadTracking
                                     objForm.Dispose()
                                 End If
                             Else
+                                objForm.Dispose()
                                 Throw New Exception("Bids are not currently accessible for this load.")
                             End If
                         ElseIf CType(sender, MenuItem).Text = "Print BOL" Then
                             If CType(objForm, frmLoad).tflvwCosts.Items.Count = 0 Then
+                                objForm.Dispose()
                                 Throw New Exception("There are no carrier freight bills on this load.")
                             Else
                                 objForm.Show()
@@ -893,6 +909,7 @@ Public Class frmLoadTracking
                             End If
                         ElseIf CType(sender, MenuItem).Text = "Print Carrier Rate Conf" Then
                             If CType(objForm, frmLoad).tflvwCosts.Items.Count = 0 Then
+                                objForm.Dispose()
                                 Throw New Exception("There are no carrier freight bills on this load.")
                             Else
                                 objForm.Show()
@@ -1062,7 +1079,7 @@ Public Class frmLoadTracking
 
             If tflvwLoads.SelectedItems.Count = 0 Then Exit Sub
 
-            intLoadID = tflvwLoads.SelectedItems(0).Tag
+            intLoadID = tflvwLoads.GetItem(tflvwLoads.SelectedItems(0).Tag).Item("LoadID")
 
             objData = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IReports,BridaLin")), BridaLin.IReports).GetReport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, "DeliveryConfirmation", pobjUser.UserName)
 
@@ -1378,6 +1395,8 @@ Public Class frmLoadTracking
                             blnError = True
                             Exit Sub
                         End If
+                    Else
+                        blnError = True
                     End If
                 End With
             ElseIf mtypItemType = basFormUtilities.ListviewItemType.LoadOrder Then
@@ -1394,6 +1413,8 @@ Public Class frmLoadTracking
                             blnError = True
                             Exit Sub
                         End If
+                    Else
+                        blnError = True
                     End If
                 End With
             ElseIf mtypItemType = basFormUtilities.ListviewItemType.Load Then
@@ -1411,6 +1432,8 @@ Public Class frmLoadTracking
                             blnError = True
                             Exit Sub
                         End If
+                    Else
+                        blnError = True
                     End If
                 End With
             End If
@@ -1925,8 +1948,8 @@ Public Class frmLoadTracking
         Dim intQuoteID As Integer
 
         Try
-            If mstrTrackingType = "Current Quotes" Then
-                intQuoteID = mtflvwActiveListView.SelectedItems(0).Tag
+            If mstrTrackingType = "Current Quotes" OrElse mtypItemType = basFormUtilities.ListviewItemType.quote Then
+                intQuoteID = mtflvwActiveListView.GetItem(mtflvwActiveListView.SelectedItems(0).Tag).Item("CustomerOrderID")
                 objQuoteEvents = New frmEvents
                 objQuoteEvents.ReturnForm = Me
                 objQuoteEvents.ShowEvents("Customer Order", intQuoteID)
@@ -1934,7 +1957,7 @@ Public Class frmLoadTracking
             Else
                 If mtflvwActiveListView.SelectedItems.Count <> 1 Then Exit Sub
 
-                intLoadID = tflvwLoads.SelectedItems(0).Tag
+                intLoadID = tflvwLoads.GetItem(tflvwLoads.SelectedItems(0).Tag).Item("LoadID")
 
                 objEventsForm = New frmLoadEvents
                 objEventsForm.ReturnForm = Me
@@ -1960,6 +1983,10 @@ Public Class frmLoadTracking
         Dim objData As DataSet
 
         Try
+            If mstrTrackingType = "Quick Search" Then
+                Call RefreshListViewRow(mtflvwActiveListView, itm.Tag, mtypItemType)
+                Exit Sub
+            End If
             intLoadID = mtflvwActiveListView.GetItem(mtflvwActiveListView.SelectedItems(0).Tag).Item("LoadID")
             ' The single load is fetched across the whole company, whatever the search-in option
             ' is.
@@ -2119,9 +2146,9 @@ Public Class frmLoadTracking
         Dim intSubscriberID As Integer
 
         Try
-            If mstrTrackingType = "Current Quotes" Then
+            If mstrTrackingType = "Current Quotes" OrElse mstrTrackingType = "Quick Search" Then
                 If mtflvwActiveListView.SelectedItems.Count <> 1 Then Exit Sub
-                intCustomerOrderID = mtflvwActiveListView.SelectedItems(0).Tag
+                intCustomerOrderID = mtflvwActiveListView.GetItem(mtflvwActiveListView.SelectedItems(0).Tag).Item("CustomerOrderID")
                 If CType(sender, MenuItem).Text = "Example Agency" Then
                     intSubscriberID = 53
                 Else
