@@ -240,7 +240,11 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseUp
         minty1 = minty_access
         mintx2 = e.X
         minty2 = e.Y
-        DisplayMap()
+        Try
+            DisplayMap()
+        Catch ex As Exception
+            basErrorHandler.ShowErrorMsg(ex, False)
+        End Try
     End Sub
 
     Private Sub picMap_MouseMove(ByVal sender As Object, _
@@ -253,13 +257,16 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseMove
             mPen.Width = 1.0F
             ' Copying the stored map on every move shows only the current rectangle instead of a
             ' trail of earlier ones.
+            Dim bmpOld As Bitmap = mbmpnew
             mbmpnew = New Bitmap(mbmp)
             picMap.Image = mbmpnew
+            If bmpOld IsNot Nothing Then bmpOld.Dispose()
             grapg = Graphics.FromImage(mbmpnew)
-            ' Width and height go negative when dragging up or left, for example from (100, 50) to
-            ' (40, 80) gives -60 by 30.
-            rect = New Rectangle(mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
+            ' Dragging up or left starts the rectangle at the smaller corner, for example from
+            ' (100, 50) to (40, 80) gives (40, 50) with 60 by 30.
+            rect = New Rectangle(Math.Min(mintx_access, e.X), Math.Min(minty_access, e.Y), Math.Abs(e.X - mintx_access), Math.Abs(e.Y - minty_access))
             grapg.DrawRectangle(mPen, rect)
+            grapg.Dispose()
             mintxdummy_access = e.X
             mintydummy_access = e.Y
         End If
