@@ -389,6 +389,7 @@ Public Class frmLocationEvent
 
         objContactSearch.ReturnForm = Me
         objContactSearch.ShowDialog(pfrmMDIMain)
+        objContactSearch.Dispose()
     End Sub
 
     Protected Sub txtLocationContactCode_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtLocationContactCode.TextChanged
@@ -412,6 +413,7 @@ Public Class frmLocationEvent
                     ' Clearing the code clears the contact ID. The location fields keep their
                     ' text.
                     LocationEventContactID = 0
+                    mstrLocationContactCode = ""
 
                 ElseIf Trim(Me.txtLocationContactCode.Text).ToUpper = mstrLocationContactCode.ToUpper Then
                     ' The same code in different case only gets its stored spelling back, with no
