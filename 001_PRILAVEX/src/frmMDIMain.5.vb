@@ -282,6 +282,7 @@ Partial Friend Class frmMDIMain
                 Case "File.ChangePassword"
                     Dim frmChangePassword As New frmPasswd()
                     frmChangePassword.ShowDialog()
+                    frmChangePassword.Dispose()
 
                 Case "File.Exit"
                     ' Closing the main window is how the Exit command ends the session.
@@ -403,6 +404,7 @@ Partial Friend Class frmMDIMain
                     ' Import is shown modally, owned by the main window, and is never made an MDI
                     ' child. Windows Forms does not allow a modal dialog to be an MDI child.
                     objForm.ShowDialog(basMain.pfrmMDIMain)
+                    objForm.Dispose()
 
                 Case "Manage.Quotes.New"
 
