@@ -226,6 +226,9 @@ Partial Friend Class frmMDIMain
 
         Catch pexError As Exception
             ShowErrorMsg(pexError, False)
+            If frmViewerActiveReports IsNot Nothing Then
+                frmViewerActiveReports.Dispose()
+            End If
             Return False
         Finally
 
@@ -698,7 +701,7 @@ Partial Friend Class frmMDIMain
                     End If
 
                     If _strChecked = "True" Then _mnuMenu.Checked = True
-                    If _strEnabled = "True" Then _mnuMenu.Enabled = True
+                    If _strEnabled = "False" Then _mnuMenu.Enabled = False
 
                     Try
                         ' An entry already registered under this tag decides the enabled state
@@ -813,6 +816,8 @@ Partial Friend Class frmMDIMain
                     End If
             End Select
         End If
+
+        MyBase.OnKeyUp(e)
 
     End Sub
 
