@@ -15,6 +15,9 @@ Public Class frmMessageBrowser
     Private mmnuMarkAsNew As MenuItem
     Private mmnuMarkAsUnread As MenuItem
 
+    Private mfntTreeBold As Font
+    Private mfntListBold As Font
+
     Public Sub New()
         MyBase.New()
 
@@ -140,8 +143,8 @@ Public Class frmMessageBrowser
                 tndMain = tndCurrentParent.Nodes.Add(drCurrent!MessagePayloadType & " (" & drCurrent!MessageCount & ")")
 
                 If drCurrent!MessageCount > 0 And drCurrent!MessageStatus = "New" Then
-                    fntNew = New Font(tvwMain.Font, FontStyle.Bold)
-                    tndMain.NodeFont = fntNew
+                    If mfntTreeBold Is Nothing Then mfntTreeBold = New Font(tvwMain.Font, FontStyle.Bold)
+                    tndMain.NodeFont = mfntTreeBold
                 End If
                 tndMain.Tag = drCurrent!MessagePayloadTypeID
                 strLastStatus = drCurrent!MessageStatus
@@ -149,7 +152,7 @@ Public Class frmMessageBrowser
 
             tvwMain.ExpandAll()
             For Each tndCurrentParent In tvwMain.Nodes
-                If tndCurrentParent.Tag = mstrMessageBox Then
+                If tndCurrentParent.Tag = mstrMessageBox AndAlso tndSelected IsNot Nothing Then
                     For Each tndMain In tndCurrentParent.Nodes
                         If tndMain.Tag.ToString = tndSelected.Tag.ToString Then
                             tvwMain.SelectedNode = tndMain
@@ -223,7 +226,8 @@ Public Class frmMessageBrowser
 
                     If UCase(drMain!MessageStatus) = "New" Then
                         lviCurrent.ImageIndex = NEWMESSAGE
-                        lviCurrent.Font = New Font(tflvwMessages.Font, FontStyle.Bold)
+                        If mfntListBold Is Nothing Then mfntListBold = New Font(tflvwMessages.Font, FontStyle.Bold)
+                        lviCurrent.Font = mfntListBold
                     Else
                         lviCurrent.ImageIndex = READMESSAGE
                     End If
@@ -241,7 +245,7 @@ Public Class frmMessageBrowser
                     lviCurrent.SubItems.Add(drMain!OriginCompanyName)
                     lviCurrent.SubItems.Add(drMain!OriginSubscriberName)
 
-                    lviCurrent.SubItems.Add(drMain!Note)
+                    lviCurrent.SubItems.Add(Nz(drMain!Note))
                     If Nz(drMain!CreatedDate, Nothing) = Nothing Then
                         lviCurrent.SubItems.Add("")
                     Else
@@ -426,7 +430,7 @@ Public Class frmMessageBrowser
                         .ShowDialog(pfrmMDIMain)
 
                         'If we get here, then we read the note and accepted it.
-                        Me.UpdateMessageStatus(lnkAcceptRequest, Nothing)
+                        If mstrMessageBox = "New" Then Me.UpdateMessageStatus(lnkAcceptRequest, Nothing)
                     End With
 
                 Case Else
