@@ -275,7 +275,7 @@ Public Class frmMessageReaderOrderBid
                 If Nz(.Item("PickupRequestedDateTimeInt"), Nothing) <> Nothing Then
                     ' The pickup text is the short date, then a space, then the time text; the
                     ' time appears alone when there is no date.
-                    txtPickupDate.Text = FormatDateTime(ConvertIntegerToDate(.Item("PickupRequestedDateTime")), DateFormat.ShortDate)
+                    txtPickupDate.Text = FormatDateTime(ConvertIntegerToDate(.Item("PickupRequestedDateTimeInt")), DateFormat.ShortDate)
                 End If
                 If Nz(.Item("PickupRequestedDateTimeTime")) <> "" Then
                     txtPickupDate.Text &= IIf(txtPickupDate.Text = "", "", " ") & .Item("PickupRequestedDateTimeTime")
@@ -283,7 +283,7 @@ Public Class frmMessageReaderOrderBid
 
                 'Dropoff
                 If Nz(.Item("DropoffRequestedDateTimeInt"), Nothing) <> Nothing Then
-                    txtDropoffDate.Text = FormatDateTime(ConvertIntegerToDate(.Item("DropoffRequestedDateTime")), DateFormat.ShortDate)
+                    txtDropoffDate.Text = FormatDateTime(ConvertIntegerToDate(.Item("DropoffRequestedDateTimeInt")), DateFormat.ShortDate)
                 End If
                 If Nz(.Item("DropoffRequestedDateTimeTime")) <> "" Then
                     txtDropoffDate.Text &= IIf(txtDropoffDate.Text = "", "", " ") & .Item("DropoffRequestedDateTimeTime")
@@ -296,6 +296,7 @@ Public Class frmMessageReaderOrderBid
             ' mobjDSPayload intact; the accept path still writes that column on every item row.
             dtDisplay = mobjDSPayload.Tables("CustomerOrderItems").Copy()
             dtDisplay.Columns.Remove("CustomerOrderID")
+            dtDisplay.TableName = "Items"
             dsDisplayPayload.Tables.Add(dtDisplay)
 
             'Items
