@@ -393,7 +393,7 @@ Public Class frmMessageRequestShipment
                 dsNewLoad.Tables("Loads").ImportRow(mobjDSLoad.Tables("Loads").Rows(0))
 
                 For Each objDR1 In mobjDSLoad.Tables("LoadStops").Rows
-                    If objDR1("AgentContactID") = intContactID Then
+                    If Nz(objDR1("AgentContactID"), 0) = intContactID Then
                         Dim intLoadStopID As Integer
                         intLoadStopID = objDR1("LoadStopID")
                         objDRNew = dsNewLoad.Tables("LoadStops").NewRow
