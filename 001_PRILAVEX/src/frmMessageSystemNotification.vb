@@ -135,7 +135,7 @@ Public Class frmMessageSystemNotification
     Private Sub lnkCreateMessage_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCreateMessage.LinkClicked
         Try
             If cboCompanies.SelectedItem Is Nothing = True Then Throw New Exception("Company must be picked.")
-            If cboCompanySubscribers.SelectedItem Is Nothing = True Then Throw New Exception("Subscriber must be picked.")
+            If cboCompanySubscribers.SelectedItem Is Nothing = True OrElse DirectCast(cboCompanySubscribers.SelectedItem, ComboItem).ID = 0 Then Throw New Exception("Subscriber must be picked.")
             ' Only an exactly empty message is blocked. Whitespace-only text passes.
             If txtMessage.Text = "" Then Throw New Exception("You must have a message to send.")
 
