@@ -543,12 +543,13 @@ Public Class frmNewLoadWizard
     Public Sub RateShopLoadInvoice(ByVal intLoadInvoiceScreenID As Integer)
         'create the loadratecomparison screen and re-rate
         Try
-            Dim frmRateCompare As New frmLoadRateComparison
-            With frmRateCompare
-                .ReturnForm = Me
-                .RateShopLoadInvoice(mobjLoad, intLoadInvoiceScreenID)
-                .ShowDialog(pfrmMDIMain)
-            End With
+            Using frmRateCompare As New frmLoadRateComparison
+                With frmRateCompare
+                    .ReturnForm = Me
+                    .RateShopLoadInvoice(mobjLoad, intLoadInvoiceScreenID)
+                    .ShowDialog(pfrmMDIMain)
+                End With
+            End Using
         Catch excExcept As Exception
             ShowErrorMsg(excExcept, False)
         End Try
