@@ -183,7 +183,7 @@ Public Class frmPost104MarketplaceLoad
                 mstrAction = ITS_UPDATE_LOAD
                 txtAction.Text = mstrAction & " - Load Update"
             End If
-            tfdecID.Value = CDec(objDR("BidID"))
+            tfdecID.Value = CDec(basMain.Nz(objDR("BidID"), 0))
 
             'Set origin info
             txtOriginCity.Text = CStr(objDR("OriginCity"))
@@ -334,6 +334,7 @@ Public Class frmPost104MarketplaceLoad
         Dim frmSendEmail As frmSendEmail
         Dim objBids As BridaLin.IBids
         Dim intInternetTruckstopPostingID As Integer
+        Dim strTempFile As String
 
         Try
 
@@ -345,7 +346,8 @@ Public Class frmPost104MarketplaceLoad
             Call ValidatePost()
 
             'Create the file
-            strFilename = IO.Path.GetTempPath & "ITSv2_0_CO" & basMain.pobjUser.CompanyID & "_SU" & basMain.pobjUser.SubscriberID & "_" & IO.Path.GetFileNameWithoutExtension(IO.Path.GetTempFileName()) & ".csv"
+            strTempFile = IO.Path.GetTempFileName()
+            strFilename = IO.Path.GetTempPath & "ITSv2_0_CO" & basMain.pobjUser.CompanyID & "_SU" & basMain.pobjUser.SubscriberID & "_" & IO.Path.GetFileNameWithoutExtension(strTempFile) & ".csv"
             ' The name embeds the base name of a fresh temp file plus company and subscriber IDs.
             ' Any file already at that path is removed before writing.
             If IO.File.Exists(strFilename) Then IO.File.Delete(strFilename)
@@ -512,6 +514,11 @@ Public Class frmPost104MarketplaceLoad
             If Not frmSendEmail Is Nothing Then
                 frmSendEmail.Dispose()
             End If
+            Try
+                If IO.File.Exists(strFilename) Then IO.File.Delete(strFilename)
+                If IO.File.Exists(strTempFile) Then IO.File.Delete(strTempFile)
+            Catch exDelete As IO.IOException
+            End Try
             objBids = Nothing
         End Try
     End Sub
@@ -572,8 +579,10 @@ Public Class frmPost104MarketplaceLoad
             ' A cancel reuses the whole send path: the same validation, file, posting record and
             ' email. The bid then ends up Canceled.
             If mintBidID = 0 Then Throw New Exception("This posting cannot be canceled because it has never been submitted.")
+            Dim strPreviousAction As String = mstrAction
             mstrAction = ITS_DELETE_LOAD
             Call SendRequest()
+            If Me.DialogResult <> Windows.Forms.DialogResult.OK Then mstrAction = strPreviousAction
         Catch exp As Exception
             basErrorHandler.ShowErrorMsg(exp, False)
         End Try
