@@ -658,7 +658,7 @@ Public Class frmPostDAT
                 Throw New Exception("You must enter a pickup date.")
             ElseIf tfphoContactPersonPhone.Text = "" Then
                 Throw New Exception("You must enter a contact person phone number.")
-            ElseIf cboEquipmentType.SelectedItem Is Nothing Then
+            ElseIf cboEquipmentType.SelectedItem Is Nothing OrElse DirectCast(cboEquipmentType.SelectedItem, basStringUtils.ComboItem).Value = "" Then
                 Throw New Exception("You must select an equipment type.")
             ElseIf radFull.Checked = False And radPartial.Checked = False Then
                 Throw New Exception("You must select partial or full before posting.")
@@ -696,9 +696,15 @@ Public Class frmPostDAT
                 Throw New Exception("This posting cannot be canceled because it has never been submitted.")
             End If
 
+            Dim strPreviousAction As String = mstrAction
+
             mstrAction = DAT_LOAD_CANCEL
 
             SendRequest()
+
+            If Me.DialogResult <> Windows.Forms.DialogResult.OK Then
+                mstrAction = strPreviousAction
+            End If
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         End Try
