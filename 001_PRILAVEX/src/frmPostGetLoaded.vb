@@ -311,6 +311,7 @@ Public Class frmPostGetLoaded
 	''' </summary>
 	Private Sub SendRequest()
 		Dim strPostingFilePath As String
+		Dim strTempFileName As String
 		Dim swPostingFile As StreamWriter
 		Dim sbPostingFileContents As StringBuilder
 		Dim frmEmail As frmSendEmail
@@ -322,7 +323,8 @@ Public Class frmPostGetLoaded
 			ValidatePost()
 
 			'Let's setup a path for the text file
-			strPostingFilePath = Path.GetTempPath & "GLPOSTING_CO" & pobjUser.CompanyID & "_SU" & pobjUser.SubscriberID & "_" & Path.GetFileNameWithoutExtension(Path.GetTempFileName) & ".txt"
+			strTempFileName = Path.GetTempFileName
+			strPostingFilePath = Path.GetTempPath & "GLPOSTING_CO" & pobjUser.CompanyID & "_SU" & pobjUser.SubscriberID & "_" & Path.GetFileNameWithoutExtension(strTempFileName) & ".txt"
 
 			' The file name embeds company, subscriber and a temp-file name, which keeps
 			' concurrent postings apart.
@@ -453,6 +455,11 @@ Public Class frmPostGetLoaded
 				swPostingFile.Dispose()
 			End If
 			If Not frmEmail Is Nothing Then frmEmail.Dispose()
+			Try
+				If File.Exists(strPostingFilePath) Then File.Delete(strPostingFilePath)
+				If File.Exists(strTempFileName) Then File.Delete(strTempFileName)
+			Catch exDelete As IOException
+			End Try
 			sbPostingFileContents = Nothing
 			objBids = Nothing
 		End Try
@@ -501,7 +508,7 @@ Public Class frmPostGetLoaded
 			If tfphoContactPersonPhone.Text = "" Then
 				Throw New Exception("You must enter a contact person phone number.")
 			End If
-			If cboEquipmentType.SelectedItem Is Nothing Then
+			If cboEquipmentType.SelectedItem Is Nothing OrElse CType(cboEquipmentType.SelectedItem, basStringUtils.ComboItem).Value = "" Then
 				Throw New Exception("You must select an equipment type.")
 			End If
 			If radFull.Checked = False And radPartial.Checked = False Then
@@ -539,10 +546,12 @@ Public Class frmPostGetLoaded
 			If mintBidID = 0 Then
 				Throw New Exception("This posting cannot be canceled because it has never been submitted.")
 			End If
-			' mstrAction stays LC afterwards, including when sending fails, so a later Post from
-			' this form sends a cancel record.
+			' mstrAction is set back when the send fails, so a later Post from this form does not
+			' send a cancel record.
+			Dim strPreviousAction As String = mstrAction
 			mstrAction = GL_CANCELLOAD
 			SendRequest()
+			If DialogResult <> System.Windows.Forms.DialogResult.OK Then mstrAction = strPreviousAction
 		Catch ex As Exception
 			ShowErrorMsg(ex, False)
 		End Try
