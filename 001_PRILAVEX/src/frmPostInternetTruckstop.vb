@@ -191,7 +191,7 @@ Public Class frmPostInternetTruckstop
 
                 ' Here the ID box shows the bid ID. RefreshScreenFromPosting shows the posting's
                 ' LoadNumber instead.
-                tfdecID.Value = CDec(.Item("BidID"))
+                tfdecID.Value = CDec(Nz(.Item("BidID"), 0))
                 txtOriginCity.Text = CStr(.Item("OriginCity"))
                 txtOriginState.Text = CStr(.Item("OriginState"))
                 txtDestinationCity.Text = CStr(.Item("DestinationCity"))
@@ -321,6 +321,7 @@ Public Class frmPostInternetTruckstop
 
     Private Sub SendRequest()
         Dim strTempFile As String
+        Dim strReservedFile As String
         Dim objStream As System.IO.StreamWriter = Nothing
         Dim strFieldSeperator As String
         Dim strTextQualifier As String
@@ -340,8 +341,9 @@ Public Class frmPostInternetTruckstop
             ValidatePost()
 
             'Prepare the email and save the file and then add attachement in the send email
+            strReservedFile = System.IO.Path.GetTempFileName
             strTempFile = System.IO.Path.GetTempPath() & "ITSv2_0_CO" & pobjUser.CompanyID & "_SU" & _
-                pobjUser.SubscriberID & "_" & System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetTempFileName) & _
+                pobjUser.SubscriberID & "_" & System.IO.Path.GetFileNameWithoutExtension(strReservedFile) & _
                 ".csv"
             If System.IO.File.Exists(strTempFile) Then System.IO.File.Delete(strTempFile)
             objStream = New IO.StreamWriter(strTempFile)
@@ -498,6 +500,11 @@ Public Class frmPostInternetTruckstop
                 objStream.Dispose()
             End If
             If frmSendThisEmail IsNot Nothing Then frmSendThisEmail.Dispose()
+            Try
+                If System.IO.File.Exists(strTempFile) Then System.IO.File.Delete(strTempFile)
+                If System.IO.File.Exists(strReservedFile) Then System.IO.File.Delete(strReservedFile)
+            Catch exDelete As System.IO.IOException
+            End Try
             objBid = Nothing
         End Try
 
@@ -594,8 +601,10 @@ Public Class frmPostInternetTruckstop
             ' was found (see UpdateUI).
             If mintBidID = 0 Then Throw New Exception("This posting cannot be canceled because it has never been submitted.")
 
+            Dim strPreviousAction As String = mstrAction
             mstrAction = ITS_DELETE_LOAD
             SendRequest()
+            If Me.DialogResult <> Windows.Forms.DialogResult.OK Then mstrAction = strPreviousAction
 
         Catch ex As Exception
             ShowErrorMsg(ex, False)
