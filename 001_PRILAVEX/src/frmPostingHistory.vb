@@ -64,6 +64,7 @@ Partial Public Class frmPostingHistory
 
 	Private mintBidID As Integer
 	Private mstrPostingType As String
+	Private mblnColumnsAdded As Boolean
 	''' <summary>
 	''' Every assignment reloads from the server, even when the value is unchanged.
 	''' </summary>
@@ -126,6 +127,9 @@ Partial Public Class frmPostingHistory
 	''' nothing to bind to.
 	''' </summary>
 	Private Sub SetupColumnHeaders()
+
+		If mblnColumnsAdded Then Exit Sub
+		mblnColumnsAdded = True
 
 		Select Case mstrPostingType
 			Case "Internet Truckstop"
