@@ -174,7 +174,7 @@ Public Class frmPostings
             .TFAddColumn("CommodityDescription", "Commodity", 100, HorizontalAlignment.Left, "")
             .TFAddColumn("ActualWeight", "Weight", 50, HorizontalAlignment.Left, "Decimal(0)")
             .TFAddColumn("Mileage", "Mileage", 50, HorizontalAlignment.Left, "Decimal(0)")
-            .TFAddColumn("EquipmentRequirements", "Equipment", 80, HorizontalAlignment.Left, "Currency")
+            .TFAddColumn("EquipmentRequirements", "Equipment", 80, HorizontalAlignment.Left, "")
             .TFAddColumn("BidAmount", "Offering", 50, HorizontalAlignment.Left, "Currency")
             .TFAddColumn("Comments", "Comments", 150, HorizontalAlignment.Left, "")
             .TFAddColumn("LowestBidAmount", "Low Bid", 80, HorizontalAlignment.Left, "Currency")
