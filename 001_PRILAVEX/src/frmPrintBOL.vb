@@ -172,6 +172,7 @@ Public Class frmPrintBOL
             Case "tflvwBOLHistory"
 
                 With Me.tflvwBOLHistory
+                    .TFClear()
                     .TFAddColumn("BillOfLadingID", "ID", 100, HorizontalAlignment.Left, "ID")
                     .TFAddColumn("CreatedDate", "Created", 100, HorizontalAlignment.Left, "TFDateTime")
                     .TFAddColumn("CreatedUserName", "Created By", 100, HorizontalAlignment.Left, "")
@@ -449,6 +450,7 @@ Public Class frmPrintBOL
         Try
 
             objBillOfLading = GetBOLObject()
+            If objBillOfLading Is Nothing Then Exit Sub
 
             ' The report name chosen here must match a report the load form can print.
             If objBillOfLading.IsCanadian Then
@@ -627,6 +629,7 @@ Public Class frmPrintBOL
 
             ' Create bol object.
             objBillOfLading = GetBOLObject()
+            If objBillOfLading Is Nothing Then Exit Sub
 
             ' Create form.
             frmSend = New frmSendEmail()
@@ -689,6 +692,8 @@ Public Class frmPrintBOL
 
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
+        Finally
+            If frmSend IsNot Nothing Then frmSend.Dispose()
         End Try
 
     End Sub
