@@ -113,7 +113,7 @@ Public Class frmPrintQuote
                 arstrReportsToPrint(intReportCount) = "Quote Summary Sheet"
                 intReportCount = intReportCount + 1
             End If
-            If Me.chkCustomerRateConfirmation.Checked Then
+            If Me.chkCustomerRateConfirmation.Checked AndAlso Me.chkCustomerRateConfirmation.Enabled Then
                 ReDim Preserve arstrReportsToPrint(intReportCount)
                 arstrReportsToPrint(intReportCount) = "Customer Rate Confirmation"
                 intReportCount = intReportCount + 1
