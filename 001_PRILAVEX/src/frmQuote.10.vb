@@ -92,13 +92,13 @@ Partial Public Class frmQuote
                         .Items.Add(objDR.Item("ItemDescription").ToString)
                     Next
 
-                    For Each objDR As DataRow In objDT.Rows
+                    For Each objDR As DataRow In objDT.Select()
                         If objComboBoxColumn.Items.Contains(objDR.Item("ItemDescription").ToString) = False Then
                             .Items.Add(objDR.Item("ItemDescription").ToString)
                         End If
                     Next
                 Else
-                    For Each objDR As DataRow In objDT.Rows
+                    For Each objDR As DataRow In objDT.Select()
                         .Items.Add(objDR.Item("ItemDescription").ToString)
                     Next
                 End If
@@ -267,9 +267,11 @@ Partial Public Class frmQuote
             End With
             dgvItems.Columns.Add(objHasColumn)
 
+            RemoveHandler DirectCast(dgvItems.DataSource, DataView).Table.RowChanged, AddressOf Items_RowChanged
             AddHandler DirectCast(dgvItems.DataSource, DataView).Table.RowChanged, AddressOf Items_RowChanged
             ' RowDeleting uses the same handler signature as RowChanged, so Items_RowChanged also
             ' runs before a row is removed.
+            RemoveHandler DirectCast(dgvItems.DataSource, DataView).Table.RowDeleting, AddressOf Items_RowChanged
             AddHandler DirectCast(dgvItems.DataSource, DataView).Table.RowDeleting, AddressOf Items_RowChanged
 
             ' In read-only mode the view refuses adds, edits and deletes, whatever the grid itself
@@ -332,6 +334,7 @@ Partial Public Class frmQuote
                         objNewDR("ChargeID") = objDT.Rows(0)("ChargeID")
                         objNewDR("ChargeCode") = objDT.Rows(0)("ChargeCode")
                         objNewDR("ChargeDescription") = objDT.Rows(0)("ChargeDescription")
+                        objNewDR("ChargeType") = objDT.Rows(0)("ChargeType")
                         mobjDTChargeCodes.Rows.Add(objNewDR)
                     End If
                 End If
@@ -444,6 +447,9 @@ Partial Public Class frmQuote
             ' An empty data member binds the view itself.
             grdCharges.SetDataBinding(objDV, "")
 
+            RemoveHandler DirectCast(grdCharges.DataSource, DataView).Table.RowChanged, AddressOf Charges_RowChanged
+            RemoveHandler DirectCast(grdCharges.DataSource, DataView).Table.RowDeleting, AddressOf Charges_RowChanged
+            RemoveHandler DirectCast(grdCharges.DataSource, DataView).Table.ColumnChanging, AddressOf Charges_ColumnChanging
             AddHandler DirectCast(grdCharges.DataSource, DataView).Table.RowChanged, AddressOf Charges_RowChanged
             AddHandler DirectCast(grdCharges.DataSource, DataView).Table.RowDeleting, AddressOf Charges_RowChanged
             ' ColumnChanging keeps code, description, type and quantity in step as the user edits.
@@ -508,6 +514,7 @@ Partial Public Class frmQuote
                             objNewDR("ChargeID") = objDT.Rows(0)("ChargeID")
                             objNewDR("ChargeCode") = strChargeCode
                             objNewDR("ChargeDescription") = objDT.Rows(0)("ChargeDescription")
+                            objNewDR("ChargeType") = objDT.Rows(0)("ChargeType")
                             mobjDTChargeCodes.Rows.Add(objNewDR)
 
                             mobjDTChargeCodes.AcceptChanges()
@@ -552,7 +559,7 @@ Partial Public Class frmQuote
             ElseIf e.Column.ColumnName = "ChargeUnits" Then
                 ' Only a real change of units refills the quantity, so re-selecting the same units
                 ' keeps a quantity the user typed.
-                If e.ProposedValue <> e.Row("ChargeUnits") Then
+                If Nz(e.ProposedValue) <> Nz(e.Row("ChargeUnits")) Then
                     Dim decQuantity As Decimal
                     ' The quantity is a raw total with no scaling: 2,400 lbs of actual weight
                     ' gives 2400 for both Per Pound and Per CWT. Per Mile and Per Km both take the
@@ -589,6 +596,7 @@ Partial Public Class frmQuote
         Catch objException As Exception
             ShowErrorMsg(objException, False)
         Finally
+            If e.Column.ColumnName = "ChargeCode" Then mbInColumnChangingChargeCodeEvent = False
             If objDT IsNot Nothing Then
                 objDT.Dispose()
             End If
