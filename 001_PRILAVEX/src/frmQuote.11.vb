@@ -89,7 +89,9 @@ Partial Public Class frmQuote
                         'did we find a matching charge ID?
                         If bFound = False Then
                             'if not in list set it to 0
+                            Populating = True
                             e.Row("ChargeID") = 0
+                            Populating = False
                         End If
                     End If
                     ' Runs for every action except Commit. The adjustment is nonzero only on the
