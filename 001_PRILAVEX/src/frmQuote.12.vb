@@ -104,6 +104,7 @@ Partial Public Class frmQuote
 					End If
 
 					If strReportName = "Customer Rate Confirmation" Then
+						strEmailRecips = ""
 						' Zero means no order contact person, so there is no email recipient. The
 						' address is taken only when exactly one contact-person row comes back.
 						If mintOrderContactPersonID = 0 Then
@@ -532,6 +533,8 @@ Partial Public Class frmQuote
 			frm.ShowDialog(basMain.pfrmMDIMain)
 		Catch ex As Exception
 			ShowErrorMsg(ex, False)
+		Finally
+			frm.Dispose()
 		End Try
 
 	End Sub
@@ -641,6 +644,7 @@ Partial Public Class frmQuote
 		Catch ex As Exception
 			ShowErrorMsg(ex, False)
 		Finally
+			If Not frm Is Nothing Then frm.Dispose()
 		End Try
 	End Sub
 
