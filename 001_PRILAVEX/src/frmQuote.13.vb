@@ -289,8 +289,12 @@ Partial Public Class frmQuote
                 strOutput = strOutput & " from " & strPortalName & " to ship "
                 ' This walks the table behind the view, so the grid's sort or filter is ignored.
                 ' Deleted rows are skipped because reading a field of a deleted row throws.
+                Dim blnFirst As Boolean = True
                 For Each drItem As Object In CType(dgvItems.DataSource, DataView).Table.Rows
-                    If Not drItem.RowState = DataRowState.Deleted Then strOutput = strOutput & drItem.Item("ItemDescription").ToString
+                    If Not drItem.RowState = DataRowState.Deleted Then
+                        strOutput = strOutput & IIf(blnFirst, "", ", ") & drItem.Item("ItemDescription").ToString
+                        blnFirst = False
+                    End If
                 Next
                 strOutput = strOutput & " from " & txtShipperCity.Text & ", " & txtShipperState.Text & ", to " & txtConsigneeCity.Text & ", " & txtConsigneeState.Text & "."
 
@@ -299,8 +303,12 @@ Partial Public Class frmQuote
             ElseIf sender Is mmnuCreateFinalFollowupEmail Then
                 strOutput = strOutput & "You recently received a freight quote of " & txtTotalChargeAmount.Text
                 strOutput = strOutput & " from " & strPortalName & " to ship "
+                Dim blnFirst As Boolean = True
                 For Each drItem As Object In CType(dgvItems.DataSource, DataView).Table.Rows
-                    If Not drItem.RowState = DataRowState.Deleted Then strOutput = strOutput & drItem.Item("ItemDescription").ToString
+                    If Not drItem.RowState = DataRowState.Deleted Then
+                        strOutput = strOutput & IIf(blnFirst, "", ", ") & drItem.Item("ItemDescription").ToString
+                        blnFirst = False
+                    End If
                 Next
                 strOutput = strOutput & " from " & txtShipperCity.Text & ", " & txtShipperState.Text & ", to " & txtConsigneeCity.Text & ", " & txtConsigneeState.Text & "."
 
