@@ -1515,6 +1515,7 @@ Friend Class frmLoadInvoiceSearch
             mcolMoreFilters.Remove(1)
         Next
 
+        Modified = True
         PopulateFilterList()
     End Sub
 
