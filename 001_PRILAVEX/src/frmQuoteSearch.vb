@@ -755,6 +755,7 @@ Public Class frmQuoteSearch
             'Must always remove first item, as collection will re-order automatically
             mcolMoreFilters.Remove(1)
         Next
+        Modified = True
         PopulateFilterList()
     End Sub
 
