@@ -253,6 +253,10 @@ Public Class frmRateProfileCustomer
 
             ShowErrorMsg(objException, False)
 
+        Finally
+
+            frmZipCodeSearchForm.Dispose()
+
         End Try
 
     End Sub
@@ -329,6 +333,7 @@ Public Class frmRateProfileCustomer
     Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
         Set(ByVal Value As String)
 
+            If Trim(strCountry) <> "" Then tfcouCountry.Value = strCountry
             txtZip.Text = Value
 
             'To trigger city/state population 
