@@ -66,6 +66,31 @@ Public Class MessageTests
     End Sub
 
     <Fact>
+    Public Sub ReadingADeclinedNoteLeavesItDeclined()
+        Dim frmBrowser As frmMessageBrowser = ClientSession.RunFunction("Tools.Messages")
+        ClientSession.OnDialog = Function(f)
+                                     f.Close()
+                                     Return True
+                                 End Function
+        Try
+            ' The seeded note (ID 1) declined from the new box, then read from the declined box.
+            ClientSession.OnUI(Sub()
+                                   frmBrowser.tvwMain.SelectedNode = frmBrowser.tvwMain.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "New").Nodes(0)
+                                   frmBrowser.tflvwMessages.Items.Cast(Of ListViewItem).First(Function(i) CInt(i.Tag) = 1).Selected = True
+                                   ReportTests.ClickLink(frmBrowser.lnkDeclineRequest)
+                                   frmBrowser.tvwMain.SelectedNode = frmBrowser.tvwMain.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Declined").Nodes(0)
+                                   frmBrowser.tflvwMessages.Items(0).Selected = True
+                                   ReportTests.ClickLink(frmBrowser.lnkViewMessage)
+                               End Sub)
+            Assert.Contains("Declined:System Notification (1)", TreeText(frmBrowser))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IMessageServer)), BridaLin.IMessageServer).MarkMessageAsNew(basMain.pRequestSettings, basMain.pobjUser.SubscriberID, basMain.pobjUser.CompanyID, basMain.pobjUser.UserName, 1)
+            ClientSession.OnUI(Sub() frmBrowser.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SystemMessagesListTheUsersMessagesAndOpenOne()
         Dim frmMessages As frmSystemMessages = ClientSession.RunFunction("Tools.SystemMessages")
         Dim strSubjects As String() = ClientSession.OnUI(Function() frmMessages.tflvwMessages.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray)
