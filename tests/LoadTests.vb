@@ -479,6 +479,32 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub ManageLoadsSearchSearchesAgainOnceTheMoreFiltersAreCleared()
+        Dim intLufkin As Integer = ContentLoad("Lufkin")
+        Dim intMarfa As Integer = ContentLoad("Marfa")
+        Dim frmSearch As frmLoadSearch = CType(ClientSession.RunFunction("Manage.Loads.Search"), frmLoadSearch)
+        Try
+            AnswerQueryFilter("Shipper - City", "Lufkin")
+            ClientSession.OnUI(Sub()
+                                   Click(frmSearch.lnkAddShipperFilter)
+                                   frmSearch.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Contains(CStr(intLufkin), Column(frmSearch.tflvwLoads, "LoadID"))
+            Assert.DoesNotContain(CStr(intMarfa), Column(frmSearch.tflvwLoads, "LoadID"))
+            ClientSession.OnUI(Sub()
+                                   frmSearch.tabMain.SelectedIndex = 0
+                                   Click(frmSearch.lnkClearMoreFilters)
+                                   frmSearch.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Contains(CStr(intMarfa), Column(frmSearch.tflvwLoads, "LoadID"))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frmSearch.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManageLoadsConsolidateListsTheLoadsOfACustomerNeedingACarrierAndPutsAQuoteDroppedOnOneOnIt()
         Dim intAcme As Integer = ContentLoad("Tyler", 1)
         Dim intAcmeAssigned As Integer = ContentLoad("Tyler", 1, "FASTCAR")
