@@ -187,7 +187,7 @@ Public Class frmPostDAT
                     txtAction.Text = mstrAction & " - Load Update"
                 End If
 
-                tfdecID.Value = CDec(.Item("BidID"))
+                tfdecID.Value = CDec(nz(.Item("BidID"), 0))
                 txtOriginCity.Text = .Item("OriginCity")
                 txtOriginState.Text = .Item("OriginState")
                 txtOriginZip.Text = .Item("OriginZip")
@@ -319,6 +319,7 @@ Public Class frmPostDAT
         Dim i As Integer
         Dim objStreamWriter As IO.StreamWriter
         Dim strTempFileName As String
+        Dim strReservedFileName As String
         Dim objSystem As BridaLin.ISystemUtilities
         Dim objStream As IO.FileStream
 
@@ -329,7 +330,8 @@ Public Class frmPostDAT
 
             objSystem = basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ISystemUtilities,BridaLin"))
 
-            strTempFileName = System.IO.Path.GetTempPath & "DATPOSTING_CO" & basMain.pobjUser.CompanyID & "_SU" & basMain.pobjUser.SubscriberID & "_" & System.IO.Path.GetFileNameWithoutExtension(System.IO.Path.GetTempFileName) & ".txt"
+            strReservedFileName = System.IO.Path.GetTempFileName
+            strTempFileName = System.IO.Path.GetTempPath & "DATPOSTING_CO" & basMain.pobjUser.CompanyID & "_SU" & basMain.pobjUser.SubscriberID & "_" & System.IO.Path.GetFileNameWithoutExtension(strReservedFileName) & ".txt"
 
             If System.IO.File.Exists(strTempFileName) Then
                 System.IO.File.Delete(strTempFileName)
@@ -618,6 +620,12 @@ Public Class frmPostDAT
                 objStream.Close()
                 objStream.Dispose()
             End If
+
+            Try
+                If System.IO.File.Exists(strTempFileName) Then System.IO.File.Delete(strTempFileName)
+                If System.IO.File.Exists(strReservedFileName) Then System.IO.File.Delete(strReservedFileName)
+            Catch exDelete As System.IO.IOException
+            End Try
 
             objData = Nothing
             objBids = Nothing
