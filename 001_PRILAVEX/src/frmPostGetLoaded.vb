@@ -182,7 +182,7 @@ Public Class frmPostGetLoaded
 					txtAction.Text = mstrAction & " - Load Update"
 				End If
 
-				tfdecID.Value = .Item("BidID")
+				tfdecID.Value = Nz(.Item("BidID"), 0)
 				txtOriginCity.Text = .Item("OriginCity")
 				txtOriginState.Text = .Item("OriginState")
 				txtDestinationCity.Text = .Item("DestinationCity")
