@@ -544,7 +544,7 @@ Public Class frmPost104MarketplaceLoad
             If txtDestinationState.Text = "" Then Throw New Exception("You must enter a destination state.")
             If datPickupRequestedDate.Value = Nothing Then Throw New Exception("You must enter a pickup date.")
             If Me.tfphoContactPersonPhone.Text = "" Then Throw New Exception("You must enter a contact person phone number.")
-            If cboEquipmentType.SelectedItem Is Nothing Then Throw New Exception("You must select an equipment type.")
+            If cboEquipmentType.SelectedItem Is Nothing OrElse CType(cboEquipmentType.SelectedItem, basStringUtils.ComboItem).Value = "" Then Throw New Exception("You must select an equipment type.")
             ' radPartial starts checked, so this applies only if both options were cleared.
             If radFull.Checked = False And radPartial.Checked = False Then Throw New Exception("You must select partial or full before posting.")
 
