@@ -548,9 +548,9 @@ Public Class frmPostInternetTruckstop
                 Throw New Exception("You must enter a contact person phone number.")
             End If
 
-            ' The blank first entry added in InitializeForm is a real item, so selecting it passes
-            ' this check and sends an empty equipment code.
-            If cboEquipmentType.SelectedItem Is Nothing Then
+            ' The blank first entry added in InitializeForm has an empty code, so it counts as no
+            ' selection.
+            If cboEquipmentType.SelectedItem Is Nothing OrElse CType(cboEquipmentType.SelectedItem, ComboItem).Value = "" Then
                 Throw New Exception("You must select an equipment type.")
             End If
 
