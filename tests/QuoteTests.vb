@@ -235,4 +235,24 @@ Public Class QuoteTests
         Assert.Equal("All charges must have a charge code specified before you can save this quote.", objError.Message)
     End Sub
 
+    <Fact>
+    Public Sub ChangingTheRequestedByContactAfterDeletingASavedItemKeepsEveryColumnOfTheItemsGrid()
+        Dim frm As frmQuote = OpenQuote(NewQuote("Q-DELITEM"))
+        Try
+            Dim intColumns As Integer = ClientSession.OnUI(Function() frm.dgvItems.Columns.Count)
+            ClientSession.OnUI(Sub()
+                                   CType(frm.dgvItems.DataSource, DataView)(0).Delete()
+                                   frm.txtOrderContactCode.Text = "STANDIN"
+                                   LoadTests.Leave(frm.txtOrderContactCode)
+                               End Sub)
+            Assert.Equal(intColumns, ClientSession.OnUI(Function() frm.dgvItems.Columns.Count))
+            Assert.Equal({"Paint drums|3|600|Yes"}, ClientSession.OnUI(Function() OrderTests.ItemText(CType(frm.dgvItems.DataSource, DataView))))
+        Finally
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+    End Sub
+
 End Class
