@@ -114,8 +114,7 @@ Partial Public Class frmInvoiceExport
                         End If
                     Next
                     ' Yes clears the flag so the invoice is sent again. No skips it, and a skipped
-                    ' invoice is counted in the total but not in the exported count, so declining
-                    ' triggers the error summary at the end.
+                    ' invoice is counted in the total but not in the exported count.
                     If blnAlreadyHasStatus AndAlso MsgBoxResult.Yes = MsgBox("Invoice " & dr("InvoiceNumber") & " appears to have been exported already. Do you want to export it again?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) Then
                         blnAlreadyHasStatus = False
                     End If
@@ -154,9 +153,9 @@ Partial Public Class frmInvoiceExport
                 End Try
             Next
 
-            ' Any gap between the two counts, from either a failure or a declined re-export, makes
-            ' the run end in an exception.
-            If intTotalCounter <> intExportedCounter Then
+            ' Any failure recorded above makes the run end in an exception; a declined re-export
+            ' is not a failure.
+            If coErrors.Count > 0 Then
                 strErrorMessages = ""
                 For Each strMessage In coErrors
                     strErrorMessages = strErrorMessages & strMessage & vbNewLine
@@ -167,7 +166,7 @@ Partial Public Class frmInvoiceExport
                 Throw New Exception(strErrorMessages)
             End If
             If Not mbSupressMessages Then
-                MsgBox(intTotalCounter & " invoices were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
+                MsgBox(intExportedCounter & " invoices were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
             End If
 
             sw.Flush()
@@ -315,7 +314,7 @@ Partial Public Class frmInvoiceExport
                         End If
                     Next
                     ' Yes sends the receipt again. No skips it, and the skipped receipt still
-                    ' counts in the total, which makes the final summary throw.
+                    ' counts in the total.
                     If blnAlreadyHasStatus AndAlso MsgBoxResult.Yes = MsgBox("Receipt " & dr("ReferenceNumber") & " for " & dr("CreditAccount") & "/" & dr("DebitAccount") & " appears to have been exported already. Do you want to export it again?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) Then
                         blnAlreadyHasStatus = False
                     End If
@@ -343,7 +342,7 @@ Partial Public Class frmInvoiceExport
                 End Try
             Next
 
-            If intTotalCounter <> intExportedCounter Then
+            If coErrors.Count > 0 Then
                 strErrorMessages = ""
                 For Each strMessage In coErrors
                     strErrorMessages = strErrorMessages & strMessage & vbNewLine
@@ -354,7 +353,7 @@ Partial Public Class frmInvoiceExport
                 Throw New Exception(strErrorMessages)
             End If
             If Not mbSupressMessages Then
-                MsgBox(intTotalCounter & " invoice receipts were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
+                MsgBox(intExportedCounter & " invoice receipts were successfully exported.  There were no errors.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
             End If
 
             sw.Flush()
