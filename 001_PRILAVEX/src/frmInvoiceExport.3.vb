@@ -175,7 +175,7 @@ Partial Public Class frmInvoiceExport
                     strOutputLine &= strQuotes & drExportInsert("ContactFax") & strQuotes & strSeparatorChar
                 Else
                     strOutputLine &= strQuotes & drExportInsert("ContactBillingName") & strQuotes & strSeparatorChar
-                    strOutputLine += strQuotes & Replace(drExportInsert("ContactBillingStreet"), ControlChars.CrLf, " ") & strQuotes & strSeparatorChar
+                    strOutputLine += strQuotes & Replace(drExportInsert("ContactBillingStreet").ToString(), ControlChars.CrLf, " ") & strQuotes & strSeparatorChar
                     ' Same column layout as the physical-address branch, using the billing fields
                     ' instead.
                     strOutputLine += strQuotes & strQuotes & strSeparatorChar
@@ -332,7 +332,7 @@ Partial Public Class frmInvoiceExport
                     strOutputLine &= strQuotes & drNewDetailRow("Amount") & strQuotes & strSeparatorChar
                     strOutputLine += strQuotes & strReferenceNumber & strQuotes & strSeparatorChar
 
-                    strOutputLine &= strQuotes & drNewDetailRow("MemoText") & strQuotes
+                    strOutputLine &= strQuotes & Replace(Nz(drNewDetailRow("MemoText")), strQuotes, strQuotes & strQuotes) & strQuotes
                     objOutputStreamWriter.WriteLine(strOutputLine)
 
                 Next drNewDetailRow
