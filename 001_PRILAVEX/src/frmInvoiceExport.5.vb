@@ -137,7 +137,7 @@ Partial Public Class frmInvoiceExport
                     'Name
                     strCSV = strCSV & strStringQualifier & dr("ContactBillingName") & strStringQualifier & strDelimiter
                     'Company Name
-                    strCSV = strCSV & strStringQualifier & Replace(dr("ContactBillingStreet"), vbCrLf, " ") & strStringQualifier & strDelimiter
+                    strCSV = strCSV & strStringQualifier & Replace(Nz(dr("ContactBillingStreet")), vbCrLf, " ") & strStringQualifier & strDelimiter
                     'BADDR2
                     strCSV = strCSV & strStringQualifier & strStringQualifier & strDelimiter
                     'BADDR3
