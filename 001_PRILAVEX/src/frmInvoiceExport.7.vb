@@ -214,9 +214,8 @@ Partial Public Class frmInvoiceExport
                     'Inactive
                     strRecord = strRecord & strQuote & "FALSE" & strQuote & strDelimiter
 
-                    ' Same line-break handling as the physical street. ContactBillingStreet must
-                    ' also be non-null.
-                    strRecord = strRecord & strQuote & Replace(CStr(drIC.Item("ContactBillingStreet")), vbCrLf, " ") & strQuote & strDelimiter
+                    ' Same line-break and null handling as the physical street.
+                    strRecord = strRecord & strQuote & Replace(CStr(Nz(drIC.Item("ContactBillingStreet"))), vbCrLf, " ") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingCity") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingState") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingZip") & strQuote & strDelimiter
@@ -374,7 +373,7 @@ Partial Public Class frmInvoiceExport
                     strRecord = strQuote & strVendorID & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & strCheckNumber & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & strPaymentDate & strQuote & strDelimiter
-                    strRecord = strRecord & strQuote & drA.Item("MemoText") & strQuote & strDelimiter
+                    strRecord = strRecord & strQuote & Replace(Nz(drA.Item("MemoText")), strQuote, strQuote & strQuote) & strQuote & strDelimiter
                     ' The Cash Account column takes the check's debit account, and the G/L Account
                     ' column below takes each detail row's credit account.
                     strRecord = strRecord & strQuote & drC.Item("DebitAccount") & strQuote & strDelimiter
@@ -384,7 +383,7 @@ Partial Public Class frmInvoiceExport
                     strRecord = strRecord & strQuote & intPaymentCount & strQuote & strDelimiter
                     ' By column position, MemoText fills the Invoice Paid column and the next
                     ' field leaves Description empty.
-                    strRecord = strRecord & strQuote & drA.Item("MemoText") & strQuote & strDelimiter
+                    strRecord = strRecord & strQuote & Replace(Nz(drA.Item("MemoText")), strQuote, strQuote & strQuote) & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drA.Item("CreditAccount") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drA.Item("Amount") & strQuote & strDelimiter
