@@ -109,7 +109,7 @@ Partial Public Class frmInvoiceExport
                     strLine = strLine & strQuote & drSource("DebitAccount") & strQuote & strComma
                     ' Quantity is fixed at 1, so Unit Price and Amount below hold the same value.
                     strLine = strLine & strQuote & "1" & strQuote & strComma
-                    strLine = strLine & strQuote & drDestination("MemoText") & strQuote & strComma
+                    strLine = strLine & strQuote & Replace(Nz(drDestination("MemoText")), strQuote, strQuote & strQuote) & strQuote & strComma
                     strLine = strLine & strQuote & drSource("CreditAccount") & strQuote & strComma
                     ' The stored amount is negated for export. For example, a stored -125.50 is
                     ' written as 125.50.
@@ -153,7 +153,7 @@ Partial Public Class frmInvoiceExport
                     strLine = strLine & strQuote & "FALSE" & strQuote & strComma
                     ' CrLf pairs in a multi-line street become spaces, so each customer stays on
                     ' one CSV row.
-                    strLine = strLine & strQuote & Replace(CStr(drSource("ContactStreet")), vbCrLf, " ") & strQuote & strComma
+                    strLine = strLine & strQuote & Replace(CStr(Nz(drSource("ContactStreet"))), vbCrLf, " ") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactCity") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactState") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactZip") & strQuote & strComma
@@ -164,7 +164,7 @@ Partial Public Class frmInvoiceExport
                 Else
                     strLine = strLine & strQuote & drSource("ContactBillingName") & strQuote & strComma
                     strLine = strLine & strQuote & "FALSE" & strQuote & strComma
-                    strLine = strLine & strQuote & Replace(CStr(drSource("ContactBillingStreet")), vbCrLf, " ") & strQuote & strComma
+                    strLine = strLine & strQuote & Replace(CStr(Nz(drSource("ContactBillingStreet"))), vbCrLf, " ") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingCity") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingState") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingZip") & strQuote & strComma
@@ -181,6 +181,7 @@ Partial Public Class frmInvoiceExport
         Catch objException As System.Exception
             Throw objException
         Finally
+            If Not objOutputFile Is Nothing Then objOutputFile.Close()
             objOutputFile = Nothing
             ' The dataset is disposed whether the export succeeds or fails.
             If Not dsData Is Nothing Then
