@@ -225,7 +225,7 @@ Partial Public Class frmInvoiceExport
 				strRow = strRow & strQuote & strQuote & strComma
 				strRow = strRow & strQuote & decTotalAmount & strQuote & strComma
 				strRow = strRow & strQuote & strReferenceNumber & strQuote & strComma
-				strRow = strRow & strQuote & strMemo & strQuote
+				strRow = strRow & strQuote & Replace(strMemo, strQuote, strQuote & strQuote) & strQuote
 				objStreamWriter.WriteLine(strRow)
 				strRow = strQuote & "ENDTRNS" & strQuote
 				objStreamWriter.WriteLine(strRow)
