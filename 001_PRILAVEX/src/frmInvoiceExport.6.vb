@@ -239,7 +239,7 @@ Partial Public Class frmInvoiceExport
                 ' the SPL line.
                 strText = strText & strQualifier & decInvtotal * -1 & strQualifier & strDelimiter
                 strText = strText & strQualifier & strDocNum & strQualifier & strDelimiter
-                strText = strText & strQualifier & strMemo & strQualifier
+                strText = strText & strQualifier & Replace(strMemo, strQualifier, strQualifier & strQualifier) & strQualifier
                 swFile.WriteLine(strText)
 
                 strText = strQualifier & "ENDTRNS" & strQualifier
