@@ -360,6 +360,7 @@ Public Class frmBankAccounts
                 End With
             Else
                 ClearFields(panBankAccount)
+                mintBankAccountID = 0
             End If
 
         Catch ex As Exception
