@@ -151,6 +151,32 @@ Public Class DirectoryTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Theory>
+    <InlineData("Directory.EquipmentTypes")>
+    <InlineData("Directory.GLCodes")>
+    Public Sub ClearingTheListSelectionLeavesNoRecordToDelete(ByVal strFunction As String)
+        Dim f As Form = ClientSession.RunFunction(strFunction)
+        Dim g As frmGLCodes = TryCast(f, frmGLCodes)
+        If g IsNot Nothing Then
+            Run("File.New")
+            ClientSession.OnUI(Sub()
+                                   g.txtGLCode.Text = "4900"
+                                   g.txtGLCodeDescription.Text = "Detention"
+                                   g.txtAccountName.Text = "Account 4900"
+                               End Sub)
+            Run("File.Save")
+        End If
+        Dim objList As ListView = If(g Is Nothing, CType(f, frmEquipmentTypes).tflvwEquipmentTypes, g.tflvwGLCodes)
+        Dim bDelete As Boolean = ClientSession.OnUI(Function()
+                                                        Assert.Equal(1, objList.SelectedItems.Count)
+                                                        objList.SelectedItems.Clear()
+                                                        Return basMain.pfrmMDIMain.IsApplicationFunctionEnabled("File.Delete")
+                                                    End Function)
+        ClientSession.OnUI(Sub() f.Close())
+        Assert.False(bDelete)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
     <Fact>
     Public Sub PaymentTermsSavesTermsWithTheirDays()
         Dim f As frmPaymentTerms = CType(ClientSession.RunFunction("Directory.PaymentTerms"), frmPaymentTerms)
