@@ -439,6 +439,27 @@ Public Class InvoiceTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub RecreatingAQuickbooksExportWhoseBillsTheUserDeclinesToSendAgainReportsNoFailure()
+        Dim g As frmInvoiceExportBatch = Export("Manage.Payables.Exports.Create", "Quickbooks XML", "D")
+        Dim intExportID As Integer = ClientSession.OnUI(Function() CInt(g.tflvwResults.Items.Cast(Of ListViewItem).First(Function(i) i.SubItems(1).Text = "AP Invoices").Tag))
+        ClientSession.Messages.Clear()
+        For Each objAnswer As DialogResult In {DialogResult.Yes, DialogResult.No, DialogResult.No}
+            ClientSession.Answers.Enqueue(objAnswer)
+        Next
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               Using h As New frmInvoiceExport
+                                   h.CreateFile(intExportID, ExportFolder("D"), False)
+                               End Using
+                           End Sub)
+        IO.Directory.Delete(ExportFolder("D"), True)
+
+        Assert.Equal({"Invoice XPD-1 appears to have been exported already. Do you want to export it again?",
+                      "Invoice XPD-2 appears to have been exported already. Do you want to export it again?",
+                      "0 bills were successfully exported.  There were no errors."}, ClientSession.Messages.Skip(1))
+    End Sub
+
     <Theory>
     <InlineData("Manage.Payables.Exports.Search", "S")>
     <InlineData("Manage.Receivables.Exports.Search", "T")>
