@@ -407,7 +407,9 @@ Partial Friend Class frmContact
             mbytContactLogo = bytResult
 
             msLogo = New MemoryStream(mbytContactLogo, 0, CInt(strmReader.Length))
-            picContactLogo.Image = Image.FromStream(msLogo)
+            Using imgLogo As Image = Image.FromStream(msLogo)
+                picContactLogo.Image = New Bitmap(imgLogo)
+            End Using
 
             msLogo.Close()
             strmReader.Close()
