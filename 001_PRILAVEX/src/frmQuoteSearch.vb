@@ -633,6 +633,7 @@ Public Class frmQuoteSearch
 
             'Get results of filter
             mbSearchComplete = False
+            mobjDSSearch = Nothing
             Dim dlgt As New clsAsyncBOCalls.GetFilteredCustomerOrdersDelegate(AddressOf (New clsAsyncBOCalls).GetFilteredCustomerOrders)
 
             'get the orders asynchronously
@@ -663,7 +664,7 @@ Public Class frmQuoteSearch
 
             ' After a cancel the list is left as it was. The server call still finishes later and
             ' runs SearchComplete.
-            If Not mbSearchComplete Then
+            If Not mbSearchComplete OrElse mobjDSSearch Is Nothing Then
                 Exit Sub
             End If
 
