@@ -632,6 +632,7 @@ Friend Class frmLoadInvoiceSearch
             ' Reset before BeginInvoke, so the wait loop cannot see the flag left over from a
             ' previous search.
             mbSearchComplete = False
+            mobjDSSearch = Nothing
 
             objDelegate = New clsAsyncBOCalls.GetFilteredLoadInvoicesDelegate(AddressOf New clsAsyncBOCalls().GetFilteredLoadInvoices)
             objAsyncCallback = AddressOf SearchComplete
@@ -655,7 +656,7 @@ Friend Class frmLoadInvoiceSearch
 
             ' On cancel, the results list and title stay as they were. The pending call still ends
             ' later, and SearchComplete still stores its data set.
-            If mbSearchComplete = False Then
+            If mbSearchComplete = False OrElse mobjDSSearch Is Nothing Then
                 Exit Sub
             End If
 
