@@ -150,6 +150,30 @@ Public Class AuditTests
     End Sub
 
     <Fact>
+    Public Sub CreateBatchesBatchesTheFoundAuditsUnderTheBillToTheyWereFoundForAfterTheCodeIsChanged()
+        AddPricedAudit(97031, "CBT-PRO-1", 300D)
+
+        Dim f As frmCreateAuditBatches = CType(ClientSession.RunFunction("Manage.Audits.Batches.CreateBatches"), frmCreateAuditBatches)
+        ClientSession.OnUI(Sub()
+                               LeaveWithCode(f.txtBillToCode, "ACME")
+                               ClaimTests.ClickLink(f.lnkGetAudits)
+                               For Each objItem As ListViewItem In f.tflvwResults.Items
+                                   objItem.Checked = objItem.Text = "CBT-PRO-1"
+                               Next
+                               LeaveWithCode(f.txtBillToCode, "BREWCO")
+                           End Sub)
+        Dim g As frmAuditBatch = ClientSession.Opened(Of frmAuditBatch)(Sub() ClientSession.OnUI(Sub() ClaimTests.ClickLink(f.lnkCreateBatches)))
+        Dim strBillTo As String = ClientSession.OnUI(Function() g.txtBillToName.Text)
+        ClientSession.OnUI(Sub()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("Acme Manufacturing", strBillTo)
+    End Sub
+
+    <Fact>
     Public Sub TheBatchGroupSearchShowsAGroupsAmountsAndCountsOpensItAndItsBatchAndPrintsIt()
         AddPricedAudit(97011, "SBG-PRO-1", 1000D)
         AddPricedAudit(97012, "SBG-PRO-2", 500D)
