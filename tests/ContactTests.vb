@@ -64,6 +64,35 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub ACarrierMappedOnANewServiceOfAContactIsSavedWithTheService()
+        Dim s As frmContactSearch = CType(ClientSession.RunFunction("Directory.Contacts.Search"), frmContactSearch)
+        ClientSession.OnUI(Sub() s.txtCode.Text = "BREWCO")
+        DirectoryTests.Click(s.lnkFind)
+        Assert.True(DirectoryTests.Pick(s.tflvwContacts, 0, "BREWCO"))
+        Dim c As frmContact = ClientSession.Opened(Of frmContact)(Sub() DirectoryTests.Activate(s.tflvwContacts))
+        ClientSession.OnDialog = Function(d)
+                                     Dim v As frmContactService = TryCast(d, frmContactService)
+                                     If v Is Nothing Then Return False
+                                     v.txtServiceDescription.Text = "Local delivery"
+                                     v.cboContactServicesMode.SelectedIndex = 1
+                                     AuditTests.LeaveWithCode(v.txtAgentContactCode, "FASTCAR")
+                                     v.cboAgentContactService.SelectedIndex = v.cboAgentContactService.FindStringExact("Standard Truckload")
+                                     DirectoryTests.Click(v.lnkOk)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(c.lnkAddContactService)
+        DirectoryTests.Run("File.Save")
+        ClientSession.OnUI(Sub()
+                               c.Close()
+                               s.Close()
+                           End Sub)
+
+        Assert.Empty(ClientSession.Messages)
+        Dim objService As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IContacts)), BridaLin.IContacts).GetContactServices(basMain.pRequestSettings, 1, 1, 3).Tables(0).Select("ServiceDescription = 'Local delivery'").Single
+        Assert.Equal("2|1", objService("MapToContactID").ToString & "|" & objService("MapToContactServiceID").ToString)
+    End Sub
+
+    <Fact>
     Public Sub ContactGroupsSavesAGroupThatComesBackOnReopening()
         Dim f As frmContactGroups = CType(ClientSession.RunFunction("Directory.Contacts.Groups"), frmContactGroups)
         DirectoryTests.Run("File.New")
