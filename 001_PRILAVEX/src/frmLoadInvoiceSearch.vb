@@ -297,6 +297,7 @@ Friend Class frmLoadInvoiceSearch
 
     Private mbSearchComplete As Boolean
     Private mobjDSSearch As DataSet
+    Private mobjSearchToken As Object
 
     ''' <summary>
     ''' Callback for the background search. It runs on the worker thread when the call ends, not on
@@ -311,7 +312,9 @@ Friend Class frmLoadInvoiceSearch
         Try
             objAsync = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, clsAsyncBOCalls.GetFilteredLoadInvoicesDelegate)
             'get the resultset from the async process
-            mobjDSSearch = objAsync.EndInvoke(ar)
+            Dim objDS As DataSet = objAsync.EndInvoke(ar)
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
+            mobjDSSearch = objDS
             ' Set on failure too, so the wait loop in Search ends instead of running until Cancel.
             mbSearchComplete = True
 
@@ -319,8 +322,10 @@ Friend Class frmLoadInvoiceSearch
             ' without error updates it.
             pstrLastPROSearched = Me.txtPRONumber.Text.Trim
         Catch ex As Exception
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
             basErrorHandler.ShowErrorMsg(ex, False)
 
+            mobjDSSearch = Nothing
             mbSearchComplete = True
         End Try
     End Sub
@@ -632,11 +637,11 @@ Friend Class frmLoadInvoiceSearch
             ' Reset before BeginInvoke, so the wait loop cannot see the flag left over from a
             ' previous search.
             mbSearchComplete = False
-            mobjDSSearch = Nothing
+            mobjSearchToken = New Object
 
             objDelegate = New clsAsyncBOCalls.GetFilteredLoadInvoicesDelegate(AddressOf New clsAsyncBOCalls().GetFilteredLoadInvoices)
             objAsyncCallback = AddressOf SearchComplete
-            objDelegate.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngFilterSessionID, objAsyncCallback, Nothing)
+            objDelegate.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngFilterSessionID, objAsyncCallback, mobjSearchToken)
 
             With frmSearchProgress
                 .MdiParent = pfrmMDIMain
