@@ -22,6 +22,7 @@ Public Class frmQuoteSearch
     ''' Written by the callback thread and polled by the UI loop in Search.
     ''' </summary>
     Private mbSearchComplete As Boolean  'flag to tell if the async call to the filter session is still running
+    Private mobjSearchToken As Object
 
     Private Sub PopulateFilterList()
         Dim lvi As ListViewItem
@@ -463,12 +464,16 @@ Public Class frmQuoteSearch
         Try
             Dim dlgt As clsAsyncBOCalls.GetFilteredCustomerOrdersDelegate
             dlgt = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, clsAsyncBOCalls.GetFilteredCustomerOrdersDelegate)
-            mobjDSSearch = dlgt.EndInvoke(ar)
+            Dim objDS As DataSet = dlgt.EndInvoke(ar)
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
+            mobjDSSearch = objDS
             ' The flag is set after mobjDSSearch is stored, so the UI loop never reads the dataset
             ' before it arrives.
             mbSearchComplete = True
         Catch ex As Exception
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
             ShowErrorMsg(ex, False)
+            mobjDSSearch = Nothing
             'ensure that the we continue with our UI thread
             mbSearchComplete = True
         End Try
@@ -633,14 +638,14 @@ Public Class frmQuoteSearch
 
             'Get results of filter
             mbSearchComplete = False
-            mobjDSSearch = Nothing
+            mobjSearchToken = New Object
             Dim dlgt As New clsAsyncBOCalls.GetFilteredCustomerOrdersDelegate(AddressOf (New clsAsyncBOCalls).GetFilteredCustomerOrders)
 
             'get the orders asynchronously
             objCallback = New AsyncCallback(AddressOf SearchComplete)
             ' SearchComplete runs as the callback on a worker thread, not on the UI thread. The
             ' only hand-off is mobjDSSearch followed by mbSearchComplete.
-            dlgt.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngFilterSessionID, objCallback, Nothing)
+            dlgt.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngFilterSessionID, objCallback, mobjSearchToken)
 
             'show our progress bar form
             With frmSearch
