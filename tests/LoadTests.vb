@@ -1067,6 +1067,29 @@ Public Class LoadTests
         Assert.DoesNotContain(intLoadID, Tracked("Manage.Track.Available"))
     End Sub
 
+    <Fact>
+    Public Sub AdjustChargeNumbersTheAdjustmentFreightBillAfterItsParentsPRO()
+        Dim frm As frmLoad = OpenLoad(ContentLoad("Temple"))
+        Dim strPRO As String = Column(frm.tflvwCharges, "PRONumber").Single
+        Dim strShown As String = Nothing
+        Try
+            ' Yes to creating it for a bill not closed out; the new bill's window is read and cancelled.
+            ClientSession.Answers.Enqueue(DialogResult.Yes)
+            AnswerDialog(Of frmLoadInvoice)(Sub(frmBill) strShown = frmBill.txtPRONumber.Text)
+            ClientSession.OnUI(Sub()
+                                   ' The bill window shows the parent's PRO from a column the stand-in's freight bills lack.
+                                   frm.LoadDataSet.Tables("LoadInvoices").Columns.Add("AdjustmentToPRONumber")
+                                   frm.tabMain.SelectedTab = frm.pagInvoices
+                                   frm.tflvwCharges.PickItem(CStr(frm.tflvwCharges.Items(0).Tag))
+                                   Click(frm.lnkAdjustCharge)
+                               End Sub)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        Assert.Equal({"This freight bill has not been closed out.  Are you sure you want to create an adjustment freight bill?"}, ClientSession.Messages)
+        Assert.Equal(strPRO & "-A1", strShown)
+    End Sub
+
 #End Region
 
 #Region "Rules"
