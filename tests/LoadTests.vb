@@ -1090,6 +1090,29 @@ Public Class LoadTests
         Assert.Equal(strPRO & "-A1", strShown)
     End Sub
 
+    <Fact>
+    Public Sub AddNewOrderOnAStopGivesTheOrderTheStopsTime()
+        Dim frm As frmLoad = OpenLoad(ContentLoad("Belton"))
+        Dim strShown As String = Nothing
+        Try
+            ' The new order's window is read and cancelled, abandoning the new order.
+            ClientSession.Answers.Enqueue(DialogResult.Yes)
+            AnswerDialog(Of frmLoadOrder)(Sub(frmOrder) strShown = frmOrder.timPickupRequestedBegin.Value & "|" & frmOrder.timDropoffRequestedBegin.Value)
+            ClientSession.OnUI(Sub()
+                                   frm.tflvwStops.PickItem(CStr(frm.tflvwStops.Items(0).Tag))
+                                   frm.timPickupOrDropoffTimeBegin.Value = "08:30"
+                                   Click(frm.lnkLoadStopOrdersAddNew)
+                               End Sub)
+        Finally
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+        Assert.Equal({"Abandon changes?"}, ClientSession.Messages)
+        Assert.Equal("08:30|08:30", strShown)
+    End Sub
+
 #End Region
 
 #Region "Rules"
