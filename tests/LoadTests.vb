@@ -1077,8 +1077,6 @@ Public Class LoadTests
             ClientSession.Answers.Enqueue(DialogResult.Yes)
             AnswerDialog(Of frmLoadInvoice)(Sub(frmBill) strShown = frmBill.txtPRONumber.Text)
             ClientSession.OnUI(Sub()
-                                   ' The bill window shows the parent's PRO from a column the stand-in's freight bills lack.
-                                   frm.LoadDataSet.Tables("LoadInvoices").Columns.Add("AdjustmentToPRONumber")
                                    frm.tabMain.SelectedTab = frm.pagInvoices
                                    frm.tflvwCharges.PickItem(CStr(frm.tflvwCharges.Items(0).Tag))
                                    Click(frm.lnkAdjustCharge)
