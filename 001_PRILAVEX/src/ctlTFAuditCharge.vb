@@ -112,6 +112,7 @@ Public Class ctlTFAuditCharge
         Catch ex As Exception
             'do nothing for now
         End Try
+        MyBase.OnResize(e)
     End Sub
 
     ''' <summary>
