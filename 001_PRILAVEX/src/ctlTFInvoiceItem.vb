@@ -120,6 +120,7 @@ Public Class ctlTFInvoiceItem
         Finally
 
         End Try
+        MyBase.OnResize(e)
     End Sub
 
     Friend Overrides ReadOnly Property MinimumWidth() As Integer
