@@ -116,6 +116,7 @@ Public Class ctlTFInvoiceTransactionDetail
         Finally
 
         End Try
+        MyBase.OnResize(e)
     End Sub
     ''' <summary>
     ''' This matches the 680 pixel width the row is designed at.
