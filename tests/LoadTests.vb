@@ -436,6 +436,68 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub ManageLoadsNewWizardDropsAChargeLineDeletedOnGoingBackToTheCustomerBill()
+        Dim strSteps As New List(Of String)
+        Dim bBusy As Boolean
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim frmWizard As frmNewLoadWizard = TryCast(dlg, frmNewLoadWizard)
+                                     If frmWizard Is Nothing OrElse bBusy Then Return False
+                                     Dim ctlStep As Control = frmWizard.panControl.Controls(0)
+                                     strSteps.Add(ctlStep.GetType.Name)
+                                     Dim bBack As Boolean = ctlStep.GetType.Name = "ctlNewLoadWizard_Finish" AndAlso Not strSteps.Contains("Back")
+                                     bBusy = True
+                                     frmWizard.BeginInvoke(New MethodInvoker(Sub()
+                                                                                 Dim objFind As Func(Of String, Control) = Function(n) ctlStep.Controls.Find(n, True)(0)
+                                                                                 Dim lnkNext As LinkLabel = frmWizard.lnkNext
+                                                                                 Select Case ctlStep.GetType.Name
+                                                                                     Case "ctlNewLoadWizard_Intro"
+                                                                                         CType(objFind("rad3P"), RadioButton).Checked = True
+                                                                                     Case "ctlNewLoadWizard_Stop"
+                                                                                         objFind("txtStopName").Text = "Stop " & strSteps.Count
+                                                                                     Case "ctlNewLoadWizard_Order"
+                                                                                         objFind("txtOrderContactCode").Text = "ACME"
+                                                                                         Leave(objFind("txtOrderContactCode"))
+                                                                                         objFind("txtOrderNumber").Text = "WIZ-2"
+                                                                                     Case "ctlNewLoadWizard_Invoice"
+                                                                                         Dim grdCharges As DataGrid = CType(objFind("grdCharges"), DataGrid)
+                                                                                         If strSteps.Contains("Back") Then
+                                                                                             ' Back on the customer bill, the surcharge line is deleted in the grid.
+                                                                                             CType(grdCharges.DataSource, DataView).Cast(Of DataRowView).First(Function(r) CStr(r("ChargeDescription")) = "Fuel Surcharge").Delete()
+                                                                                         Else
+                                                                                             CType(objFind("radCharges"), RadioButton).Checked = True
+                                                                                             objFind("txtCode").Text = "ACME"
+                                                                                             Leave(objFind("txtCode"))
+                                                                                             AddChargeLine(grdCharges, "Freight", 1200D)
+                                                                                             AddChargeLine(grdCharges, "Fuel Surcharge", 100D)
+                                                                                         End If
+                                                                                     Case "ctlNewLoadWizard_Finish"
+                                                                                         If bBack Then
+                                                                                             strSteps.Add("Back")
+                                                                                             lnkNext = frmWizard.lnkPrevious
+                                                                                         Else
+                                                                                             lnkNext = CType(objFind("lnkClassicView"), LinkLabel)
+                                                                                         End If
+                                                                                 End Select
+                                                                                 Click(lnkNext)
+                                                                                 bBusy = False
+                                                                             End Sub))
+                                     Return ctlStep.GetType.Name = "ctlNewLoadWizard_Finish" AndAlso Not bBack
+                                 End Function
+        Dim frm As frmLoad = CType(ClientSession.RunFunction("Manage.Loads.NewWizard"), frmLoad)
+        Try
+            Assert.Equal({"ctlNewLoadWizard_Intro", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Stop", "ctlNewLoadWizard_Order", "ctlNewLoadWizard_Carrier", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish", "Back", "ctlNewLoadWizard_Invoice", "ctlNewLoadWizard_Finish"}, strSteps)
+            Assert.Empty(ClientSession.Messages)
+            Dim intLoadID As Integer = ClientSession.OnUI(Function() frm.LoadID)
+            ClientSession.OnUI(Sub() frm.Close())
+            frm = OpenLoad(intLoadID)
+            Assert.Equal({"1200"}, Column(frm.tflvwCharges, "LoadInvoiceAmount").Select(Function(a) CDec(a).ToString("0")).ToArray)
+        Finally
+            ClientSession.OnDialog = Nothing
+            If frm IsNot Nothing Then ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManageLoadsSearchShowsASavedLoadWithItsSummaryAndOpensIt()
         Dim intCoils As Integer = ContentLoad("Waco")
         Dim intLoadID As Integer = NewLoad("Waco")
