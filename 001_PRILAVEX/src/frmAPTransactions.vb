@@ -858,7 +858,7 @@ Public Class frmAPTransactions
 					Throw New Exception("Cannot create a credit memo from another credit memo.")
 				End If
 
-				If Me.tfdecAmountToApply.Value = 0 Then
+				If Me.tfdecAmountToApply.Value <= 0 Then
 					Throw New Exception("Please specify amount of payment to be applied.")
 				End If
 				' The limit is the row's RemainingBalance, not the balance box. For example, a
