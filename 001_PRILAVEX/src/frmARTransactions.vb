@@ -222,7 +222,7 @@ Public Class frmARTransactions
                     .TFAddColumn("ReceiptAmount", "Amount", 80, HorizontalAlignment.Center, "Currency")
                     .TFAddColumn("AppliedAmount", "Applied", 80, HorizontalAlignment.Center, "Currency")
                     .TFAddColumn("RemainingBalance", "Remaining", 80, HorizontalAlignment.Center, "Currency")
-                    .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "Currency")
+                    .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "")
                     .TFAddColumn("LoadID", "Load ID", 100, HorizontalAlignment.Left, "ID")
                     .TFAddColumn("PRONumber", "PRO #", 100, HorizontalAlignment.Left, "")
                     .TFAddColumn("OriginalARTransactionID", "Orig. Tran.", 80, HorizontalAlignment.Center, "ID")
