@@ -350,6 +350,8 @@ Public Class frmBid
                     txtBillToContactName.Text = Nz(objDT.Rows(0)("ContactName"))
                 End If
 
+                mstrBillToContactCode = txtBillToContactCode.Text
+
             Catch ex As Exception
                 ShowErrorMsg(ex, False)
             Finally
