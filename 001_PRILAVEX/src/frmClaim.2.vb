@@ -137,11 +137,11 @@ Partial Public Class frmClaim
 
             Try
 
+                blnPopulating = Me.Populating
+
                 objContact = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin"))
                 objDTContact = objContact.GetContact(pRequestSettings, pobjUser.CompanyID, _
                                     pobjUser.SubscriberID, Value, False).Tables(0)
-
-                blnPopulating = Me.Populating
 
                 Me.Populating = True
 
@@ -204,11 +204,12 @@ Partial Public Class frmClaim
             Dim blnPopulating As Boolean
 
             Try
+                blnPopulating = Me.Populating
+
                 objContact = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin"))
                 objDTContact = _
                     objContact.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, False).Tables(0)
 
-                blnPopulating = Me.Populating
                 Me.Populating = True
 
                 ' An empty result, including Value 0, clears the ID and both text boxes.
