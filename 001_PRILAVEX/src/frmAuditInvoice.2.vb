@@ -250,11 +250,11 @@ Partial Public Class frmAuditInvoice
 			Try
 				Dim oContacts As IContacts
 
-				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
-				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
-
 				bPopulating = Populating
 				Populating = True
+
+				oContacts = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
+				dt = oContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, value, False).Tables(0)
 
 				If dt.Rows.Count = 0 Then
 					mobjDRInvoice.Item("BillToContactID") = 0
