@@ -9,7 +9,7 @@ Partial Public Class frmAuditBatchGroup
     ''' Index of the BatchTotal column set up in SetupColumnHeaders (Batch ID 0, Bill To 1, Carrier
     ''' 2, Collect Amt 3); reordering those columns changes what UpdateTotals adds up.
     ''' </summary>
-    Private Const SUBITEM_BATCHTOTAL As Integer = 3
+    Private Const SUBITEM_TOTALPAYAMOUNT As Integer = 4
 
     Private mintAuditBatchGroupID As Integer
     Private mintChargeInvoices As Integer
@@ -220,7 +220,7 @@ Partial Public Class frmAuditBatchGroup
                 ' One subitem whose text cannot convert throws out of the loop, and both total
                 ' boxes keep their prior values. Example: rows of 100, 250.50 and 49.50 give a
                 ' count of 3 and a total of 400.00.
-                dec1099Total = dec1099Total + CDec(objItem.SubItems(SUBITEM_BATCHTOTAL).Text)
+                dec1099Total = dec1099Total + CDec(objItem.SubItems(SUBITEM_TOTALPAYAMOUNT).Text)
             Next
 
             tfdecTotalAuditBatches.Value = dec1099Count
