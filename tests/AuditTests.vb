@@ -223,6 +223,30 @@ Public Class AuditTests
     End Sub
 
     <Fact>
+    Public Sub TheTotalPayOfABatchGroupAndOfItsBatchAddsUpThePayAmountsNotTheCollectAmounts()
+        ' Collected from the bill-to: 450.00; paid to the carrier: 400.00.
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 97021, "LoadInvoiceType", "Cost", "PRONumber", "TPA-PRO-1", "BillToContactID", 1, "BillToContactCode", "ACME", "AgentContactID", 2, "AgentContactCode", "FASTCAR", "LoadInvoiceAmount", 400D, "CloseoutAmount", 400D, "InvoiceStatus", "Open")
+        InvoiceTests.AddServerRow("Audits", "AuditID", 97021, "LoadInvoiceID", 97021, "PayAmount", 400D, "CarrierAmount", 400D, "DisplayPayAmount", 450D)
+        Dim intGroupID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IAudits)), BridaLin.IAudits).CreateAuditBatchGroup(basMain.pRequestSettings, 1, 1, 1, {97021}, "admin")
+
+        Dim f As frmSearchAuditBatchGroups = CType(ClientSession.RunFunction("Manage.Audits.Batches.SearchBatchGroups"), frmSearchAuditBatchGroups)
+        ClientSession.OnUI(Sub()
+                               f.tfdecAuditBatchGroupID.Value = intGroupID
+                               ClaimTests.ClickLink(f.lnkSearch)
+                           End Sub)
+        Dim g As frmAuditBatchGroup = ClientSession.Opened(Of frmAuditBatchGroup)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(f.tflvwResults)))
+        Dim h As frmAuditBatch = ClientSession.Opened(Of frmAuditBatch)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(g.tflvwResults)))
+        Dim strTotals As String = ClientSession.OnUI(Function() g.txtTotalPayAmount.Text & "|" & h.txtTotalPayAmount.Text)
+        ClientSession.OnUI(Sub()
+                               h.Close()
+                               g.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Equal(Format(400D, "Currency") & "|" & Format(400D, "Currency"), strTotals)
+    End Sub
+
+    <Fact>
     Public Sub ReconcileAuditsOpensWithItsResultColumnsAndSaysItsSearchIsToCome()
         Dim f As frmReconcileAudits = CType(ClientSession.RunFunction("Manage.Audits.Reconcile"), frmReconcileAudits)
         ClientSession.OnUI(Sub()
