@@ -148,4 +148,24 @@ Public Class PayableTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub DeletingAPrintedCheckOffersToVoidItRatherThanDeleteIt()
+        InvoiceTests.AddServerRow("APTransactions", "APTransactionID", 96001, "PaymentType", "Check", "PaymentNumber", "10091", "PaymentDateInt", basMain.ConvertDateToInteger(Today), "PaymentAmount", 250D, "PrintedDate", Today)
+        Dim s As frmAPTransactionSearch = CType(ClientSession.RunFunction("Manage.Payables.SearchPayments"), frmAPTransactionSearch)
+        ClientSession.OnUI(Sub()
+                               s.txtPaymentNumberFrom.Text = "10091"
+                               s.txtPaymentNumberTo.Text = "10091"
+                               ClaimTests.ClickLink(s.lnkSearch)
+                           End Sub)
+        Dim f As frmAPTransaction = ClientSession.Opened(Of frmAPTransaction)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(s.tflvwResults)))
+        ClientSession.Answers.Enqueue(DialogResult.No)
+        ClientSession.OnUI(Sub() basMain.pfrmMDIMain.RunApplicationFunction("File.Delete"))
+        ClientSession.OnUI(Sub()
+                               f.Close()
+                               s.Close()
+                           End Sub)
+
+        Assert.Equal({"Are you sure you want to void this check?"}, ClientSession.Messages)
+    End Sub
+
 End Class
