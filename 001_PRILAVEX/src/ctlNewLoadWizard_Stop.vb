@@ -640,11 +640,12 @@ Public Class ctlNewLoadWizard_Stop
     End Sub
 
     ''' <summary>
-    ''' The strCountry index is not used. The lookup runs only if this assignment changed the text,
-    ''' since TextChanged is what sets the modified flag.
+    ''' The country the search returns is applied first. The lookup runs only if this assignment
+    ''' changed the text, since TextChanged is what sets the modified flag.
     ''' </summary>
     Default Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
         Set(ByVal Value As String)
+            If Trim(strCountry) <> "" Then tfcouStopCountry.Value = strCountry
             txtStopZipCode.Text = Value
             txtStopZipCode_Leave(Nothing, Nothing)
 
