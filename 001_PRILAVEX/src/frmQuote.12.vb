@@ -555,8 +555,8 @@ Partial Public Class frmQuote
 	End Sub
 
 	''' <summary>
-	''' The target field comes from mstrContactType, not from strCountry, which is unused. Any other
-	''' value, such as "ChargeAgent", changes nothing. The Leave handlers are called with Nothing
+	''' The target field and its country come from mstrContactType; strCountry, when given, is that
+	''' party's country. Any other value, such as "ChargeAgent", changes nothing. The Leave handlers are called with Nothing
 	''' for sender and e, so they must not rely on either.
 	''' </summary>
 	Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
@@ -567,14 +567,17 @@ Partial Public Class frmQuote
 
 			Select Case strCaption
 				Case "Shipper"
+					If Trim(strCountry) <> "" Then tfcouShipperCountry.Value = strCountry
 					txtShipperZip.Text = Value
 					txtShipperZip_Leave(Nothing, Nothing)
 
 				Case "Consignee"
+					If Trim(strCountry) <> "" Then tfcouConsigneeCountry.Value = strCountry
 					txtConsigneeZip.Text = Value
 					txtConsigneeZip_Leave(Nothing, Nothing)
 
 				Case "BillTo"
+					If Trim(strCountry) <> "" Then tfcouBillToCountry.Value = strCountry
 					txtBillToZip.Text = Value
 					txtBillToZip_Leave(Nothing, Nothing)
 			End Select
