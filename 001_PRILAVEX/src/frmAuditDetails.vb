@@ -79,12 +79,12 @@ Public Class frmAuditDetails
 			Throw e
 		Finally
 			' Totals and UI are refreshed only when setup succeeded; Populating is cleared either
-			' way.
+			' way, first, as UpdateUI skips the user's rights while it is set.
+			Me.Populating = False
 			If bSuccess Then
 				Call UpdateTotals()
 				Call UpdateUI()
 			End If
-			Me.Populating = False
 		End Try
 	End Sub
 
