@@ -206,7 +206,7 @@ Public Class frmInvoicePrintBatch
             .SetApplicationFunction("File.Delete", CanDeleteInvoicePrintBatch And Not IsReadOnly)
         End With
 
-        mmnuDeleteInvoiceFromPrintBatch.Visible = CanDeleteInvoicePrintBatch And tflvwInvoices.SelectedItems.Count = 1
+        mmnuDeleteInvoiceFromPrintBatch.Visible = CanDeleteInvoicePrintBatch And Not IsReadOnly And tflvwInvoices.SelectedItems.Count = 1
 
         MyBase.UpdateUI()
 
