@@ -24,6 +24,7 @@ Public Class frmLoadSearch
     Private mmnuPrintDeliveryNotification As MenuItem
     Private mobjDSSearch As DataSet
     Private mbSearchComplete As Boolean
+    Private mobjSearchToken As Object
     Private mmnuCreateLoadGroup As MenuItem
     Private mmnuAddToLoadGroup As MenuItem
     Private mintLoadGroupID As Integer
@@ -712,11 +713,14 @@ Public Class frmLoadSearch
 
         Try
             ldelDelegate = CType(CType(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate(), clsAsyncBOCalls.GetFilteredLoadsDelegate)
-            mobjDSSearch = ldelDelegate.EndInvoke(ar)
+            Dim objDS As DataSet = ldelDelegate.EndInvoke(ar)
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
+            mobjDSSearch = objDS
         Catch exc As Exception
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
             ShowErrorMsg(exc, False)
         Finally
-            mbSearchComplete = True
+            If ar.AsyncState Is mobjSearchToken Then mbSearchComplete = True
         End Try
 
     End Sub
@@ -886,9 +890,10 @@ Public Class frmLoadSearch
             ' The flag is cleared before BeginInvoke so that a callback arriving early cannot have
             ' its True overwritten afterwards, which would leave the wait loop below spinning.
             mbSearchComplete = False
+            mobjSearchToken = New Object
             ldelGetFilteredLoads = New clsAsyncBOCalls.GetFilteredLoadsDelegate(AddressOf New clsAsyncBOCalls().GetFilteredLoads)
             ladAsyncCallBack = New System.AsyncCallback(AddressOf SearchComplete)
-            ldelGetFilteredLoads.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, llngSessionID, ladAsyncCallBack, Nothing)
+            ldelGetFilteredLoads.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, llngSessionID, ladAsyncCallBack, mobjSearchToken)
 
             With lfrmSearchProgress
                 .MdiParent = pfrmMDIMain
@@ -909,7 +914,7 @@ Public Class frmLoadSearch
 
             ' A cancelled search leaves the previous results in the list. Exiting here still runs
             ' the Finally block.
-            If Not mbSearchComplete Then Exit Sub
+            If Not mbSearchComplete OrElse mobjDSSearch Is Nothing Then Exit Sub
 
             lintMaxResults = 0
             Try
