@@ -25,6 +25,7 @@ Public Class frmClaimSearch
     ''' Written by SearchComplete on the callback thread and read by the wait loop in Search.
     ''' </summary>
     Private mbSearchComplete As Boolean
+    Private mobjSearchToken As Object
 
     Public Sub New()
 
@@ -408,12 +409,15 @@ Public Class frmClaimSearch
             'The results come back in this callback thread
             Dim del As clsAsyncBOCalls.GetFilteredClaimsDelegate = DirectCast(DirectCast(ar, System.Runtime.Remoting.Messaging.AsyncResult).AsyncDelegate, clsAsyncBOCalls.GetFilteredClaimsDelegate)
             ' EndInvoke rethrows any error from the server call.
-            mobjDSSearch = del.EndInvoke(ar)
+            Dim objDS As DataSet = del.EndInvoke(ar)
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
+            mobjDSSearch = objDS
 
             'Fire the results after all the async call returns
             mbSearchComplete = True
 
         Catch ex As Exception
+            If ar.AsyncState IsNot mobjSearchToken Then Exit Sub
             ShowErrorMsg(ex, False)
             ' The flag is set on both paths so the wait loop in Search always ends.
             mbSearchComplete = True
@@ -548,9 +552,10 @@ Public Class frmClaimSearch
             ' True from the last search would end the wait loop at once.
             mbSearchComplete = False
             mobjDSSearch = Nothing
+            mobjSearchToken = New Object
             delAsyncGetFilteredClaims = New clsAsyncBOCalls.GetFilteredClaimsDelegate(AddressOf (New clsAsyncBOCalls).GetFilteredClaims)
             objCallBackResults = New AsyncCallback(AddressOf Me.SearchComplete)
-            delAsyncGetFilteredClaims.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngRowCount, objCallBackResults, Nothing)
+            delAsyncGetFilteredClaims.BeginInvoke(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lngRowCount, objCallBackResults, mobjSearchToken)
 
             'Show the progress dialog
             With frmSearching
