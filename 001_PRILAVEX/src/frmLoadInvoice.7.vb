@@ -208,6 +208,7 @@ Partial Public Class frmLoadInvoice
                         pobjDRNew("ChargeID") = pobjDT.Rows(0)("ChargeID")
                         pobjDRNew("ChargeCode") = pobjDT.Rows(0)("ChargeCode")
                         pobjDRNew("ChargeDescription") = pobjDT.Rows(0)("ChargeDescription")
+                        pobjDRNew("ChargeType") = pobjDT.Rows(0)("ChargeType")
                         mobjDTChargeCodes.Rows.Add(pobjDRNew)
                     End If
                 End If
