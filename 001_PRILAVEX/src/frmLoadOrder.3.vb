@@ -354,7 +354,9 @@ Partial Public Class frmLoadOrder
             Try
                 ' The lock is renewed before the status change, so the change is not made after
                 ' the lock has been lost.
-                Call objSystemUtilities.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID)
+                If objSystemUtilities.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID) = False Then
+                    Throw New System.Exception("Renew write lock failed.")
+                End If
             Catch ex As Exception
                 'Our lock has expired and we can't get a new one.
                 Throw New System.Exception("Unfortunately your changes could not be saved for the following reason:" & vbNewLine & ex.Message)
