@@ -469,8 +469,9 @@ Public Class ctlNewLoadWizard_Order
             If frm Is Nothing Then
                 frm = New frmContactSearch
             End If
-            ' A form that is an MDI child cannot be shown with ShowDialog, so the parent is
-            ' cleared first.
+            ' A form that is an MDI child or visible cannot be shown with ShowDialog, so it is
+            ' hidden and the parent is cleared first.
+            frm.Hide()
             frm.MdiParent = Nothing
             frm.ReturnForm = Me.WizardForm
             frm.ContactType = "BillTo"
