@@ -6,11 +6,14 @@ Public Class frmLoadInvoiceReferenceNumber
     Private mobjDRLoadInvoice As DataRow
     Private mbIsReadOnly As Boolean
     Private mbActivated As Boolean = False
+    Private mnLinkBottomMargin As Integer = -1
     Public Sub New()
         MyBase.New()
 
         'This call is required by the Windows Form Designer.
         InitializeComponent()
+
+        mnLinkBottomMargin = Me.ClientSize.Height - lnkOk.Top
 
         'Add any initialization after the InitializeComponent() call
         InitializeForm()
@@ -99,6 +102,8 @@ Public Class frmLoadInvoiceReferenceNumber
                 lnkOk.Left = lnkCancel.Left - (lnkOk.Width) - 10
             End If
             If ResizeFormHeight >= MinimumSize.Height Then
+                If mnLinkBottomMargin >= 0 Then lnkOk.Top = Me.ClientSize.Height - mnLinkBottomMargin
+
                 ' With lnkOk.Top 233 and Top 0, the frame height is 233-0-3=230.
                 fraMain.Height = lnkOk.Top - (fraMain.Top * 2) - 3
                 lnkCancel.Top = lnkOk.Top
