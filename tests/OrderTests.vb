@@ -169,6 +169,38 @@ Public Class OrderTests
     End Sub
 
     <Fact>
+    Public Sub TheOrdersPickupAddressTakesAContactWithoutAParentContactByItsCode()
+        Dim drContact As DataRow = InvoiceTests.AddServerRow("Contacts", "ContactID", 990001, "ContactCode", "LONEDOCK", "ContactName", "Lone Dock", "ContactCity", "Austin", "ContactState", "TX", "IsShipper", True, "ParentContactID", DBNull.Value)
+        Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
+        Dim strName As String = Nothing
+        Try
+            ClientSession.OnDialog = Function(dlg)
+                                         Dim frmAddress As frmLoadOrderAddress = TryCast(dlg, frmLoadOrderAddress)
+                                         If frmAddress Is Nothing Then Return False
+                                         frmAddress.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      frmAddress.txtContactCode.Text = "LONEDOCK"
+                                                                                      LoadTests.Leave(frmAddress.txtContactCode)
+                                                                                      strName = frmAddress.txtName.Text & ", " & frmAddress.txtCity.Text
+                                                                                      frmAddress.Modified = False
+                                                                                      frmAddress.Close()
+                                                                                  End Sub))
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub() LoadTests.Click(frm.lnkEditPickupRequestedAddress))
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal("Lone Dock, Austin", strName)
+        Finally
+            SyncLock drContact.Table.DataSet
+                drContact.Table.Rows.Remove(drContact)
+            End SyncLock
+            ClientSession.OnUI(Sub()
+                                   frm.Modified = False
+                                   frm.Close()
+                               End Sub)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaveRefusesAnOrderWithoutAnOrderedByContact()
         Dim frm As frmLoadOrder = CType(ClientSession.RunFunction("Manage.Orders.New"), frmLoadOrder)
         Try
