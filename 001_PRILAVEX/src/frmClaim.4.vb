@@ -408,7 +408,9 @@ Partial Public Class frmClaim
                         Throw New System.Exception("No lock specified on claim.")
                     End If
                     'renew write lock
-                    objWriteLock.RenewWriteLock(pRequestSettings, "Claim", CType(mobjDRClaim("ClaimID"), Integer), mlngWriteLockID)
+                    If objWriteLock.RenewWriteLock(pRequestSettings, "Claim", CType(mobjDRClaim("ClaimID"), Integer), mlngWriteLockID) = False Then
+                        Throw New Exception("Renew write lock failed.")
+                    End If
                 Catch ex As Exception
                     Throw New System.Exception("Unfortunately your changes could not be saved for the following reason:" & vbNewLine & ex.Message)
                 End Try
