@@ -268,7 +268,7 @@ Partial Public Class frmLoadInvoice
                         .TFAddColumn("PostDateInt", "Posted", 80, HorizontalAlignment.Left, "TFDateInt")
                         .TFAddColumn("InvoiceNumber", "Invoice #", 80, HorizontalAlignment.Left, "")
                         .TFAddColumn("GLCode", "GL Code", 80, HorizontalAlignment.Left, "")
-                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "Currency")
+                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "")
                     End If
                 End With
 
@@ -283,7 +283,7 @@ Partial Public Class frmLoadInvoice
                         .TFAddColumn("PaymentAmount", "Amount", 80, HorizontalAlignment.Left, "Currency")
                         .TFAddColumn("AppliedAmount", "Applied", 80, HorizontalAlignment.Left, "Currency")
                         .TFAddColumn("RemainingBalance", "Remaining", 80, HorizontalAlignment.Left, "Currency")
-                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "Currency")
+                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "")
                         .TFAddColumn("OriginalAPTransactionID", "Orig. Tran.", 80, HorizontalAlignment.Left, "ID")
                         .TFAddColumn("CreatedDate", "Entered", 80, HorizontalAlignment.Left, "TFDate")
                     Else
@@ -295,7 +295,7 @@ Partial Public Class frmLoadInvoice
                         .TFAddColumn("ReceiptAmount", "Amount", 80, HorizontalAlignment.Left, "Currency")
                         .TFAddColumn("AppliedAmount", "Applied", 80, HorizontalAlignment.Left, "Currency")
                         .TFAddColumn("RemainingBalance", "Remaining", 80, HorizontalAlignment.Left, "Currency")
-                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "Currency")
+                        .TFAddColumn("MemoReason", "Reason", 100, HorizontalAlignment.Left, "")
                         .TFAddColumn("OriginalARTransactionID", "Orig. Tran.", 80, HorizontalAlignment.Left, "ID")
                         .TFAddColumn("CreatedDate", "Entered", 80, HorizontalAlignment.Left, "TFDate")
                     End If
