@@ -357,11 +357,12 @@ Public Class frmLoadOrderAddress
     End Sub
 
     ''' <summary>
-    ''' strCountry is not used. Assigning the text raises TextChanged, which sets mbZipModified
-    ''' outside population, so the Leave call that follows runs the lookup.
+    ''' The country the search returns is applied first. Assigning the text raises TextChanged,
+    ''' which sets mbZipModified outside population, so the Leave call that follows runs the lookup.
     ''' </summary>
     Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
         Set(ByVal Value As String)
+            If Trim(strCountry) <> "" Then tfcouCountry.Value = strCountry
             txtZip.Text = Value
             txtZip_Leave(Nothing, Nothing)
         End Set
