@@ -202,9 +202,11 @@ Partial Public Class frmLoadInvoice
             ' Runs the box's Leave handler so a looked-up zip gets the same handling as one typed
             ' in.
             If mstrZipControlName = "txtFreightForwarderZip" Then
+                If Trim(strCountry) <> "" Then tfcouFreightForwarderCountry.Value = strCountry
                 txtFreightForwarderZip.Text = Value
                 txtFreightForwarderZip_Leave(Nothing, Nothing)
             ElseIf mstrZipControlName = "txtCODRemitToZip" Then
+                If Trim(strCountry) <> "" Then tfcouCODRemitToCountry.Value = strCountry
                 txtCODRemitToZip.Text = Value
                 txtCODRemitToZip_Leave(Nothing, Nothing)
             End If
