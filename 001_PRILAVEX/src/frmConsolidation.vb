@@ -145,7 +145,6 @@ Partial Public Class frmConsolidation
     Private Sub CreateNewLoad(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim intQuoteID As Integer
         Dim frmTemp As frmQuote
-        Dim i As Integer
         Dim intLoadID As Integer
         Dim litem As ListViewItem
 
@@ -153,7 +152,6 @@ Partial Public Class frmConsolidation
             If tflvwQuotes.SelectedItems.Count = 0 Then Exit Sub
 
             For Each litem In tflvwQuotes.SelectedItems
-                i = i + 1
                 intQuoteID = CInt(litem.Tag)
                 ' The first selected quote that loads is added with load ID 0, meaning a new load,
                 ' and its returned ID is used for every later quote in the selection. All selected
@@ -166,20 +164,16 @@ Partial Public Class frmConsolidation
                     ' Comparing the IDs decides whether to use the form or discard it.
                     If frmTemp.QuoteID = intQuoteID Then
                         intLoadID = frmTemp.AddQuoteToLoad(0)
-                        frmTemp.Dispose()
-                    Else
-                        frmTemp.Dispose()
                     End If
+                    frmTemp.Dispose()
                 Else
                     frmTemp = New frmQuote()
                     frmTemp.MdiParent = pfrmMDIMain
                     frmTemp.SetQuoteID(intQuoteID, False)
                     If frmTemp.QuoteID = intQuoteID Then
                         frmTemp.AddQuoteToLoad(intLoadID)
-                        frmTemp.Dispose()
-                    Else
-                        frmTemp.Dispose()
                     End If
+                    frmTemp.Dispose()
                 End If
             Next
         Catch ex As Exception
