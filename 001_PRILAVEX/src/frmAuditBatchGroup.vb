@@ -6,8 +6,8 @@ Partial Public Class frmAuditBatchGroup
     Inherits frmTFBase
 
     ''' <summary>
-    ''' Index of the BatchTotal column set up in SetupColumnHeaders (Batch ID 0, Bill To 1, Carrier
-    ''' 2, Collect Amt 3); reordering those columns changes what UpdateTotals adds up.
+    ''' Index of the TotalPayAmount column set up in SetupColumnHeaders (Batch ID 0, Bill To 1,
+    ''' Carrier 2, Collect Amt 3, Pay Amt 4); reordering those columns changes what UpdateTotals adds up.
     ''' </summary>
     Private Const SUBITEM_TOTALPAYAMOUNT As Integer = 4
 
