@@ -239,18 +239,20 @@ Public Class frmExportData
                 With mobjDS.Tables(0)
                     For Each objRow In .Rows
                         For intLooper = 0 To (.Columns.Count - 1)
+                            ' A quote inside a value is doubled, so the field stays one quoted field.
+                            Dim strField As String = strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
                             'More stupid VB6 port code
                             If (intLooper = 0) Then
                                 ' Content is empty here only when no header was written and this
                                 ' is the first row. For example, headers A,B with one row 1,2 in
                                 ' CSV give "A","B" CrLf "1","2".
                                 If (strContent = "") Then
-                                    strContent = strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
+                                    strContent = strField
                                 Else
-                                    strContent = strContent & strNewRow & strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
+                                    strContent = strContent & strNewRow & strField
                                 End If
                             Else
-                                strContent = strContent & strSeparator & strQuote & Replace(objRow(intLooper).ToString, strQuote, strQuote & strQuote) & strQuote
+                                strContent = strContent & strSeparator & strField
                             End If
                         Next intLooper
                     Next objRow
