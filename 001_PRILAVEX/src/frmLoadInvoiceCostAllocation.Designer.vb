@@ -9,6 +9,8 @@ Partial Class frmLoadInvoiceCostAllocation
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
             End If
+            ' The load's LoadInvoices table outlives this form, so its handler is released here.
+            If disposing AndAlso mdtInvoices IsNot Nothing Then RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
         Finally
             MyBase.Dispose(disposing)
         End Try

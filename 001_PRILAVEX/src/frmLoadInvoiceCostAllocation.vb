@@ -150,23 +150,6 @@ Public Class frmLoadInvoiceCostAllocation
 
     End Sub
 
-    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
-
-        MyBase.OnVisibleChanged(e)
-        If Me.Visible AndAlso mdtInvoices IsNot Nothing Then
-            RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
-            AddHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
-        End If
-
-    End Sub
-
-    Protected Overrides Sub OnFormClosed(ByVal e As System.Windows.Forms.FormClosedEventArgs)
-
-        If mdtInvoices IsNot Nothing Then RemoveHandler mdtInvoices.RowChanged, AddressOf Invoices_RowChanged
-        MyBase.OnFormClosed(e)
-
-    End Sub
-
     Private Sub Invoices_RowChanged(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs)
 
         UpdateTotal()
