@@ -22,6 +22,25 @@ Public Class MainWindowTests
                            End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Runs a Window menu function and returns the windows' bounds once they stay put: Mono applies the
+    ''' X server's answers to a window's moves late, one at a time, so a read at once can meet a passing size.
+    ''' </summary>
+    Private Shared Function Arranged(ByVal strTag As String, ByVal ParamArray objForms() As Form) As Drawing.Rectangle()
+        ClientSession.RunFunction(strTag)
+        Dim objBounds As Drawing.Rectangle() = Nothing
+        For intTry As Integer = 1 To 20
+            Threading.Thread.Sleep(100)
+            Dim objNow As Drawing.Rectangle() = ClientSession.OnUI(Function()
+                                                                     Application.DoEvents()
+                                                                     Return objForms.Select(Function(f) f.Bounds).ToArray
+                                                                 End Function)
+            If objBounds IsNot Nothing AndAlso objNow.SequenceEqual(objBounds) Then Exit For
+            objBounds = objNow
+        Next
+        Return objBounds
+    End Function
+
     ''' <summary>Saves an equipment type the way the Equipment Types screen does and returns its ID.</summary>
     Private Shared Function SaveEquipmentType(ByVal strDescription As String) As Integer
         Return CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IEquipment)), BridaLin.IEquipment).SaveEquipmentType(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, 0, "English", strDescription, 53, 8.5D, 9, 0, 45000, basMain.pobjUser.UserName)
@@ -198,10 +217,8 @@ Public Class MainWindowTests
         Dim frmFirst As Form = ClientSession.RunFunction("Directory.EquipmentTypes")
         Dim frmSecond As Form = ClientSession.RunFunction("Directory.Airports.Search")
         Try
-            ClientSession.RunFunction("Window.Cascade")
-            Dim objCascaded As Drawing.Rectangle() = ClientSession.OnUI(Function() {frmFirst.Bounds, frmSecond.Bounds})
-            ClientSession.RunFunction("Window.TileHorizontal")
-            Dim objTiled As Drawing.Rectangle() = ClientSession.OnUI(Function() {frmFirst.Bounds, frmSecond.Bounds})
+            Dim objCascaded As Drawing.Rectangle() = Arranged("Window.Cascade", frmFirst, frmSecond)
+            Dim objTiled As Drawing.Rectangle() = Arranged("Window.TileHorizontal", frmFirst, frmSecond)
             ClientSession.RunFunction("Window.ArrangeIcons")
 
             Assert.NotEqual(objCascaded(0).Location, objCascaded(1).Location)
@@ -304,6 +321,8 @@ Public Class MainWindowTests
     Public Sub TheSessionCheckEndsTheProgramOnceTheServerHasEndedTheSession()
         ClientSession.Start()
         ClientSession.Messages.Clear()
+        ' The session timer's own first tick comes a second after the login: stopped, so that only the test's tick checks.
+        ClientSession.OnUI(Sub() basMain.pfrmMDIMain.mtmrCheckSession.Stop())
         CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IConnection)), BridaLin.IConnection).Logout(basMain.pRequestSettings, basMain.plngSessionID, basMain.pobjUser.UserName, 0)
 
         Try
