@@ -22,6 +22,9 @@ Public NotInheritable Class ClientSession
     Public Shared Sub Start()
         If Not mbStarted Then
             AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() ExitProcess(Environment.ExitCode)
+            ' An error no handler of the program takes (on Mono, a passing GDI+ fault in painting) is
+            ' recorded as Windows' error dialog would show it; Mono's own default ends the program.
+            AddHandler Application.ThreadException, Sub(sender, e) Messages.Add(e.Exception.Message)
             basMain.pobjUser = New clsUser
             basMain.pstrApplicationName = "FenvaLix"
             basMain.pstrMsgBoxTitle = "FenvaLix"
