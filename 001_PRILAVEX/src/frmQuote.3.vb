@@ -308,7 +308,9 @@ Partial Public Class frmQuote
             If Nz(pobjUser.DefaultLoadTypeID, 0) <> 0 Then
                 intGetDefaultLoadTypeID = pobjUser.DefaultLoadTypeID
             Else
-                intGetDefaultLoadTypeID = CType(cboLoadType.SelectedItem, ComboItem).ID
+                If Not cboLoadType.SelectedItem Is Nothing Then
+                    intGetDefaultLoadTypeID = CType(cboLoadType.SelectedItem, ComboItem).ID
+                End If
             End If
             ' Must come before SetQuoteID(0), which reads this flag when it builds the quote
             ' object.
@@ -479,7 +481,7 @@ Partial Public Class frmQuote
         Catch ex As Exception
             ShowErrorMsg(ex, False)
         Finally
-            Windows.Forms.Cursor.Current = Cursors.WaitCursor
+            Windows.Forms.Cursor.Current = Cursors.Default
             If bQuoteDeleted Then
                 Modified = False
                 Me.Close()
@@ -528,7 +530,9 @@ Partial Public Class frmQuote
                             Return False
                         End If
                     End If
+                    Throw New Exception(sErr)
                 End If
+                Throw New Exception("Save quote failed for an unknown reason.")
             Loop
             ' Reloading after the save releases the write lock and rebuilds the screen from the
             ' stored quote. The ID stays the same, so the open-quote check is skipped.
