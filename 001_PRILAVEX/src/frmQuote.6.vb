@@ -258,6 +258,7 @@ Partial Public Class frmQuote
                             mobjQuote.QuoteDataRow.Item("ShipperContactCode") = ""
                             mobjQuote.QuoteDataRow.Item("ShipperContactName") = ""
 
+                            txtShipperContactCode.Text = ""
                             txtShipperContactName.Text = ""
                         End If
 
@@ -358,6 +359,8 @@ Partial Public Class frmQuote
                             mobjQuote.QuoteDataRow.Item("ParentCostAgentContactID") = 0
                             mobjQuote.QuoteDataRow.Item("CostAgentContactCode") = ""
                             mobjQuote.QuoteDataRow.Item("CostAgentContactName") = ""
+
+                            txtCostAgentContactName.Text = ""
 
                         End If
 
