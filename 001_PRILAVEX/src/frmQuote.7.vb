@@ -179,7 +179,7 @@ Partial Public Class frmQuote
                 If panChargeAgent.Visible Then
                     grdCharges.Height = panChargeAgent.Top - grdCharges.Top - 2
                 Else
-                    grdCharges.Height = fraQuoteInfoCustomerQuote.Height - 2 - fraQuoteInfoCustomerQuote.Top
+                    grdCharges.Height = fraQuoteInfoCustomerQuote.Height - 2 - grdCharges.Top
                 End If
                 ' All bottom links share one row, 6 pixels above the client area's bottom edge.
                 lnkEvents.Top = Me.ClientSize.Height - 6 - lnkEvents.Height
@@ -340,6 +340,7 @@ Partial Public Class frmQuote
 
             CalculateItemsTotals(decPallets, decPieces, decActualWeight, decDimWeight, decCube)
         Catch ex As Exception
+            Populating = False
             ShowErrorMsg(ex, False)
         Finally
             ' Runs on every path, including the Commit exit and after an error; UpdateUI returns
