@@ -535,7 +535,7 @@ Partial Public Class frmQuote
                 strResponce = InputBox("Please specify a reason as to why the quote is being canceled.", basMain.pstrMsgBoxTitle)
                 ' An empty reason, which is also what InputBox returns on Cancel, aborts before
                 ' any field on the row is changed.
-                If strResponce = "" Then Return
+                If strResponce = "" Then Modified = bolModified : Return
                 mobjQuote.QuoteDataRow("CancelReason") = strResponce
             ElseIf intStatus = BridaLin.clsTFEnums.CustomerOrderStatusID.Open Then
                 txtFollowUpNotes.Text = mobjQuote.QuoteDataRow("FollowUpNotes").ToString
