@@ -521,7 +521,7 @@ Partial Class frmQuoteSearch
         Me.txtPickupState.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPickupState.ForeColor = System.Drawing.SystemColors.WindowText
         Me.txtPickupState.Location = New System.Drawing.Point(88, 53)
-        Me.txtPickupState.MaxLength = 2
+        Me.txtPickupState.MaxLength = 0
         Me.txtPickupState.Name = "txtPickupState"
         Me.txtPickupState.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtPickupState.Size = New System.Drawing.Size(88, 21)
