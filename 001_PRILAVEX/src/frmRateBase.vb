@@ -173,6 +173,7 @@ Public Class frmRateBase
             Dim bCancel As Boolean
 
             Try
+                bCancel = Populating
                 ' -1 means a carrier does not apply (published types) and shows N/A. 0 means no
                 ' carrier is chosen. Neither value needs a remote lookup.
                 If Value = -1 Then
