@@ -149,6 +149,7 @@ Public Class frmRateBaseRates
 			tfdecRate.Focus()
 
 		Catch ex As Exception
+			If mobjDRRate Is Nothing OrElse mobjDRRate.RowState = DataRowState.Detached Then AddNew = False
 			ShowErrorMsg(ex, False)
 		Finally
 			drSelected = Nothing
@@ -463,6 +464,7 @@ Public Class frmRateBaseRates
 			tfdecRate.Focus()
 
 		Catch ex As Exception
+			If mobjDRRate Is Nothing OrElse mobjDRRate.RowState = DataRowState.Detached Then AddNew = False
 			ShowErrorMsg(ex, False)
 		Finally
 			drSelected = Nothing
