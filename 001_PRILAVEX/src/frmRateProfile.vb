@@ -50,8 +50,8 @@ Public Class frmRateProfile
     Private mbCustomerPricingModified As Boolean
     Private mobjDRRateProfileCustomer As DataRow
     ''' <summary>
-    ''' This is nonempty only between opening the profile search and the next RateProfileID set,
-    ''' which clears it.
+    ''' This is nonempty only while the profile search is open, until the search closes or the
+    ''' next RateProfileID set clears it.
     ''' </summary>
     Private mstrRateProfileSearchType As String = ""
 
@@ -489,8 +489,9 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
             If cboContactService.SelectedItem Is Nothing Then Throw New Exception("Please select a service.")
             If Trim(txtRateProfileDescription.Text) = "" Then Throw New Exception("Please enter a descriptive name for this rate profile.")
             If datValidFromDate.Value = Nothing Or datValidToDate.Value = Nothing Then Throw New Exception("Please enter a valid date range for this rate profile.")
-            ' The pricing method is required only for Customer profiles priced indirectly.
-            If optCustomer.Checked And optIndirect.Checked And cboCustomerPricingMethod.SelectedItem Is Nothing Then Throw New Exception("Please specify the default method for calculating customer pricing from a carrier rate.")
+            ' The pricing method is required only for Customer, Benchmark and Client profiles
+            ' priced indirectly.
+            If (optCustomer.Checked Or optBenchmark.Checked Or optClient.Checked) And optIndirect.Checked And cboCustomerPricingMethod.SelectedItem Is Nothing Then Throw New Exception("Please specify the default method for calculating customer pricing from a carrier rate.")
 
             Cursor.Current = Cursors.WaitCursor
 
@@ -1385,6 +1386,7 @@ optBenchmark.CheckedChanged, optClient.CheckedChanged
             basErrorHandler.ShowErrorMsg(ex, False)
         Finally
             If (objfrmRPSearch IsNot Nothing) Then objfrmRPSearch.Dispose()
+            mstrRateProfileSearchType = ""
             UpdateUI()
         End Try
 
