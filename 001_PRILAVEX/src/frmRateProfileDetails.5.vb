@@ -482,6 +482,7 @@ Partial Public Class frmRateProfileDetails
     Protected Overrides Sub OnClosed(ByVal e As System.EventArgs)
         ' The profile dataset is owned by this form and is released when the form closes.
         If Not mobjDSProfile Is Nothing Then mobjDSProfile.Dispose()
+        MyBase.OnClosed(e)
     End Sub
 
     ''' <summary>
