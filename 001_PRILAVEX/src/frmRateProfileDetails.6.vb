@@ -92,7 +92,7 @@ Partial Public Class frmRateProfileDetails
                 ' taken as accepted.
                 If .DialogResult = Windows.Forms.DialogResult.Cancel Then
                     'no changes
-                    mobjDSProfile.RejectChanges()
+                    If intID = 0 Then objRow.RejectChanges()
                 Else
                     If strFilterFamily = "Pricing" Then
                         PopulatePricingFilters()
@@ -163,7 +163,7 @@ Partial Public Class frmRateProfileDetails
                 .ShowDialog()
                 If .DialogResult = Windows.Forms.DialogResult.Cancel Then
                     'no changes
-                    mobjDSProfile.RejectChanges()
+                    If intID = 0 Then objRow.RejectChanges()
                 Else
                     PopulatePricingDiscounts()
                     Modify()
