@@ -12,10 +12,10 @@ Public Class frmRateProfilePricingDiscount
     End Sub
     Private Sub InitializeForm()
         TFInitializeForm()
-        ' Runs after InitializeComponent, so it replaces the designer's two decimals for both
-        ' percentage fields.
-        tfdecRebate.NumberOfDecimals = 1
-        tfdecDiscount.NumberOfDecimals = 1
+        ' Runs after InitializeComponent. Two decimals on both percentage fields keep a fraction
+        ' stored with four decimal places whole.
+        tfdecRebate.NumberOfDecimals = 2
+        tfdecDiscount.NumberOfDecimals = 2
     End Sub
 
     Public Sub SetDiscountDataRow(ByVal objDRDiscount As DataRow, ByVal strDiscountType As String)
