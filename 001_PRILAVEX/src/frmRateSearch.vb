@@ -238,6 +238,7 @@ Public Class frmRateSearch
 				If (dtbContact.Rows.Count = 0) Then
 					Call MsgBox("Invalid contact code.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
 					txtAgentCode.Text = ""
+					txtAgentName.Text = ""
 					mintAgentContactID = 0
 					txtAgentCode.Focus()
 				Else
@@ -285,6 +286,7 @@ Public Class frmRateSearch
 
 	Private Sub lnkClearSearch_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkClearSearch.LinkClicked
 		ClearFields(fraMain)
+		mintAgentContactID = 0
 	End Sub
 
 	Private Sub tflvwRates_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles tflvwRates.ItemActivate
