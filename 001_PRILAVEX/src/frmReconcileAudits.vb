@@ -30,7 +30,7 @@ Public Class frmReconcileAudits
 			.TFAddColumn("FirstChargeLoadInvoiceAmount", "Charges", 80, HorizontalAlignment.Center, "Currency")
 			.TFAddColumn("FirstCostAgentContactCode", "Carrier", 100, HorizontalAlignment.Left, "")
 			.TFAddColumn("FirstCostLoadInvoiceAmount", "Costs", 80, HorizontalAlignment.Center, "Currency")
-			.TFAddColumn("FirstCostPaymentStatus", "Pymt Status", 80, HorizontalAlignment.Center, "Currency")
+			.TFAddColumn("FirstCostPaymentStatus", "Pymt Status", 80, HorizontalAlignment.Center, "")
 			.TFAddColumn("FirstPickupLocation", "Origin", 100, HorizontalAlignment.Left, "")
 			.TFAddColumn("FirstPickupDateInt", "Pickup Date", 80, HorizontalAlignment.Center, "TFDateInt")
 			.TFAddColumn("LastDropoffLocation", "Destination", 100, HorizontalAlignment.Left, "")
