@@ -27,7 +27,7 @@ Public Class frmRecurringLoads
         Set(ByVal vData As Boolean)
             ' Controls are toggled only on an actual change of state.
             If vData <> MyBase.DeadScreen Then
-                SetControlsEnabled(Me.fraMain, vData)
+                SetControlsEnabled(Me.fraMain, Not vData)
                 MyBase.DeadScreen = vData
             End If
         End Set
@@ -296,6 +296,8 @@ Public Class frmRecurringLoads
         Try
             ' if the user has right clicked on the list, show a context menu
             If e.Button = Windows.Forms.MouseButtons.Right Then
+                ' A menu left by an earlier right-click that chose nothing is released first.
+                If Not CType(sender, ListView).ContextMenu Is Nothing Then CType(sender, ListView).ContextMenu.Dispose()
                 ' if no items are selected
                 If sender.selecteditems.count = 0 Then
                     ' With nothing selected there is no template to copy, so no menu is attached.
