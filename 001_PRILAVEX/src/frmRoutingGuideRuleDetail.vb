@@ -93,6 +93,9 @@ Public Class frmRoutingGuideRuleDetail
             Dim bOld As Boolean
 
             Try
+                ' Saves the caller's Populating state so a nested call from SetRuleDetailDataRow
+                ' gets it back afterwards.
+                bOld = Populating
 
                 ' lookup and display the selected contact
                 If Value = 0 Then
@@ -106,9 +109,6 @@ Public Class frmRoutingGuideRuleDetail
                 dtAgent = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact( _
                         pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Value, False).Tables(0)
 
-                ' Saves the caller's Populating state so a nested call from SetRuleDetailDataRow
-                ' gets it back afterwards.
-                bOld = Populating
                 Populating = True
 
                 ' An ID with no matching contact is treated as no carrier.
@@ -209,7 +209,7 @@ Public Class frmRoutingGuideRuleDetail
                         MsgBox("Invalid contact code.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
                         txtAgentCode.Text = ""
                         txtAgentName.Text = ""
-                        mintAgentContactID = 0
+                        ContactID = 0
                         txtAgentCode.Focus()
 
                     Else
