@@ -102,7 +102,7 @@ Public Class frmRoutingGuideRules
                 'get the routingGuideID whose details we will be updating
                 mobjDSRoutingGuide = objRemObj.GetRoutingGuideDetails(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintRoutingGuideID)
                 ' This makes the loaded data the baseline for the RejectChanges calls in
-                ' CancelRule and the edit dialogs.
+                ' CancelRule.
                 mobjDSRoutingGuide.AcceptChanges()
 
                 PopulateRules()
@@ -650,16 +650,17 @@ Public Class frmRoutingGuideRules
                 .SetRuleDetailDataRow(drDetail)
                 .ShowDialog()
 
-                ' This rolls the whole dataset back to its last accepted state, which also removes
-                ' a row added above.
+                ' This removes a row added above. The dialog writes to the row only on Ok, so an
+                ' edited row needs nothing undone.
                 If .DialogResult = DialogResult.Cancel Then
                     'user must have cancelled
-                    mobjDSRoutingGuide.RejectChanges()
+                    If sender Is lnkAddDetail Then mobjDSRoutingGuide.Tables("RoutingGuideRuleDetails").Rows.Remove(drDetail)
                 Else
                     'repopulate the dependents
                     PopulateDetails()
                     Modify()
                 End If
+                .Dispose()
             End With
 
         Catch ex As Exception
@@ -682,9 +683,9 @@ Public Class frmRoutingGuideRules
             If mobjDRRule IsNot Nothing Then
                 drChildren = mobjDRRule.GetChildRows("RulesToDetails")
                 For Each drChild In drChildren
-                    ' The match uses the stored ID, not the screen ID. An unsaved detail has ID 0;
-                    ' it is queued, but SaveRule skips it.
-                    If drChild.Item("RoutingGuideRuleDetailID") = intDetailID Then
+                    ' The match uses the screen ID, because every unsaved detail has ID 0. The
+                    ' stored ID is queued, and SaveRule skips 0.
+                    If drChild.Item("RoutingGuideRuleDetailScreenID") = drDetail.Item("RoutingGuideRuleDetailScreenID") Then
                         ' Delete removes a row added since the last AcceptChanges outright. Any
                         ' other row is marked Deleted until the save.
                         drChild.Delete()
@@ -741,11 +742,11 @@ Public Class frmRoutingGuideRules
             With objFrm
                 .ShowDialog()
 
-                ' This rolls the whole dataset back to its last accepted state, which also removes
-                ' a row added above.
+                ' This removes a row added above. The dialog writes to the row only on Save, so
+                ' an edited row needs nothing undone.
                 If .DialogResult = DialogResult.Cancel Then
                     'user must have cancelled
-                    mobjDSRoutingGuide.RejectChanges()
+                    If sender Is lnkAddFilter Then mobjDSRoutingGuide.Tables("RoutingGuideRuleFilters").Rows.Remove(drFilter)
                 Else
                     'repopulate the dependents
                     PopulateFilters()
@@ -778,9 +779,9 @@ Public Class frmRoutingGuideRules
             If mobjDRRule IsNot Nothing Then
                 drChildren = mobjDRRule.GetChildRows("RulesToFilters")
                 For Each drChild In drChildren
-                    ' The match uses the stored ID. An unsaved filter queues 0, which SaveRule
+                    ' The match uses the screen ID. An unsaved filter queues 0, which SaveRule
                     ' skips.
-                    If drChild.Item("RoutingGuideRuleFilterID") = intFilterID Then
+                    If drChild.Item("RoutingGuideRuleFilterScreenID") = drFilter.Item("RoutingGuideRuleFilterScreenID") Then
                         drChild.Delete()
                         mcolRuleFiltersToDelete.Add(intFilterID)
                         Modify()
