@@ -141,6 +141,11 @@ Public Class frmRptBase
                 End If
 
                 ' Set reportID internally
+                If Value <> mintReportID Then
+                    Do While mcolMoreFilters.Count <> 0
+                        mcolMoreFilters.Remove(1)
+                    Loop
+                End If
                 mintReportID = Value
 
                 ' Set descriptions and report
@@ -172,16 +177,16 @@ Public Class frmRptBase
             If Populating = True Then Exit Sub
 
             intNewReportID = CType(cboReport.SelectedItem, basStringUtils.ComboItem).ID
-            ' Parameters and extra filters belong to one report, so they are discarded only when a
-            ' different report is chosen.
+            ' Extra filters belong to one report, so they are discarded only when a different
+            ' report is chosen. Parameters are reloaded below every time.
             If intNewReportID <> mintReportID Then
                 Do While mcolMoreFilters.Count <> 0
                     mcolMoreFilters.Remove(1)
                 Loop
-                Do While mcolReportParameters.Count <> 0
-                    mcolReportParameters.Remove(1)
-                Loop
             End If
+            Do While mcolReportParameters.Count <> 0
+                mcolReportParameters.Remove(1)
+            Loop
             mintReportID = intNewReportID
 
             ' Get report information
@@ -304,7 +309,7 @@ Public Class frmRptBase
             PopulateFilterList()
 
         Catch objException As Exception
-            Throw objException
+            ShowErrorMsg(objException, False)
         Finally
             objReports = Nothing
             objDR = Nothing
@@ -529,6 +534,7 @@ Public Class frmRptBase
     End Sub
 
     Protected Overrides Sub OnClosed(ByVal e As System.EventArgs)
+        MyBase.OnClosed(e)
         ' The collections are Nothing after close, so no handler may touch them afterwards.
         mcolMoreFilters = Nothing
         mcolReportParameters = Nothing
