@@ -128,7 +128,7 @@ Public Class frmSalesRep
 
                     ' update UI
                     Populating = True
-                    txtSalesRepName.Text = .Item("SalesRepName")
+                    txtSalesRepName.Text = Nz(.Item("SalesRepName"))
                     txtComments.Text = Nz(.Item("Comments"))
                     AddNew = False
                     Modified = False
