@@ -241,6 +241,10 @@ Public Class frmSalesRepPaymentsCreate
 
         Catch ex As Exception
             Call basErrorHandler.ShowErrorMsg(ex, False)
+        Finally
+            If Not frmSearch Is Nothing Then
+                frmSearch.Dispose()
+            End If
         End Try
 
     End Sub
