@@ -248,7 +248,7 @@ Public Class frmSearchAuditBatchGroups
 
             Dim LocalTime As Date = Now
             Dim intDateDiff As Integer
-            Dim UtcTime As Date = Now
+            Dim UtcTime As Date = LocalTime
 
             ' Hours to add to local time to reach UTC, sent so the server can line up the date
             ' filter. At UTC-5, 09:00 local is 14:00 UTC, giving 5.
