@@ -10,7 +10,7 @@ Public Class frmSelectUser
         Call SetDataTableForSubscriberID()
     End Sub
     ''' <summary>
-    ''' Throws if nothing is selected, as when loading failed before index 0 was set.
+    ''' Throws if nothing is selected.
     ''' </summary>
     Public ReadOnly Property SubscriberLoginID() As Integer
         Get
@@ -61,6 +61,10 @@ Public Class frmSelectUser
             cboUsers.SelectedIndex = 0
         Catch objException As Exception
             Call basErrorHandler.ShowErrorMsg(objException, False)
+            If cboUsers.Items.Count = 0 Then
+                Call cboUsers.Items.Add(New basStringUtils.ComboItem("**Unassigned**", "-1"))
+            End If
+            cboUsers.SelectedIndex = 0
         Finally
             If Not objDataTable Is Nothing Then
                 Call objDataTable.Dispose()
