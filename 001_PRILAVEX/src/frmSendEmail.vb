@@ -19,6 +19,10 @@ Public Class frmSendEmail
     ''' decides which of the two slots is filled next.
     ''' </summary>
     Private mcolAttachmentLinks As New Collection
+    ''' <summary>
+    ''' Local copies written to the temp folder by AddAttachmentImage, deleted when the form closes.
+    ''' </summary>
+    Private mcolTempFiles As New Collection
 
     ' vars passed in by caller
     Private mintLoadID As Integer
@@ -120,6 +124,7 @@ Public Class frmSendEmail
                     ' "tmp3A1.pdf", so both the shell and the attachment name see the real
                     ' extension.
                     strTempPath = strTempPath.Replace(fiTempFile.Extension, strFileExtension)
+                    System.IO.File.Delete(fiTempFile.FullName)
 
                     If System.IO.File.Exists(strTempPath) Then
                         System.IO.File.Delete(strTempPath)
@@ -128,6 +133,7 @@ Public Class frmSendEmail
                     fsImage = New FileStream(strTempPath, FileMode.Create)
                     fsImage.Write(aFileContents, 0, aFileContents.Length)
                     fsImage.Close()
+                    mcolTempFiles.Add(strTempPath)
 
                 ElseIf intImageResourceTypeID = 2 Then
                     ' url
@@ -328,6 +334,7 @@ Public Class frmSendEmail
         ' The full path is kept for the send, while the box shows file names only.
         mcolAttachments.Add(strPath)
 
+        txtEmailAttachment.Text = ""
         For i = 1 To mcolAttachments.Count
             If Trim(txtEmailAttachment.Text) = "" Then
                 txtEmailAttachment.Text = System.IO.Path.GetFileName(mcolAttachments.Item(i))
@@ -717,7 +724,21 @@ Public Class frmSendEmail
 
     Protected Overrides Sub OnClosed(ByVal e As System.EventArgs)
         mcolAttachments = Nothing
+        DeleteTempFiles()
         MyBase.OnClosed(e)
+    End Sub
+
+    Private Sub DeleteTempFiles()
+        Dim strPath As String
+
+        For Each strPath In mcolTempFiles
+            Try
+                System.IO.File.Delete(strPath)
+            Catch ex As System.Exception
+                ' the file may still be open in another program
+            End Try
+        Next
+        mcolTempFiles = New Collection
     End Sub
 
     Protected Overrides Sub OnResize(ByVal e As System.EventArgs)
