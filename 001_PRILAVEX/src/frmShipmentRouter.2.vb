@@ -440,6 +440,7 @@ Partial Public Class frmShipmentRouter
             ' contact and a requested pickup date are set.
             If bRefresh Then
                 If Not mobjDTCustomerRateProfiles Is Nothing Then mobjDTCustomerRateProfiles.Dispose()
+                mobjDTCustomerRateProfiles = Nothing
                 objLI = mobjLoad.CurrentLoadInvoice
                 txtCustomerContactCode.Text = mobjLoad.CurrentLoadInvoice.CustomerBillToContactCode
                 txtCustomerContactName.Text = mobjLoad.CurrentLoadInvoice.CustomerBillToContactName
