@@ -242,6 +242,7 @@ Partial Public Class frmShipmentRouter
         Dim radControl As RadioButton
         Dim objBitmap As Bitmap
         Dim objGraphics As Graphics
+        Dim objOldImage As Image
 
         Dim intBottomLineYPos As Integer ' Y-pos of line.
         Dim intBottomLineXPos2 As Integer ' X-pos of end of line.
@@ -261,6 +262,7 @@ Partial Public Class frmShipmentRouter
                 If TypeOf ctlControl Is RadioButton Then
                     radControl = CType(ctlControl, RadioButton)
 
+                    If objGraphics IsNot Nothing Then objGraphics.Dispose()
                     objBitmap = New Bitmap(radControl.Width, radControl.Height)
                     objGraphics = Graphics.FromImage(objBitmap)
 
@@ -278,12 +280,16 @@ Partial Public Class frmShipmentRouter
 
                     ' Mode description.
                     If intModeID = mintServiceModeID Then
-                        objGraphics.DrawString(strModeDescription, New Font("Arial", 9, FontStyle.Bold), Brushes.Black, 5, 10)
+                        Using objFont As New Font("Arial", 9, FontStyle.Bold)
+                            objGraphics.DrawString(strModeDescription, objFont, Brushes.Black, 5, 10)
+                        End Using
                         ' The selected button's back colour matches its bar colour in the
                         ' "Preferred" case.
                         CType(ctlControl, RadioButton).BackColor = SystemColors.InactiveCaption
                     Else
-                        objGraphics.DrawString(strModeDescription, New Font("Arial", 9), Brushes.Black, 5, 10)
+                        Using objFont As New Font("Arial", 9)
+                            objGraphics.DrawString(strModeDescription, objFont, Brushes.Black, 5, 10)
+                        End Using
                         CType(ctlControl, RadioButton).BackColor = SystemColors.ControlDark
                     End If
 
@@ -317,19 +323,26 @@ Partial Public Class frmShipmentRouter
                 End If
 
                 ' Bottom line.
-                objGraphics.DrawLine(New Pen(objColor, intBottomLineWeight), 0, intBottomLineYPos, intBottomLineXPos2, intBottomLineYPos)
+                Using objPen As New Pen(objColor, intBottomLineWeight)
+                    objGraphics.DrawLine(objPen, 0, intBottomLineYPos, intBottomLineXPos2, intBottomLineYPos)
+                End Using
 
                 ' Lettering.
-                objGraphics.DrawString(strWarning, New Font("Arial", 8, FontStyle.Bold), objBrush, 2, intWarningYPos)
+                Using objFont As New Font("Arial", 8, FontStyle.Bold)
+                    objGraphics.DrawString(strWarning, objFont, objBrush, 2, intWarningYPos)
+                End Using
 
                 ' Display.
+                objOldImage = radControl.Image
                 radControl.Image = objBitmap
+                If objOldImage IsNot Nothing AndAlso objOldImage IsNot objBitmap Then objOldImage.Dispose()
 
             Next
 
         Catch ex As Exception
             Throw ex
         Finally
+            If objGraphics IsNot Nothing Then objGraphics.Dispose()
             objGraphics = Nothing
             objColor = Nothing
             ctlControl = Nothing
