@@ -444,7 +444,9 @@ ExitSub:
                 frmReturnForm.ReturnForm = Me
                 DirectCast(frmReturnForm, frmShipmentRouterInvoice).SetLoadObject(loadClone, nLoadInvoiceScreenID, nNewLoadInvoiceScreenID)
 
-                If frmReturnForm.ShowDialog(pfrmMDIMain) = Windows.Forms.DialogResult.Cancel Then
+                Dim dlgChargesResult As Windows.Forms.DialogResult = frmReturnForm.ShowDialog(pfrmMDIMain)
+                frmReturnForm.Dispose()
+                If dlgChargesResult = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
                 Else
                     ' Resets the clone to the original invoice after the dialog, before its
@@ -455,9 +457,8 @@ ExitSub:
                     Dim intCount1 As Integer
                     bDone = False
 
-                    ' Because bDone is set and Exit For runs at the end of the first pass, this
-                    ' loop body runs at most once, for the first LoadOrderScreenID of the current
-                    ' invoice.
+                    ' Every order of the current invoice is cleared; the selected accessorials are
+                    ' added once, to the first order, as the invoice lists the codes of all its orders.
                     For intCount As Integer = 0 To loadClone.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1
                         drLoadStopAccessorials = loadClone.LoadDataSet.Tables("LoadOrderAccessorials").Select( _
                             "LoadOrderScreenID=" & loadClone.CurrentLoadInvoice.LoadOrderScreenIDs.Item(intCount).ToString)
@@ -466,18 +467,15 @@ ExitSub:
                             drLoadStopAccessorials(intCount1).Delete()
                         Next
 
-                        If bDone Then
-                            Exit For
-                        Else
+                        If Not bDone Then
                             For intCountInner As Integer = 0 To marrAccessorials.Count - 1
                                 drLoadStopAccessorial = loadClone.LoadDataSet.Tables("LoadOrderAccessorials").NewRow
                                 drLoadStopAccessorial.Item("LoadOrderScreenID") = loadClone.CurrentLoadInvoice.LoadOrderScreenIDs.Item(intCount)
                                 drLoadStopAccessorial.Item("ChargeCode") = CStr(marrAccessorials.Item(intCountInner).ToString)
                                 loadClone.LoadDataSet.Tables("LoadOrderAccessorials").Rows.Add(drLoadStopAccessorial)
                             Next
+                            bDone = True
                         End If
-                        bDone = True
-                        Exit For
                     Next
                 End If
 
