@@ -113,7 +113,7 @@ Public Class frmShipmentRouterInvoice
             Else
                 ' Ticking the box creates a charge invoice only when none exists. Unticking
                 ' removes nothing here; that is deferred to Ok.
-                If mobjDRChargeLoadInvoice Is Nothing Then
+                If chkCreateCustomerInvoice.Checked AndAlso mobjDRChargeLoadInvoice Is Nothing Then
                     Dim lngFreightBillNumberSequence As Integer = 0
                     Dim objContacts As IContacts = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin"))
 
