@@ -161,9 +161,9 @@ Public Class frmSubscriber
                     txtCity.Text = Nz(.Item("SubscriberCity"))
                     txtState.Text = Nz(.Item("SubscriberState"))
                     txtZip.Text = Nz(.Item("SubscriberZip"))
-                    tfphoPhone.SetValue(Nz(.Item("SubscriberPhone")), pobjUser.DefaultCountry)
-                    tfphoFax.SetValue(Nz(.Item("SubscriberFax")), pobjUser.DefaultCountry)
-                    tfphoWATTS.SetValue(Nz(.Item("SubscriberWATTS")), pobjUser.DefaultCountry)
+                    tfphoPhone.SetValue(Nz(.Item("SubscriberPhone")), Nz(.Item("SubscriberCountry"), pobjUser.DefaultCountry))
+                    tfphoFax.SetValue(Nz(.Item("SubscriberFax")), Nz(.Item("SubscriberCountry"), pobjUser.DefaultCountry))
+                    tfphoWATTS.SetValue(Nz(.Item("SubscriberWATTS")), Nz(.Item("SubscriberCountry"), pobjUser.DefaultCountry))
 
                     For Each comItem In cboPRONumberType.Items
                         If comItem.Value = Nz(.Item("PRONumberType")) Then
@@ -246,6 +246,7 @@ Public Class frmSubscriber
         Dim objSystemUtilities As ISystemUtilities
         Dim lngSubscriberID As Integer
         Dim strNewMasterPasword As String
+        Dim objCountry As Object = pobjUser.DefaultCountry
         Try
             If AddNew Then
                 ' 0 marks a new subscriber. The ID returned by SaveSubscriber replaces it.
@@ -254,6 +255,7 @@ Public Class frmSubscriber
                 ' The list is disabled while editing, so the selected row is still the one that
                 ' was loaded.
                 lngSubscriberID = CInt(tflvwSubscriber.GetItem(CStr(tflvwSubscriber.SelectedItems.Item(0).Tag)).Item("SubscriberID"))
+                objCountry = Nz(tflvwSubscriber.GetItem(CStr(tflvwSubscriber.SelectedItems.Item(0).Tag)).Item("SubscriberCountry"), pobjUser.DefaultCountry)
             End If
             objSystemUtilities = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities)
             lngSubscriberID = objSystemUtilities.SaveSubscriber(pRequestSettings, _
@@ -264,7 +266,7 @@ Public Class frmSubscriber
                                                           txtCity.Text, _
                                                           txtState.Text, _
                                                           txtZip.Text, _
-                                                          pobjUser.DefaultCountry, _
+                                                          objCountry, _
                                                           tfphoPhone.Text, _
                                                           tfphoFax.Text, _
                                                           tfphoWATTS.Text, _
