@@ -399,9 +399,9 @@ Public Class frmSystemIntegrationContactMapping
                     lobjSystemIntegration.SaveSystemIntegrationContactMapping(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID,
                           CInt(dtrMapping("SystemIntegrationContactMappingID")),
                           CInt(Nz(dtrMapping("DataImportID"), 0)), lstrMessage,
-                          CStr(dtrMapping("Code")), CStr(dtrMapping("Name")), CStr(dtrMapping("Street")),
-                          CStr(dtrMapping("City")), CStr(dtrMapping("State")), CStr(dtrMapping("Zip")),
-                          CStr(dtrMapping("Country")), CInt(Nz(dtrMapping("ContactID"), 0)), CInt(Nz(dtrMapping("ContactServiceID"), 0)),
+                          CStr(Nz(dtrMapping("Code"), "")), CStr(Nz(dtrMapping("Name"), "")), CStr(Nz(dtrMapping("Street"), "")),
+                          CStr(Nz(dtrMapping("City"), "")), CStr(Nz(dtrMapping("State"), "")), CStr(Nz(dtrMapping("Zip"), "")),
+                          CStr(Nz(dtrMapping("Country"), "")), CInt(Nz(dtrMapping("ContactID"), 0)), CInt(Nz(dtrMapping("ContactServiceID"), 0)),
                           pobjUser.UserName)
                 End If
             Next
@@ -469,7 +469,11 @@ Public Class frmSystemIntegrationContactMapping
         ' setting Checked in InitializeForm.
         If Me.Populating = False And Me.HasBeenShown = True Then
             Me.Populating = True
-            RefreshMapping()
+            Try
+                RefreshMapping()
+            Catch ex As Exception
+                Call basErrorHandler.ShowErrorMsg(ex, False)
+            End Try
             ' RefreshMapping already resets Populating. This line only restores the same state.
             Me.Populating = False
         End If
