@@ -275,6 +275,7 @@ Partial Public Class frmTFBase
     Protected Overrides Sub OnClosed(ByVal e As System.EventArgs)
         'MDIMain toolbar:
         If pfrmMDIMain IsNot Nothing Then pfrmMDIMain.ResetToolbar()
+        MyBase.OnClosed(e)
     End Sub
 
     ''' <summary>
@@ -635,6 +636,7 @@ Partial Public Class frmTFBase
     End Sub
 
     Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
         Try
             ' try to return the form to the previous position
             SetFormPosition(Me)
