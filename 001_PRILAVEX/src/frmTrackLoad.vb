@@ -312,6 +312,7 @@ Partial Public Class frmTrackLoad
 
       ' Blanks the carrier info text boxes first, so a failed lookup does not leave values from
       ' the previously tracked PRO.
+      lnkSaveTrackingInfo.Visible = False
       For Each ctlControl In fraCarrierInfo.Controls
         If TypeOf ctlControl Is TextBox Then
           If ctlControl.Name <> "txtCarrierName" And ctlControl.Name <> "txtSCAC" Then
@@ -342,7 +343,6 @@ Partial Public Class frmTrackLoad
       ' Only the first row of the first table is used. Event details come from the table named
       ' TFTrackDetails, keyed by EventNumber.
       datRow = dsTFTrackInfo.Tables(0).Rows(0)
-      lnkSaveTrackingInfo.Visible = True
 
       ' An error comes back as a first table named TFTrackErrors with an ErrorMessage column.
       ' Throwing here skips the fields, the details list and the stored copy, so an error result
@@ -409,6 +409,7 @@ Partial Public Class frmTrackLoad
         mobjDSTrackInfoSet.AcceptChanges()
         mobjDSTrackInfoSet.Tables.Add(dsTFTrackInfo.Tables(0).Copy())
       End If
+      lnkSaveTrackingInfo.Visible = True
 
     Catch ex As Exception
       Call basErrorHandler.ShowErrorMsg(ex, False)
@@ -653,7 +654,7 @@ Partial Public Class frmTrackLoad
       ' Makes the same choice as when the list was filled, so the SCAC shown matches the kind of
       ' number being tracked. With the carrier's own numbers, its SCAC fills both code boxes;
       ' otherwise the agent's contact and SCAC are used.
-      If datRow("CarrierSCAC").ToString().Trim() <> "" And datRow("CarrierTrackingNumber").ToString() <> "" Then
+      If datRow("CarrierSCAC").ToString().Trim() <> "" And datRow("CarrierTrackingNumber").ToString().Trim() <> "" Then
         Me.txtCarrierName.Text = Nz(datRow("CarrierName"))
         Me.txtAgentContactCode.Text = Nz(datRow("CarrierSCAC"))
         Me.txtSCAC.Text = Nz(datRow("CarrierSCAC"))
