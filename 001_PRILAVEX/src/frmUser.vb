@@ -236,6 +236,12 @@ Public Class frmUser
             DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities).SaveSubscriberLogin(pRequestSettings, lngSubscriberLoginID, lngCompanyID, lngSubscriberID, txtUserName.Text, txtPassword.Text, txtFirstName.Text, txtMiddleName.Text, txtLastName.Text, chkForceChangePassword.Checked, chkIsActive.Checked)
 
             DisplayUsers()
+            ' The save answers no ID, so a new login is found by its user name in the refreshed list.
+            If lngSubscriberLoginID = 0 Then
+                For Each dr As DataRow In tflvwUser.GetItems()
+                    If Nz(dr!UserName) = txtUserName.Text Then lngSubscriberLoginID = CInt(dr!SubscriberLoginID)
+                Next
+            End If
             AddNew = False
             Modified = False
             Call UpdateUI()
