@@ -720,7 +720,7 @@ Public Class frmUserOptions
             imgSignature = Image.FromStream(memStream)
 
             'display image
-            picDigitalSignature.Image = imgSignature
+            picDigitalSignature.Image = New Bitmap(imgSignature)
 
             'housecleaning
             memStream.Close()
