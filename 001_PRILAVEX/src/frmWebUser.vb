@@ -546,7 +546,7 @@ Public Class frmWebUser
             WebLoginID = intWebLoginID
 
             If blnAdding Then
-                'we just created a new web user, reset their password to their username
+                'we just created a new web user, reset their password to a generated temporary password
                 lnkResetPassword_LinkClicked(lnkResetPassword, New LinkLabelLinkClickedEventArgs(lnkResetPassword.Links(0)))
             End If
 
@@ -834,8 +834,9 @@ Public Class frmWebUser
 
     Private Sub lnkResetPassword_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkResetPassword.LinkClicked
         Try
-            If CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IWebUsers,BridaLin")), BridaLin.IWebUsers).ChangeWebLoginPassword(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintWebLoginID, txtUserName.Text, True, pobjUser.UserName) Then
-                MsgBox("Password set to user name.", MsgBoxStyle.Information, pstrMsgBoxTitle)
+            Dim strNewPassword As String = GenerateTemporaryPassword()
+            If CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IWebUsers,BridaLin")), BridaLin.IWebUsers).ChangeWebLoginPassword(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintWebLoginID, strNewPassword, True, pobjUser.UserName) Then
+                MsgBox("Password set to: " & strNewPassword, MsgBoxStyle.Information, pstrMsgBoxTitle)
             Else
                 Throw New Exception("Password reset failed.")
             End If
@@ -846,6 +847,18 @@ Public Class frmWebUser
 
         End Try
     End Sub
+
+    Private Function GenerateTemporaryPassword() As String
+        Const strChars As String = "ABCDEFGHJKLMNPQRSTUVWXYZ23456789"
+        Dim bytData(15) As Byte
+        Dim objRng As System.Security.Cryptography.RandomNumberGenerator = System.Security.Cryptography.RandomNumberGenerator.Create()
+        objRng.GetBytes(bytData)
+        Dim sbPassword As New System.Text.StringBuilder
+        For Each bytValue As Byte In bytData
+            sbPassword.Append(strChars.Chars(bytValue Mod strChars.Length))
+        Next
+        Return sbPassword.ToString
+    End Function
 
     Private Sub lnkParentContact_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDefaultOrderedByContact.LinkClicked
         Dim frmContactSearch As frmContactSearch
