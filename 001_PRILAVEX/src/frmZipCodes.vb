@@ -157,7 +157,8 @@ Friend Class frmZipCodes
     Default Public Property ZipCode(ByVal strCountry As String) As String
 
         Get
-            Return mstrZipCode
+            If strCountry = mstrCountry Then Return mstrZipCode
+            Return ""
         End Get
         Set(ByVal Value As String)
 
@@ -167,7 +168,7 @@ Friend Class frmZipCodes
                 Dim frm As Form
 
                 ' Search for another open zip/post code record
-                If Value <> "" And Value <> mstrZipCode And strCountry <> mstrCountry Then
+                If Value <> "" And (Value <> mstrZipCode Or strCountry <> mstrCountry) Then
                     ' A match disposes this form before raising the error, so a second window for
                     ' the same record is not kept.
                     For Each frm In basFormUtilities.Forms
