@@ -831,6 +831,7 @@ Public Class clsBillOfLading
 					decTotalCube = decTotalCube + clsStringFunctions.Nz(dr("Cube"), 0)
 
 				End If
+			Next
 
 				' Update BOL totals
 				With mobjDSBOL.Tables(0).Rows(0)
@@ -892,7 +893,6 @@ Public Class clsBillOfLading
 					End If
 
 				End With
-			Next
 
 			Return True
 		Catch ex As Exception
