@@ -92,7 +92,7 @@ Public Class clsDataFunctions
                             If objDRStopLink.RowState <> DataRowState.Deleted Then
                                 If objDRStopLink("LoadOrderScreenID") = objDRTarget("LoadOrderScreenID") Then
                                     For Each objDRStopInvoiceLink In objDS.Tables("LoadInvoiceStops").Rows
-                                        If objDRStopInvoiceLink("LoadStopScreenID") = objDRStopLink("LoadStopScreenID") Then
+                                        If objDRStopInvoiceLink.RowState <> DataRowState.Deleted AndAlso objDRStopInvoiceLink("LoadStopScreenID") = objDRStopLink("LoadStopScreenID") Then
                                             Dim objDRChildInvoiceLink As DataRow = objDS.Tables("LoadInvoices").Rows.Find(objDRStopInvoiceLink("LoadInvoiceScreenID"))
                                             If objDRChildInvoiceLink Is Nothing Then Throw New Exception("Could not find an invoice in the underlying data table.")
                                             If objDRChildInvoiceLink("InvoiceStatus") = "Closed" Then
@@ -747,6 +747,9 @@ Public Class clsDataFunctions
             If strSystemOfMeasurement <> "Metric" Then
                 'convert any other unit (other than metric) from inches to feet
                 decLengthCheck /= 12.0
+            Else
+                'convert metric from centimeters to feet
+                decLengthCheck /= 30.48
             End If
 
             ' Only the single longest item is kept; item lengths are not added together.
