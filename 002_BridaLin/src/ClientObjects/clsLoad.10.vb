@@ -117,7 +117,7 @@ Namespace ClientObjects
                         objSQL = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities)
                         ' The source load order stays locked while the load is built. A zero lock
                         ' ID aborts before any order row is added. The lock is released at the end
-                        ' once the load is complete.
+                        ' whether or not the load is completed.
                         lWriteLockID = objSQL.GetWriteLock(mRequestSettings, _
                                                            "Load Order", _
                                                            lSourceCostContactServiceID, _
@@ -615,6 +615,12 @@ Namespace ClientObjects
                             'if a bid is not accepted, it's possible that the terms changed from the quoting screen
                             'in which case we don't want this stuff there
                             If clsStringFunctions.Nz(.Item("BidID"), 0) > 0 Then
+                                If objSourceBidRows Is Nothing Then
+                                    dsTemp = objBids.GetBid(mRequestSettings, _
+                                                            mobjUserInfo.CompanyID, _
+                                                            mintSubscriberID, _
+                                                            clsStringFunctions.Nz(.Item("BidID"), 0))
+                                End If
 
                                 objInvoicesDR = mobjDSLoad.Tables("LoadInvoices").Rows.Find(Me.NewCostLoadInvoiceScreenID)
 
@@ -687,6 +693,7 @@ Namespace ClientObjects
                     'release the write lock on the load order, if set
                     If lWriteLockID <> 0 Then
                         objSQL.ReleaseWriteLock(mRequestSettings, lWriteLockID, False)
+                        lWriteLockID = 0
                     End If
 
                     ' This is the only normal exit; every failure above throws instead.
@@ -703,6 +710,9 @@ Namespace ClientObjects
                 End If
                 objOrderElementsDR = Nothing
                 objItemsDR = Nothing
+                If lWriteLockID <> 0 Then
+                    objSQL.ReleaseWriteLock(mRequestSettings, lWriteLockID, False)
+                End If
                 objSQL = Nothing
                 objOrderDR = Nothing
                 objBids = Nothing
