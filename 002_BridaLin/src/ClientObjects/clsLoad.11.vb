@@ -170,6 +170,7 @@ Namespace ClientObjects
                     With rowNewLoadOrderItem
 
                         For Each colOriginalLoadOrder In dsOriginalLoadOrder.Tables("LoadOrderItems").Columns
+                            If colOriginalLoadOrder.ColumnName = "LoadOrderScreenID" Then Continue For
                             .Item(colOriginalLoadOrder.ColumnName) = rowOriginalLoadOrderItem(colOriginalLoadOrder.ColumnName)
                         Next
 
@@ -197,6 +198,7 @@ Namespace ClientObjects
                     With rowNewLoadOrderItem
 
                         For Each colOriginalLoadOrder In dsOriginalLoadOrder.Tables("LoadOrderAccessorials").Columns
+                            If colOriginalLoadOrder.ColumnName = "LoadOrderScreenID" Then Continue For
                             .Item(colOriginalLoadOrder.ColumnName) = rowOriginalLoadOrderItem(colOriginalLoadOrder.ColumnName)
                         Next
 
