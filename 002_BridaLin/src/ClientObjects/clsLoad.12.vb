@@ -136,7 +136,9 @@ Namespace ClientObjects
                                 If Nz(.Item("StopContactPersonEmail")) = "" Then
                                     .Item("StopContactPersonEmail") = Nz(objDTContact.Rows(0)("ContactPersonEmail"))
                                 End If
-                                .Item("Comments") = objDTContact.Rows(0)("PickupInstructions").ToString
+                                If Nz(.Item("Comments")) = "" Then
+                                    .Item("Comments") = objDTContact.Rows(0)("PickupInstructions").ToString
+                                End If
                             End If
                         End If
                     End With
@@ -243,7 +245,9 @@ Namespace ClientObjects
                                 If Nz(.Item("StopContactPersonEmail")) = "" Then
                                     .Item("StopContactPersonEmail") = Nz(objDTContact.Rows(0)("ContactPersonEmail"))
                                 End If
-                                .Item("Comments") = objDTContact.Rows(0)("DropoffInstructions").ToString
+                                If Nz(.Item("Comments")) = "" Then
+                                    .Item("Comments") = objDTContact.Rows(0)("DropoffInstructions").ToString
+                                End If
                             End If
                         End If
                     End With
