@@ -195,6 +195,7 @@ Partial Public Class clsLoad
 				'copy in load invoice charges
 				If clsStringFunctions.Nz(drInvoice("AgentContactID"), 0) = 0 Then
 					If Not dtBillToInfo Is Nothing Then dtBillToInfo.Dispose()
+					dtBillToInfo = Nothing
 				Else
 					dtBillToInfo = objIContacts.GetContactChargeGLCodes(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, 0, CInt(drInvoice("AgentContactID"))).Tables(0)
 				End If
