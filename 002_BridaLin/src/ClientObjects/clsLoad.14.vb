@@ -47,6 +47,7 @@ Namespace ClientObjects
             Dim bFoundMultipleSellBookToRows As Boolean = False
             Dim intPurchaseBillToContactID As Integer = 0
             Dim intSellBillToContactID As Integer = 0
+            Dim objAddedStopRows As New List(Of DataRow)
 
             Try
                 '===============================================================================
@@ -114,6 +115,7 @@ Namespace ClientObjects
                     ' their defaults.
                     objDRCostInvoiceStop = CreateInvoiceStopRow(intLoadInvoiceScreenID, intLoadStopScreenIDs(intCounter))
                     mobjDSLoad.Tables("LoadInvoiceStops").Rows.Add(objDRCostInvoiceStop)
+                    objAddedStopRows.Add(objDRCostInvoiceStop)
                     objDRCostInvoiceStop = Nothing
 
                     'If this is the first stop, then also set the Reference BOL Number to the first 
@@ -225,6 +227,7 @@ Namespace ClientObjects
                         ' With suppression on, this continues with a zero bill-to. Charges then
                         ' get no default GL codes.
                         If intBillToContactID = 0 And bSuppressBillToError = False Then
+                            RemoveUnfinishedCostInvoice(objDRCostInvoice, objAddedStopRows)
                             Throw New Exception("You have not specified a default 'Bill To' contact for your user account." + ControlChars.CrLf +
                                                 "This setting is used to set the default bill-to information for carrier freight bills you enter." + ControlChars.CrLf +
                                                 "Please go to File > Options and configure this setting.  You may need to set up a new contact" + ControlChars.CrLf +
@@ -242,6 +245,7 @@ Namespace ClientObjects
 
                 'Check if we were able to successfully determine the bill to.   
                 If bSuppressBillToError = False AndAlso clsStringFunctions.Nz(objDRCostInvoice("BillToContactID"), 0) = 0 Then
+                    RemoveUnfinishedCostInvoice(objDRCostInvoice, objAddedStopRows)
                     Throw New Exception("Could not determine bill to party for new freight bill.")
                 End If
                 '----------------------------------------
@@ -354,6 +358,17 @@ Namespace ClientObjects
                 End If
             End Try
         End Function
+
+        Private Sub RemoveUnfinishedCostInvoice(ByVal objDRInvoice As DataRow, ByVal objDRStops As List(Of DataRow))
+            For Each objDRStop As DataRow In objDRStops
+                If objDRStop.RowState <> DataRowState.Detached Then
+                    mobjDSLoad.Tables("LoadInvoiceStops").Rows.Remove(objDRStop)
+                End If
+            Next
+            If objDRInvoice.RowState <> DataRowState.Detached Then
+                mobjDSLoad.Tables("LoadInvoices").Rows.Remove(objDRInvoice)
+            End If
+        End Sub
 
     End Class
 End Namespace
