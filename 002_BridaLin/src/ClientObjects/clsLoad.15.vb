@@ -199,8 +199,8 @@ Namespace ClientObjects
                 ' the first or last stop. Invoices on intermediate stops are not touched.
                 For Each drInvoiceStop As DataRow In LoadDataSet.Tables("LoadInvoiceStops").Rows
                     With drInvoiceStop
-                        If .Item("LoadStopScreenID") = drStartingStop.Item("LoadStopScreenID") _
-                           Or .Item("LoadStopScreenID") = drLastStop.Item("LoadStopScreenID") Then
+                        If (drStartingStop IsNot Nothing AndAlso .Item("LoadStopScreenID") = drStartingStop.Item("LoadStopScreenID")) _
+                           OrElse (drLastStop IsNot Nothing AndAlso .Item("LoadStopScreenID") = drLastStop.Item("LoadStopScreenID")) Then
 
                             With LoadDataSet.Tables("LoadInvoices").Rows.Find(CInt(.Item("LoadInvoiceScreenID")))
 
