@@ -84,6 +84,7 @@ Namespace ClientObjects
                         ' When both stops exist, the delivery stop's equipment type is the one
                         ' left on the order, since this block runs after the pickup block.
                         objDROrder("EquipmentTypeID") = .Item("EquipmentTypeID")
+                        objDROrder("DropoffRequestedDateTimeBegin") = .Item("PickupOrDropoffDateTimeBegin")
                         objDROrder("DropoffRequestedDateTimeBeginInt") = .Item("PickupOrDropoffDateTimeBeginInt")
                         objDROrder("DropoffRequestedDateTimeBeginTime") = .Item("PickupOrDropoffDateTimeBeginTime")
                         objDROrder("DropoffRequestedDateTimeEnd") = .Item("PickupOrDropoffDateTimeEnd")
@@ -164,6 +165,8 @@ Namespace ClientObjects
                         End If
                     End While
                 End If
+
+                Return True
 
             Catch ex As Exception
                 Throw ex
