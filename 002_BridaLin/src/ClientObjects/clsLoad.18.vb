@@ -316,6 +316,7 @@ Namespace ClientObjects
 
 				'Third and last, create carrier cost.
 				'Define source of carrier cost.
+				drBillToShipmentCharges = Nothing
 				If objDSContactServices.Tables("ShipmentContactServiceCharges") IsNot Nothing Then
 					If intBidID = 0 Then
 						drBillToShipmentCharges = objDSContactServices.Tables("ShipmentContactServiceCharges").Select("AgentContactID = " & intCarrierContactID & " AND AgentContactServiceID = " & intCarrierServiceID & " AND ChargeOrCost = 'Cost' AND BidID = 0")
