@@ -225,7 +225,7 @@ Partial Public Class clsLoad
                     drGroupedByClassItems.Item("DimWeight") = drShipmentItems.Item("DimWeight")
                     drGroupedByClassItems.Item("Cube") = drShipmentItems.Item("Cube")
                     ' A new class row starts with the item's unit count, which is at least 1.
-                    ' Later items in the same class add their raw Pallets value, which may be 0.
+                    ' Later items in the same class add their own unit count in the same way.
                     drGroupedByClassItems.Item("Pallets") = decNumBoxes
                     drGroupedByClassItems.Item("Pieces") = 0
                     dtShipmentItemsGroupedByClass.Rows.Add(drGroupedByClassItems)
@@ -233,7 +233,7 @@ Partial Public Class clsLoad
                     drFilter(0).Item("ActualWeight") += drShipmentItems.Item("ActualWeight")
                     drFilter(0).Item("DimWeight") += drShipmentItems.Item("DimWeight")
                     drFilter(0).Item("Cube") += drShipmentItems.Item("Cube")
-                    drFilter(0).Item("Pallets") += drShipmentItems.Item("Pallets")
+                    drFilter(0).Item("Pallets") += decNumBoxes
                 End If
             Next
 
