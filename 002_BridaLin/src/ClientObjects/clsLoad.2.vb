@@ -204,7 +204,7 @@ Partial Public Class clsLoad
                 ' Only Charge invoices get a PRO number and a default carrier.
                 If drow.RowState <> DataRowState.Deleted AndAlso drow("LoadInvoiceType").ToString = "Charge" Then
 
-                    If drow("PRONumber") = "" Then
+                    If drow("PRONumber").ToString = "" Then
                         ' The new PRO number is the first column of the first row. An empty result
                         ' throws instead of saving a blank.
                         dtProNumbers = CType(Me.mobjObjectActivator.GetObject(Type.GetType("BridaLin.ILoadInvoices,BridaLin")), ILoadInvoices).GetNewPRONumber(Me.mRequestSettings, Me.mobjUserInfo.CompanyID, Me.mintSubscriberID, mobjDSLoad, mobjUserInfo.PRONumberType, CInt(clsStringFunctions.Nz(drow("AgentContactID"), 0))).Tables(0)
