@@ -993,7 +993,7 @@ Partial Public Class clsLoad
                             objrowsAuditLoadInvoiceAdjustments = objrowAudit.GetChildRows("AuditsToLoadInvoiceAdjustments")
                             For Each objrowChild In objrowsAuditLoadInvoiceAdjustments
                                 If objrowChild.RowState <> DataRowState.Deleted Then
-                                    Dim vstrChargeType = objrowChild("ChargeType")
+                                    Dim vstrChargeType = clsStringFunctions.Nz(objrowChild("ChargeType"))
                                     ' The adjustment groups use the same three charge-type
                                     ' groupings as the audit-charge Select Case above.
                                     If vstrChargeType = "Freight" OrElse vstrChargeType = "Deficit" OrElse vstrChargeType = "Minimum Adjustment" Then
