@@ -164,6 +164,7 @@ Namespace ClientObjects
 
         Public Function AddOrderToLoad(ByRef objDROrder As DataRow) As Boolean
             mobjDSLoad.Tables("LoadOrders").Rows.Add(objDROrder)
+            Return True
         End Function
 
         ''' <summary>
