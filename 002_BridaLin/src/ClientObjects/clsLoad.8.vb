@@ -139,7 +139,7 @@ Partial Public Class clsLoad
 					
 					If intPickupBillToContactID = intDefaultBillToContactID Then
 						drLoadInvoice.Item("MethodOfPayment") = "PPD"
-					ElseIf int3PBillToContactID = intDropoffBillToContactID Then 
+					ElseIf intPickupBillToContactID = intDropoffBillToContactID Then 
 						drLoadInvoice.Item("MethodOfPayment") = "COL"
 					Else
 						drLoadInvoice.Item("MethodOfPayment") = "3P"
@@ -178,9 +178,9 @@ Partial Public Class clsLoad
 			If drLoadInvoice.Item("LoadInvoiceType") = "Cost" And Nz(drLoadInvoice.Item("BillToContactID"), 0) <> intPickupBillToContactID Then bGetAddressData = True
 			
 			'Now set up the BillToXYZ fields on the Invoice
-			If dtContact Is Nothing Then
-				' The contact already read on the override path is reused. This lookup asks for
-				' the extra tables only when sales reps or addresses are needed.
+			If dtContact Is Nothing OrElse bGetSalesRepData Then
+				' The contact already read on the override path is reused unless sales reps are
+				' needed. This lookup asks for the extra tables only when sales reps or addresses are needed.
 				dsGetContact = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intPickupBillToContactID, (bGetSalesRepData Or bGetAddressData))
 				dtContact = dsGetContact.Tables(0)
 				
