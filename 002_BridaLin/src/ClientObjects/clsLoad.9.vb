@@ -242,7 +242,7 @@ Partial Public Class clsLoad
                 If strCodes(intCount).Trim <> "" Then
                     drLoadOrderItem = LoadDataSet.Tables("LoadOrderAccessorials").NewRow
                     drLoadOrderItem("LoadOrderScreenID") = NewLoadOrderScreenID
-                    drLoadOrderItem("ChargeCode") = strCodes(intCount)
+                    drLoadOrderItem("ChargeCode") = strCodes(intCount).Trim
                     LoadDataSet.Tables("LoadOrderAccessorials").Rows.Add(drLoadOrderItem)
                 End If
             Next
