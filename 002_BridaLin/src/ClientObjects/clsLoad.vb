@@ -599,12 +599,11 @@ Partial Public Class clsLoad
     ''' Adopts a lock obtained elsewhere, and refuses when this object already holds one.
     ''' </summary>
     Public Function RenewWriteLock(ByVal lngWriteLockID As Long) As Boolean
+        If mlngWriteLockID <> 0 Then
+            Throw New Exception("This load object already had a write lock open.")
+        End If
         Try
-            If mlngWriteLockID = 0 Then
-                mlngWriteLockID = lngWriteLockID
-            Else
-                Throw New Exception("This load object already had a write lock open.")
-            End If
+            mlngWriteLockID = lngWriteLockID
 
             CType(Me.mobjObjectActivator.GetObject(System.Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities).RenewWriteLock(Me.mRequestSettings, "Load", Me.LoadDataRow("LoadID"), mlngWriteLockID)
             Return True
