@@ -186,7 +186,6 @@ Public Class clsLoadInvoice
 
 					marrLoadOrderScreenIDs.Add(CType(drLoadInvoiceOrder("LoadOrderScreenID"), Integer))
 					decStopLength += clsStringFunctions.Nz(drLoadOrderX("TotalLength"), 0)
-					drLoadOrderX.GetChildRows("LoadStopsToLoadStopOrders")
 					For Each drLoadOrderItem In drLoadOrderX.GetChildRows("LoadOrdersToLoadOrderItems")
 
 						marrLoadOrderItemScreenIDs.Add(CType(drLoadOrderItem("LoadOrderItemScreenID"), Integer))
