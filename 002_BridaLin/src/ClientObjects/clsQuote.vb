@@ -794,6 +794,7 @@ Namespace ClientObjects
                 End With
                 objDRQuoteItem = Me.QuoteDataSet.Tables("CustomerOrderItems").NewRow
                 With objDRQuoteItem
+                    .Item("CustomerOrderID") = objDRQuote.Item("CustomerOrderID")
                     .Item("Pieces") = objDRBid.Item("Pieces")
                     .Item("Pallets") = objDRBid.Item("Pallets")
                     .Item("ActualWeight") = objDRBid.Item("ActualWeight")
@@ -803,6 +804,7 @@ Namespace ClientObjects
                 Me.QuoteDataSet.Tables("CustomerOrderItems").Rows.Add(objDRQuoteItem)
 
                 SyncQuoteTotals()
+                Return True
             Catch ex As Exception
                 Throw (ex)
             End Try
@@ -928,6 +930,7 @@ Namespace ClientObjects
                 For Each objDRLoadOrderItem In objDRLoadOrder.GetChildRows("LoadOrdersToLoadOrderItems")
                     objDRQuoteItem = Me.QuoteDataSet.Tables("CustomerOrderItems").NewRow
                     With objDRQuoteItem
+                        .Item("CustomerOrderID") = objDRQuote.Item("CustomerOrderID")
                         .Item("LoadOrderItemID") = objDRLoadOrderItem.Item("LoadOrderItemID")
                         .Item("ItemCode") = objDRLoadOrderItem.Item("ItemCode")
                         .Item("ItemDescription") = objDRLoadOrderItem.Item("ItemDescription")
@@ -1206,7 +1209,7 @@ Namespace ClientObjects
                 End If
                 objDRBidToAccept = objDSBidToAccept.Tables("Bids").Rows(0)
 
-                If objDRBidToAccept.Item("AgentContactID") = 0 Then
+                If clsStringFunctions.Nz(objDRBidToAccept.Item("AgentContactID"), 0) = 0 Then
                     Throw New Exception("No carrier specified on the selected bid.")
                 End If
 
