@@ -36,8 +36,8 @@ Public Class clsStringFunctions
   ' 	otherwise return objValue.ToString
   '===================================================================
   Public Shared Function Nz(objValue As Object) As String
-    ' A DBNull becomes "", and any other value is returned through its ToString.
-    If IsDBNull(objValue) Then
+    ' A DBNull or Nothing becomes "", and any other value is returned through its ToString.
+    If IsDBNull(objValue) OrElse objValue Is Nothing Then
       Nz = CStr("")
     Else
       Nz = objValue.ToString
@@ -168,7 +168,9 @@ Public Class clsStringFunctions
   '===================================================================
   Public Shared Function IsValidEmail(ByVal strEmailAddress As String) As Boolean
 
-    Dim strRegEx As String = "\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*"
+    ' The whole text must be one address; blanks around it pass, as the ";" lists are checked
+    ' piece by piece untrimmed ("a@x.com; b@x.com").
+    Dim strRegEx As String = "^\s*\w+([-+.]\w+)*@\w+([-.]\w+)*\.\w+([-.]\w+)*\s*$"
 
     IsValidEmail = Regex.IsMatch(strEmailAddress, strRegEx)
 
