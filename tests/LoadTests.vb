@@ -1105,6 +1105,49 @@ Public Class LoadTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub AnAccessorialUntickedInTheRouterLeavesEveryOrderOfTheCarriersBill()
+        Dim intLoadID As Integer = ContentLoad("Kingsville")
+        Dim frm As frmLoad = OpenLoad(intLoadID)
+        Try
+            ' The lane FASTCAR rates, and a second order on both stops, with a liftgate pickup.
+            ClientSession.OnUI(Sub()
+                                   Dim objLoad As clsLoad = frm.LoadObject
+                                   Dim drStops As DataRow() = objLoad.LoadDataSet.Tables("LoadStops").Select("", "StopSequence")
+                                   drStops(0)("StopZip") = "78363"
+                                   drStops(1)("StopZip") = "77002"
+                                   Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+                                   objLoad.AddOrderToLoad(drOrder)
+                                   objLoad.SetOrderContactID(drOrder, 1)
+                                   For Each drStop As DataRow In objLoad.LoadDataSet.Tables("LoadStops").Rows
+                                       objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+                                   Next
+                                   Dim drLGP As DataRow = objLoad.CreateNewOrderAccessorialRow(CInt(drOrder("LoadOrderScreenID")))
+                                   drLGP("ChargeCode") = "LGP"
+                                   objLoad.LoadDataSet.Tables("LoadOrderAccessorials").Rows.Add(drLGP)
+                               End Sub)
+            ClientSession.Answers.Enqueue(DialogResult.No)
+            Dim frmRouter As frmShipmentRouter = ClientSession.Opened(Of frmShipmentRouter)(Sub() DoStep(Sub() Click(frm.lnkLoadAssign), "Calculate mileage?"))
+            Assert.True(ClientSession.OnUI(Function() frmRouter.chkLGP.Checked))
+            ClientSession.OnUI(Sub() frmRouter.chkLGP.Checked = False)
+            DoStep(Sub() Click(frmRouter.lnkReRoute))
+            AnswerDialog(Of frmShipmentRouterInvoice)(Sub(frmBill) Click(frmBill.lnkOk))
+            DoStep(Sub() frmRouter.panContactServices.GridMembers.Cast(Of ctlTFContactService).Single(Function(m) m.txtContactCode.Text = "FASTCAR").cmdAssign.PerformClick())
+            ClientSession.OnDialog = Nothing
+            SaveLoad(frm)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+        frm = OpenLoad(intLoadID)
+        Try
+            Assert.Equal(2, ClientSession.OnUI(Function() frm.LoadDataSet.Tables("LoadOrders").Rows.Count))
+            Assert.Empty(ClientSession.OnUI(Function() frm.LoadDataSet.Tables("LoadOrderAccessorials").Rows.Cast(Of DataRow).Select(Function(r) r("ChargeCode")).ToArray))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
 #End Region
 
 #Region "File.Delete and File.Undo"
