@@ -579,7 +579,7 @@ Public Class frmQuoteSearch
                                 .Operator = strfield(2)
                                 .Value = arrValue
                                 'Note Operator = IN to have the filtering routine handle multiple select filters
-                                If .ColumnName = "CustomerOrderStatusID" Then
+                                If .ColumnName = "CustomerOrderStatusID" AndAlso CInt(arrValue(0)) = -10 Then
                                     'Set operator = IN
                                     blnOrderStatusSearch = True
                                     .Operator = "IN"
