@@ -658,6 +658,7 @@ Public Class frmMessageBrowser
                         objBid.QuoteDataSet.Tables("CustomerOrderItems").Clear()
                         For Each drLoadItem In dtLoadItems.Rows
                             drNewLoadItem = objBid.QuoteDataSet.Tables("CustomerOrderItems").NewRow
+                            drNewLoadItem.Item("CustomerOrderID") = objBid.QuoteDataRow("CustomerOrderID")
                             drNewLoadItem.Item("ItemCode") = drLoadItem.Item("ItemCode")
                             drNewLoadItem.Item("ItemDescription") = drLoadItem.Item("ItemDescription")
                             drNewLoadItem.Item("FreightClass") = drLoadItem.Item("FreightClass")
