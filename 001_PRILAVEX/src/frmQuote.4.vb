@@ -408,7 +408,7 @@ Partial Public Class frmQuote
                 .Item("CODAmount") = Me.tfdecCODAmount.Value
                 .Item("Mileage") = Me.tfdecMileage.Value
                 .Item("SpecialInstructions") = Trim(Me.txtSpecialInstructions.Text)
-                .Item("LoadTypeID") = DirectCast(Me.cboLoadType.SelectedItem, ComboItem).ID
+                If Me.cboLoadType.SelectedItem IsNot Nothing Then .Item("LoadTypeID") = DirectCast(Me.cboLoadType.SelectedItem, ComboItem).ID
 
                 ' No agent service selection is stored as 0.
                 If Me.cboChargeAgentContactServiceDescription.SelectedItem IsNot Nothing Then
