@@ -255,4 +255,57 @@ Public Class QuoteTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ManageQuotesSearchByOneStatusFindsAQuoteOfThatStatus()
+        Dim intQuoteID As Integer = NewQuote("Q-STATUS")
+        ClientSession.OnUI(Sub()
+                               Dim objQuote As New clsQuote(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, True)
+                               objQuote.QuoteID = intQuoteID
+                               objQuote.QuoteDataRow("CustomerOrderStatusID") = BridaLin.clsTFEnums.CustomerOrderStatusID.Canceled
+                               objQuote.SaveQuote(True, "", "", True, False)
+                           End Sub)
+        Dim frm As frmQuoteSearch = CType(ClientSession.RunFunction("Manage.Quotes.Search"), frmQuoteSearch)
+        Try
+            ClientSession.OnUI(Sub()
+                                   frm.txtOrderNumber.Text = "Q-STATUS"
+                                   frm.cboCustomerOrderStatus.SelectedItem = frm.cboCustomerOrderStatus.Items.Cast(Of ComboItem).Single(Function(c) c.ID = BridaLin.clsTFEnums.CustomerOrderStatusID.Canceled)
+                                   frm.tabMain.SelectedIndex = 1
+                               End Sub)
+            Assert.Equal({CStr(intQuoteID)}, LoadTests.Column(frm.tflvwOrders, "CustomerOrderID"))
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AddBidToQuoteAddsTheBidsWeightsToTheQuoteTotals()
+        Dim objQuote As clsQuote = NewQuoteObject()
+        Dim objBid As DataSet = ClientSession.OnUI(Function() CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IBids)), BridaLin.IBids).GetBid(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, -1))
+        Dim drBid As DataRow = objBid.Tables("Bids").NewRow
+        drBid("Pallets") = 4
+        drBid("ActualWeight") = 900D
+        drBid("DimWeight") = 0D
+        drBid("Cube") = 0D
+        objBid.Tables("Bids").Rows.Add(drBid)
+        Assert.True(objQuote.AddBidToQuote(objBid))
+        Assert.Equal({4D, 900D}, {CDec(objQuote.QuoteDataRow("TotalPallets")), CDec(objQuote.QuoteDataRow("TotalActualWeight"))})
+    End Sub
+
+    <Fact>
+    Public Sub ForAUserWithoutADefaultLoadTypeManageQuotesNewOpensANewQuote()
+        ClientSession.Start()
+        Dim intDefault As Integer = ClientSession.OnUI(Function() basMain.pobjUser.DefaultLoadTypeID)
+        ClientSession.OnUI(Sub() basMain.pobjUser.DefaultLoadTypeID = 0)
+        Dim frm As frmQuote = Nothing
+        Try
+            frm = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub()
+                                   basMain.pobjUser.DefaultLoadTypeID = intDefault
+                                   If frm IsNot Nothing Then frm.Modified = False : frm.Close()
+                               End Sub)
+        End Try
+    End Sub
+
 End Class
