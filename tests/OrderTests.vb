@@ -238,4 +238,18 @@ Public Class OrderTests
         ClientSession.OnUI(Sub() frmUnrouted.Close())
     End Sub
 
+    <Fact>
+    Public Sub CreateNewQuoteOpensAQuoteOfTheOrderWithItsItemsAndTheirTotalWeight()
+        Dim frm As frmLoadOrder = OpenOrder(NewOrder("ORD-QUOTE"))
+        Dim frmQuote As frmQuote = ClientSession.Opened(Of frmQuote)(Sub() ClientSession.OnUI(Sub() LoadTests.Click(frm.lnkCreateQuote)))
+        Try
+            Assert.Empty(ClientSession.Messages)
+            Assert.Equal("ORD-QUOTE", ClientSession.OnUI(Function() frmQuote.txtOrderNumber.Text))
+            Assert.Equal({"Steel coils", "Paint drums"}, ClientSession.OnUI(Function() CType(frmQuote.dgvItems.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("ItemDescription").ToString).ToArray))
+            Assert.Equal(FormatNumber(2100D, 1), ClientSession.OnUI(Function() frmQuote.lblTotalActualWeightData.Text))
+        Finally
+            ClientSession.OnUI(Sub() frmQuote.Close())
+        End Try
+    End Sub
+
 End Class
