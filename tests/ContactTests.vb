@@ -264,4 +264,31 @@ Public Class ContactTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ANewRuleIsSavedAfterTheDetailDialogOfItIsCancelled()
+        ClientSession.Start()
+        Dim intGuideID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).SaveRoutingGuide(basMain.pRequestSettings, 1, 1, 0, 3, 0, 0, "admin")
+        ClientSession.Messages.Clear()
+        Dim r As frmRoutingGuideRules = ClientSession.OnUI(Function()
+                                                               Dim f As New frmRoutingGuideRules With {.MdiParent = basMain.pfrmMDIMain}
+                                                               f.RoutingGuideID = intGuideID
+                                                               f.Show()
+                                                               Return f
+                                                           End Function)
+        DirectoryTests.Run("File.New")
+        ClientSession.OnUI(Sub() r.txtRuleDescription.Text = "Kept after a cancel")
+        ClientSession.OnDialog = Function(d)
+                                     If Not TypeOf d Is frmRoutingGuideRuleDetail Then Return False
+                                     DirectoryTests.Click(CType(d, frmRoutingGuideRuleDetail).lnkCancel)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(r.lnkAddDetail)
+        DirectoryTests.Run("File.Save")
+        Dim strRules As String() = ClientSession.OnUI(Function() r.tflvwRules.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray)
+        ClientSession.OnUI(Sub() r.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal({"Kept after a cancel"}, strRules)
+    End Sub
+
 End Class

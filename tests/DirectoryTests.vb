@@ -392,4 +392,18 @@ Public Class DirectoryTests
         Assert.Equal({"Abandon changes?"}, ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ASalesRepSavedForAnEmployeeStaysOpenAsSaved()
+        Dim e As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
+        ClientSession.OnUI(Sub() e.EmployeeID = 1)
+        Dim r As frmSalesRep = ClientSession.Opened(Of frmSalesRep)(Sub() Click(e.lnkEditSalesRepDetails))
+        ClientSession.OnUI(Sub() r.txtComments.Text = "Midwest accounts")
+        Run("File.Save")
+        Dim intID As Integer = ClientSession.OnUI(Function() r.SalesRepID)
+        ClientSession.OnUI(Sub() r.Close())
+
+        Assert.Empty(ClientSession.Messages)
+        Assert.NotEqual(0, intID)
+    End Sub
+
 End Class
