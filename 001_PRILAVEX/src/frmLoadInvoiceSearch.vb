@@ -365,7 +365,8 @@ Friend Class frmLoadInvoiceSearch
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
 
-            intMinutesOffsetFromUTC = CInt(DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime))
+            Dim datNow As Date = Now
+            intMinutesOffsetFromUTC = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
 
 
             '--------------------------------------------------------------------------------
