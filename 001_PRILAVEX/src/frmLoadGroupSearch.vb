@@ -256,7 +256,8 @@ Public Class frmLoadGroupSearch
             ' Hours between local time and UTC, passed to the search with the other filters. At
             ' UTC-5 a local 08:00 is 13:00 UTC, giving 5; the value shifts by one hour when
             ' daylight saving starts or ends.
-            intDSTorSTDDifferential = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+            Dim datNow As Date = Now
+            intDSTorSTDDifferential = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
 
             ds = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin")), ILoads).GetLoadGroups(pRequestSettings, _
                                                                               pobjUser.CompanyID, _
