@@ -603,7 +603,8 @@ Inherits frmTFBase
 				End If
 			End If
 
-			intOffsetHours = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime())
+			Dim datNow As Date = Now
+			intOffsetHours = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime())
 
 			intInvoiceApprovalStatusID = 0
 
