@@ -264,8 +264,8 @@ Public Class ContactTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
-    <Fact>
-    Public Sub ANewRuleIsSavedAfterTheDetailDialogOfItIsCancelled()
+    ''' <summary>The rules window of a new routing guide of the seed contact 3, opened as the guide's Edit Details opens it, on a new rule (File.New).</summary>
+    Private Shared Function NewRuleOfANewRoutingGuide() As frmRoutingGuideRules
         ClientSession.Start()
         Dim intGuideID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IRateProfiles)), BridaLin.IRateProfiles).SaveRoutingGuide(basMain.pRequestSettings, 1, 1, 0, 3, 0, 0, "admin")
         ClientSession.Messages.Clear()
@@ -276,6 +276,12 @@ Public Class ContactTests
                                                                Return f
                                                            End Function)
         DirectoryTests.Run("File.New")
+        Return r
+    End Function
+
+    <Fact>
+    Public Sub ANewRuleIsSavedAfterTheDetailDialogOfItIsCancelled()
+        Dim r As frmRoutingGuideRules = NewRuleOfANewRoutingGuide()
         ClientSession.OnUI(Sub() r.txtRuleDescription.Text = "Kept after a cancel")
         ClientSession.OnDialog = Function(d)
                                      If Not TypeOf d Is frmRoutingGuideRuleDetail Then Return False
@@ -289,6 +295,32 @@ Public Class ContactTests
 
         Assert.Empty(ClientSession.Messages)
         Assert.Equal({"Kept after a cancel"}, strRules)
+    End Sub
+
+    <Fact>
+    Public Sub ADetailWhoseCarrierCodeIsNotFoundKeepsNoServiceOfTheCarrierBefore()
+        Dim r As frmRoutingGuideRules = NewRuleOfANewRoutingGuide()
+        ClientSession.OnDialog = Function(d)
+                                     Dim g As frmRoutingGuideRuleDetail = TryCast(d, frmRoutingGuideRuleDetail)
+                                     If g Is Nothing Then Return False
+                                     g.BeginInvoke(New MethodInvoker(Sub()
+                                                                         g.ContactID = 2
+                                                                         g.cboServiceMode.SelectedIndex = 1
+                                                                         g.txtAgentCode.Text = "NOSUCH"
+                                                                         GetType(frmRoutingGuideRuleDetail).GetMethod("txtAgentCode_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(g, {g.txtAgentCode, EventArgs.Empty})
+                                                                         DirectoryTests.Click(g.lnkOk)
+                                                                     End Sub))
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(r.lnkAddDetail)
+        Dim strDetail As String = ClientSession.OnUI(Function() r.tflvwDetails.Items(0).SubItems(1).Text & "|" & r.tflvwDetails.Items(0).SubItems(2).Text)
+        ClientSession.OnUI(Sub()
+                               r.Modified = False
+                               r.Close()
+                           End Sub)
+
+        Assert.Equal({"Invalid contact code."}, ClientSession.Messages)
+        Assert.Equal("(All Carriers)|(All Services)", strDetail)
     End Sub
 
 End Class
