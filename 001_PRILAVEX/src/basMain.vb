@@ -531,7 +531,8 @@ Module basMain
             pRequestSettings.Item("DecChar") = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
             pintCurrencyPrecision = System.Globalization.NumberFormatInfo.CurrentInfo.CurrencyDecimalDigits
             pRequestSettings.Item("CurPrec") = pintCurrencyPrecision.ToString
-            pRequestSettings.Item("TZOffset") = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime).ToString
+            Dim datNow As Date = Now
+            pRequestSettings.Item("TZOffset") = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime).ToString
 
             strApplicationPath = Application.StartupPath
             If Strings.Right(strApplicationPath, 4) = "\bin" Then strApplicationPath = strApplicationPath & "\.."
