@@ -391,7 +391,8 @@ Public Class frmCreateAuditBatches
 
             ' This is the local offset from UTC in whole hours. For example, local 10:00 at UTC-5
             ' is 15:00 UTC, giving 5.
-            intTimezoneOffsetHours = DateDiff(DateInterval.Hour, Now(), Now.ToUniversalTime())
+            Dim datNow As Date = Now
+            intTimezoneOffsetHours = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime())
 
             dstAudits = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IAudits,BridaLin")), IAudits).GetAuditsToBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintBillToContactID, 0, Me.datCreatedDateTo.IntValue, intTimezoneOffsetHours)
 
