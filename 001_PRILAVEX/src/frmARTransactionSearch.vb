@@ -160,7 +160,8 @@ Public Class frmARTransactionSearch
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
 
-            intMaxResultsSetting = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+            Dim datNow As Date = Now
+            intMaxResultsSetting = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
             dtbTXNs = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), BridaLin.IInvoices).FindARTransactions(pRequestSettings, _
                                                                                 pobjUser.CompanyID, _
                                                                                 pobjUser.SubscriberID, _
