@@ -519,7 +519,8 @@ Partial Public Class frmLoadOrder
 
                 'now save the load order
 
-                intHoursDiff = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+                Dim datNow As Date = Now
+                intHoursDiff = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
                 ' Only a newly added order is stamped as a manual entry; edits keep their original
                 ' source.
                 If Me.AddNew Then
