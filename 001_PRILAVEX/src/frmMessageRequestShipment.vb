@@ -558,7 +558,8 @@ Public Class frmMessageRequestShipment
             mobjDSLoad.AcceptChanges()
 
             ' Hours to add to local time to reach UTC. Local 10:00 with UTC 15:00 gives 5.
-            intTimeZoneOffset = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+            Dim datNow As Date = Now
+            intTimeZoneOffset = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
 
             ' A null or 0 LoadID means the load has not been saved yet.
             blnIsNew = (Nz(mobjDSLoad.Tables("Loads").Rows(0)("LoadID"), 0) = 0)
