@@ -502,7 +502,8 @@ Public Class frmQuoteSearch
             Dim iInterval As DateInterval = DateInterval.Hour
             ' Hours from local time to UTC, passed to ApplyFilters as the last argument. At UTC-5
             ' this is 5; east of UTC it is negative.
-            iDateDiff = CInt(DateDiff(iInterval, Now, Now.ToUniversalTime))
+            Dim datNow As Date = Now
+            iDateDiff = CInt(DateDiff(iInterval, datNow, datNow.ToUniversalTime))
 
             '**** Build filters from search fields ****
             pan = Nothing
