@@ -752,7 +752,8 @@ Public Class frmLoadSearch
             Cursor.Current = Cursors.WaitCursor
 
             '  determine UTC date difference in hours again in case query was changed
-            lintDateDiff = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+            Dim datNow As Date = Now
+            lintDateDiff = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
 
             '  Layout filters to an XML array
             Do
