@@ -1261,6 +1261,22 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub SyncLoadTotalsGivesAMetricOrderTheLengthOfItsLongestItemInMeters()
+        Dim objLoad As clsLoad = NewLoadObject()
+        objLoad.LoadDataRow("SystemOfMeasurement") = "Metric"
+        Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+        objLoad.AddOrderToLoad(drOrder)
+        Dim drItem As DataRow = objLoad.CreateNewOrderItemRow(CInt(drOrder("LoadOrderScreenID")))
+        drItem("Pallets") = 1
+        drItem("Length") = 300
+        objLoad.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drItem)
+
+        Assert.True(objLoad.SyncLoadTotals())
+
+        Assert.Equal(3D, CDec(drOrder("TotalLength")))
+    End Sub
+
+    <Fact>
     Public Sub SaveRefusesCarrierFreightBillsOnADedicatedLoad()
         Dim objLoad As clsLoad = NewLoadObject()
         objLoad.LoadDataRow("LoadTypeID") = clsTFEnums.LoadTypeID.Dedicated
@@ -1293,6 +1309,19 @@ Public Class LoadTests
         Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
 
         Assert.Equal({33.33D, 33.33D, 33.34D}, drCharges.Select(Function(r) CDec(r("AllocatedCostAmount"))).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub SaveGivesACustomerFreightBillWithNoPRONumberANewOne()
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim drCharge As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
+        drCharge("LoadInvoiceType") = "Charge"
+        drCharge("InvoiceStatus") = "Open"
+        objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Add(drCharge)
+
+        Assert.True(objLoad.SaveLoad(True, True, True, "", "", True))
+
+        Assert.NotEqual("", drCharge("PRONumber").ToString)
     End Sub
 
 #End Region
