@@ -1277,6 +1277,23 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub SyncLoadTotalsAddsAnAuditAdjustmentWithNoChargeTypeToTheCarrierAmount()
+        ClientSession.Start()
+        Dim objLoad As clsLoad = ClientSession.OnUI(Function() New clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, True, False))
+        objLoad.LoadID = 0
+        Dim drAudit As DataRow = objLoad.LoadDataSet.Tables("Audits").NewRow
+        objLoad.LoadDataSet.Tables("Audits").Rows.Add(drAudit)
+        Dim drAdjustment As DataRow = objLoad.LoadDataSet.Tables("LoadInvoiceAdjustments").NewRow
+        drAdjustment("AuditScreenID") = drAudit("AuditScreenID")
+        drAdjustment("AdjustmentAmount") = 25D
+        objLoad.LoadDataSet.Tables("LoadInvoiceAdjustments").Rows.Add(drAdjustment)
+
+        Assert.True(objLoad.SyncLoadTotals(True))
+
+        Assert.Equal(25D, CDec(drAudit("CarrierAmount")))
+    End Sub
+
+    <Fact>
     Public Sub SaveRefusesCarrierFreightBillsOnADedicatedLoad()
         Dim objLoad As clsLoad = NewLoadObject()
         objLoad.LoadDataRow("LoadTypeID") = clsTFEnums.LoadTypeID.Dedicated
