@@ -109,6 +109,29 @@ Public Class ContactTests
     End Sub
 
     <Fact>
+    Public Sub ARecipientWhoseEmailHoldsTwoAddressesIsRefused()
+        Dim f As frmDistributionList = CType(ClientSession.RunFunction("Directory.DistributionLists.New"), frmDistributionList)
+        ClientSession.OnDialog = Function(d)
+                                     Dim r As frmBidRecipient = TryCast(d, frmBidRecipient)
+                                     If r Is Nothing Then Return False
+                                     r.cboDeliveryMethod.Text = "Email"
+                                     r.txtName.Text = "Night desk"
+                                     r.txtEmail.Text = "night@example.com, day@example.com"
+                                     r.BeginInvoke(Sub()
+                                                       DirectoryTests.Click(r.lnkOk)
+                                                       DirectoryTests.Click(r.lnkCancel)
+                                                   End Sub)
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkAddManual)
+        Assert.Equal({"A valid email address must be entered."}, ClientSession.Messages)
+        ClientSession.OnUI(Sub()
+                               Assert.Empty(f.tflvwRecipients.Items)
+                               f.Close()
+                           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ANewDistributionListWithARecipientIsFoundBySearchWithItsCountAndCreatorAndOpensAsSaved()
         Dim f As frmDistributionList = CType(ClientSession.RunFunction("Directory.DistributionLists.New"), frmDistributionList)
         ClientSession.OnUI(Sub() f.txtListName.Text = "Dispatch alerts")
