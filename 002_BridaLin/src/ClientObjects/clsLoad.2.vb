@@ -231,7 +231,8 @@ Partial Public Class clsLoad
             Next
 
             'Set the offset between local and universal time.
-            lngLocalOffset = DateDiff(DateInterval.Hour, Now, Now.ToUniversalTime)
+            Dim datNow As Date = Now
+            lngLocalOffset = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
 
             If mbIncludeAuditTables Then
                 ' An audit save needs a screen ID to record against.
