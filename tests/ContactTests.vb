@@ -203,7 +203,9 @@ Public Class ContactTests
         DirectoryTests.PickContact(f.lnkDefaultBillToContact, "ACME")
         DirectoryTests.PickContact(f.lnkDefaultOrderedByContact, "BREWCO")
         DirectoryTests.Run("File.Save")
-        Assert.Equal({"Password set to user name."}, ClientSession.Messages)
+        Dim objLogin As DataRow = CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.IWebUsers)), BridaLin.IWebUsers).GetWebLogin(basMain.pRequestSettings, 1, 1, f.WebLoginID, False, "admin").Tables("WebLogins").Rows(0)
+        Assert.Equal({"Password set to: " & CStr(objLogin("Password"))}, ClientSession.Messages)
+        Assert.NotEqual("wanda@example.com", CStr(objLogin("Password")))
         ClientSession.OnUI(Sub() f.Close())
 
         Dim s As frmWebUserSearch = CType(ClientSession.RunFunction("Directory.WebUsers.Search"), frmWebUserSearch)
