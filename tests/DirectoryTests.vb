@@ -253,6 +253,27 @@ Public Class DirectoryTests
     End Sub
 
     <Fact>
+    Public Sub AZipCodeSavedUnderAnotherCountryStaysOpenBesideTheSameCodeOfTheFirst()
+        Dim z As frmZipCodes = CType(ClientSession.RunFunction("Directory.ZipsPostCodes.New"), frmZipCodes)
+        ClientSession.OnUI(Sub() z("US") = "90001")
+        Dim f As frmZipCodes = CType(ClientSession.RunFunction("Directory.ZipsPostCodes.New"), frmZipCodes)
+        ClientSession.OnUI(Sub()
+                               f.tfcouCountry.Value = "CA"
+                               f.txtZipCode.Text = "90001"
+                               f.txtCity.Text = "Toronto"
+                               f.txtState.Text = "ON"
+                           End Sub)
+        Run("File.Save")
+        Assert.Empty(ClientSession.Messages)
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("90001", f("CA"))
+                               Assert.Equal("Los Angeles", z.txtCity.Text)
+                               f.Close()
+                               z.Close()
+                           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ANewEmployeeIsFoundBySearchAndOpensAsSaved()
         Dim f As frmEmployee = CType(ClientSession.RunFunction("Directory.Employees.New"), frmEmployee)
         ClientSession.OnUI(Sub()
