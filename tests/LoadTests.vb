@@ -1341,6 +1341,68 @@ Public Class LoadTests
         Assert.NotEqual("", drCharge("PRONumber").ToString)
     End Sub
 
+    <Fact>
+    Public Sub AddLoadOrderToLoadPutsTheOrdersItemsOnItsNewOrder()
+        Dim intOrderID As Integer = OrderTests.NewOrder("PO-ADD")
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim objSQL As ISystemUtilities = CType(basMain.pobjRemotingHelper.GetObject(GetType(ISystemUtilities)), ISystemUtilities)
+
+        Assert.True(objLoad.AddLoadOrderToLoad(intOrderID, objSQL.GetWriteLock(basMain.pRequestSettings, "Load Order", intOrderID, False, basMain.pobjUser.UserName)))
+
+        Assert.Equal({"Steel coils|2|1500|No", "Paint drums|3|600|Yes"}, OrderTests.ItemText(objLoad.LoadDataSet.Tables("LoadOrderItems").Select("LoadOrderScreenID = " & objLoad.NewLoadOrderScreenID)))
+    End Sub
+
+    <Fact>
+    Public Sub CreateStopsForLoadOrderKeepsTheOrdersInstructionsOverItsContacts()
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+        objLoad.AddOrderToLoad(drOrder)
+        drOrder("PickupRequestedContactID") = 1 : drOrder("PickupInstructions") = "Call ahead"
+        drOrder("DropoffRequestedContactID") = 1 : drOrder("DropoffInstructions") = "Ring the bell"
+
+        Assert.True(objLoad.CreateStopsForLoadOrder(drOrder))
+
+        Assert.Equal({"Call ahead", "Ring the bell"}, {objLoad.NewPickupLoadStopScreenID, objLoad.NewDropoffLoadStopScreenID}.Select(Function(i) objLoad.LoadDataSet.Tables("LoadStops").Rows.Find(i)("Comments").ToString).ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub OverridingTheBillToWithABranchOfTheConsigneeMakesTheFreightBillCollect()
+        InvoiceTests.AddServerRow("Contacts", "ContactID", 7801, "ContactCode", "BRANCH7", "ContactName", "Consignee branch", "ParentContactID", 3)
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim drOrder As DataRow = objLoad.CreateNewOrderRow(0, "", "")
+        objLoad.AddOrderToLoad(drOrder)
+        For Each strKind As String In {"P", "D"}
+            Dim drStop As DataRow = objLoad.CreateNewStopRow(strKind)
+            drStop("StopContactID") = If(strKind = "P", 1, 3)
+            objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
+            objLoad.AddLoadStopOrder(objLoad.CreateNewStopOrderRow(CInt(drStop("LoadStopScreenID")), CInt(drOrder("LoadOrderScreenID"))))
+        Next
+        Dim intBill As Integer = objLoad.CreateChargeInvoice(0, 1, 2, {CInt(drOrder("LoadOrderScreenID"))}, CInt(Today.ToString("yyyyMMdd")), "PPD", Nothing, 0)
+
+        Assert.True(objLoad.SetLoadInvoiceBillTo(intBill, 7801, True))
+
+        Assert.Equal("COL", objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intBill)("MethodOfPayment"))
+    End Sub
+
+    <Fact>
+    Public Sub AddQuoteToLoadReleasesTheLockOnTheQuotesOrderWhenItFails()
+        Dim intOrderID As Integer = OrderTests.NewOrder("PO-QUOTE")
+        Dim objLoad As clsLoad = NewLoadObject()
+        Dim objError As Exception = ClientSession.OnUI(Function()
+                                                           Dim objQuote As New clsQuote(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, True)
+                                                           objQuote.QuoteID = 0
+                                                           objQuote.QuoteDataRow("LoadOrderID") = intOrderID
+                                                           objQuote.QuoteDataRow("LoadTypeID") = clsTFEnums.LoadTypeID.Brokerage : objQuote.QuoteDataRow("ChargeAgentContactServiceID") = 0
+                                                           objQuote.QuoteDataSet.Tables("CustomerOrderCharges").Rows.Add(objQuote.QuoteDataSet.Tables("CustomerOrderCharges").NewRow)
+                                                           Return Record.Exception(Sub() objLoad.AddQuoteToLoad(objQuote, False, True))
+                                                       End Function)
+
+        Assert.Equal("The 'bill as service' has not been specified on this quote.", objError.Message)
+        Dim objAnswers As Object = GetType(BOServer.BOServer).GetField("Answers", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+        Dim objStore As BOServer.clsStore = CType(objAnswers.GetType.GetField("mobjStore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objAnswers), BOServer.clsStore)
+        Assert.Empty(objStore.Data.Tables("WriteLocks").Select("LockType = 'Load Order' AND LockKeyValue = " & intOrderID))
+    End Sub
+
 #End Region
 
 End Class
