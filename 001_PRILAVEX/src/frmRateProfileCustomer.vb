@@ -379,6 +379,7 @@ Public Class frmRateProfileCustomer
                 If dtbContact.Rows.Count = 0 Then
 
                     MsgBox("Invalid contact code.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
+                    mintMoveToBillToContactID = 0
                     ' Clearing the code box fires TextChanged and sets the modified flag again,
                     ' and the Finally reset undoes that.
                     txtMoveToBillToContactCode.Text = ""
