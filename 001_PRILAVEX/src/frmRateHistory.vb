@@ -468,6 +468,7 @@ Public Class frmRateHistory
 
     Private Sub lnkClearSearch_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkClearSearch.LinkClicked
         ClearFields(Me)
+        mintBillToOrAgentContactID = 0
     End Sub
 
 #End Region
