@@ -241,6 +241,31 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ClosingThePricingProfileSearchWithoutAPickLeavesTheSavedProfileUnlinked()
+        Dim f As frmRateProfile = CType(ClientSession.RunFunction("Directory.Rates.RateProfiles.New"), frmRateProfile)
+        DirectoryTests.PickContact(f.lnkGetAgentCode, "FASTCAR")
+        ClientSession.OnUI(Sub()
+                               f.cboContactService.SelectedIndex = 0
+                               f.txtRateProfileDescription.Text = "Unlinked 2024"
+                               f.datValidFromDate.Value = #1/1/2024#
+                               f.datValidToDate.Value = #12/31/2024#
+                           End Sub)
+        ClientSession.OnDialog = Function(d)
+                                     If Not TypeOf d Is frmRateProfileSearch Then Return False
+                                     d.Close()
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(f.lnkSpecificPricingProfile)
+        DirectoryTests.Run("File.Save")
+        ClientSession.OnUI(Sub()
+                               Assert.Equal("", f.txtSpecificPricingProfile.Text)
+                               Assert.False(f.Modified)
+                               f.Close()
+                           End Sub)
+        Assert.Empty(ClientSession.Messages)
+    End Sub
+
     ''' <summary>A fuel surcharge step saved from the rate profile details through File.Save: a "% of Net" factor is
     ''' kept as a fraction (12 is saved as 0.12), a per-distance factor as entered; both show as entered again.</summary>
     <Theory>
