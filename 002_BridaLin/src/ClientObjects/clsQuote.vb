@@ -1158,13 +1158,13 @@ Namespace ClientObjects
                     End If
                 End If
 
-                ' Codes are comma separated and blank entries are skipped. The stored code keeps
-                ' its surrounding spaces, for example "A, B" stores "A" and " B".
+                ' Codes are comma separated and blank entries are skipped; each is stored trimmed,
+                ' for example "A, B" stores "A" and "B".
                 strAccessorials = objDRWebQuote.Item("AccessorialCodes").ToString.Split(","c)
                 For i = 0 To strAccessorials.Length - 1
                     If strAccessorials(i).Trim <> "" Then
                         objDRQuoteItem = Me.QuoteDataSet.Tables("CustomerOrderAccessorials").NewRow
-                        objDRQuoteItem("ChargeCode") = strAccessorials(i)
+                        objDRQuoteItem("ChargeCode") = strAccessorials(i).Trim
                         Me.QuoteDataSet.Tables("CustomerOrderAccessorials").Rows.Add(objDRQuoteItem)
                     End If
                 Next i
