@@ -239,6 +239,7 @@ Namespace ClientObjects
                         End If
                     End With
                 Next
+                Return True
             Catch ex As Exception
                 Throw ex
             Finally
