@@ -143,11 +143,8 @@ Namespace ClientObjects
                     objDREnumerator = Me.LoadDataSet.Tables("LoadInvoiceStops").Rows.GetEnumerator
                     While objDREnumerator.MoveNext
                         objDRStop = objDREnumerator.Current
-                        ' On non-brokerage loads both objDRPickupStop and objDRDeliveryStop must
-                        ' be set by this point. Or does not short-circuit, so both sides are
-                        ' always evaluated.
-                        If objDRStop("LoadStopScreenID") = objDRPickupStop("LoadStopScreenID") Or
-                           objDRStop("LoadStopScreenID") = objDRDeliveryStop("LoadStopScreenID") Then
+                        If (objDRPickupStop IsNot Nothing AndAlso objDRStop("LoadStopScreenID") = objDRPickupStop("LoadStopScreenID")) OrElse
+                           (objDRDeliveryStop IsNot Nothing AndAlso objDRStop("LoadStopScreenID") = objDRDeliveryStop("LoadStopScreenID")) Then
                             With Me.LoadDataSet.Tables("LoadInvoices").Rows.Find(CInt(objDRStop("LoadInvoiceScreenID")))
                                 objDROrder("MethodOfPayment") = .Item("MethodOfPayment")
                                 objDROrder("BillToContactID") = .Item("BillToContactID")
