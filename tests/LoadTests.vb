@@ -1305,6 +1305,25 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub AddCostWithNoBillToLeavesNoHalfBuiltFreightBillOnTheLoad()
+        ' A route-only load whose stops name no contact, as Add Cost on the load screen makes its bill.
+        Dim objLoad As clsLoad = NewLoadObject()
+        objLoad.LoadDataRow("LoadTypeID") = clsTFEnums.LoadTypeID.RouteOnly
+        Dim intStops As New List(Of Integer)
+        For Each strKind As String In {"P", "D"}
+            Dim drStop As DataRow = objLoad.CreateNewStopRow(strKind)
+            drStop("StopContactID") = 0
+            objLoad.LoadDataSet.Tables("LoadStops").Rows.Add(drStop)
+            intStops.Add(CInt(drStop("LoadStopScreenID")))
+        Next
+
+        Dim objError As Exception = Record.Exception(Sub() objLoad.CreateCostInvoice(0, 0, intStops.ToArray, CInt(Today.ToString("yyyyMMdd")), "", Nothing, 0, "", False))
+
+        Assert.Equal("Could not determine bill to party for new freight bill.", objError.Message)
+        Assert.Equal({0, 0}, {objLoad.LoadDataSet.Tables("LoadInvoices").Rows.Count, objLoad.LoadDataSet.Tables("LoadInvoiceStops").Rows.Count})
+    End Sub
+
+    <Fact>
     Public Sub SaveSharesTheCarrierCostOutOverTheCustomerFreightBillsToTheCent()
         Dim objLoad As clsLoad = NewLoadObject()
         Dim drCost As DataRow = objLoad.CreateNewInvoiceRow("Cost")
