@@ -531,8 +531,7 @@ Module basMain
             pRequestSettings.Item("DecChar") = System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
             pintCurrencyPrecision = System.Globalization.NumberFormatInfo.CurrentInfo.CurrencyDecimalDigits
             pRequestSettings.Item("CurPrec") = pintCurrencyPrecision.ToString
-            Dim datNow As Date = Now
-            pRequestSettings.Item("TZOffset") = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime).ToString
+            pRequestSettings.Item("TZOffset") = clsDataFunctions.GetUTCOffset(DateInterval.Hour).ToString
 
             strApplicationPath = Application.StartupPath
             If Strings.Right(strApplicationPath, 4) = "\bin" Then strApplicationPath = strApplicationPath & "\.."

@@ -62,7 +62,6 @@ Public Class frmAPTransactionSearch
                 intAgentContactID = dtbContact.Rows(0).Item("ContactID")
             End If
 
-            Dim datNow As Date = Now
             ' Subscriber 0 searches the entire company.
             dtbTXNs = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), BridaLin.IInvoices).FindAPTransactions(pRequestSettings, _
                                                                                 pobjUser.CompanyID, _
@@ -70,7 +69,7 @@ Public Class frmAPTransactionSearch
                                                                                 CInt(tfdecAPTransactionID.Value), intAgentContactID, "", "", _
                                                                                 txtPaymentNumberFrom.Text, txtPaymentNumberTo.Text, 0, _
                                                                                 CInt(datPaymentDateFrom.IntValue), CInt(datPaymentDateTo.IntValue), 0D, 0, 0, 0, _
-                                                                                DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
+                                                                                BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour))
 
             ' Rows are keyed by APTransactionID; ItemActivate reads that ID back from the item Tag.
             SetupColumnHeaders()

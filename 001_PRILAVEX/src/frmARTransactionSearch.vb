@@ -160,8 +160,7 @@ Public Class frmARTransactionSearch
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
 
-            Dim datNow As Date = Now
-            intMaxResultsSetting = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+            intMaxResultsSetting = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
             dtbTXNs = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), BridaLin.IInvoices).FindARTransactions(pRequestSettings, _
                                                                                 pobjUser.CompanyID, _
                                                                                 pobjUser.SubscriberID, _

@@ -40,8 +40,7 @@ Public Class frmAuditBatchAddAudit
             Try
 
                 ' Whole hours of UTC minus local time. For example, a local zone of UTC-5 gives 5.
-                Dim datNow As Date = Now
-                Dim decOld As Integer = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)) 'Get # of hours of difference between UTC and local
+                Dim decOld As Integer = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)) 'Get # of hours of difference between UTC and local
 
                 Dim objAudits As IAudits = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IAudits,BridaLin")), IAudits)
 

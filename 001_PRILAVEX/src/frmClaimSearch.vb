@@ -452,8 +452,7 @@ Public Class frmClaimSearch
 
             ' Whole hours from local time to UTC, sent with the filters so the server can shift
             ' dates. At UTC-5, 10:00 local is 15:00 UTC, giving 5.
-            Dim datNow As Date = Now
-            intUTCOffset = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
+            intUTCOffset = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour))
 
             'Create a collecton of quick search filters
             Do

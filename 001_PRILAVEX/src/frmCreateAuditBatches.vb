@@ -391,8 +391,7 @@ Public Class frmCreateAuditBatches
 
             ' This is the local offset from UTC in whole hours. For example, local 10:00 at UTC-5
             ' is 15:00 UTC, giving 5.
-            Dim datNow As Date = Now
-            intTimezoneOffsetHours = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime())
+            intTimezoneOffsetHours = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
             dstAudits = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IAudits,BridaLin")), IAudits).GetAuditsToBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintBillToContactID, 0, Me.datCreatedDateTo.IntValue, intTimezoneOffsetHours)
 

@@ -603,8 +603,7 @@ Inherits frmTFBase
 				End If
 			End If
 
-			Dim datNow As Date = Now
-			intOffsetHours = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime())
+			intOffsetHours = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
 			intInvoiceApprovalStatusID = 0
 

@@ -201,8 +201,7 @@ Public Class frmInvoiceBatchSearch : Inherits PRILAVEX.frmTFBase
 
         Try
             ' Get hours difference between localtime and UTC
-            Dim datNow As Date = Now
-            Dim intUTCDiff As Integer = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
+            Dim intUTCDiff As Integer = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour))
             ' The hour offset is UTC minus local time in whole hours, so a zone at UTC-5 passes 5
             ' (10:00 local, 15:00 UTC). Half-hour zones are cut to the whole hour.
             dstResults = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IInvoices,BridaLin")), BridaLin.IInvoices).GetInvoiceBatches(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, CInt(Me.tfdecInvoiceBatchID.Value), Me.chkReturnCharges.Checked, Me.chkReturnCosts.Checked, CInt(Me.tfdecInvoiceID.Value), Me.mintBillToContactID, Me.txtInvoiceNumber.Text, CInt(datCreatedDateFrom.IntValue), CInt(datCreatedDateTo.IntValue), intUTCDiff, pobjUser.UserName)

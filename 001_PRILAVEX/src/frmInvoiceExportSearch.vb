@@ -96,8 +96,7 @@ Public Class frmInvoiceExportSearch
 
             ' The count is in whole hours, because DateInterval.Hour is passed, and is positive
             ' west of UTC. For example, at UTC-5 it gives 5, and at UTC+2 it gives -2.
-            Dim datNow As Date = Now
-            lintIncludeInSearchSinceMinutes = DateDiff(lintDateInterval, datNow, datNow.ToUniversalTime)
+            lintIncludeInSearchSinceMinutes = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(lintDateInterval)
 
             ' A subscriber ID of 0 is passed when Entire Company is chosen. Empty ID boxes read as
             ' 0 (ClearOnZero), and Convert.ToInt32 rounds any fraction.

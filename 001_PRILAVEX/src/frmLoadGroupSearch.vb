@@ -256,8 +256,7 @@ Public Class frmLoadGroupSearch
             ' Hours between local time and UTC, passed to the search with the other filters. At
             ' UTC-5 a local 08:00 is 13:00 UTC, giving 5; the value shifts by one hour when
             ' daylight saving starts or ends.
-            Dim datNow As Date = Now
-            intDSTorSTDDifferential = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+            intDSTorSTDDifferential = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
             ds = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin")), ILoads).GetLoadGroups(pRequestSettings, _
                                                                               pobjUser.CompanyID, _

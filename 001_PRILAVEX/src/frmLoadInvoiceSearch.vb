@@ -365,8 +365,7 @@ Friend Class frmLoadInvoiceSearch
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
 
-            Dim datNow As Date = Now
-            intMinutesOffsetFromUTC = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
+            intMinutesOffsetFromUTC = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour))
 
 
             '--------------------------------------------------------------------------------

@@ -519,8 +519,7 @@ Partial Public Class frmLoadOrder
 
                 'now save the load order
 
-                Dim datNow As Date = Now
-                intHoursDiff = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+                intHoursDiff = clsDataFunctions.GetUTCOffset(DateInterval.Hour)
                 ' Only a newly added order is stamped as a manual entry; edits keep their original
                 ' source.
                 If Me.AddNew Then

@@ -672,8 +672,7 @@ Public Class frmLoadOrderSearch
 
             ' This is the minutes from local time to UTC. For example, UTC-06:00 gives 360 and
             ' UTC+01:00 gives -60. The server uses it to shift date filters.
-            Dim datNow As Date = Now
-            lngOffSet = DateDiff(DateInterval.Minute, datNow, datNow.ToUniversalTime())
+            lngOffSet = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Minute)
 
             For Each item In fraQuickSearch.Controls
 

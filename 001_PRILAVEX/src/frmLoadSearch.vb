@@ -752,8 +752,7 @@ Public Class frmLoadSearch
             Cursor.Current = Cursors.WaitCursor
 
             '  determine UTC date difference in hours again in case query was changed
-            Dim datNow As Date = Now
-            lintDateDiff = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+            lintDateDiff = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
             '  Layout filters to an XML array
             Do

@@ -558,8 +558,7 @@ Public Class frmMessageRequestShipment
             mobjDSLoad.AcceptChanges()
 
             ' Hours to add to local time to reach UTC. Local 10:00 with UTC 15:00 gives 5.
-            Dim datNow As Date = Now
-            intTimeZoneOffset = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+            intTimeZoneOffset = BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
             ' A null or 0 LoadID means the load has not been saved yet.
             blnIsNew = (Nz(mobjDSLoad.Tables("Loads").Rows(0)("LoadID"), 0) = 0)

@@ -502,8 +502,7 @@ Public Class frmQuoteSearch
             Dim iInterval As DateInterval = DateInterval.Hour
             ' Hours from local time to UTC, passed to ApplyFilters as the last argument. At UTC-5
             ' this is 5; east of UTC it is negative.
-            Dim datNow As Date = Now
-            iDateDiff = CInt(DateDiff(iInterval, datNow, datNow.ToUniversalTime))
+            iDateDiff = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(iInterval))
 
             '**** Build filters from search fields ****
             pan = Nothing

@@ -907,8 +907,7 @@ Public Class frmRptBase
             Dim intUTCDiff As Integer
             ' This is the number of hours from local time to UTC. On a machine at UTC-5 it is 5,
             ' and at UTC+2 it is -2.
-            Dim datNow As Date = Now
-            intUTCDiff = CInt(DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime))
+            intUTCDiff = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour))
 
             ' If we don't have any filters then return zero (no filter session)
             If mcolMoreFilters.Count = 0 Then Return 0

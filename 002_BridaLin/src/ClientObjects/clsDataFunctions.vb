@@ -168,6 +168,16 @@ Public Class clsDataFunctions
     End Function
 
     ''' <summary>
+    ''' The offset from local time to UTC in whole units of <paramref name="intInterval"/>, from one clock
+    ''' read (two reads could straddle the unit and give one too few): at UTC-5 an hour interval gives 5,
+    ''' at UTC+1 it gives -1.
+    ''' </summary>
+    Public Shared Function GetUTCOffset(intInterval As DateInterval) As Long
+        Dim datNow As Date = Now
+        Return DateDiff(intInterval, datNow, datNow.ToUniversalTime)
+    End Function
+
+    ''' <summary>
     ''' Converts a date to a SQL integer in the format of yyyymmdd.
     ''' </summary>
     ''' <param name="dat">The date to convert to integer</param>

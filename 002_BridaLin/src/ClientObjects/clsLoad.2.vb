@@ -231,8 +231,7 @@ Partial Public Class clsLoad
             Next
 
             'Set the offset between local and universal time.
-            Dim datNow As Date = Now
-            lngLocalOffset = DateDiff(DateInterval.Hour, datNow, datNow.ToUniversalTime)
+            lngLocalOffset = clsDataFunctions.GetUTCOffset(DateInterval.Hour)
 
             If mbIncludeAuditTables Then
                 ' An audit save needs a screen ID to record against.
