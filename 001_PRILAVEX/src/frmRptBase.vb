@@ -141,11 +141,7 @@ Public Class frmRptBase
                 End If
 
                 ' Set reportID internally
-                If Value <> mintReportID Then
-                    Do While mcolMoreFilters.Count <> 0
-                        mcolMoreFilters.Remove(1)
-                    Loop
-                End If
+                If Value <> mintReportID Then mcolMoreFilters.Clear()
                 mintReportID = Value
 
                 ' Set descriptions and report
