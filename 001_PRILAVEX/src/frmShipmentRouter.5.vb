@@ -335,7 +335,6 @@ ExitSub:
         Dim nNewLoadInvoiceScreenID As Integer
         Dim objSystemU As ISystemUtilities
         Dim loadClone As clsLoad
-        Dim bDone As Boolean
 
         Try
             ' Any change to the routing options clears mbRoutingValid, so a carrier cannot be
@@ -455,7 +454,6 @@ ExitSub:
                     Dim drLoadStopAccessorials() As DataRow
                     Dim drLoadStopAccessorial As DataRow
                     Dim intCount1 As Integer
-                    bDone = False
 
                     ' Every order of the current invoice is cleared; the selected accessorials are
                     ' added once, to the first order, as the invoice lists the codes of all its orders.
@@ -467,14 +465,13 @@ ExitSub:
                             drLoadStopAccessorials(intCount1).Delete()
                         Next
 
-                        If Not bDone Then
+                        If intCount = 0 Then
                             For intCountInner As Integer = 0 To marrAccessorials.Count - 1
                                 drLoadStopAccessorial = loadClone.LoadDataSet.Tables("LoadOrderAccessorials").NewRow
                                 drLoadStopAccessorial.Item("LoadOrderScreenID") = loadClone.CurrentLoadInvoice.LoadOrderScreenIDs.Item(intCount)
                                 drLoadStopAccessorial.Item("ChargeCode") = CStr(marrAccessorials.Item(intCountInner).ToString)
                                 loadClone.LoadDataSet.Tables("LoadOrderAccessorials").Rows.Add(drLoadStopAccessorial)
                             Next
-                            bDone = True
                         End If
                     Next
                 End If
