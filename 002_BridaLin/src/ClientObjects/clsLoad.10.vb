@@ -690,12 +690,6 @@ Namespace ClientObjects
                     ' Totals are recomputed once all orders, stops and invoices exist.
                     SyncLoadTotals(False)
 
-                    'release the write lock on the load order, if set
-                    If lWriteLockID <> 0 Then
-                        objSQL.ReleaseWriteLock(mRequestSettings, lWriteLockID, False)
-                        lWriteLockID = 0
-                    End If
-
                     ' This is the only normal exit; every failure above throws instead.
                     Return True
 
@@ -710,6 +704,7 @@ Namespace ClientObjects
                 End If
                 objOrderElementsDR = Nothing
                 objItemsDR = Nothing
+                'release the write lock on the load order, if set
                 If lWriteLockID <> 0 Then
                     objSQL.ReleaseWriteLock(mRequestSettings, lWriteLockID, False)
                 End If
