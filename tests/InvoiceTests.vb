@@ -5,14 +5,19 @@ Imports PRILAVEX
 <Collection("Client")>
 Public Class InvoiceTests
 
+    ''' <summary>What the stand-in server the session hosts holds.</summary>
+    Friend Shared Function ServerStore() As BOServer.clsStore
+        ClientSession.Start()
+        Dim objAnswers As Object = GetType(BOServer.BOServer).GetField("Answers", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(objAnswers.GetType.GetField("mobjStore", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objAnswers), BOServer.clsStore)
+    End Function
+
     ''' <summary>
     ''' Puts a row into what the stand-in server holds, as its own business logic (which the
     ''' stand-in doesn't have: freight bills from loads, invoices from close-out) would have stored it.
     ''' </summary>
     Friend Shared Function AddServerRow(ByVal strTable As String, ByVal ParamArray objPairs() As Object) As DataRow
-        ClientSession.Start()
-        Dim objAnswers As Object = GetType(BOServer.BOServer).GetField("Answers", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim objStore As BOServer.clsStore = CType(objAnswers.GetType.GetField("mobjStore", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objAnswers), BOServer.clsStore)
+        Dim objStore As BOServer.clsStore = ServerStore()
         SyncLock objStore
             Dim objRow As DataRow = objStore.Data.Tables(strTable).NewRow
             If objRow.Table.Columns.Contains("CompanyID") Then objRow("CompanyID") = basMain.pobjUser.CompanyID

@@ -1417,9 +1417,7 @@ Public Class LoadTests
                                                        End Function)
 
         Assert.Equal("The 'bill as service' has not been specified on this quote.", objError.Message)
-        Dim objAnswers As Object = GetType(BOServer.BOServer).GetField("Answers", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
-        Dim objStore As BOServer.clsStore = CType(objAnswers.GetType.GetField("mobjStore", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objAnswers), BOServer.clsStore)
-        Assert.Empty(objStore.Data.Tables("WriteLocks").Select("LockType = 'Load Order' AND LockKeyValue = " & intOrderID))
+        Assert.Empty(InvoiceTests.ServerStore().Data.Tables("WriteLocks").Select("LockType = 'Load Order' AND LockKeyValue = " & intOrderID))
     End Sub
 
 #End Region
