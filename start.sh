@@ -8,6 +8,6 @@ mono stubs/BOServer/bin/Debug/net48/BOServer.exe 8085 "${BOSERVER_DATA:-$PWD/BOS
 server=$!
 trap 'kill $server' EXIT
 sleep 3
-cd 001_PRILAVEX/src/bin/Debug/net48
+cd PRILAVEX/src/bin/Debug/net48
 export MONO_IOMAP=all
 if [ -n "${DISPLAY:-}" ]; then mono PRILAVEX.exe; else xvfb-run -a -s "-screen 0 1400x900x24" mono PRILAVEX.exe; fi
