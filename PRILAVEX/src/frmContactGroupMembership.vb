@@ -113,21 +113,21 @@ Public Class frmContactGroupMembership
 
 	Private Sub lnkOk_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOk.LinkClicked
 		Dim intListIndex As Integer
-		Dim objFlyElements As IContacts
+		Dim objContacts As IContacts
 
 		Try
 			System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-			objFlyElements = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
+			objContacts = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
 
 
 			' Adds are sent before removals. If a call fails, earlier calls stay applied, both
 			' lists are kept and the dialog stays open.
 			For intListIndex = 1 To mcolAddGroups.Count
-				objFlyElements.SaveContactToGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, ContactID, CInt(mcolAddGroups.Item(intListIndex)), basMain.pobjUser.UserName)
+				objContacts.SaveContactToGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, ContactID, CInt(mcolAddGroups.Item(intListIndex)), basMain.pobjUser.UserName)
 			Next
 
 			For intListIndex = 1 To mcolDeleteGroups.Count
-				objFlyElements.DeleteContactFromGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, ContactID, CInt(mcolDeleteGroups.Item(intListIndex)), basMain.pobjUser.UserName)
+				objContacts.DeleteContactFromGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, ContactID, CInt(mcolDeleteGroups.Item(intListIndex)), basMain.pobjUser.UserName)
 			Next
 
 			Modified = False
@@ -138,7 +138,7 @@ Public Class frmContactGroupMembership
 
 		Finally
 			System.Windows.Forms.Cursor.Current = Cursors.Default
-			objFlyElements = Nothing
+			objContacts = Nothing
 		End Try
 	End Sub
 
