@@ -1085,7 +1085,7 @@ Public Class ctlNewLoadWizard_Invoice
     Public Sub SetRatingInformation(ByVal objDRCharges() As System.Data.DataRow, ByVal intAgentContactID As Integer, ByVal intAgentContactServiceID As Integer)
         Dim objInvoiceCharge As DataRow
         Dim bChargeFound As Boolean
-        Dim objLoadInvoiceChargeRemoteCFDR As DataRow
+        Dim objDRLoadInvoiceCharge As DataRow
 
         Try
 
@@ -1098,11 +1098,11 @@ Public Class ctlNewLoadWizard_Invoice
                 'try to find the charge in the underlying data -- if it is found then reuse it, otherwise create a new one
                 bChargeFound = False
                 'First look for the LoadInvoiceCharge for the modified LoadInvoice
-                For Each objLoadInvoiceChargeRemoteCFDR In Me.mobjDRInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
+                For Each objDRLoadInvoiceCharge In Me.mobjDRInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
                     ' Rated charges are matched to existing lines by ChargeCode alone, and the
                     ' first match is used. A matched line keeps its ChargeID and description, and
                     ' only units, quantity, unit charge and amount are overwritten.
-                    If objInvoiceCharge.Item("ChargeCode") = objLoadInvoiceChargeRemoteCFDR.Item("ChargeCode") Then
+                    If objInvoiceCharge.Item("ChargeCode") = objDRLoadInvoiceCharge.Item("ChargeCode") Then
                         bChargeFound = True
                         Exit For
                     End If
@@ -1110,21 +1110,21 @@ Public Class ctlNewLoadWizard_Invoice
 
                 If Not bChargeFound Then
                     'this is a new charge from a rating point of view so we need to add the row to the underlying data table and edit from there
-                    objLoadInvoiceChargeRemoteCFDR = Me.mobjLoad.CreateInvoiceChargeRow(CInt(Me.mobjDRInvoice.Item("LoadInvoiceScreenID")), CInt(Me.mobjDRInvoice.Item("LoadInvoiceID")))
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeID") = objInvoiceCharge.Item("ChargeID")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeCode") = objInvoiceCharge.Item("ChargeCode")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeDescription") = objInvoiceCharge.Item("ChargeDescription")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeUnits") = objInvoiceCharge.Item("ChargeUnits")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeUnitQuantity") = objInvoiceCharge.Item("ChargeUnitQuantity")
-                    objLoadInvoiceChargeRemoteCFDR.Item("UnitCharge") = objInvoiceCharge.Item("UnitCharge")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeAmount") = objInvoiceCharge.Item("ChargeAmount")
-                    Me.mobjLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(objLoadInvoiceChargeRemoteCFDR)
+                    objDRLoadInvoiceCharge = Me.mobjLoad.CreateInvoiceChargeRow(CInt(Me.mobjDRInvoice.Item("LoadInvoiceScreenID")), CInt(Me.mobjDRInvoice.Item("LoadInvoiceID")))
+                    objDRLoadInvoiceCharge.Item("ChargeID") = objInvoiceCharge.Item("ChargeID")
+                    objDRLoadInvoiceCharge.Item("ChargeCode") = objInvoiceCharge.Item("ChargeCode")
+                    objDRLoadInvoiceCharge.Item("ChargeDescription") = objInvoiceCharge.Item("ChargeDescription")
+                    objDRLoadInvoiceCharge.Item("ChargeUnits") = objInvoiceCharge.Item("ChargeUnits")
+                    objDRLoadInvoiceCharge.Item("ChargeUnitQuantity") = objInvoiceCharge.Item("ChargeUnitQuantity")
+                    objDRLoadInvoiceCharge.Item("UnitCharge") = objInvoiceCharge.Item("UnitCharge")
+                    objDRLoadInvoiceCharge.Item("ChargeAmount") = objInvoiceCharge.Item("ChargeAmount")
+                    Me.mobjLoad.LoadDataSet.Tables("LoadInvoiceCharges").Rows.Add(objDRLoadInvoiceCharge)
                 Else
                     'this is a modified charge on the remote carriers side -- reload it with the modified values
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeUnits") = objInvoiceCharge.Item("ChargeUnits")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeUnitQuantity") = objInvoiceCharge.Item("ChargeUnitQuantity")
-                    objLoadInvoiceChargeRemoteCFDR.Item("UnitCharge") = objInvoiceCharge.Item("UnitCharge")
-                    objLoadInvoiceChargeRemoteCFDR.Item("ChargeAmount") = objInvoiceCharge.Item("ChargeAmount")
+                    objDRLoadInvoiceCharge.Item("ChargeUnits") = objInvoiceCharge.Item("ChargeUnits")
+                    objDRLoadInvoiceCharge.Item("ChargeUnitQuantity") = objInvoiceCharge.Item("ChargeUnitQuantity")
+                    objDRLoadInvoiceCharge.Item("UnitCharge") = objInvoiceCharge.Item("UnitCharge")
+                    objDRLoadInvoiceCharge.Item("ChargeAmount") = objInvoiceCharge.Item("ChargeAmount")
                 End If
             Next
             ' Discard the grid's working copy so SetupChargesTableStyle reseeds it from
