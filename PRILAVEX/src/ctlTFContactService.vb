@@ -284,7 +284,7 @@ Public Class ctlTFContactService
     Friend Overrides Sub PopulateMemberValues()
         'Note, Don't clear MemberDataRow, because it changes focus, which screws things up.
 
-        Dim intRow As Integer
+        Dim intServiceGuideResult As Integer
         Dim objFontCarrierRate As System.Drawing.Font
 
         Try
@@ -357,15 +357,15 @@ Public Class ctlTFContactService
 
                         ' A missing ServiceGuideResult is treated as IneralLawBasedCodeProblem,
                         ' which shows "?".
-                        intRow = Nz(.Item("ServiceGuideResult"), BridaLin.clsTFEnums.ServiceGuideResult.IneralLawBasedCodeProblem)
+                        intServiceGuideResult = Nz(.Item("ServiceGuideResult"), BridaLin.clsTFEnums.ServiceGuideResult.IneralLawBasedCodeProblem)
 
-                        If intRow = BridaLin.clsTFEnums.ServiceGuideResult.IneralLawBasedCodeProblem Then
+                        If intServiceGuideResult = BridaLin.clsTFEnums.ServiceGuideResult.IneralLawBasedCodeProblem Then
                             txtServiceGuideTransitDays.Text = "?"
-                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.ServiceGuideOutOfDate Then
+                        ElseIf intServiceGuideResult = BridaLin.clsTFEnums.ServiceGuideResult.ServiceGuideOutOfDate Then
                             txtServiceGuideTransitDays.Text = "?Date?"
-                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.NoServeDayFound Or intRow = BridaLin.clsTFEnums.ServiceGuideResult.NoDayAfterCutoff Then
+                        ElseIf intServiceGuideResult = BridaLin.clsTFEnums.ServiceGuideResult.NoServeDayFound Or intServiceGuideResult = BridaLin.clsTFEnums.ServiceGuideResult.NoDayAfterCutoff Then
                             txtServiceGuideTransitDays.Text = "No Svc!"
-                        ElseIf intRow = BridaLin.clsTFEnums.ServiceGuideResult.TransitTimeFound Then
+                        ElseIf intServiceGuideResult = BridaLin.clsTFEnums.ServiceGuideResult.TransitTimeFound Then
                             ' On success, the cell shows the transit days, a dash, then the
                             ' direct/indirect value. Missing days show as 0.
                             txtServiceGuideTransitDays.Text = Nz(.Item("ServiceGuideTransitDays"), 0) & "-" & Nz(.Item("ServiceGuideDirectOrIndirect"))
@@ -547,10 +547,10 @@ Public Class ctlTFContactService
                 dsTemp.Tables("LoadInvoiceCharges").TableName = "ShipmentCharges"
                 Dim drNewRow As DataRow
 
-                Dim setType As DataTable = objLookups.GetDefaultChargesPerType(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID).Tables(0)
+                Dim dtDefaultCharges As DataTable = objLookups.GetDefaultChargesPerType(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID).Tables(0)
                 ' Rows.Find needs a primary key on the default-charges table. Without a "Freight"
                 ' entry nothing can be priced.
-                Dim drSelected As DataRow = setType.Rows.Find("Freight")
+                Dim drSelected As DataRow = dtDefaultCharges.Rows.Find("Freight")
                 If drSelected Is Nothing Then Throw New Exception("Unable to find default charge for freight.")
 
                 drNewRow = dsTemp.Tables("ShipmentCharges").NewRow
@@ -568,7 +568,7 @@ Public Class ctlTFContactService
                 dsTemp.Tables("ShipmentCharges").Rows.Add(drNewRow)
                 ' GetRates copies a table named "DefaultChargeCodes" from this set, so this lookup
                 ' table is expected to carry that name.
-                dsTemp.Tables.Add(setType.Copy)
+                dsTemp.Tables.Add(dtDefaultCharges.Copy)
 
                 dsTemp = GetRates(intRateProfileID, dsTemp)
             Else
