@@ -461,27 +461,27 @@ Public Class ctlReportViewerActiveReports
                 Throw New Exception("No report parameters have been specified.")
             End If
 
-            Dim strReportExportFormatExtension As BridaLin.IReports.ReportExportFormat
+            Dim enuReportExportFormat As BridaLin.IReports.ReportExportFormat
             ' Option Compare Text makes these matches case-insensitive. sender is late-bound, so
             ' it must be an object with a Text member.
             Select Case sender.text
                 Case "As Adobe PDF"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.AdobePDF
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.AdobePDF
                 Case "As Microsoft Excel"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.MSExcel
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.MSExcel
                 Case "As Microsoft Word"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Rtf
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.Rtf
                 Case "As Rich Text"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Rtf
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.Rtf
                 Case "As HTML"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.HTML
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.HTML
                 Case "As TIFF"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Tif
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.Tif
                 Case "As Text"
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.Txt
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.Txt
                 ' Any text not listed falls back to PDF.
                 Case Else
-                    strReportExportFormatExtension = BridaLin.IReports.ReportExportFormat.AdobePDF
+                    enuReportExportFormat = BridaLin.IReports.ReportExportFormat.AdobePDF
             End Select
             ' Now Email it...
             With New frmSendEmail
@@ -502,7 +502,7 @@ Public Class ctlReportViewerActiveReports
 
                 ' The unique report key allows the form to "resubmit" the report request on demand.
                 .ReportKey = Me.ReportKey
-                .ReportExportFormat = strReportExportFormatExtension
+                .ReportExportFormat = enuReportExportFormat
 
                 .EmailMethod = frmSendEmail.eEmailMethod.ReportEmail
                 .ShowDialog(pfrmMDIMain)
