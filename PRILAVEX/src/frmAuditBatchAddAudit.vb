@@ -40,7 +40,7 @@ Public Class frmAuditBatchAddAudit
             Try
 
                 ' Whole hours of UTC minus local time. For example, a local zone of UTC-5 gives 5.
-                Dim decOld As Integer = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)) 'Get # of hours of difference between UTC and local
+                Dim intUTCOffset As Integer = CInt(BridaLin.ClientObjects.clsDataFunctions.GetUTCOffset(DateInterval.Hour)) 'Get # of hours of difference between UTC and local
 
                 Dim objAudits As IAudits = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IAudits,BridaLin")), IAudits)
 
@@ -62,7 +62,7 @@ Public Class frmAuditBatchAddAudit
 
                 'Load up the carrier related AP Audits
                 ds = objAudits.GetAuditsToBatch(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intBillToID, intCarrierID, _
-                                                ConvertDateToInteger(Today), decOld)
+                                                ConvertDateToInteger(Today), intUTCOffset)
 
                 ' This throws after the ID has been stored. The caller must handle exceptions from
                 ' this setter.
