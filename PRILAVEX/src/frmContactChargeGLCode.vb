@@ -100,15 +100,15 @@ Public Class frmContactChargeGLCode
     Private Sub InitializeForm()
         Dim dset As DataSet
         Dim r As DataRow
-        Dim olup As IGLCodes
+        Dim objGLCodes As IGLCodes
 
         Try
             TFInitializeForm()
 
-            olup = CType(pobjRemotingHelper.GetObject _
+            objGLCodes = CType(pobjRemotingHelper.GetObject _
                         (System.Type.GetType("BridaLin.IGLCodes,BridaLin")), IGLCodes)
 
-            dset = olup.GetGLCodes(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, "Charge")
+            dset = objGLCodes.GetGLCodes(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, "Charge")
 
             With cboChargeGLCode
                 ' The blank entry with ID 0 lets the user leave this account unmapped. The save
@@ -119,7 +119,7 @@ Public Class frmContactChargeGLCode
                 Next r
             End With
 
-            dset = olup.GetGLCodes(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, "Cost")
+            dset = objGLCodes.GetGLCodes(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, "Cost")
 
             With cboCostGLCode
                 .Items.Add(New ComboItem("", 0))
@@ -132,7 +132,7 @@ Public Class frmContactChargeGLCode
         Finally
             r = Nothing
             If dset IsNot Nothing Then dset.Dispose()
-            olup = Nothing
+            objGLCodes = Nothing
         End Try
     End Sub
 
@@ -156,7 +156,7 @@ Public Class frmContactChargeGLCode
 
         Dim intChargeGLCodeID As Integer
         Dim intCostGLCodeID As Integer
-        Dim olup As IContacts
+        Dim objContacts As IContacts
         Try
 
             If cboChargeGLCode.SelectedItem Is Nothing Then
@@ -179,12 +179,12 @@ Public Class frmContactChargeGLCode
             ' Either account may be left blank, but not both.
             If intCostGLCodeID = 0 And intChargeGLCodeID = 0 Then Throw New Exception("You must map to at least one GL code.")
 
-            olup = CType(pobjRemotingHelper.GetObject _
+            objContacts = CType(pobjRemotingHelper.GetObject _
               (System.Type.GetType("BridaLin.IContacts,BridaLin")), IContacts)
 
 
             ' A mapping ID of zero is passed when no existing mapping was loaded.
-            olup.SaveContactChargeGLCode(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintContactChargeGLCodeID, mintContactID, mintChargeID, intChargeGLCodeID, intCostGLCodeID, pobjUser.UserName)
+            objContacts.SaveContactChargeGLCode(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintContactChargeGLCodeID, mintContactID, mintChargeID, intChargeGLCodeID, intCostGLCodeID, pobjUser.UserName)
 
             Modified = False
             Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -197,7 +197,7 @@ Public Class frmContactChargeGLCode
     End Sub
 
     Private Sub txtChargeCode_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtChargeCode.Validating
-        Dim olup As ILookups
+        Dim objLookups As ILookups
         Dim dset As DataSet
 
         Try
@@ -208,10 +208,10 @@ Public Class frmContactChargeGLCode
                 txtChargeDescription.Text = ""
                 mintChargeID = 0
             Else
-                olup = CType(pobjRemotingHelper.GetObject _
+                objLookups = CType(pobjRemotingHelper.GetObject _
           (System.Type.GetType("BridaLin.ILookups,BridaLin")), ILookups)
 
-                dset = olup.GetCharge(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, txtChargeCode.Text.Trim)
+                dset = objLookups.GetCharge(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, txtChargeCode.Text.Trim)
 
                 ' The code must match exactly one charge. Setting e.Cancel below keeps focus in
                 ' the box until it does.
