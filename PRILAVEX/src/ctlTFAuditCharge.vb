@@ -45,12 +45,12 @@ Public Class ctlTFAuditCharge
             panControls.Width = Me.Width
             panControls.Left = 0
 
-            Dim drControl As Control
+            Dim ctlControl As Control
 
-            For Each drControl In Me.panControls.Controls
+            For Each ctlControl In Me.panControls.Controls
                 ' Each panel holds a single row of controls, so every child sits at the panel's
                 ' top.
-                drControl.Top = 0
+                ctlControl.Top = 0
             Next
 
             'right justify some controls for resizing
@@ -80,8 +80,8 @@ Public Class ctlTFAuditCharge
                 'set the top of the panel
                 '
                 Me.panHeader.Top = 0
-                For Each drControl In Me.panHeader.Controls
-                    drControl.Top = 0
+                For Each ctlControl In Me.panHeader.Controls
+                    ctlControl.Top = 0
                 Next
 
                 ' The labels copy the input positions computed above, so this has to run after the
