@@ -246,14 +246,14 @@ Public Class ctlTFAuditCharge
                 Dim strChargeCode As String
                 Dim strChargeDesc As String
 
-                strChargeCode = CType(Me.txtChargeCode.Text, String)
+                strChargeCode = Me.txtChargeCode.Text
                 ' Single quotes are doubled so a code containing an apostrophe still forms a valid
                 ' DataTable.Select filter.
                 dracChargeArray = Me.GridPanel.LookupTables(0).Select("ChargeCode='" & strChargeCode.Replace("'", "''") & "'")
 
                 If dracChargeArray.Length = 0 Then
                     'the charge code is not in the table, so lets look it up and add it
-                    dtLookupCharges = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILookups,BridaLin")), BridaLin.ILookups).GetCharge(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, CType(strChargeCode, String)).Tables(0)
+                    dtLookupCharges = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILookups,BridaLin")), BridaLin.ILookups).GetCharge(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, strChargeCode).Tables(0)
 
                     If dtLookupCharges.Rows.Count = 0 Then
                         Throw New System.Exception("Invalid charge code.")
