@@ -227,9 +227,7 @@ Partial Public Class ctlTFTime
 
     Private Sub SetClockTime(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim strTime As String
-            strTime = CType(sender, MenuItem).Text
-            Value = strTime
+            Value = CType(sender, MenuItem).Text
         Catch excep As System.Exception
             ShowErrorMsg(excep, False)
         End Try
