@@ -284,7 +284,7 @@ Public Class frmPostings
             'Show the Form
             If tfrmForm.ShowDialog(pfrmMDIMain) = Windows.Forms.DialogResult.OK Then
                 'Set up the required information 
-                intBidID = CInt(objBids.SaveBid(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, dstBid, pobjUser.UserName))
+                intBidID = objBids.SaveBid(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, dstBid, pobjUser.UserName)
                 'Re-refresh the postings screen
                 GetPostings()
             End If

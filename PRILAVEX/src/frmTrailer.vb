@@ -170,7 +170,7 @@ Public Sub New()
             Cursor.Current = Cursors.WaitCursor
 
             ' Save the trailer info
-            intTrailerID = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ITrailers,BridaLin")), ITrailers).SaveTrailer(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintTrailerID, CStr(Trim(txtTrailerNumber.Text)), CStr(Trim(txtTrailerDescription.Text)), CStr(Trim(txtComments.Text)), pobjUser.UserName)
+            intTrailerID = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ITrailers,BridaLin")), ITrailers).SaveTrailer(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintTrailerID, Trim(txtTrailerNumber.Text), Trim(txtTrailerDescription.Text), Trim(txtComments.Text), pobjUser.UserName)
             ' Loading the returned ID rereads the stored record and clears Modified. When the ID
             ' is unchanged, the duplicate-window check is skipped.
             TrailerID = intTrailerID

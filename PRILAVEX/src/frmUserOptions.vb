@@ -124,7 +124,7 @@ Public Class frmUserOptions
             ' row is found below.
             mintDigitalSignatureImageID = 0
 
-            tfcouDefaultCountry.Value = CStr(pobjUser.DefaultCountry)
+            tfcouDefaultCountry.Value = pobjUser.DefaultCountry
 
             txtTFConnector.Text = pobjUser.DefaultTFConnector
 
