@@ -47,12 +47,12 @@ Public Class frmPrintQuote
 
         ' Load type 0, which is stored when the field is null, disables this box along with any
         ' value other than 1 or 2.
-        chkCustomerRateConfirmation.Enabled = (mintChargeAgentContactID <> 0) And (mintLoadTypeID = 1 Or mintLoadTypeID = 2)
+        chkCustomerRateConfirmation.Enabled = (mintChargeAgentContactID <> 0) And (mintLoadTypeID = BridaLin.clsTFEnums.LoadTypeID.Brokerage Or mintLoadTypeID = BridaLin.clsTFEnums.LoadTypeID.Dedicated)
 
-        chkCarrierRateConfirmation.Enabled = (mintCostAgentContactID <> 0) And (mintLoadTypeID <> 2)
+        chkCarrierRateConfirmation.Enabled = (mintCostAgentContactID <> 0) And (mintLoadTypeID <> BridaLin.clsTFEnums.LoadTypeID.Dedicated)
 
         ' Unlike the rate confirmations, the bid request does not depend on a contact.
-        chkCarrierBidRequest.Enabled = mintLoadTypeID <> 2
+        chkCarrierBidRequest.Enabled = mintLoadTypeID <> BridaLin.clsTFEnums.LoadTypeID.Dedicated
 
         MyBase.UpdateUI()
     End Sub

@@ -112,7 +112,7 @@ Public Class frmSendEmail
             Else
                 intImageResourceTypeID = dsImage.Tables(0).Rows(0).Item("ImageResourceTypeID")
 
-                If intImageResourceTypeID = 1 Then
+                If intImageResourceTypeID = clsTFEnums.ImageResourceType.File Then
                     ' local file
                     aFileContents = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), ISystemUtilities).GetFile(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, dsImage.Tables(0).Rows(0).Item("ImageResourceLocation").ToString, pobjUser.UserName)
                     fiTempFile = New FileInfo(dsImage.Tables(0).Rows(0).Item("ImageResourceLocation").ToString)
@@ -135,7 +135,7 @@ Public Class frmSendEmail
                     fsImage.Close()
                     mcolTempFiles.Add(strTempPath)
 
-                ElseIf intImageResourceTypeID = 2 Then
+                ElseIf intImageResourceTypeID = clsTFEnums.ImageResourceType.HttpURL Then
                     ' url
                     AddAttachmentLink(dsImage.Tables(0).Rows(0).Item("ImageResourceLocation").ToString, strAttachmentDescription)
                 Else
@@ -144,7 +144,7 @@ Public Class frmSendEmail
 
             ' The temp copy's path becomes the link Tag. Clicking the link opens it, and
             ' SendStandardEMail reads it back through WebClient as a link attachment.
-            If intImageResourceTypeID = 1 Then
+            If intImageResourceTypeID = clsTFEnums.ImageResourceType.File Then
             mcolAttachmentLinks.Add(strAttachmentDescription)
             If mcolAttachmentLinks.Count = 1 Then
                 lnkAttachment1.Tag = strTempPath
