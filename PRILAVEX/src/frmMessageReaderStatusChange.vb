@@ -41,7 +41,7 @@ Public Class frmMessageReaderStatusChange
         Dim xmlMessageData As System.Xml.XmlDocument
         Dim tblMessages As System.Data.DataTable
         Dim dsMessage As System.Data.DataSet
-        Dim xstrPayload As String
+        Dim strPayload As String
         Dim dsPayload As System.Data.DataSet
         Dim tblStatusUpdate As System.Data.DataTable
         Dim dr As System.Data.DataRow
@@ -87,9 +87,9 @@ Public Class frmMessageReaderStatusChange
 
             End With
 
-            xstrPayload = dsMessage.Tables("MessagePayload").Rows(0).Item("Payload")
+            strPayload = dsMessage.Tables("MessagePayload").Rows(0).Item("Payload")
 
-            Dim xtrPayload As New System.Xml.XmlTextReader(New System.IO.StringReader(xstrPayload))
+            Dim xtrPayload As New System.Xml.XmlTextReader(New System.IO.StringReader(strPayload))
             ' Clearing the resolver stops the reader from fetching any external DTD or entity the
             ' payload names while it is parsed.
             xtrPayload.XmlResolver = Nothing

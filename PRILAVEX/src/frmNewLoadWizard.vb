@@ -78,7 +78,7 @@ Public Class frmNewLoadWizard
 		Dim objControl As Control
 		Dim intControlIndex As Integer
 		Dim strControl As String
-		Dim blnXFound As Boolean
+		Dim blnCurrentFound As Boolean
 		Dim blnKeepCurrentCollection As Boolean
 		Try
             ' Only one step control is expected in the panel, because the forwarding members below
@@ -87,13 +87,13 @@ Public Class frmNewLoadWizard
                 objControl.Dispose()
             Next
 
-			blnXFound = False
+			blnCurrentFound = False
 			' mcolControls is the history of visited steps. Every entry after the current step is
 			' dropped, so going back and then taking a different branch (for example Carrier
 			' skipping CarrierInvoice) leaves no stale steps ahead.
 			For Each strControl In mcolControls
-				If Not blnXFound Then
-					If strControl = mstrCurrentControl Then blnXFound = True
+				If Not blnCurrentFound Then
+					If strControl = mstrCurrentControl Then blnCurrentFound = True
 				Else
 					mcolControls.Remove(strControl)
 				End If

@@ -112,38 +112,38 @@ Public Class frmReportViewerExport
 
     Private Function GetFileName() As String
         'Get a file name from the user.
-        Dim OpenFile As New SaveFileDialog
-        OpenFile.Title = "Export Report Document"
+        Dim dlgSaveFile As New SaveFileDialog
+        dlgSaveFile.Title = "Export Report Document"
         ' A typed name without an extension gets DefaultExt appended, so "Sales" becomes
         ' "Sales.pdf" for PDF.
-        OpenFile.AddExtension = True
+        dlgSaveFile.AddExtension = True
         'based on the selected file type set up the extension
         Select Case CType(GetSelectedFileType(), enum_FileType)
             Case enum_FileType.eFileType_HTM
-                OpenFile.DefaultExt = "htm"
-                OpenFile.Filter = "HTML Files (*.htm;*.html)|*.htm;*.html"
+                dlgSaveFile.DefaultExt = "htm"
+                dlgSaveFile.Filter = "HTML Files (*.htm;*.html)|*.htm;*.html"
             Case enum_FileType.eFileType_PDF
-                OpenFile.DefaultExt = "pdf"
-                OpenFile.Filter = "PDF Files (*.pdf)|*.pdf"
+                dlgSaveFile.DefaultExt = "pdf"
+                dlgSaveFile.Filter = "PDF Files (*.pdf)|*.pdf"
             Case enum_FileType.eFileType_RTF
-                OpenFile.DefaultExt = "rtf"
-                OpenFile.Filter = "Rich Text Files (*.rtf)|*.rtf"
+                dlgSaveFile.DefaultExt = "rtf"
+                dlgSaveFile.Filter = "Rich Text Files (*.rtf)|*.rtf"
             Case enum_FileType.eFileType_TIF
-                OpenFile.DefaultExt = "tif"
-                OpenFile.Filter = "Tiff Image Files (*.tif)|*.tif"
+                dlgSaveFile.DefaultExt = "tif"
+                dlgSaveFile.Filter = "Tiff Image Files (*.tif)|*.tif"
             Case enum_FileType.eFileType_TXT
-                OpenFile.DefaultExt = "txt"
-                OpenFile.Filter = "Text Files (*.txt)|*.txt"
+                dlgSaveFile.DefaultExt = "txt"
+                dlgSaveFile.Filter = "Text Files (*.txt)|*.txt"
             Case enum_FileType.eFileType_XLS
-                OpenFile.DefaultExt = "xls"
-                OpenFile.Filter = "Microsoft Excel Files (*.xls)|*.xls"
+                dlgSaveFile.DefaultExt = "xls"
+                dlgSaveFile.Filter = "Microsoft Excel Files (*.xls)|*.xls"
         End Select
 
         ' In VB, Nothing compares equal to "", so an unset default also leaves the name blank.
-        If mstrDefaultExportFileName <> "" Then OpenFile.FileName = mstrDefaultExportFileName
+        If mstrDefaultExportFileName <> "" Then dlgSaveFile.FileName = mstrDefaultExportFileName
 
-        If OpenFile.ShowDialog = DialogResult.OK Then
-            Return OpenFile.FileName
+        If dlgSaveFile.ShowDialog = DialogResult.OK Then
+            Return dlgSaveFile.FileName
         Else
             Return ""
         End If
@@ -151,13 +151,13 @@ Public Class frmReportViewerExport
 
     Private Sub lnkSaveToDisk_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkSaveToDisk.LinkClicked
         Dim eSelFileType As enum_FileType
-        Dim ext As String
+        Dim strFilePath As String
         Try
-            ext = GetFileName()
-            ' ext holds the full path chosen in the file dialog. An empty string means the user
+            strFilePath = GetFileName()
+            ' strFilePath holds the full path chosen in the file dialog. An empty string means the user
             ' cancelled, so nothing is written.
-            If ext = "" Then Exit Sub
-            If IO.File.Exists(ext) Then
+            If strFilePath = "" Then Exit Sub
+            If IO.File.Exists(strFilePath) Then
                 ' Answering No leaves this dialog open, so the user can pick another name or
                 ' format.
                 If (MessageBox.Show(Me, "Overwrite Existing File?", "Overwrite File", MessageBoxButtons.YesNo) = DialogResult.No) Then Exit Sub
@@ -169,22 +169,22 @@ Public Class frmReportViewerExport
             Select Case eSelFileType
                 Case enum_FileType.eFileType_HTM
                     Dim RV As New HtmlExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
                 Case enum_FileType.eFileType_PDF
                     Dim RV As New PdfExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
                 Case enum_FileType.eFileType_RTF
                     Dim RV As New RtfExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
                 Case enum_FileType.eFileType_TIF
                     Dim RV As New TiffExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
                 Case enum_FileType.eFileType_TXT
                     Dim RV As New TextExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
                 Case enum_FileType.eFileType_XLS
                     Dim RV As New XlsExport
-                    RV.Export(mobjReportDoc, ext)
+                    RV.Export(mobjReportDoc, strFilePath)
             End Select
             ' The dialog closes only after an export returns. An IOException shows its text and
             ' keeps the dialog open for another try.
