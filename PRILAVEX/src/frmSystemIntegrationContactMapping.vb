@@ -218,8 +218,7 @@ Public Class frmSystemIntegrationContactMapping
             lobjSystemIntegration = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ISystemIntegration,BridaLin"))
             mobjDSSystemIntegration = lobjSystemIntegration.GetSystemIntegrationContactMapping(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Me.chkOnlyShowUnmapped.Checked, pobjUser.UserName)
 
-            Dim dtInvoice As DataTable = mobjDSSystemIntegration.Tables("SystemIntegrationContactMapping")
-            Dim lobjDataView As New DataView(dtInvoice)
+            Dim lobjDataView As New DataView(mobjDSSystemIntegration.Tables("SystemIntegrationContactMapping"))
             lobjDataView.AllowDelete = False
             lobjDataView.AllowNew = False
             ' Rows can never be added or removed, and they can be edited only with edit rights.

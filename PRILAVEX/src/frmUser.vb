@@ -115,11 +115,10 @@ Public Class frmUser
 
             intID = CInt(tflvwUser.SelectedItems(0).Tag)
 
-            Dim drwPickItem As DataRow = tflvwUser.GetItem(intID.ToString)
+            dr = tflvwUser.GetItem(intID.ToString)
 
             Populating = True
 
-            dr = drwPickItem
             'Company
             For Each ci In cboCompany.Items
                 If ci.ID = Nz(dr!CompanyID, 0) Then

@@ -463,7 +463,6 @@ Public Class frmWebUser
 
     Public Sub SaveWebUser()
         Try
-            Dim intWebLoginID As Integer
 
             'validate web login info:-
             If Trim(txtFirstName.Text) = "" Then Throw New Exception("Please enter first name.")
@@ -542,8 +541,7 @@ Public Class frmWebUser
 
             Dim blnAdding As Boolean = (mintWebLoginID = 0)
 
-            intWebLoginID = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IWebUsers,BridaLin")), BridaLin.IWebUsers).SaveWebLogin(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mobjDSWebUser, pobjUser.UserName)
-            WebLoginID = intWebLoginID
+            WebLoginID = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IWebUsers,BridaLin")), BridaLin.IWebUsers).SaveWebLogin(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mobjDSWebUser, pobjUser.UserName)
 
             If blnAdding Then
                 'we just created a new web user, reset their password to a generated temporary password
