@@ -24,15 +24,15 @@ Public Class frmLoadTrackingMap
     Private mstrZoomOperation As String ' input (Zoom In, Zoom Out, box)
 
     '' Input Parameters when user clicks and drag
-    Private mbflag As Boolean
+    Private mbDragging As Boolean
     Private mPen As Pen = New Pen(System.Drawing.Color.Blue)
-    Private mbmp As Bitmap
-    Private mbmpnew As Bitmap
-    Private mintx_access As Integer
-    Private minty_access As Integer
+    Private mbmpMap As Bitmap
+    Private mbmpMapCopy As Bitmap
+    Private mintDragStartX As Integer
+    Private mintDragStartY As Integer
     Private mintObjType As Short
-    Private mintxdummy_access As Integer
-    Private mintydummy_access As Integer
+    Private mintDragLastX As Integer
+    Private mintDragLastY As Integer
     Private mintx1 As Integer             ' output
     Private mintx2 As Integer             ' output
     Private minty1 As Integer             ' output
@@ -107,7 +107,7 @@ Public Class frmLoadTrackingMap
                     strTruckIcon = "BigBlackTruck"
             End Select
             Dim udsResults As DataSet
-            Dim marrImage As Byte()
+            Dim arrImage As Byte()
 
             ' The center and width returned by the previous call are passed back with this
             ' request's pan direction, zoom operation and box corners; on the first call they are
@@ -132,19 +132,19 @@ Public Class frmLoadTrackingMap
                           minty2, _
                           basMain.pobjUser.UserName)
             ' Only the first row of the Map table is read; an empty table throws here.
-            marrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
+            arrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
 
             ' These are kept only to be sent back on the next request.
             mdecCenterLat = CDec(udsResults.Tables("Map").Rows(0)("CenterLat"))
             mdecCenterLon = CDec(udsResults.Tables("Map").Rows(0)("CenterLon"))
             mdecDistAcross = CDec(udsResults.Tables("Map").Rows(0)("DistAcross"))
 
-            marrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
+            arrImage = CType(udsResults.Tables("Map").Rows(0)("MapImage"), Byte())
             Dim oMS As MemoryStream
-            oMS = New MemoryStream(marrImage)
+            oMS = New MemoryStream(arrImage)
             picMap.Image = Image.FromStream(oMS)
             ' The received map is kept unmarked so each drag step can draw on a fresh copy of it.
-            mbmp = CType(picMap.Image, System.Drawing.Bitmap)
+            mbmpMap = CType(picMap.Image, System.Drawing.Bitmap)
 
         Catch ex As System.Exception
             Throw ex
@@ -207,37 +207,37 @@ Public Class frmLoadTrackingMap
     Private Sub picMap_MouseDown(ByVal sender As Object, _
 ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseDown
         ' MouseMove draws only while this is set.
-        mbflag = True
-        mintx_access = e.X
-        minty_access = e.Y
-        mintxdummy_access = e.X
-        mintydummy_access = e.Y
+        mbDragging = True
+        mintDragStartX = e.X
+        mintDragStartY = e.Y
+        mintDragLastX = e.X
+        mintDragLastY = e.Y
     End Sub
 
     Private Sub picMap_MouseUp(ByVal sender As Object, _
 ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseUp
-        Dim grapg As Graphics
+        Dim objGraphics As Graphics
         Dim rect As Rectangle
-        mbflag = False
+        mbDragging = False
         mPen.Width = 1.0F
         If mintObjType = 2 Then
             'rectangle was drawn. 
-            grapg = Graphics.FromImage(mbmp)
-            rect = New Rectangle(mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
-            grapg.DrawRectangle(mPen, rect)
-            picMap.Image = mbmp
+            objGraphics = Graphics.FromImage(mbmpMap)
+            rect = New Rectangle(mintDragStartX, mintDragStartY, e.X - mintDragStartX, e.Y - mintDragStartY)
+            objGraphics.DrawRectangle(mPen, rect)
+            picMap.Image = mbmpMap
         ElseIf mintObjType = 3 Then
             'ellipse was drawn.
-            grapg = Graphics.FromImage(mbmp)
-            grapg.DrawEllipse(mPen, mintx_access, minty_access, e.X - mintx_access, e.Y - minty_access)
-            picMap.Image = mbmp
+            objGraphics = Graphics.FromImage(mbmpMap)
+            objGraphics.DrawEllipse(mPen, mintDragStartX, mintDragStartY, e.X - mintDragStartX, e.Y - mintDragStartY)
+            picMap.Image = mbmpMap
         End If
 
         ' Every mouse-up sends a box request with the press and release points in picture box
         ' pixels, even after a plain click.
         mstrZoomOperation = "box"
-        mintx1 = mintx_access
-        minty1 = minty_access
+        mintx1 = mintDragStartX
+        minty1 = mintDragStartY
         mintx2 = e.X
         minty2 = e.Y
         Try
@@ -249,26 +249,26 @@ ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseUp
 
     Private Sub picMap_MouseMove(ByVal sender As Object, _
 ByVal e As System.Windows.Forms.MouseEventArgs) Handles picMap.MouseMove
-        Dim grapg As Graphics
+        Dim objGraphics As Graphics
         Dim rect As Rectangle
-        If mbflag Then
+        If mbDragging Then
             ' There is nothing to draw on until a map has been shown.
-            If mbmp Is Nothing Then Exit Sub
+            If mbmpMap Is Nothing Then Exit Sub
             mPen.Width = 1.0F
             ' Copying the stored map on every move shows only the current rectangle instead of a
             ' trail of earlier ones.
-            Dim bmpOld As Bitmap = mbmpnew
-            mbmpnew = New Bitmap(mbmp)
-            picMap.Image = mbmpnew
+            Dim bmpOld As Bitmap = mbmpMapCopy
+            mbmpMapCopy = New Bitmap(mbmpMap)
+            picMap.Image = mbmpMapCopy
             If bmpOld IsNot Nothing Then bmpOld.Dispose()
-            grapg = Graphics.FromImage(mbmpnew)
+            objGraphics = Graphics.FromImage(mbmpMapCopy)
             ' Dragging up or left starts the rectangle at the smaller corner, for example from
             ' (100, 50) to (40, 80) gives (40, 50) with 60 by 30.
-            rect = New Rectangle(Math.Min(mintx_access, e.X), Math.Min(minty_access, e.Y), Math.Abs(e.X - mintx_access), Math.Abs(e.Y - minty_access))
-            grapg.DrawRectangle(mPen, rect)
-            grapg.Dispose()
-            mintxdummy_access = e.X
-            mintydummy_access = e.Y
+            rect = New Rectangle(Math.Min(mintDragStartX, e.X), Math.Min(mintDragStartY, e.Y), Math.Abs(e.X - mintDragStartX), Math.Abs(e.Y - mintDragStartY))
+            objGraphics.DrawRectangle(mPen, rect)
+            objGraphics.Dispose()
+            mintDragLastX = e.X
+            mintDragLastY = e.Y
         End If
     End Sub
 
