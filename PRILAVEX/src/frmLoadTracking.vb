@@ -590,12 +590,12 @@ Public Class frmLoadTracking
 
             ' Each active filter is sent as its XML form. With no filters strFilters stays
             ' Nothing, and that is what the service receives.
-            Dim xyz As Integer
+            Dim intIndex As Integer
             If alstFilters.Count > 0 Then
                 ReDim strFilters(alstFilters.Count - 1)
-                For xyz = 0 To alstFilters.Count - 1
-                    filQueryFilter = alstFilters(xyz)
-                    strFilters(xyz) = filQueryFilter.GetXML
+                For intIndex = 0 To alstFilters.Count - 1
+                    filQueryFilter = alstFilters(intIndex)
+                    strFilters(intIndex) = filQueryFilter.GetXML
                 Next
             End If
 
