@@ -502,9 +502,9 @@ Friend Class frmContactSearch
                 .SelectedIndex = 0
             End With
 
-            Dim lus As BridaLin.ILookups = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILookups,BridaLin"))
+            Dim objLookups As BridaLin.ILookups = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILookups,BridaLin"))
             Me.cboServiceMode.Items.Add(New basStringUtils.ComboItem("", 0))
-            dtTemp = lus.GetServiceModes(pRequestSettings).Tables(0)
+            dtTemp = objLookups.GetServiceModes(pRequestSettings).Tables(0)
             For Each drTemp In dtTemp.Rows
                 cboServiceMode.Items.Add(New basStringUtils.ComboItem(drTemp("ServiceModeDescription"), drTemp("ServiceModeID")))
             Next
