@@ -210,27 +210,27 @@ Public Class frmLoadOrderImport
             End If
 
             'add relevant spec weights to loadorderitems
-            Dim intCount1 As Integer
+            Dim intSlot As Integer
             ' A booking holds up to 5 spec slots. A slot becomes an item only when its weight is
             ' numeric. ItemSequence keeps the slot number, so filled slots 1 and 3 give sequences
             ' 1 and 3.
-            For intCount1 = 1 To 5
-                If IsNumeric(drBookingHeader.Item("spec_ws_tw" & intCount1.ToString)) Then
+            For intSlot = 1 To 5
+                If IsNumeric(drBookingHeader.Item("spec_ws_tw" & intSlot.ToString)) Then
 
                     drOrderItem = obj.CreateNewOrderItemRow(CInt(drOrder("LoadOrderScreenID")))
-                    drOrderItem("ItemSequence") = intCount1
-                    drOrderItem("ItemCode") = drBookingHeader.Item("spec_nmfc" & intCount1.ToString).ToString
-                    drOrderItem("ItemDescription") = drBookingHeader.Item("spec_comm_desc" & intCount1.ToString).ToString
+                    drOrderItem("ItemSequence") = intSlot
+                    drOrderItem("ItemCode") = drBookingHeader.Item("spec_nmfc" & intSlot.ToString).ToString
+                    drOrderItem("ItemDescription") = drBookingHeader.Item("spec_comm_desc" & intSlot.ToString).ToString
                     ' A non-numeric freight class is stored as 0.
-                    If IsNumeric(drBookingHeader.Item("spec_class" & intCount1.ToString).ToString) Then
-                        drOrderItem("FreightClass") = CType(drBookingHeader.Item("spec_class" & intCount1.ToString), Decimal)
+                    If IsNumeric(drBookingHeader.Item("spec_class" & intSlot.ToString).ToString) Then
+                        drOrderItem("FreightClass") = CType(drBookingHeader.Item("spec_class" & intSlot.ToString), Decimal)
                     Else
                         drOrderItem("FreightClass") = 0
                     End If
 
                     ' Option Compare Text makes these cases match regardless of letter case. Any
                     ' unlisted type becomes Pallet.
-                    Select Case drBookingHeader.Item("spec_hu_type" & intCount1.ToString).ToString.Trim
+                    Select Case drBookingHeader.Item("spec_hu_type" & intSlot.ToString).ToString.Trim
                         Case "PALLETS"
                             drOrderItem("PackageType") = "Pallet"
                         Case "BOXES"
@@ -246,8 +246,8 @@ Public Class frmLoadOrderImport
                     End Select
 
 
-                    If IsNumeric(drBookingHeader.Item("spec_hu_qty" & intCount1.ToString).ToString) Then
-                        drOrderItem("Pallets") = Convert.ToInt32(drBookingHeader.Item("spec_hu_qty" & intCount1.ToString))
+                    If IsNumeric(drBookingHeader.Item("spec_hu_qty" & intSlot.ToString).ToString) Then
+                        drOrderItem("Pallets") = Convert.ToInt32(drBookingHeader.Item("spec_hu_qty" & intSlot.ToString))
                     Else
                         drOrderItem("Pallets") = 0
                     End If
@@ -257,25 +257,25 @@ Public Class frmLoadOrderImport
 
                     drOrderItem("IsStackable") = False
 
-                    drOrderItem("ActualWeight") = CDec(drBookingHeader.Item("spec_ws_tw" & intCount1.ToString))
+                    drOrderItem("ActualWeight") = CDec(drBookingHeader.Item("spec_ws_tw" & intSlot.ToString))
 
 
                     ' Slot 1 dimension columns carry no suffix. Slot 1 reads "ship_desc_length",
                     ' slot 2 reads "ship_desc_length2".
-                    If IsNumeric(drBookingHeader.Item("ship_desc_length" & IIf(intCount1 = 1, "", intCount1.ToString)).ToString) Then
-                        drOrderItem("Length") = CDec(drBookingHeader.Item("ship_desc_length" & IIf(intCount1 = 1, "", intCount1.ToString)))
+                    If IsNumeric(drBookingHeader.Item("ship_desc_length" & IIf(intSlot = 1, "", intSlot.ToString)).ToString) Then
+                        drOrderItem("Length") = CDec(drBookingHeader.Item("ship_desc_length" & IIf(intSlot = 1, "", intSlot.ToString)))
                     Else
                         drOrderItem("Length") = 0
                     End If
 
-                    If IsNumeric(drBookingHeader.Item("ship_desc_width" & IIf(intCount1 = 1, "", intCount1.ToString)).ToString) Then
-                        drOrderItem("Width") = CDec(drBookingHeader.Item("ship_desc_width" & IIf(intCount1 = 1, "", intCount1.ToString)))
+                    If IsNumeric(drBookingHeader.Item("ship_desc_width" & IIf(intSlot = 1, "", intSlot.ToString)).ToString) Then
+                        drOrderItem("Width") = CDec(drBookingHeader.Item("ship_desc_width" & IIf(intSlot = 1, "", intSlot.ToString)))
                     Else
                         drOrderItem("Width") = 0
                     End If
 
-                    If IsNumeric(drBookingHeader.Item("ship_desc_height" & IIf(intCount1 = 1, "", intCount1.ToString)).ToString) Then
-                        drOrderItem("Height") = CDec(drBookingHeader.Item("ship_desc_height" & IIf(intCount1 = 1, "", intCount1.ToString)))
+                    If IsNumeric(drBookingHeader.Item("ship_desc_height" & IIf(intSlot = 1, "", intSlot.ToString)).ToString) Then
+                        drOrderItem("Height") = CDec(drBookingHeader.Item("ship_desc_height" & IIf(intSlot = 1, "", intSlot.ToString)))
                     Else
                         drOrderItem("Height") = 0
                     End If
@@ -287,7 +287,7 @@ Public Class frmLoadOrderImport
                     drOrderItem("DimWeight") = clsDataFunctions.CalculateDimWeight(CDec(drOrderItem("ActualWeight")), CInt(drOrderItem("Pallets")), CInt(drOrderItem("Pieces")), CDec(drOrderItem("Length")), CDec(drOrderItem("Width")), CDec(drOrderItem("Height")), "English", True)
                     obj.LoadDataSet.Tables("LoadOrderItems").Rows.Add(drOrderItem)
                 End If
-            Next intCount1
+            Next intSlot
 
 
             ' Write the services/descriptions as Accessorials
@@ -744,9 +744,9 @@ Public Class frmLoadOrderImport
                     ' slots. For example, 3 orders give intOrders(2), indexes 0 to 2. With 0
                     ' orders the declaration is intOrders(-1), an empty array.
                     Dim intOrders(CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1)) As Integer
-                    Dim intIndy As Integer
-                    For intIndy = 0 To CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1)
-                        intOrders(intIndy) = CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs(intIndy))
+                    Dim intIndex As Integer
+                    For intIndex = 0 To CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1)
+                        intOrders(intIndex) = CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs(intIndex))
                     Next
                     Dim drows As DataRow()
                     ' These charges are passed to CreateChargeInvoice before the fuel charge is
