@@ -25,8 +25,8 @@ Public Class frmEmployee
 			Dim objEmployees As BridaLin.IEmployees
 			Dim dtabEmployee As DataTable
 			Dim drowEmployee As DataRow
-			Dim ln As Integer
-			Dim frmTest As Form
+			Dim intIndex As Integer
+			Dim frmOpen As Form
 
 			Try
 
@@ -35,8 +35,8 @@ Public Class frmEmployee
 				' employee form already shows this ID, this form disposes itself and the exception
 				' below is reported in the Catch.
 				If Value <> 0 And Value <> mintEmployeeID Then
-					For Each frmTest In basFormUtilities.Forms
-						If frmTest.Name = "frmEmployee" AndAlso CType(frmTest, frmEmployee).EmployeeID = Value Then
+					For Each frmOpen In basFormUtilities.Forms
+						If frmOpen.Name = "frmEmployee" AndAlso CType(frmOpen, frmEmployee).EmployeeID = Value Then
 							Me.Dispose()
 							Throw New Exception("This employee is already open.")
 						End If
@@ -70,12 +70,12 @@ Public Class frmEmployee
 					txtLastName.Text = basMain.Nz(drowEmployee("LastName"))
 					txtTaxIDNumber.Text = basMain.Nz(drowEmployee("TaxIDNumber"))
 
-					ln = cboSex.FindStringExact(basMain.Nz(drowEmployee("Sex")))
+					intIndex = cboSex.FindStringExact(basMain.Nz(drowEmployee("Sex")))
 					' A stored value not in the list falls back to index 0, the blank item.
-					cboSex.SelectedIndex = IIf(ln >= 0, ln, 0)
+					cboSex.SelectedIndex = IIf(intIndex >= 0, intIndex, 0)
 
-					ln = cboRace.FindStringExact(basMain.Nz(drowEmployee("Race")))
-					cboRace.SelectedIndex = IIf(ln >= 0, ln, 0)
+					intIndex = cboRace.FindStringExact(basMain.Nz(drowEmployee("Race")))
+					cboRace.SelectedIndex = IIf(intIndex >= 0, intIndex, 0)
 
 					datDOB.IntValue = basMain.Nz(drowEmployee("DateOfBirthInt"))
 					datHireDate.IntValue = basMain.Nz(drowEmployee("HireDateInt"))
@@ -119,7 +119,7 @@ Public Class frmEmployee
 				DeadScreen = (mintEmployeeID = 0)
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 				objEmployees = Nothing
-				frmTest = Nothing
+				frmOpen = Nothing
 				drowEmployee = Nothing
 				If Not dtabEmployee Is Nothing Then dtabEmployee.Dispose()
 				UpdateUI()
@@ -336,17 +336,17 @@ Public Class frmEmployee
 
 			End If
 
-			Dim FormTest As frmEmployeeSearch = basFormUtilities.Forms.Find("frmEmployeeSearch")
-			If FormTest Is Nothing Then
-				FormTest = New frmEmployeeSearch
+			Dim frmSearch As frmEmployeeSearch = basFormUtilities.Forms.Find("frmEmployeeSearch")
+			If frmSearch Is Nothing Then
+				frmSearch = New frmEmployeeSearch
 			End If
 
 			' ShowDialog throws if the form is already visible, so a reused search form is hidden
 			' first.
-			FormTest.Visible = False
+			frmSearch.Visible = False
 
-			FormTest.ReturnForm = Me
-			FormTest.ShowDialog(basMain.pfrmMDIMain)
+			frmSearch.ReturnForm = Me
+			frmSearch.ShowDialog(basMain.pfrmMDIMain)
 
 		Catch objException As Exception
 			basErrorHandler.ShowErrorMsg(objException, False)
