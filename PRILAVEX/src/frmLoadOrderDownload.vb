@@ -659,8 +659,8 @@ Public Class frmLoadOrderDownload
         Dim frmLoad As frmLoad
         Dim objForm As Form
         Dim intLoadOrderScreenID As Integer
-        Dim intLoadStopScreenID As Integer
-        Dim intLoadStopScreenID2 As Integer
+        Dim intPickupStopScreenID As Integer
+        Dim intDropoffStopScreenID As Integer
         Dim intItem As Integer
         Dim intItemCount As Integer
         Dim intLoadInvoiceScreenID As Integer
@@ -834,7 +834,7 @@ Public Class frmLoadOrderDownload
             objDRLoadStop = objDS.Tables("LoadStops").NewRow()
             With objDRLoadStop
                 ' This screen ID ties the pickup stop to its LoadStopOrders row.
-                intLoadStopScreenID = .Item("LoadStopScreenID")
+                intPickupStopScreenID = .Item("LoadStopScreenID")
                 .Item("LoadID") = objDRLoad("LoadID")
                 .Item("LoadStopID") = 0
                 ' Sequences follow any stops already on the load, so the pickup gets count + 1 and
@@ -865,7 +865,7 @@ Public Class frmLoadOrderDownload
             objDRLoadStop = objDS.Tables("LoadStops").NewRow()
             With objDRLoadStop
                 ' This screen ID ties the dropoff stop to its LoadStopOrders row.
-                intLoadStopScreenID2 = .Item("LoadStopScreenID")
+                intDropoffStopScreenID = .Item("LoadStopScreenID")
                 .Item("LoadID") = objDRLoad("LoadID")
                 .Item("LoadStopID") = 0
                 .Item("StopSequence") = objDS.Tables("LoadStops").Rows.Count + 1
@@ -900,7 +900,7 @@ Public Class frmLoadOrderDownload
             objDRLoadStopOrder = objDS.Tables("LoadStopOrders").NewRow
             With objDRLoadStopOrder
                 .Item("LoadStopOrderID") = 0
-                .Item("LoadStopScreenID") = intLoadStopScreenID
+                .Item("LoadStopScreenID") = intPickupStopScreenID
                 .Item("LoadOrderScreenID") = intLoadOrderScreenID
                 .Item("StopPallets") = Nz(decStopPallets, 0)
                 .Item("StopPieces") = Nz(decStopPieces, 0)
@@ -913,7 +913,7 @@ Public Class frmLoadOrderDownload
             objDRLoadStopOrder = objDS.Tables("LoadStopOrders").NewRow
             With objDRLoadStopOrder
                 .Item("LoadStopOrderID") = 0
-                .Item("LoadStopScreenID") = intLoadStopScreenID2
+                .Item("LoadStopScreenID") = intDropoffStopScreenID
                 .Item("LoadOrderScreenID") = intLoadOrderScreenID
                 .Item("OrderSequence") = objDS.Tables("LoadStopOrders").Rows.Count + 1
                 .Item("StopPallets") = Nz(decStopPallets, 0)
