@@ -382,11 +382,11 @@ Public Class frmInvoice
     End Sub
 
     Private Sub lnkInvoiceSet_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkInvoiceSet.LinkClicked
-        Dim b As Boolean
+        Dim bError As Boolean
         Dim frmBatch As frmInvoiceBatch
 
         Try
-            b = False
+            bError = False
 
             frmBatch = New frmInvoiceBatch
             frmBatch.InvoiceBatchID = CInt(txtInvoiceBatchID.Text)
@@ -395,11 +395,11 @@ Public Class frmInvoice
 
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
-            b = True
+            bError = True
         Finally
             ' On success the batch form stays open as an MDI child. It is disposed only if setup
             ' failed.
-            If b AndAlso Not frmBatch Is Nothing Then frmBatch.Dispose()
+            If bError AndAlso Not frmBatch Is Nothing Then frmBatch.Dispose()
         End Try
     End Sub
 
@@ -516,7 +516,7 @@ Public Class frmInvoice
     End Sub
 
     Private Sub lnkRemoveInvoicePrintBatchIDFromInvoice_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkRemoveInvoicePrintBatchIDFromInvoice.LinkClicked
-        Dim b As Boolean
+        Dim bRemoved As Boolean
         Dim objInvoices As IInvoices
         Dim intPrintBatchID As Integer
 
@@ -527,10 +527,10 @@ Public Class frmInvoice
             intPrintBatchID = txtInvoicePrintBatchID.Text
 
             objInvoices = CType(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-            b = objInvoices.RemoveInvoicePrintBatchIDFromInvoice(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intPrintBatchID, mintInvoiceID, basMain.pobjUser.UserName)
+            bRemoved = objInvoices.RemoveInvoicePrintBatchIDFromInvoice(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intPrintBatchID, mintInvoiceID, basMain.pobjUser.UserName)
 
             ' Reloads only when the business object reports the batch ID was removed.
-            If b Then Me.InvoiceID = mintInvoiceID
+            If bRemoved Then Me.InvoiceID = mintInvoiceID
 
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
