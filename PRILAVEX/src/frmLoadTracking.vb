@@ -1054,7 +1054,7 @@ Public Class frmLoadTracking
 
                 ' Refresh the row only when delivery succeeded. RefreshLoadRow removes it if the
                 ' load has left this status.
-                If CType(objForm, frmLoad).DeliverStops() Then
+                If objForm.DeliverStops() Then
                     Call RefreshLoadRow(mtflvwActiveListView.SelectedItems(0))
                 End If
             End If
@@ -1474,7 +1474,7 @@ Public Class frmLoadTracking
                 ' Only the first stop in the load's stop list is dispatched.
                 intLoadStopID = CType(objForm.tflvwStops.Items(0).Tag, Integer)
 
-                If CType(objForm, frmLoad).DispatchStop(intLoadStopID) Then
+                If objForm.DispatchStop(intLoadStopID) Then
                     Call RefreshLoadRow(mtflvwActiveListView.SelectedItems(0))
                 End If
 
@@ -1548,12 +1548,12 @@ Public Class frmLoadTracking
 
             objForm = New frmLoad
             objForm.MdiParent = pfrmMDIMain
-            CType(objForm, frmLoad).LoadID = intLoadID
+            objForm.LoadID = intLoadID
 
-            If CType(objForm, frmLoad).LoadID = intLoadID Then
+            If objForm.LoadID = intLoadID Then
                 ' The row's status must still match the freshly loaded status. This keeps a stale
                 ' grid from cancelling or reopening the wrong state.
-                If intExpectedStatusID <> CType(objForm, frmLoad).LoadObject.LoadDataRow.Item("LoadStatusID") Then
+                If intExpectedStatusID <> objForm.LoadObject.LoadDataRow.Item("LoadStatusID") Then
                     Throw New Exception("Load is not in expected status. Please refresh your search results.")
                 End If
 
@@ -1563,7 +1563,7 @@ Public Class frmLoadTracking
                     If MsgBox("Are you sure you want to cancel this load and all associated orders?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
                 End If
 
-                If CType(objForm, frmLoad).ToggleLoadCanceled Then
+                If objForm.ToggleLoadCanceled Then
                     Call RefreshListViewRow(mtflvwActiveListView, mtflvwActiveListView.SelectedItems(0).Tag, mtypItemType)
                 End If
             End If
