@@ -217,7 +217,7 @@ Public Class frmDriverSearch
                                   Trim(txtLastName.Text), _
                                   Trim(txtTaxIDNumber.Text), _
                                   Trim(txtLocationState.Text), _
-                                  CInt(iStatusID), _
+                                  iStatusID, _
                                   chkActiveOnly.Checked, _
                                   chkPhysicalExpired.Checked, _
                                   chkInsured.Checked)
