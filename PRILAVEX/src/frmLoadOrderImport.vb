@@ -743,9 +743,9 @@ Public Class frmLoadOrderImport
                     ' VB arrays are declared by upper bound, so Count - 1 gives exactly Count
                     ' slots. For example, 3 orders give intOrders(2), indexes 0 to 2. With 0
                     ' orders the declaration is intOrders(-1), an empty array.
-                    Dim intOrders(CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1)) As Integer
+                    Dim intOrders(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1) As Integer
                     Dim intIndex As Integer
-                    For intIndex = 0 To CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1)
+                    For intIndex = 0 To objLoad.CurrentLoadInvoice.LoadOrderScreenIDs.Count - 1
                         intOrders(intIndex) = CInt(objLoad.CurrentLoadInvoice.LoadOrderScreenIDs(intIndex))
                     Next
                     Dim drows As DataRow()
