@@ -707,12 +707,12 @@ Public Class frmDispatchBoard
 
                     ' Dispatch is offered only at LoadStatusID 2, and Pick Up only at 2 or 6. A
                     ' null status reads as 0 and offers neither.
-                    mmnuDispatchLoad(tabTracking.SelectedIndex).Visible = Me.CanEditLoad And intLoadStatusID = 2
-                    mmnuPickupLoad(tabTracking.SelectedIndex).Visible = Me.CanEditLoad And (intLoadStatusID = 2 Or intLoadStatusID = 6)
+                    mmnuDispatchLoad(tabTracking.SelectedIndex).Visible = Me.CanEditLoad And intLoadStatusID = BridaLin.clsTFEnums.LoadStatusID.Assigned
+                    mmnuPickupLoad(tabTracking.SelectedIndex).Visible = Me.CanEditLoad And (intLoadStatusID = BridaLin.clsTFEnums.LoadStatusID.Assigned Or intLoadStatusID = BridaLin.clsTFEnums.LoadStatusID.Dispatched)
                     mmnuEditPickupOrDropoff(tabTracking.SelectedIndex).Visible = Me.CanEditLoad
                     ' Status 5 shows Re-Open Load. The same status skips the cancel confirmation
                     ' in ToggleLoadCanceled.
-                    If intLoadStatusID = 5 Then
+                    If intLoadStatusID = BridaLin.clsTFEnums.LoadStatusID.Canceled Then
                         mmnuToggleLoadCanceled(tabTracking.SelectedIndex).Text = "Re-Open Load"
                     Else
                         mmnuToggleLoadCanceled(tabTracking.SelectedIndex).Text = "Cancel Load"
@@ -965,7 +965,7 @@ Public Class frmDispatchBoard
 
                 ' Only cancelling asks for confirmation, with No as the default button. Re-opening
                 ' a status 5 load goes straight through.
-                If intOriginalStatusID <> 5 AndAlso _
+                If intOriginalStatusID <> BridaLin.clsTFEnums.LoadStatusID.Canceled AndAlso _
                         (MsgBox("Are you sure you want to cancel this load and all associated orders?", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle) = MsgBoxResult.No) Then Exit Sub
                 If objForm.ToggleLoadCanceled Then RefreshListViewRow(mtflvwActiveListView, CStr(mtflvwActiveListView.SelectedItems(0).Tag), ListviewItemType.Load)
 

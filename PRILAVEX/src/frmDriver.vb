@@ -476,15 +476,15 @@ Public Class frmDriver
 
 		Try
 			If sender Is lnkAvailable Then
-				intDriverStatusID = 1
+				intDriverStatusID = clsTFEnums.DriverStatusID.Available
 			ElseIf sender Is lnkUnavailable Then
-				intDriverStatusID = 5
+				intDriverStatusID = clsTFEnums.DriverStatusID.Unavailable
 			Else
 				Throw New Exception("Unrecognized event requested.")
 			End If
 
 			' Status IDs 6 and 3 ask for confirmation first, with No as the default button.
-			If mintCurrentDriverStatusID = 6 Or mintCurrentDriverStatusID = 3 Then
+			If mintCurrentDriverStatusID = clsTFEnums.DriverStatusID.Dispatched Or mintCurrentDriverStatusID = clsTFEnums.DriverStatusID.InTransit Then
 				If MsgBox("Driver's status is currently '" & txtDriverStatus.Text & "'. Are you sure you want to continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
 			End If
 

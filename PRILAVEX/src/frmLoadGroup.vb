@@ -740,7 +740,7 @@ Public Class frmLoadGroup
                     dr = Me.tflvwResults.GetItem(CStr(Me.tflvwResults.SelectedItems(0).Tag))
                     ' The dispatch item's caption flips to "Un-Dispatch" for LoadStatusID 6. Both
                     ' captions are handled by DispatchLoad.
-                    If CInt(dr.Item("LoadStatusID")) = 6 Then
+                    If CInt(dr.Item("LoadStatusID")) = BridaLin.clsTFEnums.LoadStatusID.Dispatched Then
                         mmnuDispatchLoad.Text = "Un-Dispatch"
                     Else
                         mmnuDispatchLoad.Text = "Dispatch"

@@ -95,7 +95,7 @@ Public Class frmLoadOrderSearch
                     mmnuToggleLoadOrderCanceled.Visible = mbCanEditLoadOrder
                     ' Status 5 is the one this form treats as canceled, so the menu offers to
                     ' reopen it.
-                    If CInt(Nz(drSelected("LoadOrderStatusID"), 0)) = 5 Then
+                    If CInt(Nz(drSelected("LoadOrderStatusID"), 0)) = clsTFEnums.LoadOrderStatusID.Canceled Then
                         mmnuToggleLoadOrderCanceled.Text = "Re-Open Order"
                     Else
                         mmnuToggleLoadOrderCanceled.Text = "Cancel Order"
@@ -340,10 +340,10 @@ Public Class frmLoadOrderSearch
             frmNewForm.SetLoadOrder(l_intLoadOrderID, False)
 
             ' This is a toggle. Status 5 goes back to 1, and any other status becomes 5.
-            If l_intOriginalStatus = 5 Then
-                l_intNewStatus = 1
+            If l_intOriginalStatus = clsTFEnums.LoadOrderStatusID.Canceled Then
+                l_intNewStatus = clsTFEnums.LoadOrderStatusID.Available
             Else
-                l_intNewStatus = 5
+                l_intNewStatus = clsTFEnums.LoadOrderStatusID.Canceled
             End If
 
             dsStatuses = CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILookups,BridaLin")), ILookups).GetLoadOrderStatuses(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID)
