@@ -1173,7 +1173,7 @@ Public Class frmLoadSearch
 
             cboEquipmentType.Enabled = optSearchInSubscriber.Checked
 
-            If Not mmnuPrintDeliveryNotification Is Nothing Then mmnuPrintDeliveryNotification.Visible = (tflvwLoads.SelectedItems.Count = 1 And lintLoadStatusID = 4)
+            If Not mmnuPrintDeliveryNotification Is Nothing Then mmnuPrintDeliveryNotification.Visible = (tflvwLoads.SelectedItems.Count = 1 And lintLoadStatusID = clsTFEnums.LoadStatusID.Delivered)
             If Not mmnuTFTrack Is Nothing Then mmnuTFTrack.Visible = (tflvwLoads.SelectedItems.Count = 1)
             If Not mmnuCreateLoadGroup Is Nothing Then mmnuCreateLoadGroup.Visible = (tflvwLoads.SelectedItems.Count > 0)
             If Not mmnuAddToLoadGroup Is Nothing Then mmnuAddToLoadGroup.Visible = (tflvwLoads.SelectedItems.Count > 0)
