@@ -358,7 +358,7 @@ Public Class frmImages
 
 		Try
 
-			If Me.mintImageResourceTypeID = 1 Then
+			If Me.mintImageResourceTypeID = clsTFEnums.ImageResourceType.File Then
 
 				dimBytes = DirectCast(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), BridaLin.ISystemUtilities).GetFile(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, Me.mstrImageResourceLocation, pobjUser.UserName)
 
@@ -377,7 +377,7 @@ Public Class frmImages
 				fs.Close()
 				If strTempFile <> objFileInfo.FullName Then System.IO.File.Delete(objFileInfo.FullName)
 
-			ElseIf Me.mintImageResourceTypeID = 2 Then
+			ElseIf Me.mintImageResourceTypeID = clsTFEnums.ImageResourceType.HttpURL Then
 
 				strTempFile = Me.mstrImageResourceLocation
 
@@ -589,8 +589,8 @@ Public Class frmImages
 			Me.mbytImage = byt
 			Me.mlngImageFileSize = fs.Length
 			Me.mstrImageResourceLocation = objFileDialog.FileName
-			Me.mintImageResourceTypeID = 1	'file
-			Me.mintImageSourceTypeID = 1	'User upload
+			Me.mintImageResourceTypeID = clsTFEnums.ImageResourceType.File	'file
+			Me.mintImageSourceTypeID = clsTFEnums.ImageSourceTypes.TFConnectUserUpload	'User upload
 
 			UpdateFileInfo()
 
