@@ -1920,7 +1920,7 @@ Public Class frmLoadTracking
             Else
                 objEventForm = New frmGenericEvent("Load")
                 objEventForm.ReturnForm = Me
-                intEventTypeID = 5 '5 = note
+                intEventTypeID = clsTFEnums.EventTypeID.Note '5 = note
                 objEventForm.EventTypeID = intEventTypeID
                 If objEventForm.ShowDialog(pfrmMDIMain) = DialogResult.OK Then
                     'Save another loadevent
