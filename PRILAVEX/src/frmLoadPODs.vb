@@ -65,10 +65,10 @@ Public Class frmLoadPODs
             strToCheck = strTab.ToUpper
 
             If strToCheck = "PICKUPS" Then
-                tabMain.SelectedIndex = 0
+                tabMain.SelectedIndex = TAB_PICKUPS
 
             ElseIf strToCheck = "PODS" Then
-                tabMain.SelectedIndex = 1
+                tabMain.SelectedIndex = TAB_PODS
 
                 ' Highlight the first missing POD, if user has indicated
                 If bSelectFirstMissingInfo Then

@@ -1209,9 +1209,9 @@ Public Class frmLoadSearch
     ''' </summary>
     Private Sub frmLoadSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.F5 Then
-            If tabMain.SelectedIndex = 0 Then
+            If tabMain.SelectedIndex = TAB_FILTERS Then
                 Modified = True
-                tabMain.SelectedIndex = 1
+                tabMain.SelectedIndex = TAB_RESULTS
             Else
                 Search()
             End If

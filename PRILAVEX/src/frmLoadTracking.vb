@@ -472,11 +472,11 @@ Public Class frmLoadTracking
                 ' Setting SelectedIndex in code does not raise the Click event.
                 ' tabTracking_Click's lazy loading is therefore not triggered, and the fetch above
                 ' is what fills the tab.
-                tabTracking.SelectedIndex = 0
+                tabTracking.SelectedIndex = TAB_LOADS
             Case Is = "Drivers"
-                tabTracking.SelectedIndex = 1
+                tabTracking.SelectedIndex = TAB_DRIVERS
             Case Is = "Equipment"
-                tabTracking.SelectedIndex = 2
+                tabTracking.SelectedIndex = TAB_EQUIPMENT
         End Select
         ' Filters are saved after every refresh, even when the fetch failed and the error was only
         ' shown.

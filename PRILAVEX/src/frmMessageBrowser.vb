@@ -555,7 +555,7 @@ Public Class frmMessageBrowser
         If mmnuMarkAsUnread IsNot Nothing Then
             mmnuMarkAsUnread.Visible = ((tflvwMessages.SelectedItems.Count = 1) And (mstrMessageBox = "New"))
             If mmnuMarkAsUnread.Visible = True Then
-                mmnuMarkAsUnread.Visible = Not (tflvwMessages.SelectedItems(0).SubItems(2).Text = "")
+                mmnuMarkAsUnread.Visible = Not (tflvwMessages.SelectedItems(0).SubItems(SUBITEM_MESSAGEREADDATE).Text = "")
             End If
         End If
 
