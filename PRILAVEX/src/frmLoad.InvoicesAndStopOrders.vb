@@ -55,7 +55,7 @@ Partial Public Class frmLoad
 			If IsReadOnly Then
 				objfrmInvoice.IsReadOnly = True
 			Else
-				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(DirectCast(mobjLoad.LoadDataSet, Global.System.Data.DataSet), intLoadInvoiceID, "LoadInvoice", basMain.pobjUser.UserInfo)
+				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadInvoiceID, "LoadInvoice", basMain.pobjUser.UserInfo)
 				If strReturn <> "" Then
 					MsgBox(strReturn, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, basMain.pstrMsgBoxTitle)
 					objfrmInvoice.IsReadOnly = True
@@ -261,7 +261,7 @@ Partial Public Class frmLoad
 				intIndex = tflvwOrderStops.SelectedItems(0).Index
 
 				'find out if the order has been modified, after the modify() was called
-				strResults = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(DirectCast(mobjLoad.LoadDataSet, Global.System.Data.DataSet), intLoadStopScreenID, "LoadStop", basMain.pobjUser.UserInfo)
+				strResults = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadStopScreenID, "LoadStop", basMain.pobjUser.UserInfo)
 
 				If strResults <> "" Then
 					Throw New Exception(strResults)
@@ -560,7 +560,7 @@ Partial Public Class frmLoad
 
 				' The lock check is on the order row here. A locked order still opens, but
 				' read-only, after the message.
-				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(DirectCast(mobjLoad.LoadDataSet, Global.System.Data.DataSet), intLoadOrderScreenID, "LoadOrder", basMain.pobjUser.UserInfo)
+				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadOrderScreenID, "LoadOrder", basMain.pobjUser.UserInfo)
 				If strReturn <> "" Then
 					MsgBox(strReturn, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, basMain.pstrMsgBoxTitle)
 					objfrm.IsReadOnly = True
@@ -618,7 +618,7 @@ Partial Public Class frmLoad
 
 				' Item edits are locked by the stop row's status, not the order's, because the
 				' items belong to this stop.
-				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(DirectCast(mobjLoad.LoadDataSet, Global.System.Data.DataSet), CInt(mobjDRStop("LoadStopScreenID")), "LoadStop", basMain.pobjUser.UserInfo)
+				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, CInt(mobjDRStop("LoadStopScreenID")), "LoadStop", basMain.pobjUser.UserInfo)
 
 				If strReturn <> "" Then
 					MsgBox(strReturn, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, basMain.pstrMsgBoxTitle)

@@ -27,7 +27,7 @@ Partial Public Class frmLoad
             If tflvwOrders.SelectedItems.Count > 0 Then
                 ' The index is captured before anything changes, so a cancel can reselect it. -1
                 ' means nothing to restore.
-                intSelectedIndex = CType(tflvwOrders.SelectedItems.Item(0), ListViewItem).Index
+                intSelectedIndex = tflvwOrders.SelectedItems.Item(0).Index
             Else
                 intSelectedIndex = -1
             End If
@@ -159,7 +159,7 @@ Partial Public Class frmLoad
 
             'Get row of tflvwOrders tag and find that row number in the dataset.
             Dim intLoadOrderScreenID As Integer = CType(tflvwOrders.SelectedItems(0).Tag, Integer)
-            Dim intSelectedIndex As Integer = CType(tflvwOrders.SelectedItems(0), ListViewItem).Index
+            Dim intSelectedIndex As Integer = tflvwOrders.SelectedItems(0).Index
 
             dRowOrder = mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Find(intLoadOrderScreenID)
 
@@ -242,7 +242,7 @@ Partial Public Class frmLoad
                 Throw New Exception("Could not find selected order in underlying data table.")
             End If
 
-            intLastSelectedIndex = CType(tflvwOrders.SelectedItems(0), ListViewItem).Index
+            intLastSelectedIndex = tflvwOrders.SelectedItems(0).Index
 
             ' DefaultButton2 makes No the default answer. Returning here still runs the Finally
             ' block.

@@ -56,7 +56,7 @@ Partial Public Class frmLoad
         tflvwOrderStops.KeyUp, tflvwLoadStopOrders.KeyUp, _
         tflvwEvents.KeyUp
         If e.KeyCode = Keys.Delete Then
-            Select Case CType(sender, Object).Name
+            Select Case sender.Name
                 Case "tflvwStops"
                     If lnkLoadStopsDelete.Enabled Then
                         lnkLoadStopsDelete_LinkClicked(sender, New LinkLabelLinkClickedEventArgs(lnkLoadStopsDelete.Links(0)))

@@ -450,7 +450,7 @@ Partial Public Class frmLoad
                 ' mstrContactType records which agent field this lookup is for.
                 mstrContactType = "DefaultAgent"
                 intEquipmentTypeID = 0
-                strAgentCode = CStr(basMain.Nz(mobjLoad.LoadDataRow("DefaultAgentContactCode")))
+                strAgentCode = basMain.Nz(mobjLoad.LoadDataRow("DefaultAgentContactCode"))
             Else
                 mstrContactType = "StopAgent"
                 strAgentCode = mstrStopAgentContactCode

@@ -416,7 +416,7 @@ Partial Public Class frmLoadOrder
         Catch excError As Exception
             ' An invalid code or a failed lookup puts back the order's stored code. The Finally
             ' clears the flag this change sets.
-            txtBillToContactCode.Text = CType(Nz(mobjDRLoadOrder("BillToContactCode")), String)
+            txtBillToContactCode.Text = Nz(mobjDRLoadOrder("BillToContactCode"))
             ShowErrorMsg(excError, False)
 
         Finally

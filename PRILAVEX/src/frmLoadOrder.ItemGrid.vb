@@ -50,7 +50,7 @@ Partial Public Class frmLoadOrder
             ' Kept for later use, so this table reflects the contact as of the last grid setup.
             mobjDTOrderContactItems = dtbContactItems
             ' get dataview of current items
-            dtbCurrentItems = CType(CType(dgvItems.DataSource, System.Data.DataView).Table, System.Data.DataTable)
+            dtbCurrentItems = CType(dgvItems.DataSource, System.Data.DataView).Table
 
             ' Capture the displayed descriptions before Columns.Clear() removes the old column. A
             ' combo cell whose bound value is missing from Items raises a DataError, so these

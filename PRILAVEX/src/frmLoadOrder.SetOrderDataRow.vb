@@ -34,7 +34,7 @@ Partial Public Class frmLoadOrder
             mintLoadID = CType(basMain.Nz(mobjDRLoadOrder.Item("LoadID"), 0), Integer)
 
             'BEGIN- BHID 888: Set distance label based on Contact's system of measurement
-            If CType(basMain.Nz(mobjLoad.LoadDataSet.Tables(0).Rows(0).Item("SystemOfMeasurement")), String) = "Metric" Then
+            If basMain.Nz(mobjLoad.LoadDataSet.Tables(0).Rows(0).Item("SystemOfMeasurement")) = "Metric" Then
                 ' Under Option Compare Text, "Metric" matches in any letter case. Rows(0) requires
                 ' the first table to hold at least one row.
                 lnkDistance.Text = "Distance (Km):"
@@ -54,8 +54,8 @@ Partial Public Class frmLoadOrder
                     optDomestic.Checked = True
                 End If
 
-                txtOrderNumber.Text = CType(basMain.Nz(.Item("OrderNumber")), String)
-                txtReferenceNumber.Text = CType(basMain.Nz(.Item("ReferenceNumber")), String)
+                txtOrderNumber.Text = basMain.Nz(.Item("OrderNumber"))
+                txtReferenceNumber.Text = basMain.Nz(.Item("ReferenceNumber"))
 
                 cboLoadOrderReadyStatus.Text = .Item("LoadOrderReadyStatus").ToString
                 ' If no item matches the ID, the previous selection is left as is. A null
@@ -67,7 +67,7 @@ Partial Public Class frmLoadOrder
                     End If
                 Next
 
-                txtLoadOrderStatus.Text = CType(basMain.Nz(.Item("LoadOrderStatus")), String)
+                txtLoadOrderStatus.Text = basMain.Nz(.Item("LoadOrderStatus"))
                 ' Null lengths and amounts show as 0.
                 tfdecTotalLength.Value = CDec(basMain.Nz(.Item("TotalLength"), 0))
                 tfdecMileage.Value = CDec(basMain.Nz(.Item("Mileage"), 0))
@@ -82,19 +82,19 @@ Partial Public Class frmLoadOrder
                 timDropoffRequestedEnd.Value = basMain.Nz(.Item("DropoffRequestedDateTimeEndTime"))
 
                 mintOrderContactID = CInt(basMain.Nz(.Item("OrderContactID"), 0))
-                mstrOrderContactCode = CType(basMain.Nz(.Item("OrderContactCode")), String)
+                mstrOrderContactCode = basMain.Nz(.Item("OrderContactCode"))
 
                 ' DisplayOrderContactInfo runs again after the With block, once BillToContactID
                 ' has been set.
                 DisplayOrderContactInfo()
                 DisplayOrderContactPersonInfo()
 
-                txtSpecialInstructions.Text = CType(basMain.Nz(.Item("SpecialInstructions")), String)
+                txtSpecialInstructions.Text = basMain.Nz(.Item("SpecialInstructions"))
 
-                txtOrderSourceDescription.Text = CType(basMain.Nz(.Item("OrderSourceDescription")), String)
+                txtOrderSourceDescription.Text = basMain.Nz(.Item("OrderSourceDescription"))
 
                 'Need to build string for Pickup Address from separate fields and instructions
-                txtPickupRequestedAddress.Text = CType(basMain.Nz(.Item("PickupRequestedAddress")), String)
+                txtPickupRequestedAddress.Text = basMain.Nz(.Item("PickupRequestedAddress"))
 
                 'Get the associated contact data - Pickup
                 Dim strContactPerson As String
@@ -119,7 +119,7 @@ Partial Public Class frmLoadOrder
                     txtPickupRequestedAddress.Text &= "INSTR: " & .Item("PickupInstructions").ToString
                 End If
 
-                txtDropoffRequestedAddress.Text = CType(basMain.Nz(.Item("DropoffRequestedAddress")), String)
+                txtDropoffRequestedAddress.Text = basMain.Nz(.Item("DropoffRequestedAddress"))
 
                 'Get the associated contact data - Delivery
                 strContactPerson = GetContactPersonString("Dropoff")
