@@ -34,7 +34,7 @@ Partial Public Class frmLoad
             If tflvwStops.SelectedItems.Count <> 1 Then Exit Sub
             ' Option Compare Text makes this comparison case-insensitive. Only a pickup row can be
             ' copied.
-            If tflvwStops.SelectedItems(0).SubItems(2).Text <> "Pickup" Then Exit Sub
+            If tflvwStops.SelectedItems(0).SubItems(SUBITEM_PICKUPORDROPOFF).Text <> "Pickup" Then Exit Sub
 
             ''get the load stop ID of the original pickup stop
             lngLoadStopID = CInt(tflvwStops.SelectedItems(0).Tag)

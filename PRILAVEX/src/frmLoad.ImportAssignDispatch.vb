@@ -369,9 +369,9 @@ Partial Public Class frmLoad
             ' intLoadStopScreenID.
             frmLoadEvent = New frmLoadEvent(mobjLoad.LoadDataSet.Tables("LoadStops"), intLoadStopScreenID)
             If blnUndispatching Then
-                intEventTypeID = 20 'Undispatch
+                intEventTypeID = clsTFEnums.EventTypeID.DispatchCanceled 'Undispatch
             Else
-                intEventTypeID = 9 'Scheduled delivery
+                intEventTypeID = clsTFEnums.EventTypeID.Dispatched 'Scheduled delivery
             End If
 
             frmLoadEvent.EventTypeID = intEventTypeID

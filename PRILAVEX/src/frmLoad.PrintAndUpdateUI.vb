@@ -423,7 +423,7 @@ Partial Public Class frmLoad
                 intListID = CType(Me.cboLoadType.SelectedItem, ComboItem).ID
                 ' The button is enabled only for load type list IDs 2 and 3. With no type
                 ' selected, it stays disabled.
-                lnkDriversEquipment.Enabled = intListID = 2 Or intListID = 3
+                lnkDriversEquipment.Enabled = intListID = LoadTypeID.Dedicated Or intListID = LoadTypeID.Mixed
             End If
 
             ' Stop tab (enable/disable)..

@@ -16,17 +16,17 @@ Partial Public Class frmLoad
             ' One handler serves every workflow menu item, and the sender picks the status ID. A
             ' sender matching none of them leaves the ID at 0.
             If sender Is mmnuRemoveWorkflowStatus Then
-                int = 0
+                int = clsTFEnums.WorkflowStatusID.None
             ElseIf sender Is mmnuChangeWorkflowStatusNeedsReview Then
-                int = 5
+                int = clsTFEnums.WorkflowStatusID.NeedsReview
             ElseIf sender Is mmnuChangeWorkflowStatusWaitingForRateConf Then
-                int = 2
+                int = clsTFEnums.WorkflowStatusID.WaitingForRateConf
             ElseIf sender Is mmnuChangeWorkflowStatusConfirmPayment Then
-                int = 3
+                int = clsTFEnums.WorkflowStatusID.ConfirmPayment
             ElseIf sender Is mmnuChangeWorkflowStatusReadyForDispatch Then
-                int = 4
+                int = clsTFEnums.WorkflowStatusID.ReadyForDispatch
             ElseIf sender Is mmnuChangeWorkflowStatusHold Then
-                int = 1
+                int = clsTFEnums.WorkflowStatusID.OnHold
             End If
             ' The server update runs first, so a failed call leaves the local row and the shown
             ' status unchanged; UpdateUI in Finally still runs either way.

@@ -243,7 +243,7 @@ Partial Public Class frmLoadOrder
             objDTLoadOrderAccessorials = Nothing
 
             'Check to see if Load Order is canceled
-            If CType(basMain.Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0), Integer) = 5 Then
+            If CType(basMain.Nz(mobjDRLoadOrder.Item("LoadOrderStatusID"), 0), Integer) = clsTFEnums.LoadOrderStatusID.Canceled Then
                 lnkToggleLoadOrderCanceled.Text = "Re-Open Order"
             Else
                 'Load Order is Open
