@@ -48,7 +48,6 @@ Partial Public Class frmLoad
                     dRowOrder.Item("PickupRequestedDateTimeBeginTime") = Nz(dRowLoadStopFirstPickup.Item("PickupOrDropoffDateTimeBeginTime"))
                     dRowOrder.Item("PickupRequestedDateTimeEndTime") = Nz(dRowLoadStopFirstPickup.Item("PickupOrDropoffDateTimeEndTime"))
                 End If
-                '#11841
                 If Nz(dRowLoadStopFirstPickup.Item("PickupOrDropoffDateTimeBeginInt"), 0) <> 0 Then
                     ' Defaults the dropoff date to one day after the first pickup's date. This
                     ' only applies when that pickup has a nonzero date.

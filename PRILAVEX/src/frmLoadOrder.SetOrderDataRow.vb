@@ -33,7 +33,7 @@ Partial Public Class frmLoadOrder
             mintLoadOrderID = CType(mobjDRLoadOrder.Item("LoadOrderID"), Integer)
             mintLoadID = CType(basMain.Nz(mobjDRLoadOrder.Item("LoadID"), 0), Integer)
 
-            'BEGIN- BHID 888: Set distance label based on Contact's system of measurement
+            'Set distance label based on Contact's system of measurement
             If basMain.Nz(mobjLoad.LoadDataSet.Tables(0).Rows(0).Item("SystemOfMeasurement")) = "Metric" Then
                 ' Under Option Compare Text, "Metric" matches in any letter case. Rows(0) requires
                 ' the first table to hold at least one row.
@@ -43,7 +43,6 @@ Partial Public Class frmLoadOrder
                 lnkDistance.Text = "Mileage:"
                 lblTotalLength.Text = "Total Length (ft):"
             End If
-            'END- BHID 888
 
             With mobjDRLoadOrder
                 If .Item("ImportExportDomestic").ToString = "I" Then
