@@ -18,7 +18,7 @@ Partial Public Class frmLoad
     ''' the editor rolls the dataset back.
     ''' </summary>
     Private Sub CopyPickupToNewDropoffStop(ByVal sender As Object, ByVal e As EventArgs)
-        Dim lngLoadStopID As Integer
+        Dim lintPickupStopScreenID As Integer
         Dim lintCurrentIndex As Integer
         Dim lobjPickupStopDR, lobjDropoffStopDR, lobjDropoffStopOrderDR, lobjDropoffStopOrderItemDR As DataRow
         Dim lobjColumn As DataColumn
@@ -37,11 +37,11 @@ Partial Public Class frmLoad
             If tflvwStops.SelectedItems(0).SubItems(SUBITEM_PICKUPORDROPOFF).Text <> "Pickup" Then Exit Sub
 
             ''get the load stop ID of the original pickup stop
-            lngLoadStopID = CInt(tflvwStops.SelectedItems(0).Tag)
+            lintPickupStopScreenID = CInt(tflvwStops.SelectedItems(0).Tag)
             lintCurrentIndex = tflvwStops.SelectedItems(0).Index
 
             ''Get the pickup stop data row
-            lobjPickupStopDR = mobjLoad.LoadDataSet.Tables("LoadStops").Rows.Find(lngLoadStopID)
+            lobjPickupStopDR = mobjLoad.LoadDataSet.Tables("LoadStops").Rows.Find(lintPickupStopScreenID)
 
             ''accept changes on form (user has already clicked the copy stop option)
             AcceptScreenValues()    'Don't get sidetracked on copying dropoff details until we confirm Pickup details are correct.
@@ -155,8 +155,8 @@ Partial Public Class frmLoad
             End If
 
             Exit Sub
-        Catch loopException As System.Exception
-            ShowErrorMsg(loopException, False)
+        Catch ex As System.Exception
+            ShowErrorMsg(ex, False)
         Finally
             If Not lfrmLoadStop Is Nothing Then
                 lfrmLoadStop.Dispose()
@@ -173,13 +173,13 @@ Partial Public Class frmLoad
     ''' notice image is required, and a weight certificate is attached if one is found.
     ''' </summary>
     Private Sub SendRebillNotification(ByVal sender As Object, ByVal e As EventArgs)
+        Dim lintLoadInvoiceScreenID As Integer
         Dim lintLoadInvoiceID As Integer
-        Dim lintLoadID As Integer
         Dim lintRow As Integer
         Dim lobjInvoiceDR As DataRow
         Dim lfrmSendEmail As frmSendEmail
         Dim lstrEmailBody As String
-        Dim larrLODRs() As DataRow
+        Dim larrLoadInvoiceOrderDRs() As DataRow
         Dim lobjLoadOrderDR As DataRow
         Dim lstrBillToEMail As String
         Dim lobjLoadData As DataSet
@@ -191,7 +191,7 @@ Partial Public Class frmLoad
 
             ' get the invoice BO ID of the currently selected invoice
             lintRow = tflvwCharges.SelectedItems(0).Index
-            lintLoadInvoiceID = CInt(tflvwCharges.SelectedItems(0).Tag)
+            lintLoadInvoiceScreenID = CInt(tflvwCharges.SelectedItems(0).Tag)
 
             ' This is refused while the screen has unsaved changes.
             If Me.Modified Then
@@ -200,17 +200,17 @@ Partial Public Class frmLoad
 
             'Find the invoice datarow
             ''throw exception if not found
-            lobjInvoiceDR = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(lintLoadInvoiceID)
+            lobjInvoiceDR = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(lintLoadInvoiceScreenID)
             If lobjInvoiceDR Is Nothing Then Throw New System.Exception("Load invoice could not be found in underlying dataset.")
-            lintLoadID = CInt(lobjInvoiceDR("LoadInvoiceID"))
+            lintLoadInvoiceID = CInt(lobjInvoiceDR("LoadInvoiceID"))
 
             ''look up loads associated with this Invoice
-            larrLODRs = lobjInvoiceDR.GetChildRows("LoadInvoicesToLoadInvoiceOrders")
+            larrLoadInvoiceOrderDRs = lobjInvoiceDR.GetChildRows("LoadInvoicesToLoadInvoiceOrders")
             ' Only the first linked order is used, and only to find a fallback email address.
-            If larrLODRs.Length = 0 Then
+            If larrLoadInvoiceOrderDRs.Length = 0 Then
                 Throw New Exception("No orders are linked to this invoice.")
             End If
-            lobjLoadOrderDR = mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Find(larrLODRs(0)("LoadOrderScreenID"))
+            lobjLoadOrderDR = mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Find(larrLoadInvoiceOrderDRs(0)("LoadOrderScreenID"))
 
             'Get bill to email address
             lstrBillToEMail = lobjInvoiceDR("BillToEmail").ToString.Trim
@@ -246,7 +246,7 @@ Partial Public Class frmLoad
             lfrmSendEmail.EmailMethod = frmSendEmail.eEmailMethod.RebillNotificationEmail
 
             ''get the files for the load invoice
-            lobjLoadData = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILoadInvoices,BridaLin")), BridaLin.ILoadInvoices).GetImagesForRebillNotice(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lintLoadID)
+            lobjLoadData = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ILoadInvoices,BridaLin")), BridaLin.ILoadInvoices).GetImagesForRebillNotice(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, lintLoadInvoiceID)
             ' Zero, one or two images pass this check. Images of any other type are not attached.
             If lobjLoadData.Tables("Images").Rows.Count > 2 Then
                 Throw New Exception("This tool is only setup to handle 2 images: 1 rebill notice and 1 weight certificate.  3+ matching images were found for this invoice. Handle manually.")
@@ -275,8 +275,8 @@ Partial Public Class frmLoad
             End If
 
             Exit Sub
-        Catch loopException As System.Exception
-            ShowErrorMsg(loopException, False)
+        Catch ex As System.Exception
+            ShowErrorMsg(ex, False)
         Finally
             If Not lfrmSendEmail Is Nothing Then
                 lfrmSendEmail.Dispose()
@@ -290,7 +290,7 @@ Partial Public Class frmLoad
     ''' the cost invoice's stops and every charge line, with IDs reset to 0.
     ''' </summary>
     Private Sub CreateCorrespondingChargeLoadInvoice(ByVal sender As Object, ByVal e As EventArgs)
-        Dim lintLoadInvoiceID As Integer
+        Dim lintLoadInvoiceScreenID As Integer
         Dim lobjCostInvoiceDR, lobjChargeInvoiceDR As DataRow
         Dim lobjStopDR As DataRow
         Dim larrLoadStopDRs() As DataRow
@@ -311,11 +311,11 @@ Partial Public Class frmLoad
 
             ' get the invoice BO ID of the currently selected invoice
             Dim lintRow As Integer = tflvwCosts.SelectedItems(0).Index
-            lintLoadInvoiceID = CInt(tflvwCosts.SelectedItems(0).Tag)
+            lintLoadInvoiceScreenID = CInt(tflvwCosts.SelectedItems(0).Tag)
 
             'Find the invoice datarow
             ''throw exception if not found
-            lobjCostInvoiceDR = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(lintLoadInvoiceID)
+            lobjCostInvoiceDR = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(lintLoadInvoiceScreenID)
             If lobjCostInvoiceDR Is Nothing Then Throw New System.Exception("Load invoice could not be found in underlying dataset.")
 
             'Create a new Charge Load Invoice
@@ -406,8 +406,8 @@ Partial Public Class frmLoad
             Modify()
             RefreshScreenFromLoadObject(False, True)
             Exit Sub
-        Catch loopException As System.Exception
-            ShowErrorMsg(loopException, False)
+        Catch ex As System.Exception
+            ShowErrorMsg(ex, False)
         Finally
             lobjCostInvoiceDR = Nothing
             lobjChargeInvoiceDR = Nothing
@@ -443,8 +443,8 @@ Partial Public Class frmLoad
                 MsgBox("Remove order failed for unknown reason. Load has been refreshed. Please check.", MsgBoxStyle.OkOnly, pstrMsgBoxTitle)
             End If
             Exit Sub
-        Catch loopException As System.Exception
-            ShowErrorMsg(loopException, False)
+        Catch ex As System.Exception
+            ShowErrorMsg(ex, False)
         Finally
         End Try
     End Sub
@@ -490,8 +490,8 @@ Partial Public Class frmLoad
                 If lblnChanged Then RefreshScreenFromLoadObject(True, True)
             End If
 
-        Catch loopException As System.Exception
-            ShowErrorMsg(loopException, False)
+        Catch ex As System.Exception
+            ShowErrorMsg(ex, False)
         Finally
             lobjInvoiceDR = Nothing
         End Try
@@ -523,12 +523,12 @@ Partial Public Class frmLoad
             ' the box that was edited.
             mstrContactType = "DefaultAgent"
             Me.ContactID = lintContactID
-        Catch loopException As System.Exception
+        Catch ex As System.Exception
             ' On a failed lookup the box is reset to the code stored on the load row.
             If Not (mobjLoad Is Nothing) Then
                 txtDefaultAgentCode.Text = Nz(mobjLoad.LoadDataRow("DefaultAgentContactCode"))
             End If
-            ShowErrorMsg(loopException, False)
+            ShowErrorMsg(ex, False)
         Finally
             mbDefaultAgentContactCodeModified = False
             ' ldtContacts is Nothing when the code was blank or unchanged.

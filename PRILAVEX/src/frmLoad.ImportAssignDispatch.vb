@@ -197,13 +197,13 @@ Partial Public Class frmLoad
     Private Sub ImportLoadOrder(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim frmLoadOrderSearch As frmLoadOrderSearch
         Dim objSystemUtilities As ISystemUtilities
-        Dim lngReadLockID As Long
+        Dim lngWriteLockID As Long
         Dim blnResult As Boolean
         Dim strError As String
 
         Try
             frmLoadOrderSearch = Nothing
-            lngReadLockID = 0
+            lngWriteLockID = 0
             blnResult = False
             strError = ""
 
@@ -220,14 +220,14 @@ Partial Public Class frmLoad
                     Try
                         ' The lock is released in Finally whether the add succeeds or throws. An
                         ' ID of 0 means no lock was taken, so nothing is released.
-                        lngReadLockID = objSystemUtilities.GetWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, False, pobjUser.UserName)
-                        blnResult = mobjLoad.AddLoadOrderToLoad(mintLoadOrderID, lngReadLockID)
+                        lngWriteLockID = objSystemUtilities.GetWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, False, pobjUser.UserName)
+                        blnResult = mobjLoad.AddLoadOrderToLoad(mintLoadOrderID, lngWriteLockID)
                     Catch ex As Exception
                         blnResult = False
                         strError = ex.Message
                     Finally
-                        If lngReadLockID <> 0 Then
-                            objSystemUtilities.ReleaseWriteLock(pRequestSettings, lngReadLockID, False)
+                        If lngWriteLockID <> 0 Then
+                            objSystemUtilities.ReleaseWriteLock(pRequestSettings, lngWriteLockID, False)
                         End If
                     End Try
 
@@ -424,23 +424,23 @@ Partial Public Class frmLoad
         Dim frmShipmentRouter As frmShipmentRouter = Nothing
         Dim objDRInvoice As DataRow
         Dim strReadOnlyStatus As String
-        Dim blnAlreadyModified As Boolean
+        Dim blnWasUnmodified As Boolean
 
         Try
-            blnAlreadyModified = False
+            blnWasUnmodified = False
             If Not CanAssignCarrier Then Throw New Exception("You do not have the necessary permissions to assign a carrier.")
             If IsReadOnly Then Throw New Exception("Load is read-only.")
 
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
             Application.DoEvents()
 
-            ' The flag name reads backwards: it is set only when the screen had no pending edits.
+            ' The flag is set only when the screen had no pending edits.
             ' Pending edits are pushed into the data set now, so the RejectChanges calls below
             ' also discard them.
             If Modified Then
                 AcceptScreenValues()
             Else
-                blnAlreadyModified = True
+                blnWasUnmodified = True
             End If
 
             ' 0 means pick or create a cost invoice. The reassign warning is given only on this
@@ -466,7 +466,7 @@ Partial Public Class frmLoad
 
             ' A screen that started unmodified is marked modified only after a cost invoice has
             ' been chosen and the reassign warning accepted, so a cancel above leaves it unmarked.
-            If blnAlreadyModified Then
+            If blnWasUnmodified Then
                 Modify()
             End If
 

@@ -14,7 +14,7 @@ Partial Public Class frmLoad
 	Private Sub lnkEditInvoice_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkEditCharge.LinkClicked, lnkEditCost.LinkClicked
 		Dim intSelectedItemIndex As Integer
 		Dim objfrmInvoice As frmLoadInvoice
-		Dim intLoadInvoiceID As Integer
+		Dim intLoadInvoiceScreenID As Integer
 		Dim drLoadInvoice As DataRow
 		Dim tflvwCurrent As ctlTFListview
 		Dim strInvoiceType As String
@@ -33,9 +33,9 @@ Partial Public Class frmLoad
 			' This needs a selected row. With none, SelectedItems(0) throws and the message is
 			' shown by the catch block.
 			intSelectedItemIndex = tflvwCurrent.SelectedItems(0).Index
-			intLoadInvoiceID = tflvwCurrent.SelectedItems(0).Tag
+			intLoadInvoiceScreenID = tflvwCurrent.SelectedItems(0).Tag
 
-			drLoadInvoice = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceID)
+			drLoadInvoice = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceScreenID)
 
 			If strInvoiceType = "Cost" Then
 				' A cost needs a carrier before it can be edited. Nz maps a null AgentContactID to
@@ -55,7 +55,7 @@ Partial Public Class frmLoad
 			If IsReadOnly Then
 				objfrmInvoice.IsReadOnly = True
 			Else
-				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadInvoiceID, "LoadInvoice", basMain.pobjUser.UserInfo)
+				strReturn = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadInvoiceScreenID, "LoadInvoice", basMain.pobjUser.UserInfo)
 				If strReturn <> "" Then
 					MsgBox(strReturn, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, basMain.pstrMsgBoxTitle)
 					objfrmInvoice.IsReadOnly = True
@@ -95,7 +95,7 @@ Partial Public Class frmLoad
 
 	Private Sub lnkDeleteInvoice_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDeleteCharge.LinkClicked, lnkDeleteCost.LinkClicked
 		Dim intSelectedItemIndex As Integer
-		Dim intLoadInvoiceID As Integer
+		Dim intLoadInvoiceScreenID As Integer
 		Dim strResults As String
 		Dim tflvwCurrent As ctlTFListview
 		Try
@@ -106,12 +106,12 @@ Partial Public Class frmLoad
 			End If
 
 			intSelectedItemIndex = tflvwCurrent.SelectedItems(0).Index
-			intLoadInvoiceID = tflvwCurrent.SelectedItems(0).Tag
+			intLoadInvoiceScreenID = tflvwCurrent.SelectedItems(0).Tag
 
 			' DefaultButton2 makes No the default, so pressing Enter does not delete.
 			If MsgBox("Are you sure you want to delete this PRO?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, basMain.pstrMsgBoxTitle) = MsgBoxResult.No Then Exit Sub
 
-			strResults = RemoveInvoiceFromLoad(intLoadInvoiceID)
+			strResults = RemoveInvoiceFromLoad(intLoadInvoiceScreenID)
 
 			' A non-empty result is a failure message, which is raised so the catch block shows
 			' it.

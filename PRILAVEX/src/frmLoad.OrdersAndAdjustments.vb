@@ -8,7 +8,7 @@ Partial Public Class frmLoad
     Private Sub lnkLoadOrdersAdd_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkLoadOrdersAdd.LinkClicked
         Dim frmLoadOrder As frmLoadOrder
         Dim dRowOrder As DataRow
-        Dim intLoadOrderScreenID As Integer
+        Dim intLoadStopScreenID As Integer
         Dim intSelectedIndex As Integer
         Dim strErrMsg As String
         Dim dRowLoadStopFirstPickup As DataRow
@@ -114,17 +114,16 @@ Partial Public Class frmLoad
             If dRowOrder.RowState <> DataRowState.Detached AndAlso mobjLoad.LoadDataSet.Tables("LoadStops").Rows.Count = 2 AndAlso mobjLoad.LoadDataSet.Tables("LoadOrders").Rows.Count = 1 And mobjLoad.LoadDataSet.Tables("LoadStopOrders").Rows.Count = 0 Then
                 If MsgBox("Would you like to add this order to the two stops on this load?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.Yes Then
                     For Each dRow As DataRow In mobjLoad.LoadDataSet.Tables("LoadStops").Rows 'add load Stop Orders
-                        ' Despite its name, this variable holds the stop's screen ID here.
-                        intLoadOrderScreenID = CInt(Nz(dRow("LoadStopScreenID"), 0))
+                        intLoadStopScreenID = CInt(Nz(dRow("LoadStopScreenID"), 0))
                         ' Each stop is checked before it is linked. A locked second stop throws
                         ' after the first stop's link has already been added.
-                        strErrMsg = clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadOrderScreenID, "LoadStop", pobjUser.UserInfo)
+                        strErrMsg = clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intLoadStopScreenID, "LoadStop", pobjUser.UserInfo)
                         If strErrMsg <> "" Then
                             Throw New Exception(strErrMsg)
                         End If
                         ' The order is linked by its screen ID, so the link also works for an
                         ' order that has not been saved yet.
-                        Dim dRowLoadStopOrder As DataRow = CreateNewStopOrderRow(intLoadOrderScreenID, CInt(Nz(dRowOrder.Item("LoadOrderScreenID"), 0)))
+                        Dim dRowLoadStopOrder As DataRow = CreateNewStopOrderRow(intLoadStopScreenID, CInt(Nz(dRowOrder.Item("LoadOrderScreenID"), 0)))
 
                         AddLoadStopOrder(dRowLoadStopOrder, Nothing)
 

@@ -23,7 +23,7 @@ Partial Public Class frmLoad
     Private Sub DisplayLoadOrders()
 
         Dim intLoadOrderPalletCount As Integer
-        Dim intLoadOrderCount As Integer
+        Dim intLoadOrderPieceCount As Integer
         Dim dblLoadOrderActualWeight As Decimal
         Dim dblLoadOrderDimWeight As Decimal
         Dim dblLoadOrderCube As Decimal
@@ -36,7 +36,7 @@ Partial Public Class frmLoad
             ' totals as they were read rather than recomputing them.
             If Populating = False Then mobjLoad.SyncLoadTotals(False)
 
-            intLoadOrderCount = 0
+            intLoadOrderPieceCount = 0
             dblLoadOrderActualWeight = 0
             dblLoadOrderDimWeight = 0
             dblLoadOrderCube = 0
@@ -54,14 +54,14 @@ Partial Public Class frmLoad
                 ' Null totals count as zero. Pallets and pieces are summed into Integer variables,
                 ' while the rest are summed as Decimal.
                 intLoadOrderPalletCount += Nz(drLoadOrder("TotalPallets"), 0)
-                intLoadOrderCount += Nz(drLoadOrder("TotalPieces"), 0)
+                intLoadOrderPieceCount += Nz(drLoadOrder("TotalPieces"), 0)
                 dblLoadOrderActualWeight += Nz(drLoadOrder("TotalActualWeight"), 0)
                 dblLoadOrderDimWeight += Nz(drLoadOrder("TotalDimWeight"), 0)
                 dblLoadOrderCube += Nz(drLoadOrder("TotalCube"), 0)
                 dblLoadOrderMileage += Nz(drLoadOrder("Mileage"), 0)
             Next
             Me.lblOrderPalletsData.Text = intLoadOrderPalletCount.ToString
-            Me.lblOrderPiecesData.Text = intLoadOrderCount.ToString
+            Me.lblOrderPiecesData.Text = intLoadOrderPieceCount.ToString
             ' Weight, dim weight and mileage are shown to one decimal, cube to two. For example, a
             ' summed weight of 1500.25 shows as 1,500.3 under en-US settings.
             Me.lblOrderActualWeightData.Text = FormatNumber(dblLoadOrderActualWeight, 1)

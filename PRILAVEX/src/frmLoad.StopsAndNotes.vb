@@ -140,7 +140,7 @@ Partial Public Class frmLoad
 
         Dim intIndex As Integer
         Dim strReadOnlyMessage As String
-        Dim bolTemp As Boolean
+        Dim bOldPopulating As Boolean
 
         Try
             'Store the changes here as well
@@ -175,7 +175,7 @@ Partial Public Class frmLoad
             End If
 
             Modify()
-            bolTemp = Populating
+            bOldPopulating = Populating
             ' Populating stops tflvwStops_SelectedIndexChanged from reacting while items are
             ' removed and reselected; the old value is restored in Finally.
             Populating = True
@@ -205,7 +205,7 @@ Partial Public Class frmLoad
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
         Finally
-            Populating = bolTemp
+            Populating = bOldPopulating
             PickStop(False)
             UpdateUI()
         End Try

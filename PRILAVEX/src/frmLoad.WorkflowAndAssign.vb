@@ -9,32 +9,32 @@ Partial Public Class frmLoad
 	Inherits frmTFBase
 
     Private Sub ChangeWorkflowStatus(sender As Object, e As EventArgs)
-        Dim marshall As ILoads
-        Dim int As Integer
+        Dim objLoads As ILoads
+        Dim intWorkflowStatusID As Integer
         Try
-            marshall = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin"))
+            objLoads = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ILoads,BridaLin"))
             ' One handler serves every workflow menu item, and the sender picks the status ID. A
             ' sender matching none of them leaves the ID at 0.
             If sender Is mmnuRemoveWorkflowStatus Then
-                int = clsTFEnums.WorkflowStatusID.None
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.None
             ElseIf sender Is mmnuChangeWorkflowStatusNeedsReview Then
-                int = clsTFEnums.WorkflowStatusID.NeedsReview
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.NeedsReview
             ElseIf sender Is mmnuChangeWorkflowStatusWaitingForRateConf Then
-                int = clsTFEnums.WorkflowStatusID.WaitingForRateConf
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.WaitingForRateConf
             ElseIf sender Is mmnuChangeWorkflowStatusConfirmPayment Then
-                int = clsTFEnums.WorkflowStatusID.ConfirmPayment
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.ConfirmPayment
             ElseIf sender Is mmnuChangeWorkflowStatusReadyForDispatch Then
-                int = clsTFEnums.WorkflowStatusID.ReadyForDispatch
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.ReadyForDispatch
             ElseIf sender Is mmnuChangeWorkflowStatusHold Then
-                int = clsTFEnums.WorkflowStatusID.OnHold
+                intWorkflowStatusID = clsTFEnums.WorkflowStatusID.OnHold
             End If
             ' The server update runs first, so a failed call leaves the local row and the shown
             ' status unchanged; UpdateUI in Finally still runs either way.
-            If marshall.UpdateLoadWorkflowStatus(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mobjLoad.LoadID, int, txtWorkflowStatusNotes.Text, pobjUser.UserName) = False Then Throw New Exception("Status update failed.")
-            mobjLoad.LoadDataRow("WorkflowStatusID") = int
+            If objLoads.UpdateLoadWorkflowStatus(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mobjLoad.LoadID, intWorkflowStatusID, txtWorkflowStatusNotes.Text, pobjUser.UserName) = False Then Throw New Exception("Status update failed.")
+            mobjLoad.LoadDataRow("WorkflowStatusID") = intWorkflowStatusID
             ' The description is set only when the ID matches a WorkflowStatusID value; otherwise
             ' the row keeps its old description.
-            Select Case int
+            Select Case intWorkflowStatusID
                 Case clsTFEnums.WorkflowStatusID.None
                     mobjLoad.LoadDataRow("WorkflowStatusDescription") = ""
                 Case clsTFEnums.WorkflowStatusID.NeedsReview
@@ -77,7 +77,7 @@ Partial Public Class frmLoad
     End Sub
 
     Private Sub lnkDispatch_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkDispatch.LinkClicked
-        Dim intStopID As Integer
+        Dim intLoadStopScreenID As Integer
         Try
             ' Dispatch needs a saved load; a new load has no stored stops to dispatch.
             If mobjLoad.AddNew Then Throw New Exception("Load has not been saved.")
@@ -85,9 +85,9 @@ Partial Public Class frmLoad
                 Throw New Exception("No stops found!")
             End If
             ' The first stop in list order is dispatched, and its Tag holds the stop ID.
-            intStopID = Me.tflvwStops.Items(0).Tag
+            intLoadStopScreenID = Me.tflvwStops.Items(0).Tag
             ' The load is saved only when DispatchStop reports success.
-            If DispatchStop(intStopID) Then
+            If DispatchStop(intLoadStopScreenID) Then
                 SaveLoad(True)
             End If
         Catch exGeneral As Exception
@@ -155,7 +155,7 @@ Partial Public Class frmLoad
     End Sub
 
     Private Sub lnkTFTrack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTFTrack.LinkClicked
-        Dim int As Integer
+        Dim intLoadInvoiceScreenID As Integer
         Dim intRow As Integer
 
         Dim frm As frmTrackLoad
@@ -164,12 +164,12 @@ Partial Public Class frmLoad
             ' With nothing selected, SelectedItems(0) throws, and the catch below shows that
             ' error.
             intRow = Me.tflvwCosts.SelectedItems(0).Index
-            int = Me.tflvwCosts.SelectedItems(0).Tag
+            intLoadInvoiceScreenID = Me.tflvwCosts.SelectedItems(0).Tag
 
             Dim intLoadInvoiceID As Integer
             ' Rows.Find needs a primary key on LoadInvoices. A missing row makes .Item throw,
             ' which is caught below.
-            intLoadInvoiceID = Me.mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(int).Item("LoadInvoiceID")
+            intLoadInvoiceID = Me.mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceScreenID).Item("LoadInvoiceID")
             ' An invoice ID of 0 means the invoice has not been saved yet.
             If intLoadInvoiceID = 0 Then Throw New Exception("Please save your changes before tracking.")
 
@@ -188,7 +188,7 @@ Partial Public Class frmLoad
     End Sub
 
     Private Sub lnkSalesReps_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lnkSalesReps.LinkClicked
-        Dim intLoadInvoiceID As Integer
+        Dim intLoadInvoiceScreenID As Integer
         Dim drwInvoice As DataRow
         Try
             'Get dataset from load invoice, and open load invoice splits
@@ -196,12 +196,12 @@ Partial Public Class frmLoad
             If Me.tflvwCharges.SelectedItems.Count = 1 Then
 
                 ' Exactly one charge must be selected; any other count exits without a message.
-                intLoadInvoiceID = Convert.ToInt32(Me.tflvwCharges.SelectedItems(0).Tag)
+                intLoadInvoiceScreenID = Convert.ToInt32(Me.tflvwCharges.SelectedItems(0).Tag)
 
 
                 'Find data row in data set.
 
-                drwInvoice = Me.mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceID)
+                drwInvoice = Me.mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceScreenID)
 
                 If drwInvoice Is Nothing Then Throw New Exception("Could not find invoice in underlying dataset.")
             Else
