@@ -462,14 +462,14 @@ Partial Public Class frmLoadOrder
         Try
             If dgvItems.Columns.Count > 1 Then
                 If e.ColumnIndex = dgvItems.Columns(1).DisplayIndex Then
-                    Dim lColumns As DataGridViewComboBoxColumn
-                    lColumns = dgvItems.Columns(1)
+                    Dim lDescriptionColumn As DataGridViewComboBoxColumn
+                    lDescriptionColumn = dgvItems.Columns(1)
                     ' A ComboBox column rejects values missing from its Items. A typed description
                     ' is added to the list so free text is accepted, and the cell takes the new
                     ' item.
-                    If Not lColumns.Items.Contains(e.FormattedValue) Then
-                        lColumns.Items.Add(e.FormattedValue)
-                        dgvItems.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = lColumns.Items(lColumns.Items.Count - 1)
+                    If Not lDescriptionColumn.Items.Contains(e.FormattedValue) Then
+                        lDescriptionColumn.Items.Add(e.FormattedValue)
+                        dgvItems.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = lDescriptionColumn.Items(lDescriptionColumn.Items.Count - 1)
                     End If
                 End If
             End If

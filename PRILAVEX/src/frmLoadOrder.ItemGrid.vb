@@ -23,10 +23,10 @@ Partial Public Class frmLoadOrder
 
         Dim objContacts As IContacts
         Dim dataGridTextBoxColumn1 As DataGridViewTextBoxColumn
-        Dim dataGridComboBoxColumn1 As DataGridViewComboBoxColumn
-        Dim dataGridComboBoxColumn2 As DataGridViewComboBoxColumn
-        Dim dataGridComboBoxColumn3 As DataGridViewComboBoxColumn
-        Dim dataGridComboBoxColumn4 As DataGridViewComboBoxColumn
+        Dim dataGridPackageTypeColumn As DataGridViewComboBoxColumn
+        Dim dataGridDescriptionColumn As DataGridViewComboBoxColumn
+        Dim dataGridStackableColumn As DataGridViewComboBoxColumn
+        Dim dataGridHazMatColumn As DataGridViewComboBoxColumn
         Dim dtbCommodities As DataTable = Nothing
         Dim dtbCurrentItems As DataTable
         Dim strSystemOfMeasurement As String
@@ -93,13 +93,13 @@ Partial Public Class frmLoadOrder
             dgvItems.Columns.Add(dataGridTextBoxColumn1)
 
             ' Description
-            dataGridComboBoxColumn2 = New DataGridViewComboBoxColumn
-            dataGridComboBoxColumn2.DataPropertyName = "ItemDescription"
-            dataGridComboBoxColumn2.HeaderText = "Description"
-            dataGridComboBoxColumn2.Name = "Description"
-            dataGridComboBoxColumn2.Width = 120
+            dataGridDescriptionColumn = New DataGridViewComboBoxColumn
+            dataGridDescriptionColumn.DataPropertyName = "ItemDescription"
+            dataGridDescriptionColumn.HeaderText = "Description"
+            dataGridDescriptionColumn.Name = "Description"
+            dataGridDescriptionColumn.Width = 120
 
-            With dataGridComboBoxColumn2
+            With dataGridDescriptionColumn
                 ' clear any filler items from the 1st initialization
                 .Items.Clear()
                 ' get the descriptions setup in the customer
@@ -112,7 +112,7 @@ Partial Public Class frmLoadOrder
                     For Each drCurrentItem In dtbCurrentItems.Rows
                         ' Items.Contains uses object equality, not Option Compare Text, so
                         ' descriptions that differ only in case are listed separately.
-                        If drCurrentItem.RowState <> DataRowState.Deleted AndAlso Not dataGridComboBoxColumn2.Items.Contains(drCurrentItem("ItemDescription").ToString) Then
+                        If drCurrentItem.RowState <> DataRowState.Deleted AndAlso Not dataGridDescriptionColumn.Items.Contains(drCurrentItem("ItemDescription").ToString) Then
                             .Items.Add(drCurrentItem("ItemDescription").ToString)
                         End If
                     Next
@@ -142,8 +142,8 @@ Partial Public Class frmLoadOrder
 
             End With
 
-            dataGridComboBoxColumn2.DefaultCellStyle.NullValue = ""
-            dgvItems.Columns.Add(dataGridComboBoxColumn2)
+            dataGridDescriptionColumn.DefaultCellStyle.NullValue = ""
+            dgvItems.Columns.Add(dataGridDescriptionColumn)
 
             ' Freight Class
             dataGridTextBoxColumn1 = New DataGridViewTextBoxColumn
@@ -154,15 +154,15 @@ Partial Public Class frmLoadOrder
             dgvItems.Columns.Add(dataGridTextBoxColumn1)
 
             ' Package Type
-            dataGridComboBoxColumn1 = New DataGridViewComboBoxColumn
-            dataGridComboBoxColumn1.DataPropertyName = "PackageType"
-            dataGridComboBoxColumn1.HeaderText = "Handling Unit Type"
-            dataGridComboBoxColumn1.Name = "Package Type"
-            dataGridComboBoxColumn1.Width = 120
+            dataGridPackageTypeColumn = New DataGridViewComboBoxColumn
+            dataGridPackageTypeColumn.DataPropertyName = "PackageType"
+            dataGridPackageTypeColumn.HeaderText = "Handling Unit Type"
+            dataGridPackageTypeColumn.Name = "Package Type"
+            dataGridPackageTypeColumn.Width = 120
 
             objPackagetypes = clsDataFunctions.GetPackageTypes
 
-            With dataGridComboBoxColumn1
+            With dataGridPackageTypeColumn
 
                 .Items.Clear()
                 For Each strPackageTypeDesc In objPackagetypes
@@ -171,8 +171,8 @@ Partial Public Class frmLoadOrder
             End With
 
             ' Default package type is pallets
-            dataGridComboBoxColumn1.DefaultCellStyle.NullValue = "Pallet"
-            dgvItems.Columns.Add(dataGridComboBoxColumn1)
+            dataGridPackageTypeColumn.DefaultCellStyle.NullValue = "Pallet"
+            dgvItems.Columns.Add(dataGridPackageTypeColumn)
 
             ' Handling Units
             dataGridTextBoxColumn1 = New DataGridViewTextBoxColumn
@@ -295,31 +295,31 @@ Partial Public Class frmLoadOrder
             dataGridTextBoxColumn1.Width = dataGridTextBoxColumn1.MinimumWidth
             dgvItems.Columns.Add(dataGridTextBoxColumn1)
 
-            dataGridComboBoxColumn3 = New DataGridViewComboBoxColumn
+            dataGridStackableColumn = New DataGridViewComboBoxColumn
             ' The Yes/No text is turned into the IsStackable and IsHazMat booleans in
             ' Items_RowChanged, and any value other than "Yes" gives False.
-            dataGridComboBoxColumn3.DataPropertyName = "IsStackableYesNo"
-            dataGridComboBoxColumn3.HeaderText = "Stackable?"
-            dataGridComboBoxColumn3.Name = "Stackable?"
-            dataGridComboBoxColumn3.Width = 80
-            With dataGridComboBoxColumn3
+            dataGridStackableColumn.DataPropertyName = "IsStackableYesNo"
+            dataGridStackableColumn.HeaderText = "Stackable?"
+            dataGridStackableColumn.Name = "Stackable?"
+            dataGridStackableColumn.Width = 80
+            With dataGridStackableColumn
                 .Items.Clear()
                 .Items.Add("No")
                 .Items.Add("Yes")
             End With
-            dgvItems.Columns.Add(dataGridComboBoxColumn3)
+            dgvItems.Columns.Add(dataGridStackableColumn)
 
-            dataGridComboBoxColumn4 = New DataGridViewComboBoxColumn
-            dataGridComboBoxColumn4.DataPropertyName = "IsHazMatYesNo"
-            dataGridComboBoxColumn4.HeaderText = "Haz?"
-            dataGridComboBoxColumn4.Name = "Haz?"
-            dataGridComboBoxColumn4.Width = 80
-            With dataGridComboBoxColumn4
+            dataGridHazMatColumn = New DataGridViewComboBoxColumn
+            dataGridHazMatColumn.DataPropertyName = "IsHazMatYesNo"
+            dataGridHazMatColumn.HeaderText = "Haz?"
+            dataGridHazMatColumn.Name = "Haz?"
+            dataGridHazMatColumn.Width = 80
+            With dataGridHazMatColumn
                 .Items.Clear()
                 .Items.Add("No")
                 .Items.Add("Yes")
             End With
-            dgvItems.Columns.Add(dataGridComboBoxColumn4)
+            dgvItems.Columns.Add(dataGridHazMatColumn)
 
         Catch ex As Exception
             ' The error is shown but not rethrown, so the grid can be left with only the columns
@@ -327,11 +327,11 @@ Partial Public Class frmLoadOrder
             ShowErrorMsg(ex, False)
         Finally
             objContacts = Nothing
-            dataGridComboBoxColumn1 = Nothing
-            dataGridComboBoxColumn3 = Nothing
+            dataGridPackageTypeColumn = Nothing
+            dataGridStackableColumn = Nothing
             dataGridTextBoxColumn1 = Nothing
             objPackagetypes = Nothing
-            dataGridComboBoxColumn2 = Nothing
+            dataGridDescriptionColumn = Nothing
             dtbCurrentItems = Nothing
             dtbContactItems = Nothing
             objDescriptions = Nothing
