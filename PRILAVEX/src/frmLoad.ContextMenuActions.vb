@@ -175,7 +175,6 @@ Partial Public Class frmLoad
     Private Sub SendRebillNotification(ByVal sender As Object, ByVal e As EventArgs)
         Dim lintLoadInvoiceScreenID As Integer
         Dim lintLoadInvoiceID As Integer
-        Dim lintRow As Integer
         Dim lobjInvoiceDR As DataRow
         Dim lfrmSendEmail As frmSendEmail
         Dim lstrEmailBody As String
@@ -190,7 +189,6 @@ Partial Public Class frmLoad
             If tflvwCharges.SelectedItems.Count <> 1 Then Exit Sub
 
             ' get the invoice BO ID of the currently selected invoice
-            lintRow = tflvwCharges.SelectedItems(0).Index
             lintLoadInvoiceScreenID = CInt(tflvwCharges.SelectedItems(0).Tag)
 
             ' This is refused while the screen has unsaved changes.
@@ -310,7 +308,6 @@ Partial Public Class frmLoad
             If tflvwCosts.SelectedItems.Count = 0 Then Exit Sub
 
             ' get the invoice BO ID of the currently selected invoice
-            Dim lintRow As Integer = tflvwCosts.SelectedItems(0).Index
             lintLoadInvoiceScreenID = CInt(tflvwCosts.SelectedItems(0).Tag)
 
             'Find the invoice datarow

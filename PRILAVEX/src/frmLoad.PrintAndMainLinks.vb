@@ -174,8 +174,7 @@ Partial Public Class frmLoad
 
         Try
             'Cash current invoice ID.
-            Dim dtInvoices As DataTable = mobjLoad.LoadDataSet.Tables("LoadInvoices")
-            row = dtInvoices.Rows.Find(intLoadInvoiceScreenID)
+            row = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceScreenID)
             If row Is Nothing Then Throw New Exception("Could not find selected freight bill in underlying datatable.")
 
             intLoadInvoiceID = Nz(row("LoadInvoiceID"), 0)
@@ -240,8 +239,7 @@ Partial Public Class frmLoad
 
         Try
             'Cash current invoice ID.
-            Dim dtInvoices As DataTable = mobjLoad.LoadDataSet.Tables("LoadInvoices")
-            row = dtInvoices.Rows.Find(intLoadInvoiceScreenID)
+            row = mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows.Find(intLoadInvoiceScreenID)
             If row Is Nothing Then Throw New Exception("Could not find selected freight bill in underlying datatable.")
 
             intLoadInvoiceID = Nz(row("LoadInvoiceID"), 0)

@@ -437,8 +437,7 @@ Partial Public Class frmLoad
             For Each drLoadInvoice In mobjLoad.LoadDataSet.Tables("LoadInvoices").Rows
                 If drLoadInvoice.RowState <> DataRowState.Deleted AndAlso CInt(Nz(drLoadInvoice("AgentContactID"), 0)) = intAgentContactID Then
                     'Check read only status by screen id
-                    Dim CheckRowReadOnly As String = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, CInt(drLoadInvoice("LoadInvoiceScreenID")), "LoadInvoice", pobjUser.UserInfo)
-                    If CheckRowReadOnly = "" Then
+                    If BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, CInt(drLoadInvoice("LoadInvoiceScreenID")), "LoadInvoice", pobjUser.UserInfo) = "" Then
                         intLoadInvoiceScreenID = CInt(drLoadInvoice("LoadInvoiceScreenID"))
                         intLoadInvoiceID = CInt(drLoadInvoice("LoadInvoiceID"))
                         strPRONumber = Nz(drLoadInvoice("PRONumber"))

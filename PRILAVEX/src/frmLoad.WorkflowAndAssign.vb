@@ -156,14 +156,12 @@ Partial Public Class frmLoad
 
     Private Sub lnkTFTrack_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTFTrack.LinkClicked
         Dim intLoadInvoiceScreenID As Integer
-        Dim intRow As Integer
 
         Dim frm As frmTrackLoad
 
         Try
             ' With nothing selected, SelectedItems(0) throws, and the catch below shows that
             ' error.
-            intRow = Me.tflvwCosts.SelectedItems(0).Index
             intLoadInvoiceScreenID = Me.tflvwCosts.SelectedItems(0).Tag
 
             Dim intLoadInvoiceID As Integer
