@@ -37,7 +37,7 @@ Partial Public Class frmQuote
 	Private mobjDTChargeCodes As System.Data.DataTable
 	Private mbInColumnChangingChargeCodeEvent As Boolean
 	Private mbClosing As Boolean
-	Private mstrRatingContext As String 'CR 27965 - costing for all enhancements.
+	Private mstrRatingContext As String
 	''' <summary>
 	''' The array is declared without bounds, so it is Nothing until it is assigned or ReDim'd.
 	''' Calling UBound or reading Length on it before then throws.

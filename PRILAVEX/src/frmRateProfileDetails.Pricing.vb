@@ -29,7 +29,6 @@ Partial Public Class frmRateProfileDetails
                 ' delete filters or discounts the undo brings back.
                 mcolPricingFiltersToDelete = New Collection
 
-                ' Bug #1773 - added discounts to collection
                 mcolPricingDiscountsToDelete = Nothing
                 mcolPricingDiscountsToDelete = New Collection
 

@@ -40,7 +40,6 @@ Partial Public Class frmShipmentRouter
             mintRecommendedEquipmentTypeID = 0
             mstrRecommendedEquipmentTypeDescription = ""
             mstrRecommendedEquipmentTypeReason = ""
-            '5.3.5 - 11596
             lblEquipmentTypeWarning.Visible = False
             txtRecommendation.Text = ""
             txtRecommendationReason.Text = ""
