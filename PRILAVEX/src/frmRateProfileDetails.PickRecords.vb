@@ -20,13 +20,13 @@ Partial Public Class frmRateProfileDetails
     Public Overrides Sub UpdateUI()
         Try
             Dim blnAllowDelete As Boolean
-            If tabMain.SelectedIndex = 0 Then
+            If tabMain.SelectedIndex = TAB_PRICING Then
                 Modified = mbPricingModified
-            ElseIf tabMain.SelectedIndex = 1 Then
+            ElseIf tabMain.SelectedIndex = TAB_FAK Then
                 Modified = mbFAKModified
-            ElseIf tabMain.SelectedIndex = 2 Then
+            ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then
                 Modified = mbFuelSurchargeModified
-            ElseIf tabMain.SelectedIndex = 3 Then
+            ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then
                 Modified = mbAccessorialModified
             End If
 
@@ -37,7 +37,7 @@ Partial Public Class frmRateProfileDetails
                 .SetApplicationFunction("File.Print", False)
                 .SetApplicationFunction("File.Undo", Modified)
 
-                If tabMain.SelectedIndex = 0 Then   'Pricing Tab
+                If tabMain.SelectedIndex = TAB_PRICING Then   'Pricing Tab
                     If mbPricingModified Then
                         ' blnAllowDelete is True only while the edited row is still unsaved (ID
                         ' 0). Delete is then disabled, and AddNew below takes the same value.
@@ -46,21 +46,21 @@ Partial Public Class frmRateProfileDetails
                         blnAllowDelete = False
                     End If
                     .SetApplicationFunction("File.Delete", tflvwPricing.SelectedItems.Count = 1 And Not blnAllowDelete And Not MyBase.IsReadOnly)
-                ElseIf tabMain.SelectedIndex = 1 Then   'FAK Tab
+                ElseIf tabMain.SelectedIndex = TAB_FAK Then   'FAK Tab
                     If mbFAKModified Then
                         blnAllowDelete = (mobjDRFAK("RateProfileFAKID") = 0)
                     Else
                         blnAllowDelete = False
                     End If
                     .SetApplicationFunction("File.Delete", tflvwFAK.SelectedItems.Count = 1 And Not blnAllowDelete)
-                ElseIf tabMain.SelectedIndex = 2 Then   'FuelSurcharge Tab
+                ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then   'FuelSurcharge Tab
                     If mbFuelSurchargeModified Then
                         blnAllowDelete = (mobjDRFuelSurcharge("RateProfileFuelSurchargeDetailID") = 0)
                     Else
                         blnAllowDelete = False
                     End If
                     .SetApplicationFunction("File.Delete", tflvwFuelSurcharge.SelectedItems.Count = 1 And Not blnAllowDelete)
-                ElseIf tabMain.SelectedIndex = 3 Then   'Accesorials Tab
+                ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then   'Accesorials Tab
                     If mbAccessorialModified Then
                         blnAllowDelete = (mobjDRAccessorial("RateProfileAccessorialID") = 0)
                     Else
@@ -74,10 +74,10 @@ Partial Public Class frmRateProfileDetails
             AddNew = blnAllowDelete
 
             ' An asterisk marks each tab that has unsaved edits.
-            tabMain.TabPages(0).Text = VB.IIf(mbPricingModified, "Pricing*", "Pricing")
-            tabMain.TabPages(1).Text = VB.IIf(mbFAKModified, "FAK*", "FAK")
-            tabMain.TabPages(2).Text = VB.IIf(mbFuelSurchargeModified, "Fuel Surcharge*", "Fuel Surcharge")
-            tabMain.TabPages(3).Text = VB.IIf(mbAccessorialModified, "Accessorials*", "Accessorials")
+            tabMain.TabPages(TAB_PRICING).Text = VB.IIf(mbPricingModified, "Pricing*", "Pricing")
+            tabMain.TabPages(TAB_FAK).Text = VB.IIf(mbFAKModified, "FAK*", "FAK")
+            tabMain.TabPages(TAB_FUELSURCHARGE).Text = VB.IIf(mbFuelSurchargeModified, "Fuel Surcharge*", "Fuel Surcharge")
+            tabMain.TabPages(TAB_ACCESSORIAL).Text = VB.IIf(mbAccessorialModified, "Accessorials*", "Accessorials")
 
             ' Each list is locked while its tab has unsaved edits. The selection cannot then move
             ' to another row and leave those edits on the old one.

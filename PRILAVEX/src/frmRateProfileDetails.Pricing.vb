@@ -22,7 +22,7 @@ Partial Public Class frmRateProfileDetails
         ' accessorials, and any other index changes nothing.
         Try
             ' Undo pricing changes...
-            If tabMain.SelectedIndex = 0 Then
+            If tabMain.SelectedIndex = TAB_PRICING Then
                 ' Reset deleted filter/discounts collection...
                 mcolPricingFiltersToDelete = Nothing
                 ' The delete lists are rebuilt before the undo so that a later save does not
@@ -66,7 +66,7 @@ Partial Public Class frmRateProfileDetails
                 mbPricingModified = False
 
                 ' Undo FAK changes...
-            ElseIf tabMain.SelectedIndex = 1 Then
+            ElseIf tabMain.SelectedIndex = TAB_FAK Then
                 ' Reset deleted filter collection...
                 mcolFAKFiltersToDelete = Nothing
                 mcolFAKFiltersToDelete = New Collection
@@ -96,7 +96,7 @@ Partial Public Class frmRateProfileDetails
                 mbFAKModified = False
 
                 ' Undo fuel surcharge changes...
-            ElseIf tabMain.SelectedIndex = 2 Then
+            ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then
                 ' Fuel surcharge rows have no child lists, so there is nothing queued for delete
                 ' to reset.
                 If mobjDRFuelSurcharge("RateProfileFuelSurchargeDetailID") = 0 Then
@@ -124,7 +124,7 @@ Partial Public Class frmRateProfileDetails
                 mbFuelSurchargeModified = False
 
                 ' Undo accessorial changes...
-            ElseIf tabMain.SelectedIndex = 3 Then
+            ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then
                 If mobjDRAccessorial("RateProfileAccessorialID") = 0 Then
                     ' New record, just remove from table and listview...
                     mobjDSProfile.Tables("RateProfileAccessorials").Rows.Remove(mobjDRAccessorial)

@@ -647,13 +647,13 @@ Partial Public Class frmRateProfileDetails
     ''' </summary>
     Public Overrides Sub Modify()
 
-        If tabMain.SelectedIndex() = 0 Then
+        If tabMain.SelectedIndex() = TAB_PRICING Then
             mbPricingModified = True
-        ElseIf tabMain.SelectedIndex() = 1 Then
+        ElseIf tabMain.SelectedIndex() = TAB_FAK Then
             mbFAKModified = True
-        ElseIf tabMain.SelectedIndex() = 2 Then
+        ElseIf tabMain.SelectedIndex() = TAB_FUELSURCHARGE Then
             mbFuelSurchargeModified = True
-        ElseIf tabMain.SelectedIndex() = 3 Then
+        ElseIf tabMain.SelectedIndex() = TAB_ACCESSORIAL Then
             mbAccessorialModified = True
         End If
 

@@ -432,7 +432,7 @@ Partial Public Class frmRateProfileDetails
 
     ' Tab order is 0 Pricing, 1 FAK, 2 Fuel Surcharge, 3 Accessorial. SaveRecord and DeleteRecord
     ' use the same mapping.
-    If tabMain.SelectedIndex = 0 Then
+    If tabMain.SelectedIndex = TAB_PRICING Then
 
       If mobjDRPricing Is Nothing Then
         NewPricing()
@@ -444,7 +444,7 @@ Partial Public Class frmRateProfileDetails
         End If
       End If
 
-    ElseIf tabMain.SelectedIndex = 1 Then
+    ElseIf tabMain.SelectedIndex = TAB_FAK Then
 
       If mobjDRFAK Is Nothing Then
         NewFAK()
@@ -454,7 +454,7 @@ Partial Public Class frmRateProfileDetails
         End If
       End If
 
-    ElseIf tabMain.SelectedIndex = 2 Then
+    ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then
 
       If mobjDRFuelSurcharge Is Nothing Then
         NewFuelSurcharge()
@@ -464,7 +464,7 @@ Partial Public Class frmRateProfileDetails
         End If
       End If
 
-    ElseIf tabMain.SelectedIndex = 3 Then
+    ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then
 
       If mobjDRAccessorial Is Nothing Then
         NewAccessorial()
@@ -480,13 +480,13 @@ Partial Public Class frmRateProfileDetails
 
   Public Sub SaveRecord()
 
-    If tabMain.SelectedIndex = 0 Then
+    If tabMain.SelectedIndex = TAB_PRICING Then
       SavePricing()
-    ElseIf tabMain.SelectedIndex = 1 Then
+    ElseIf tabMain.SelectedIndex = TAB_FAK Then
       SaveFAK()
-    ElseIf tabMain.SelectedIndex = 2 Then
+    ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then
       SaveFuelSurcharge()
-    ElseIf tabMain.SelectedIndex = 3 Then
+    ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then
       SaveAccessorial()
     End If
 
@@ -507,7 +507,7 @@ Partial Public Class frmRateProfileDetails
 
       objRateProfiles = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IRateProfiles,BridaLin"))
 
-      If tabMain.SelectedIndex = 0 Then
+      If tabMain.SelectedIndex = TAB_PRICING Then
 
         ' The server delete runs first. If it throws, the DataSet and the list are left untouched
         ' and the error is shown.
@@ -537,7 +537,7 @@ Partial Public Class frmRateProfileDetails
         ' item.
         PickPricing()
 
-      ElseIf tabMain.SelectedIndex = 1 Then
+      ElseIf tabMain.SelectedIndex = TAB_FAK Then
 
         ' Same order as pricing: server delete first, then the local row, then the list.
         objRateProfiles.DeleteRateProfileFAK(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID,
@@ -561,7 +561,7 @@ Partial Public Class frmRateProfileDetails
 
         PickFAK()
 
-      ElseIf tabMain.SelectedIndex = 2 Then
+      ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then
 
         ' Server delete first; a failure leaves the local data and the list as they were.
         objRateProfiles.DeleteRateProfileFuelSurchargeDetail(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID,
@@ -585,7 +585,7 @@ Partial Public Class frmRateProfileDetails
 
         PickFuelSurcharge()
 
-      ElseIf tabMain.SelectedIndex = 3 Then
+      ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then
 
         ' Server delete first; a failure leaves the local data and the list as they were.
         objRateProfiles.DeleteRateProfileAccessorial(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID,
