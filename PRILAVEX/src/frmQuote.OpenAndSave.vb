@@ -46,7 +46,7 @@ Partial Public Class frmQuote
                 .Items.Clear()
                 For Each drwResult In dtblResults.Rows
                     'DO NOT add deleted or system rejected as an options for the load user to choose for the quote status 
-                    If Not CInt(drwResult("CustomerOrderStatusID")) = 5 And Not CInt(drwResult("CustomerOrderStatusID")) = 3 Then
+                    If Not CInt(drwResult("CustomerOrderStatusID")) = BridaLin.clsTFEnums.CustomerOrderStatusID.Canceled And Not CInt(drwResult("CustomerOrderStatusID")) = BridaLin.clsTFEnums.CustomerOrderStatusID.Load Then
                         .Items.Add(New ComboItem(drwResult("CustomerOrderStatusDescription").ToString, CInt(drwResult("CustomerOrderStatusID"))))
                     End If
                 Next

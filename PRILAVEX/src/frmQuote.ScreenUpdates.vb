@@ -423,13 +423,13 @@ Partial Public Class frmQuote
             ' With no load type selected, the form behaves as type 1. Type 2 disables the carrier
             ' quote frame, and only types 1, 2, 5 and 6 enable the customer quote frame.
             If cboLoadType.SelectedItem Is Nothing Then
-                iLoadType = 1
+                iLoadType = clsTFEnums.LoadTypeID.Brokerage
             Else
                 iLoadType = CType(cboLoadType.SelectedItem, basStringUtils.ComboItem).ID
             End If
 
-            fraQuoteInfoCarrierQuote.Enabled = Not (iLoadType = 2)
-            fraQuoteInfoCustomerQuote.Enabled = (iLoadType = 1) Or (iLoadType = 2) Or (iLoadType = 5) Or (iLoadType = 6)
+            fraQuoteInfoCarrierQuote.Enabled = Not (iLoadType = clsTFEnums.LoadTypeID.Dedicated)
+            fraQuoteInfoCustomerQuote.Enabled = (iLoadType = clsTFEnums.LoadTypeID.Brokerage) Or (iLoadType = clsTFEnums.LoadTypeID.Dedicated) Or (iLoadType = clsTFEnums.LoadTypeID.RouteAndPayBill) Or (iLoadType = clsTFEnums.LoadTypeID.RouteAndPayQuote)
 
             lnkRoute.Enabled = Not (IsReadOnly)
 
