@@ -406,7 +406,7 @@ Partial Public Class frmQuote
 			objItem = New basStringUtils.ComboItem("", 0)
 
 			'' Check for a charge agent contact
-			If CInt(Nz(mobjQuote.QuoteDataRow("ChargeAgentContactID"), CInt(0))) = 0 Then Exit Sub
+			If CInt(Nz(mobjQuote.QuoteDataRow("ChargeAgentContactID"), 0)) = 0 Then Exit Sub
 
 			'' Get the contact and its services
 			With CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
@@ -417,7 +417,7 @@ Partial Public Class frmQuote
 				If dtb.Rows.Count = 0 Then Throw New Exception("Contact could not be found in the underlying dataset.")
 
 				' The contact's default service; 0 when it has none.
-				intService = CInt(Nz(dtb.Rows(0)("ContactServiceID"), CInt(0)))
+				intService = CInt(Nz(dtb.Rows(0)("ContactServiceID"), 0))
 
 				cboChargeAgentContactServiceDescription.Items.Add(objItem)
 
@@ -456,7 +456,7 @@ Partial Public Class frmQuote
 		' The current ID must be read before the next line overwrites it. For example, with
 		' current 5, new 7 and two charge rows, the warning appears. With current 0, or with no
 		' charge rows, it does not.
-		intCurrentID = CInt(Nz(mobjQuote.QuoteDataRow("ChargeAgentContactServiceID"), CInt(0)))
+		intCurrentID = CInt(Nz(mobjQuote.QuoteDataRow("ChargeAgentContactServiceID"), 0))
 		intNewID = CType(cboChargeAgentContactServiceDescription.SelectedItem, basStringUtils.ComboItem).ID
 
 		' Choosing the blank item writes ID 0 to the row.

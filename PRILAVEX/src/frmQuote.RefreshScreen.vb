@@ -51,7 +51,7 @@ Partial Public Class frmQuote
             ' Reuses the screen found above; a new screen is created only when none was open.
             If frm Is Nothing Then frm = New frmLoad
             With frm
-                .MdiParent = DirectCast(pfrmMDIMain, Form)
+                .MdiParent = pfrmMDIMain
                 .SetLoadObject(objLoad, True)
                 .Show()
                 .Focus()
