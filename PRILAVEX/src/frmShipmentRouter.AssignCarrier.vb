@@ -415,7 +415,7 @@ ExitSub:
                 Dim drQuoteAcc As DataRow
                 For mintCount = 0 To marrAccessorials.Count - 1
                     drQuoteAcc = mobjQuote.QuoteDataSet.Tables("CustomerOrderAccessorials").NewRow
-                    drQuoteAcc.Item("ChargeCode") = CStr(marrAccessorials.Item(mintCount).ToString)
+                    drQuoteAcc.Item("ChargeCode") = marrAccessorials.Item(mintCount).ToString
                     mobjQuote.QuoteDataSet.Tables("CustomerOrderAccessorials").Rows.Add(drQuoteAcc)
                 Next
 
@@ -469,7 +469,7 @@ ExitSub:
                             For intCountInner As Integer = 0 To marrAccessorials.Count - 1
                                 drLoadStopAccessorial = loadClone.LoadDataSet.Tables("LoadOrderAccessorials").NewRow
                                 drLoadStopAccessorial.Item("LoadOrderScreenID") = loadClone.CurrentLoadInvoice.LoadOrderScreenIDs.Item(intCount)
-                                drLoadStopAccessorial.Item("ChargeCode") = CStr(marrAccessorials.Item(intCountInner).ToString)
+                                drLoadStopAccessorial.Item("ChargeCode") = marrAccessorials.Item(intCountInner).ToString
                                 loadClone.LoadDataSet.Tables("LoadOrderAccessorials").Rows.Add(drLoadStopAccessorial)
                             Next
                         End If

@@ -83,8 +83,8 @@ Partial Public Class frmShipmentRouter
                         End If
 
                         intThirdPartyBillToContactID = CInt(dt.Rows(0)("ContactID"))
-                        strThirdPartyBillToContactCode = CStr(Nz(dt.Rows(0)("ContactCode")))
-                        strThirdPartyBillToContactName = CStr(Nz(dt.Rows(0)("ContactName")))
+                        strThirdPartyBillToContactCode = Nz(dt.Rows(0)("ContactCode"))
+                        strThirdPartyBillToContactName = Nz(dt.Rows(0)("ContactName"))
                     End If
 
                     If mstrContactType = "Customer" Then
@@ -523,7 +523,7 @@ Partial Public Class frmShipmentRouter
 
         Try
             txtTemp = CType(sender, ctlTFTextBox)
-            Select Case CType(sender, Object).name
+            Select Case sender.name
                 Case "txt3PContactCode"
                     If Not mb3PContactCodeModified Then
                         Exit Sub
