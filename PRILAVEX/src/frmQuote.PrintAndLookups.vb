@@ -561,11 +561,7 @@ Partial Public Class frmQuote
 	''' </summary>
 	Public WriteOnly Property ZipCode(ByVal strCountry As String) As String
 		Set(ByVal Value As String)
-			Dim strCaption As String
-
-			strCaption = mstrContactType
-
-			Select Case strCaption
+			Select Case mstrContactType
 				Case "Shipper"
 					If Trim(strCountry) <> "" Then tfcouShipperCountry.Value = strCountry
 					txtShipperZip.Text = Value
