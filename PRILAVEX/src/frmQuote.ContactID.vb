@@ -21,7 +21,7 @@ Partial Public Class frmQuote
 
             Dim dTable As DataTable
             Dim ctlCallingControl As ctlTFTextBox
-            Dim mstrCurrentContactCode As String
+            Dim strCurrentContactCode As String
             Dim dteShftimeBegin As Date
             Dim objItem As basStringUtils.ComboItem
 
@@ -34,19 +34,19 @@ Partial Public Class frmQuote
                 Select Case mstrContactType
                     Case "Order"
                         ctlCallingControl = txtOrderContactCode
-                        mstrCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("OrderContactCode"))
+                        strCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("OrderContactCode"))
                     Case "BillTo"
                         ctlCallingControl = txtBillToContactCode
-                        mstrCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("BillToContactCode"))
+                        strCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("BillToContactCode"))
                     Case "Shipper"
                         ctlCallingControl = txtShipperContactCode
-                        mstrCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ShipperContactCode"))
+                        strCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ShipperContactCode"))
                     Case "Consignee"
                         ctlCallingControl = txtConsigneeContactCode
-                        mstrCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ConsigneeContactCode"))
+                        strCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ConsigneeContactCode"))
                     Case "ChargeAgent"
                         ctlCallingControl = txtChargeAgentContactName
-                        mstrCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ChargeAgentContactCode"))
+                        strCurrentContactCode = Nz(mobjQuote.QuoteDataRow.Item("ChargeAgentContactCode"))
                     Case Else
                 End Select
 
@@ -404,7 +404,7 @@ Partial Public Class frmQuote
                 ' The box is put back to the code the row held before this change. Doing so raises
                 ' TextChanged and sets the matching modified flag.
                 If Not ctlCallingControl Is Nothing Then
-                    ctlCallingControl.Text = mstrCurrentContactCode
+                    ctlCallingControl.Text = strCurrentContactCode
                 End If
                 ShowErrorMsg(ex, False)
             Finally

@@ -9,84 +9,84 @@ Partial Public Class frmQuote
     ''' party's fields. It searches at once when any of code, name, city, state or zip is set.
     ''' </summary>
     Private Sub FindContact()
-        Dim mfrmContactSearch As frmContactSearch
-        Dim mstrButtonType As String
-        Dim mstrText As String
-        Dim mstrName As String
-        Dim mstrCity As String
-        Dim mstrState As String
-        Dim mstrZip As String
-        Dim mstrCountry As String
-        Dim mstrPhone1 As String
-        Dim mstrContactCode As String
+        Dim frmSearch As frmContactSearch
+        Dim strButtonType As String
+        Dim strText As String
+        Dim strName As String
+        Dim strCity As String
+        Dim strState As String
+        Dim strZip As String
+        Dim strCountry As String
+        Dim strPhone1 As String
+        Dim strContactCode As String
 
         Try
-            mfrmContactSearch = New frmContactSearch
+            frmSearch = New frmContactSearch
 
             ' Option Compare Text makes these case matches case-insensitive. Any other value
             ' leaves every field Nothing, which VB treats as equal to "", so no search runs.
             Select Case mstrContactType
                 Case "Shipper"
-                    mstrButtonType = "Shipper"
-                    mstrText = "Select Shipping/Vendor Contact"
-                    mstrContactCode = txtShipperContactCode.Text
-                    mstrName = txtShipperName.Text
-                    mstrCity = txtShipperCity.Text
-                    mstrState = txtShipperState.Text
-                    mstrZip = txtShipperZip.Text
-                    mstrCountry = tfcouShipperCountry.Value
-                    mstrPhone1 = tfphoShipperContactPersonPhone.Text
+                    strButtonType = "Shipper"
+                    strText = "Select Shipping/Vendor Contact"
+                    strContactCode = txtShipperContactCode.Text
+                    strName = txtShipperName.Text
+                    strCity = txtShipperCity.Text
+                    strState = txtShipperState.Text
+                    strZip = txtShipperZip.Text
+                    strCountry = tfcouShipperCountry.Value
+                    strPhone1 = tfphoShipperContactPersonPhone.Text
                 Case "Consignee"
-                    mstrButtonType = "Consignee"
-                    mstrText = "Select Consignee Contact"
-                    mstrContactCode = txtConsigneeContactCode.Text
-                    mstrName = txtConsigneeName.Text
-                    mstrCity = txtConsigneeCity.Text
-                    mstrState = txtConsigneeState.Text
-                    mstrZip = txtConsigneeZip.Text
-                    mstrCountry = tfcouConsigneeCountry.Value
-                    mstrPhone1 = tfphoConsigneeContactPersonPhone.Text
+                    strButtonType = "Consignee"
+                    strText = "Select Consignee Contact"
+                    strContactCode = txtConsigneeContactCode.Text
+                    strName = txtConsigneeName.Text
+                    strCity = txtConsigneeCity.Text
+                    strState = txtConsigneeState.Text
+                    strZip = txtConsigneeZip.Text
+                    strCountry = tfcouConsigneeCountry.Value
+                    strPhone1 = tfphoConsigneeContactPersonPhone.Text
                 Case "BillTo"
-                    mstrButtonType = "BillTo"
-                    mstrText = "Select Bill To Contact"
-                    mstrContactCode = txtBillToContactCode.Text
-                    mstrName = txtBillToContactName.Text
-                    mstrCity = txtBillToCity.Text
-                    mstrState = txtBillToState.Text
-                    mstrZip = txtBillToZip.Text
-                    mstrCountry = tfcouBillToCountry.Value
+                    strButtonType = "BillTo"
+                    strText = "Select Bill To Contact"
+                    strContactCode = txtBillToContactCode.Text
+                    strName = txtBillToContactName.Text
+                    strCity = txtBillToCity.Text
+                    strState = txtBillToState.Text
+                    strZip = txtBillToZip.Text
+                    strCountry = tfcouBillToCountry.Value
                 Case "Order"
-                    mstrButtonType = "Order"
-                    mstrText = "Select Requested By Contact"
-                    mstrContactCode = txtOrderContactCode.Text
-                    mstrName = txtOrderContactName.Text
+                    strButtonType = "Order"
+                    strText = "Select Requested By Contact"
+                    strContactCode = txtOrderContactCode.Text
+                    strName = txtOrderContactName.Text
                     ' Requested By has no address fields, so only the code or name can trigger a
                     ' search; the user's default country is passed along.
-                    mstrCountry = pobjUser.DefaultCountry
+                    strCountry = pobjUser.DefaultCountry
                 ' Only the type and title are set here, so this dialog always opens without a
                 ' search.
                 Case "ChargeAgent"
                     ' The dialog type differs from the case name.
-                    mstrButtonType = "BillAs"
-                    mstrText = "Select Bill As Carrier Contact"
+                    strButtonType = "BillAs"
+                    strText = "Select Bill As Carrier Contact"
             End Select
 
-            With mfrmContactSearch
-                .ContactCode = mstrContactCode
-                .ContactType = mstrButtonType
-                .ContactName = mstrName
-                .ContactCity = mstrCity
-                .ContactState = mstrState
-                .ContactZip = mstrZip
-                .ContactCountry = mstrCountry
+            With frmSearch
+                .ContactCode = strContactCode
+                .ContactType = strButtonType
+                .ContactName = strName
+                .ContactCity = strCity
+                .ContactState = strState
+                .ContactZip = strZip
+                .ContactCountry = strCountry
                 ' Country is left out on purpose, so a country alone never starts a search.
-                If mstrName <> "" Or mstrCity <> "" Or mstrState <> "" Or mstrZip <> "" Or
-                    mstrContactCode <> "" Then
+                If strName <> "" Or strCity <> "" Or strState <> "" Or strZip <> "" Or
+                    strContactCode <> "" Then
                     .Search()
                 End If
                 ' Must be set before ShowDialog, which blocks until the dialog closes.
                 .ReturnForm = Me
-                .Text = mstrText
+                .Text = strText
                 .ShowDialog(pfrmMDIMain)
             End With
 
@@ -95,7 +95,7 @@ Partial Public Class frmQuote
         Finally
             ' A closed modal form is not disposed by ShowDialog. It can be Nothing if the
             ' constructor threw.
-            If mfrmContactSearch IsNot Nothing Then mfrmContactSearch.Dispose()
+            If frmSearch IsNot Nothing Then frmSearch.Dispose()
             ' Runs on success, cancel and error alike.
             UpdateUI()
         End Try
