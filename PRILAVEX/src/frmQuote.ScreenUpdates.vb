@@ -352,12 +352,12 @@ Partial Public Class frmQuote
 #End Region
 
     Overloads Overrides Sub UpdateUI()
-        Dim bIsMA As Boolean = False
+        Dim bIsCanceled As Boolean = False
 
         Try
             If Populating Then Exit Sub
             If mobjQuote IsNot Nothing AndAlso Nz(mobjQuote.QuoteDataRow("CustomerOrderStatusID"), 0) = clsTFEnums.CustomerOrderStatusID.Canceled Then
-                bIsMA = True
+                bIsCanceled = True
             End If
 
             ' In message preview, neither the menu, the links nor MyBase.UpdateUI is updated.
@@ -369,9 +369,9 @@ Partial Public Class frmQuote
 
                 .SetApplicationFunction("File.Save", Modified And Not IsReadOnly)
                 .SetApplicationFunction("File.Undo", Modified)
-                ' Delete needs a saved quote that is either editable or has MASent status, even
+                ' Delete needs a saved quote that is either editable or has Canceled status, even
                 ' when it is read-only.
-                .SetApplicationFunction("File.Delete", Not (AddNew) And (Not (IsReadOnly) Or bIsMA))
+                .SetApplicationFunction("File.Delete", Not (AddNew) And (Not (IsReadOnly) Or bIsCanceled))
                 .SetApplicationFunction("File.Print", Not (AddNew))
 
             End With
