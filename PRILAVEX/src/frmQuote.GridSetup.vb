@@ -316,15 +316,15 @@ Partial Public Class frmQuote
             ' the user is told and its quote row remains.
             For Each objDR As System.Data.DataRow In mobjQuote.QuoteDataSet.Tables("CustomerOrderCharges").Rows()
                 Dim intChargeID As Integer = objDR.Item("ChargeID")
-                Dim blnAdd As Boolean = False
+                Dim blnFound As Boolean = False
                 For Each objDR2 As DataRow In mobjDTChargeCodes.Rows
                     If objDR2.Item("ChargeID") = intChargeID Then
-                        blnAdd = True
+                        blnFound = True
                         Exit For
                     End If
                 Next
 
-                If Not blnAdd Then
+                If Not blnFound Then
                     Dim objDT As System.Data.DataTable
                     objDT = objLookups.GetCharge(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, intChargeID).Tables(0)
                     If objDT.Rows.Count = 0 Then
