@@ -16,7 +16,7 @@ Partial Public Class frmQuote
     ' the quote's method of payment, and sets the contact ID
     ' to fill to if the contact is to be filled.
     Private Sub UpdateAddresses(ByVal strChangeSource As String)
-        Dim enuMOP As ComboItem
+        Dim cmbiMOP As ComboItem
         Dim bSave As Boolean
         Dim nContactId As Integer
 
@@ -30,11 +30,11 @@ Partial Public Class frmQuote
             bSave = Me.Populating
             Me.Populating = True
 
-            enuMOP = DirectCast(Me.cboMOP.SelectedItem, ComboItem)
+            cmbiMOP = DirectCast(Me.cboMOP.SelectedItem, ComboItem)
             ' Exit Sub inside Try still runs Finally, so Populating is restored and UpdateUI runs
             ' on these early exits too. mstrContactType is not reset on these paths and keeps
             ' whatever it held before.
-            If enuMOP Is Nothing Then Exit Sub
+            If cmbiMOP Is Nothing Then Exit Sub
             If Me.mobjQuote.QuoteDataRow Is Nothing Then Exit Sub
 
             ' This clears the results of any earlier call, so a method of payment that matches no
@@ -45,7 +45,7 @@ Partial Public Class frmQuote
 
             ' Option Compare Text is on, so this Select and the strChangeSource tests ignore case.
             ' "ppd" would match "PPD".
-            Select Case enuMOP.Value
+            Select Case cmbiMOP.Value
                 Case "PPD"
 
                     ' SHIPPER - if we have no address, then fill from order contact
@@ -161,7 +161,7 @@ Partial Public Class frmQuote
             basErrorHandler.ShowErrorMsg(ex, False)
 
         Finally
-            enuMOP = Nothing
+            cmbiMOP = Nothing
             Me.Populating = bSave
             Me.UpdateUI()
         End Try
@@ -171,7 +171,7 @@ Partial Public Class frmQuote
 
     ' GetBillToInformation -- Retrieves the bill to information from the contact for the method of payment.
     Private Sub GetBillToInformation()
-        Dim enuMOP As ComboItem
+        Dim cmbiMOP As ComboItem
         Dim objContacts As BridaLin.IContacts
         Dim dt As DataTable
         Dim nContactId As Integer
@@ -181,15 +181,15 @@ Partial Public Class frmQuote
             bSave = Me.Populating
             Me.Populating = True
 
-            enuMOP = DirectCast(Me.cboMOP.SelectedItem, ComboItem)
-            If enuMOP Is Nothing Then Exit Sub
+            cmbiMOP = DirectCast(Me.cboMOP.SelectedItem, ComboItem)
+            If cmbiMOP Is Nothing Then Exit Sub
             If Me.mobjQuote.QuoteDataRow Is Nothing Then Exit Sub
 
             objContacts = DirectCast(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")), BridaLin.IContacts)
 
             ' Only PPD and COL derive a bill-to here. "3P" and every other value exit without
             ' touching the bill-to fields.
-            Select Case enuMOP.Value
+            Select Case cmbiMOP.Value
                 Case "PPD"
                     ' A parent contact takes precedence over the shipper itself.
                     If Nz(Me.mobjQuote.QuoteDataRow("ParentShipperContactID"), 0) = 0 Then
@@ -296,7 +296,7 @@ Partial Public Class frmQuote
             basErrorHandler.ShowErrorMsg(ex, False)
 
         Finally
-            enuMOP = Nothing
+            cmbiMOP = Nothing
             objContacts = Nothing
             ' dt stays Nothing when the method exits before any lookup, so it is checked before
             ' Dispose.
