@@ -49,9 +49,9 @@ Partial Public Class frmShipmentRouter
     Public WriteOnly Property ContactID() As Integer
         Set(ByVal intContactID As Integer)
             Dim dt As System.Data.DataTable = Nothing
-            Dim intThirdPartyBillToContactID As Integer
-            Dim strThirdPartyBillToContactCode As String
-            Dim strThirdPartyBillToContactName As String
+            Dim intCustomerBillToContactID As Integer
+            Dim strCustomerBillToContactCode As String
+            Dim strCustomerBillToContactName As String
             Dim bWasPopulating As Boolean
 
             Try
@@ -73,24 +73,24 @@ Partial Public Class frmShipmentRouter
                     ' A zero ID clears the customer bill-to. Any other ID must exist in the
                     ' database or an error is raised.
                     If intContactID = 0 Then
-                        intThirdPartyBillToContactID = 0
-                        strThirdPartyBillToContactCode = ""
-                        strThirdPartyBillToContactName = ""
+                        intCustomerBillToContactID = 0
+                        strCustomerBillToContactCode = ""
+                        strCustomerBillToContactName = ""
                     Else
                         dt = DirectCast(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intContactID, False).Tables(0)
                         If dt.Rows.Count = 0 Then
                             Throw New Exception("Contact record not found in database.")
                         End If
 
-                        intThirdPartyBillToContactID = CInt(dt.Rows(0)("ContactID"))
-                        strThirdPartyBillToContactCode = Nz(dt.Rows(0)("ContactCode"))
-                        strThirdPartyBillToContactName = Nz(dt.Rows(0)("ContactName"))
+                        intCustomerBillToContactID = CInt(dt.Rows(0)("ContactID"))
+                        strCustomerBillToContactCode = Nz(dt.Rows(0)("ContactCode"))
+                        strCustomerBillToContactName = Nz(dt.Rows(0)("ContactName"))
                     End If
 
                     If mstrContactType = "Customer" Then
-                        mobjLoad.CurrentLoadInvoice.SetCustomerBillToContact(intThirdPartyBillToContactID, strThirdPartyBillToContactCode, strThirdPartyBillToContactName)
-                        txtCustomerContactCode.Text = strThirdPartyBillToContactCode
-                        txtCustomerContactName.Text = strThirdPartyBillToContactName
+                        mobjLoad.CurrentLoadInvoice.SetCustomerBillToContact(intCustomerBillToContactID, strCustomerBillToContactCode, strCustomerBillToContactName)
+                        txtCustomerContactCode.Text = strCustomerBillToContactCode
+                        txtCustomerContactName.Text = strCustomerBillToContactName
                         Me.PopulateCustomerRateProfiles(True)
                     End If
                 Else
