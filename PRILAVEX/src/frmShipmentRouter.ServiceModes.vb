@@ -130,7 +130,7 @@ Partial Public Class frmShipmentRouter
         Dim cmbItem As ComboItem
         Dim boPopulating As Boolean
         Dim drLoadOrder As DataRow
-        Dim drCostProfile As DataRow
+        Dim drCostLoadInvoice As DataRow
 
         Try
 
@@ -143,13 +143,13 @@ Partial Public Class frmShipmentRouter
             ' Otherwise the error is shown below and the labels stay partly filled.
             With mobjDRCostLoadInvoice
 
-                drCostProfile = mobjDRCostLoadInvoice
+                drCostLoadInvoice = mobjDRCostLoadInvoice
                 'BillTo
-                If Nz(drCostProfile("MethodOfPayment")) = "PPD" Then
+                If Nz(drCostLoadInvoice("MethodOfPayment")) = "PPD" Then
                     optPPD.Checked = True
-                ElseIf Nz(drCostProfile("MethodOfPayment")) = "COL" Then
+                ElseIf Nz(drCostLoadInvoice("MethodOfPayment")) = "COL" Then
                     optCOL.Checked = True
-                ElseIf Nz(drCostProfile("MethodOfPayment")) = "3P" Then
+                ElseIf Nz(drCostLoadInvoice("MethodOfPayment")) = "3P" Then
 
                     opt3P.Checked = True
                 Else
@@ -179,9 +179,9 @@ Partial Public Class frmShipmentRouter
 
                 ' One decimal place, e.g. 12345.67 shows as "12,345.7" in a culture that groups
                 ' thousands with commas. A null value shows "0.0".
-                lblTotalActualWeight.Text = FormatNumber(Nz(drCostProfile("TotalActualWeight"), 0), 1)
-                tfdecBillableMileage.Value = Nz(drCostProfile("BillableMileage"), 0)
-                lblTotalCube.Text = FormatNumber(Nz(drCostProfile("TotalCube"), 0), 1)
+                lblTotalActualWeight.Text = FormatNumber(Nz(drCostLoadInvoice("TotalActualWeight"), 0), 1)
+                tfdecBillableMileage.Value = Nz(drCostLoadInvoice("BillableMileage"), 0)
+                lblTotalCube.Text = FormatNumber(Nz(drCostLoadInvoice("TotalCube"), 0), 1)
 
                 lblTotalLength.Text = FormatNumber(mobjLoad.CurrentLoadInvoice.MaxStopLength, 1)
                 ' The combo is reset to the blank item first, so it stays blank when the origin
@@ -195,7 +195,7 @@ Partial Public Class frmShipmentRouter
                     End If
 
                 Next
-                tfdecCODAmount.Value = Nz(drCostProfile("CODAmount"), 0)
+                tfdecCODAmount.Value = Nz(drCostLoadInvoice("CODAmount"), 0)
             End With
 
 
