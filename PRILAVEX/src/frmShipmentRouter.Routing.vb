@@ -15,17 +15,17 @@ Partial Public Class frmShipmentRouter
     '	perform a routing job for production
     Public Sub PerformRouting(ByVal bGetShipmentContactServices As Boolean, ByVal intBidID As Integer)
 
-        Dim mobjRoutingComponent As IShipmentRouting
-        Dim mdsResults As DataSet
-        Dim mstrMethodOfPayment As String
-        Dim mintEquipmentTypeID As Integer
-        Dim mintHasRateProfileOnly As Integer
-        Dim mblnOldPopulating As Boolean
+        Dim objRoutingComponent As IShipmentRouting
+        Dim dsResults As DataSet
+        Dim strMethodOfPayment As String
+        Dim intEquipmentTypeID As Integer
+        Dim intHasRateProfileOnly As Integer
+        Dim blnOldPopulating As Boolean
 
         Dim bFoundRateProfile As Boolean
         Dim cboItem As basStringUtils.ComboItem
         Dim objFilter As BridaLin.clsQueryFilter
-        Dim arrStopIDs As New System.Collections.ArrayList
+        Dim arrFilters As New System.Collections.ArrayList
         Dim strFilters() As String
         Dim intFilterCounter As Integer
         Dim DistributionListID As Integer
@@ -35,7 +35,7 @@ Partial Public Class frmShipmentRouter
         Dim blnErrorOccurred As Boolean
         Dim drRecommendations As DataRow
         Dim iIndex As Integer
-        Dim marrRoutingAccessorials() As String
+        Dim arrRoutingAccessorials() As String
 
         Try
 
@@ -44,7 +44,7 @@ Partial Public Class frmShipmentRouter
 
 
             ' Don't show warning messages while form is still being populated
-            mblnOldPopulating = Populating
+            blnOldPopulating = Populating
             ' Populating is set for the whole run because the recommendation step below changes
             ' the PPD/COL/3P options. Without it, MethodOfPayment_CheckedChanged would reload the
             ' rate profiles and clear mbRoutingValid partway through. The Finally block restores
@@ -67,22 +67,22 @@ Partial Public Class frmShipmentRouter
             If Me.mobjLoad.CurrentLoadInvoice.PickupRequestedDateInt = 0 Then Throw New Exception("Pickup date is required for routing.")
 
             If Me.optPPD.Checked Then
-                mstrMethodOfPayment = "PPD"
+                strMethodOfPayment = "PPD"
             ElseIf Me.optCOL.Checked Then
-                mstrMethodOfPayment = "COL"
+                strMethodOfPayment = "COL"
             ElseIf Me.opt3P.Checked Then
-                mstrMethodOfPayment = "3P"
+                strMethodOfPayment = "3P"
                 ' 3P terms need a third-party bill-to contact before the request is built.
                 If Me.mobjLoad.CurrentLoadInvoice.ThirdPartyBillToContactID = 0 Then Throw New Exception("No 3rd party bill to party specified for 3P terms.")
             Else
                 ' DNS and no selection both send an empty method of payment. The filter is still
                 ' added.
-                mstrMethodOfPayment = ""
+                strMethodOfPayment = ""
             End If
             If Me.cboSearchEquipmentType.SelectedItem Is Nothing Then
-                mintEquipmentTypeID = 0
+                intEquipmentTypeID = 0
             Else
-                mintEquipmentTypeID = CType(cboSearchEquipmentType.SelectedItem, basStringUtils.ComboItem).ID
+                intEquipmentTypeID = CType(cboSearchEquipmentType.SelectedItem, basStringUtils.ComboItem).ID
             End If
 
 
@@ -103,17 +103,17 @@ Partial Public Class frmShipmentRouter
             End If
 
             ' CInt(True) is -1 in Visual Basic, so this filter value is "-1" or "0", never "1".
-            mintHasRateProfileOnly = CInt(Me.chkHasRateProfileOnly.Checked)
+            intHasRateProfileOnly = CInt(Me.chkHasRateProfileOnly.Checked)
 
             objFilter = New clsQueryFilter
             With objFilter
                 .QueryFilterCategory = ""
                 .ColumnName = "MethodOfPayment"
                 .Operator = "="
-                .Value = New Object() {mstrMethodOfPayment}
+                .Value = New Object() {strMethodOfPayment}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -123,17 +123,17 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {mintServiceModeID.ToString}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
                 .QueryFilterCategory = ""
                 .ColumnName = "HasProfileOnly"
                 .Operator = "="
-                .Value = New Object() {mintHasRateProfileOnly.ToString}
+                .Value = New Object() {intHasRateProfileOnly.ToString}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -143,7 +143,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {txtAgentContactCode.Text.Trim}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -153,7 +153,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {txtAgentContactName.Text.Trim}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -163,7 +163,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {txtLoadHistoryFromState.Text.Trim}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -173,7 +173,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {txtLoadHistoryToState.Text.Trim}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -183,7 +183,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {DistributionListID.ToString}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -193,7 +193,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {txtLoadHistoryFromState.Text.Trim}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -204,17 +204,17 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {CType(cboAgentContactGroup.SelectedItem, basStringUtils.ComboItem).ID}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
                 .QueryFilterCategory = ""
                 .ColumnName = "EquipmentTypeID"
                 .Operator = "="
-                .Value = New Object() {mintEquipmentTypeID.ToString}
+                .Value = New Object() {intEquipmentTypeID.ToString}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             ' The BidID filter is added only for a nonzero bid. lnkReRoute passes Nothing, which
             ' arrives as 0, so rerouting never filters by bid.
@@ -227,7 +227,7 @@ Partial Public Class frmShipmentRouter
                     .Value = New Object() {intBidID.ToString}
                     .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtNumber
                 End With
-                arrStopIDs.Add(objFilter)
+                arrFilters.Add(objFilter)
             End If
 
             objFilter = New clsQueryFilter
@@ -238,7 +238,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {chkPerformWebRating.Checked}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             objFilter = New clsQueryFilter
             With objFilter
@@ -248,7 +248,7 @@ Partial Public Class frmShipmentRouter
                 .Value = New Object() {chkIsExpedited.Checked}
                 .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
             End With
-            arrStopIDs.Add(objFilter)
+            arrFilters.Add(objFilter)
 
             ' The customer's method of payment is sent as a separate filter, and only when it is
             ' not blank.
@@ -263,15 +263,15 @@ Partial Public Class frmShipmentRouter
                     .Value = New Object() {strQuoteAlternateRatesMethodOfPayment}
                     .ColumnDataType = BridaLin.clsQueryFilter.FilterDataType.fdtText
                 End With
-                arrStopIDs.Add(objFilter)
+                arrFilters.Add(objFilter)
             End If
 
             ' There are always 13 filters, plus BidID and AlternateRatesMethodOfPayment when
             ' present, so the array holds 13 to 15 entries. Each filter is sent as XML in the
             ' order it was added.
-            ReDim strFilters(arrStopIDs.Count - 1)
-            For intFilterCounter = 0 To arrStopIDs.Count - 1
-                objFilter = CType(arrStopIDs(intFilterCounter), clsQueryFilter)
+            ReDim strFilters(arrFilters.Count - 1)
+            For intFilterCounter = 0 To arrFilters.Count - 1
+                objFilter = CType(arrFilters(intFilterCounter), clsQueryFilter)
                 strFilters(intFilterCounter) = objFilter.GetXML
             Next intFilterCounter
 
@@ -294,44 +294,44 @@ Partial Public Class frmShipmentRouter
             If Me.chkTSD.Checked Then marrAccessorials.Add("TSD")
             If Me.chkAPP.Checked Then marrAccessorials.Add("APP")
             If Me.chkPSH.Checked Then marrAccessorials.Add("PSH")
-            ' When no accessorial is checked, marrRoutingAccessorials stays Nothing rather than an
+            ' When no accessorial is checked, arrRoutingAccessorials stays Nothing rather than an
             ' empty array, and Nothing is what the routing call receives.
             If marrAccessorials.Count > 0 Then
-                ReDim marrRoutingAccessorials(marrAccessorials.Count - 1)
+                ReDim arrRoutingAccessorials(marrAccessorials.Count - 1)
                 For iIndex = 0 To marrAccessorials.Count - 1
-                    marrRoutingAccessorials(iIndex) = CStr(marrAccessorials(iIndex))
+                    arrRoutingAccessorials(iIndex) = CStr(marrAccessorials(iIndex))
                 Next
             End If
 
             ' Perform our initial routing job
-            mobjRoutingComponent = CType(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IShipmentRouting,BridaLin")), IShipmentRouting)
+            objRoutingComponent = CType(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IShipmentRouting,BridaLin")), IShipmentRouting)
             ' A load created from a quote is routed against that quote by QuoteID. Any other load
             ' is routed as a load invoice.
             If mobjLoad.SourceQuote Is Nothing Then
-                mdsResults = mobjRoutingComponent.RouteLoadInvoice(basMain.pRequestSettings, _
+                dsResults = objRoutingComponent.RouteLoadInvoice(basMain.pRequestSettings, _
                       basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, _
                       Me.mobjLoad.LoadDataSet, CInt(Me.mobjDRCostLoadInvoice("LoadInvoiceScreenID")), _
                       strFilters, bGetShipmentContactServices, Me.chkGetCarrierRates.Checked, _
                       Me.chkGetCustomerRates.Checked, False, Me.chkShowServiceTimes.Checked, Me.mobjLoad.CurrentLoadInvoice.PPDBillToContactID, _
                       Me.mobjLoad.CurrentLoadInvoice.COLBillToContactID, Me.mobjLoad.CurrentLoadInvoice.ThirdPartyBillToContactID, _
                       Me.mobjLoad.CurrentLoadInvoice.CustomerBillToContactID, _
-                      intCustomerRateProfileID, 0, 0, Me.mobjLoad.CurrentLoadInvoice.BillAsContactID, marrRoutingAccessorials, basMain.pobjUser.UserName, 0, True _
+                      intCustomerRateProfileID, 0, 0, Me.mobjLoad.CurrentLoadInvoice.BillAsContactID, arrRoutingAccessorials, basMain.pobjUser.UserName, 0, True _
                       , False, True)
             Else
-                mdsResults = mobjRoutingComponent.RouteQuote(basMain.pRequestSettings, _
+                dsResults = objRoutingComponent.RouteQuote(basMain.pRequestSettings, _
                                   basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, _
                                   Me.mobjLoad.LoadDataSet, CInt(Me.mobjDRCostLoadInvoice("LoadInvoiceScreenID")), _
                                   mobjLoad.SourceQuote.QuoteID, strFilters, bGetShipmentContactServices, Me.chkGetCarrierRates.Checked, _
                                   Me.chkGetCustomerRates.Checked, False, Me.chkShowServiceTimes.Checked, Me.mobjLoad.CurrentLoadInvoice.PPDBillToContactID, _
                                   Me.mobjLoad.CurrentLoadInvoice.COLBillToContactID, Me.mobjLoad.CurrentLoadInvoice.ThirdPartyBillToContactID, _
                                   Me.mobjLoad.CurrentLoadInvoice.CustomerBillToContactID, _
-                                  intCustomerRateProfileID, 0, 0, Me.mobjLoad.CurrentLoadInvoice.BillAsContactID, marrRoutingAccessorials, basMain.pobjUser.UserName, 0, True _
+                                  intCustomerRateProfileID, 0, 0, Me.mobjLoad.CurrentLoadInvoice.BillAsContactID, arrRoutingAccessorials, basMain.pobjUser.UserName, 0, True _
                                   , False, True)
             End If
 
             ' The routing service must return at least one RoutingRecommendations row. Only the
             ' first row is read.
-            drRecommendations = mdsResults.Tables("RoutingRecommendations").Rows(0)
+            drRecommendations = dsResults.Tables("RoutingRecommendations").Rows(0)
             Me.mintRecommendedServiceModeID = CInt(Nz(drRecommendations("RecommendedServiceModeID"), 0))
             Me.mstrRecommendedServiceModeDescription = Nz(drRecommendations("RecommendedServiceModeDescription"))
             Me.mstrRecommendedServiceModeReason = Nz(drRecommendations("RecommendedServiceModeReason"))
@@ -382,7 +382,7 @@ Partial Public Class frmShipmentRouter
             If bGetShipmentContactServices = True Then
 
                 ' Record our results
-                mobjDSContactServices = mdsResults
+                mobjDSContactServices = dsResults
                 ' Mark our screen as being valid for subsequent (re)routings/quotes and current loads
                 Me.mbRoutingValid = True
                 Me.mbHasBeenRouted = True
@@ -408,10 +408,10 @@ Partial Public Class frmShipmentRouter
             Throw objExcept
 
         Finally
-            mobjRoutingComponent = Nothing
-            mdsResults = Nothing
+            objRoutingComponent = Nothing
+            dsResults = Nothing
 
-            Populating = mblnOldPopulating
+            Populating = blnOldPopulating
 
             ' UpdateUI runs only when no exception was caught, which includes the early Exit Try
             ' path.
