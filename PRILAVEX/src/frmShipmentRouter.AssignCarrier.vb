@@ -80,7 +80,7 @@ Partial Public Class frmShipmentRouter
         Dim bError As Boolean
         Dim objQuote As clsQuote
         Dim strError As String
-        Dim strVisibleError As String
+        Dim strWarningType As String
         Dim objSystemU As ISystemUtilities
         Dim bSavedBid As Boolean
 
@@ -129,7 +129,7 @@ Partial Public Class frmShipmentRouter
             objQuote.AddLoadOrderToQuote(mobjLoad.LoadDataSet, CInt(mobjLoad.LoadDataSet.Tables("LoadOrders").Rows(0)("LoadOrderScreenID")))
 
             'Save the quote.
-            If objQuote.SaveQuote(False, strError, strVisibleError, False, False) = False Then
+            If objQuote.SaveQuote(False, strError, strWarningType, False, False) = False Then
                 If strError = "" Then
                     Throw New Exception("Failed to save quote for an unknown reason.")
                 Else
@@ -329,9 +329,9 @@ ExitSub:
 
     Private Sub panContactServices_GridMemberAssigningCarrier(ByVal sender As ctlTFGridPanel, ByVal member As ctlTFGridMember) Handles panContactServices.GridMemberAssigningCarrier
         Dim strError As String
-        Dim strVisibleError As String
+        Dim strWarningType As String
         Dim frmReturnForm As frmTFBase
-        Dim lngQuoteID As Integer
+        Dim intQuoteID As Integer
         Dim nNewLoadInvoiceScreenID As Integer
         Dim objSystemU As ISystemUtilities
         Dim loadClone As clsLoad
@@ -411,16 +411,16 @@ ExitSub:
                 'Save the quote.
                 'Clear and add all the accessorials to the quote prior to the save.
                 mobjQuote.QuoteDataSet.Tables("CustomerOrderAccessorials").Rows.Clear()
-                Dim mintCount As Integer = 0
+                Dim intCount As Integer = 0
                 Dim drQuoteAcc As DataRow
-                For mintCount = 0 To marrAccessorials.Count - 1
+                For intCount = 0 To marrAccessorials.Count - 1
                     drQuoteAcc = mobjQuote.QuoteDataSet.Tables("CustomerOrderAccessorials").NewRow
-                    drQuoteAcc.Item("ChargeCode") = marrAccessorials.Item(mintCount).ToString
+                    drQuoteAcc.Item("ChargeCode") = marrAccessorials.Item(intCount).ToString
                     mobjQuote.QuoteDataSet.Tables("CustomerOrderAccessorials").Rows.Add(drQuoteAcc)
                 Next
 
-                If mobjQuote.SaveQuote(False, strError, strVisibleError, False, True) Then
-                    lngQuoteID = mobjQuote.QuoteID
+                If mobjQuote.SaveQuote(False, strError, strWarningType, False, True) Then
+                    intQuoteID = mobjQuote.QuoteID
                 ElseIf strError <> "" Then
                     Throw New Exception(strError)
                 Else
@@ -478,7 +478,7 @@ ExitSub:
 
                 Dim intLoadInvoiceID As Integer = CInt(Nz(mobjDRCostLoadInvoice("LoadInvoiceID"), 0))
 
-                If loadClone.SaveLoad(False, True, True, strError, strVisibleError, False) = False Then
+                If loadClone.SaveLoad(False, True, True, strError, strWarningType, False) = False Then
                     If strError = "" Then
                         Throw New Exception("Failed to save load for an unknown reason.")
                     Else
@@ -496,12 +496,12 @@ ExitSub:
                     End If
 
                     'Set up the id of the newly created load for future use.
-                    Dim lngLoadID As Integer = loadClone.LoadID
+                    Dim intLoadID As Integer = loadClone.LoadID
 
                     ' The working load is replaced by a fresh clsLoad carrying only the saved
                     ' LoadID; that object, not the clone, is what the load screen receives.
                     mobjLoad = New clsLoad(pRequestSettings, pobjRemotingHelper.ObjectActivator, pobjUser.UserInfo, False, False)
-                    mobjLoad.LoadID = lngLoadID
+                    mobjLoad.LoadID = intLoadID
                 End If
             End If
 
@@ -524,7 +524,7 @@ ExitSub:
             With frmReturnForm
                 'set values on returned object.
                 If mtypRouteScreenMode = RouteScreenMode.Quote Then
-                    DirectCast(frmReturnForm, frmQuote).SetQuoteID(lngQuoteID, True)
+                    DirectCast(frmReturnForm, frmQuote).SetQuoteID(intQuoteID, True)
                 Else
                     DirectCast(frmReturnForm, frmLoad).SetLoadObject(mobjLoad, False)
                 End If
