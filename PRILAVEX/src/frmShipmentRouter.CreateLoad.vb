@@ -30,9 +30,9 @@ Partial Public Class frmShipmentRouter
         Dim frmForm As frmTFBase
         Dim intCostLoadInvoiceID As Integer
         Dim dr As DataRow
-        Dim Reader As ISystemUtilities
+        Dim objSystemU As ISystemUtilities
         Dim strError As String
-        Dim strNewComments As String
+        Dim strWarningType As String
         Dim bRecipientsAreBidRecipients As Boolean
 
         Try
@@ -72,9 +72,9 @@ Partial Public Class frmShipmentRouter
                     If mlngWriteLockID = 0 Then
                         Throw New System.Exception("No write lock was specified for the order.")
                     Else
-                        Reader = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ISystemUtilities,BridaLin"))
+                        objSystemU = pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.ISystemUtilities,BridaLin"))
                         Try
-                            If Reader.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID) = False Then
+                            If objSystemU.RenewWriteLock(pRequestSettings, "Load Order", mintLoadOrderID, mlngWriteLockID) = False Then
                                 Throw New System.Exception("Failed to renew write lock on order.")
                             End If
 
@@ -87,7 +87,7 @@ Partial Public Class frmShipmentRouter
                     End If
                 End If
 
-                If mobjLoad.SaveLoad(False, True, True, strError, strNewComments, False) = False Then
+                If mobjLoad.SaveLoad(False, True, True, strError, strWarningType, False) = False Then
                     Exit Sub
                 End If
 
@@ -183,7 +183,7 @@ Partial Public Class frmShipmentRouter
 
         Finally
 
-            Reader = Nothing
+            objSystemU = Nothing
 
         End Try
 
