@@ -19,7 +19,7 @@ Partial Public Class frmRateProfileDetails
     ''' </summary>
     Public Overrides Sub UpdateUI()
         Try
-            Dim blnAllowDelete As Boolean
+            Dim blnNewRecord As Boolean
             If tabMain.SelectedIndex = TAB_PRICING Then
                 Modified = mbPricingModified
             ElseIf tabMain.SelectedIndex = TAB_FAK Then
@@ -39,39 +39,39 @@ Partial Public Class frmRateProfileDetails
 
                 If tabMain.SelectedIndex = TAB_PRICING Then   'Pricing Tab
                     If mbPricingModified Then
-                        ' blnAllowDelete is True only while the edited row is still unsaved (ID
+                        ' blnNewRecord is True only while the edited row is still unsaved (ID
                         ' 0). Delete is then disabled, and AddNew below takes the same value.
-                        blnAllowDelete = (mobjDRPricing("RateProfilePricingID") = 0)
+                        blnNewRecord = (mobjDRPricing("RateProfilePricingID") = 0)
                     Else
-                        blnAllowDelete = False
+                        blnNewRecord = False
                     End If
-                    .SetApplicationFunction("File.Delete", tflvwPricing.SelectedItems.Count = 1 And Not blnAllowDelete And Not MyBase.IsReadOnly)
+                    .SetApplicationFunction("File.Delete", tflvwPricing.SelectedItems.Count = 1 And Not blnNewRecord And Not MyBase.IsReadOnly)
                 ElseIf tabMain.SelectedIndex = TAB_FAK Then   'FAK Tab
                     If mbFAKModified Then
-                        blnAllowDelete = (mobjDRFAK("RateProfileFAKID") = 0)
+                        blnNewRecord = (mobjDRFAK("RateProfileFAKID") = 0)
                     Else
-                        blnAllowDelete = False
+                        blnNewRecord = False
                     End If
-                    .SetApplicationFunction("File.Delete", tflvwFAK.SelectedItems.Count = 1 And Not blnAllowDelete)
+                    .SetApplicationFunction("File.Delete", tflvwFAK.SelectedItems.Count = 1 And Not blnNewRecord)
                 ElseIf tabMain.SelectedIndex = TAB_FUELSURCHARGE Then   'FuelSurcharge Tab
                     If mbFuelSurchargeModified Then
-                        blnAllowDelete = (mobjDRFuelSurcharge("RateProfileFuelSurchargeDetailID") = 0)
+                        blnNewRecord = (mobjDRFuelSurcharge("RateProfileFuelSurchargeDetailID") = 0)
                     Else
-                        blnAllowDelete = False
+                        blnNewRecord = False
                     End If
-                    .SetApplicationFunction("File.Delete", tflvwFuelSurcharge.SelectedItems.Count = 1 And Not blnAllowDelete)
+                    .SetApplicationFunction("File.Delete", tflvwFuelSurcharge.SelectedItems.Count = 1 And Not blnNewRecord)
                 ElseIf tabMain.SelectedIndex = TAB_ACCESSORIAL Then   'Accesorials Tab
                     If mbAccessorialModified Then
-                        blnAllowDelete = (mobjDRAccessorial("RateProfileAccessorialID") = 0)
+                        blnNewRecord = (mobjDRAccessorial("RateProfileAccessorialID") = 0)
                     Else
-                        blnAllowDelete = False
+                        blnNewRecord = False
                     End If
-                    .SetApplicationFunction("File.Delete", tflvwAccessorial.SelectedItems.Count = 1 And Not blnAllowDelete)
+                    .SetApplicationFunction("File.Delete", tflvwAccessorial.SelectedItems.Count = 1 And Not blnNewRecord)
                 End If
             End With
             ' This carries the flag from whichever tab branch ran. It stays False when the tab
             ' index is outside 0 to 3 or the row is unmodified.
-            AddNew = blnAllowDelete
+            AddNew = blnNewRecord
 
             ' An asterisk marks each tab that has unsaved edits.
             tabMain.TabPages(TAB_PRICING).Text = VB.IIf(mbPricingModified, "Pricing*", "Pricing")
