@@ -150,7 +150,7 @@ Partial Public Class frmRateProfileDetails
     End Sub
     Private Sub NewFuelSurcharge()
 
-        Dim intItemIndex As Integer
+        Dim intProfileFuelSurchargeID As Integer
         Dim drSource As DataRow
 
         Try
@@ -161,11 +161,11 @@ Partial Public Class frmRateProfileDetails
 
             If tflvwFuelSurcharge.SelectedItems.Count = 1 Then
 
-                intItemIndex = CInt(tflvwFuelSurcharge.SelectedItems(0).Tag)
+                intProfileFuelSurchargeID = CInt(tflvwFuelSurcharge.SelectedItems(0).Tag)
 
                 ' Rows.Find needs the table to have a primary key. The list item's Tag holds that
                 ' key value.
-                drSource = mobjDSProfile.Tables("RateProfileFuelSurchargeDetails").Rows.Find(intItemIndex)
+                drSource = mobjDSProfile.Tables("RateProfileFuelSurchargeDetails").Rows.Find(intProfileFuelSurchargeID)
                 If drSource Is Nothing Then
                     Throw New Exception("Could not find selected fuel surcharge record in underlying data table.")
                 End If
@@ -293,7 +293,7 @@ Partial Public Class frmRateProfileDetails
     End Sub
     Private Sub NewAccessorial()
 
-        Dim intItemIndex As Integer
+        Dim intProfileAccessorialID As Integer
         Dim drSource As DataRow
 
         Try
@@ -302,9 +302,9 @@ Partial Public Class frmRateProfileDetails
 
             If tflvwAccessorial.SelectedItems.Count = 1 Then
 
-                intItemIndex = CInt(tflvwAccessorial.SelectedItems(0).Tag)
+                intProfileAccessorialID = CInt(tflvwAccessorial.SelectedItems(0).Tag)
 
-                drSource = mobjDSProfile.Tables("RateProfileAccessorials").Rows.Find(intItemIndex)
+                drSource = mobjDSProfile.Tables("RateProfileAccessorials").Rows.Find(intProfileAccessorialID)
                 If drSource Is Nothing Then
                     Throw New Exception("Could not find selected accessorial record in underlying data table.")
                 End If
