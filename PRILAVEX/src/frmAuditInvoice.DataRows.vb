@@ -105,11 +105,11 @@ Partial Public Class frmAuditInvoice
 
                 datPRODate.IntValue = Nz(.Item("PRODateInt"), 0)
 
-                txtOrderNumber.Text = CStr(Nz(mobjDROrders(0)("OrderNumber")))
+                txtOrderNumber.Text = Nz(mobjDROrders(0)("OrderNumber"))
 
-                txtMasterBOLNumber.Text = CStr(Nz(.Item("MasterBOLNumber")))
-                cboMethodOfPayment.Text = CStr(Nz(.Item("MethodOfPayment")))
-                cboDirectOrIndirect.Text = CStr(Nz(.Item("DirectOrIndirect")))
+                txtMasterBOLNumber.Text = Nz(.Item("MasterBOLNumber"))
+                cboMethodOfPayment.Text = Nz(.Item("MethodOfPayment"))
+                cboDirectOrIndirect.Text = Nz(.Item("DirectOrIndirect"))
                 tfdecFuelSurchargePercentage.Value = CDec(Nz(mobjDRAudit("FuelSurchargePercentage"), 0))
 
                 'Populate Service Name combobox
@@ -134,8 +134,8 @@ Partial Public Class frmAuditInvoice
                     Next
                 End If
 
-                txtOrigin.Text = CStr(Nz(mobjDRPickup("StopAddress")))
-                txtDestination.Text = CStr(Nz(mobjDRDropoff("StopAddress")))
+                txtOrigin.Text = Nz(mobjDRPickup("StopAddress"))
+                txtDestination.Text = Nz(mobjDRDropoff("StopAddress"))
                 tfdecBillableMileage.Value = CDec(Nz((.Item("BillableMileage")), 0))
 
                 SetItemPanelProperties()
@@ -170,12 +170,12 @@ Partial Public Class frmAuditInvoice
 
                 ' The begin date is read without Nz. On a new load it was set above.
                 datPickupRequestedDate.IntValue = mobjDRPickup("PickupOrDropoffDateTimeBeginInt")
-                timPickupRequestedTimeBegin.Value = CStr(Nz(mobjDRPickup("PickupOrDropoffDateTimeBeginTime")))
-                timPickupRequestedTimeEnd.Value = CStr(Nz(mobjDRPickup("PickupOrDropoffDateTimeEndTime")))
+                timPickupRequestedTimeBegin.Value = Nz(mobjDRPickup("PickupOrDropoffDateTimeBeginTime"))
+                timPickupRequestedTimeEnd.Value = Nz(mobjDRPickup("PickupOrDropoffDateTimeEndTime"))
 
                 datDropoffRequestedDate.IntValue = mobjDRDropoff("PickupOrDropoffDateTimeBeginInt")
-                timDropoffRequestedTimeBegin.Value = CStr(Nz(mobjDRDropoff("PickupOrDropoffDateTimeBeginTime")))
-                timDropoffRequestedTimeEnd.Value = CStr(Nz(mobjDRDropoff("PickupOrDropoffDateTimeEndTime")))
+                timDropoffRequestedTimeBegin.Value = Nz(mobjDRDropoff("PickupOrDropoffDateTimeBeginTime"))
+                timDropoffRequestedTimeEnd.Value = Nz(mobjDRDropoff("PickupOrDropoffDateTimeEndTime"))
 
                 tfdatPickupDate.IntValue = Nz(mobjDRPickupLSOs(0).Item("PODDateTimeInt"), 0)
                 tftimPickupTime.Value = mobjDRPickupLSOs(0).Item("PODDateTimeTime").ToString

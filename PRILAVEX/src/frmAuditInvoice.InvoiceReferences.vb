@@ -64,7 +64,7 @@ Partial Public Class frmAuditInvoice
 
                 End If
 
-                frmInvoice.ReturnForm = DirectCast(Me, Form)
+                frmInvoice.ReturnForm = Me
 
                 frmInvoice.SetInvoiceDataRow(drInvoice, mobjLoad)
 

@@ -441,7 +441,7 @@ Partial Public Class frmAuditInvoice
 
             ' The default country is written before the empty-address check, so even a blank
             ' address leaves StopCountry filled in.
-            If CStr(Nz(objDRStop.Item("StopCountry"))) = "" Then objDRStop.Item("StopCountry") = pobjUser.DefaultCountry
+            If Nz(objDRStop.Item("StopCountry")) = "" Then objDRStop.Item("StopCountry") = pobjUser.DefaultCountry
 
             ' Lines are split on CR+LF or on a lone carriage return. For example, "ACME<CR><LF>12
             ' MAIN ST<CR><LF>DALLAS, TX 75201" gives three parts: "ACME", "12 MAIN ST" and
