@@ -16,7 +16,6 @@ Partial Public Class frmAuditInvoice
         Dim strLoadInvoiceType As String
         Dim intAgentContactServiceID As Integer
         Dim intServiceModeID As Integer = 0
-        Dim ctlText As ctlTFTextBox
 
         Try
 
@@ -91,10 +90,10 @@ Partial Public Class frmAuditInvoice
                 ' are shown joined by single spaces. A null part still adds its space.
                 If Nz(.Item("BillToContactID"), 0) = 0 Then
                     txtBillToContactName.Text = CStr(Nz(.Item("BillToName"), ""))
-                    ctlText = txtBillToContactName : ctlText.Text &= " " & Nz(.Item("BillToStreet"), "")
-                    ctlText = txtBillToContactName : ctlText.Text &= " " & Nz(.Item("BillToCity"), "")
-                    ctlText = txtBillToContactName : ctlText.Text &= " " & Nz(.Item("BillToState"), "")
-                    ctlText = txtBillToContactName : ctlText.Text &= " " & Nz(.Item("BillToZip"), "")
+                    txtBillToContactName.Text &= " " & Nz(.Item("BillToStreet"), "")
+                    txtBillToContactName.Text &= " " & Nz(.Item("BillToCity"), "")
+                    txtBillToContactName.Text &= " " & Nz(.Item("BillToState"), "")
+                    txtBillToContactName.Text &= " " & Nz(.Item("BillToZip"), "")
                 End If
                 intAgentContactServiceID = CInt(Nz(.Item("AgentContactServiceID"), 0))
                 intServiceModeID = CInt(Nz(.Item("ServiceModeID"), 0))
