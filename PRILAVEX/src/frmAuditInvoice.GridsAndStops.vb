@@ -189,7 +189,7 @@ Partial Public Class frmAuditInvoice
 		Try
 
 			Dim strType, strTable As String
-			Dim lngOrderScreenID, lngChildID As Integer
+			Dim lngChildScreenID, lngChildID As Integer
 
 			' This routine handles the event that a child row
 			' of any type is about to be deleted.
@@ -199,12 +199,12 @@ Partial Public Class frmAuditInvoice
 				' The database ID is 0 for rows added since the last save. The screen ID is the
 				' key that Rows.Find looks up, so the table must have it as its primary key.
 				lngChildID = member.MemberDataRow("LoadInvoiceCodeID")
-				lngOrderScreenID = member.MemberDataRow("LoadInvoiceCodeScreenID")
+				lngChildScreenID = member.MemberDataRow("LoadInvoiceCodeScreenID")
 			ElseIf TypeOf member Is ctlTFInvoiceItem Then
 				strType = "item"
 				strTable = "LoadOrderItems"
 				lngChildID = member.MemberDataRow("LoadOrderItemID")
-				lngOrderScreenID = member.MemberDataRow("LoadOrderItemScreenID")
+				lngChildScreenID = member.MemberDataRow("LoadOrderItemScreenID")
 			Else
 				Throw New Exception("Unrecognized row type.")
 			End If
@@ -219,7 +219,7 @@ Partial Public Class frmAuditInvoice
 			End If
 
 			' find the member in the dataset
-			Dim datChildRow As DataRow = mobjLoad.LoadDataSet.Tables(strTable).Rows.Find(lngOrderScreenID)
+			Dim datChildRow As DataRow = mobjLoad.LoadDataSet.Tables(strTable).Rows.Find(lngChildScreenID)
 
 			If datChildRow Is Nothing = True Then
 				Throw New Exception("Could not find deleted row in underlying data table.")
@@ -300,7 +300,7 @@ Partial Public Class frmAuditInvoice
 
 	Private Sub EditStopAddress(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles lnkEditOrigin.LinkClicked, lnkEditDest.LinkClicked
 		Dim frm As frmLoadStop
-		Dim mdrStop As DataRow
+		Dim drStop As DataRow
 		Dim txtControl As ctlTFTextBox
 		Dim objSystemUtilities As BridaLin.ISystemUtilities
 
@@ -310,16 +310,16 @@ Partial Public Class frmAuditInvoice
 
 			'Figure out which one to open
 			If sender.name = "lnkEditOrigin" Then
-				mdrStop = mobjDRPickup
+				drStop = mobjDRPickup
 				txtControl = txtOrigin
 				' Adjustments open the stop form read-only whatever the stop's own flag is.
 				frm.IsReadOnly = (mbPickupIsReadOnly Or mbIsAdjustment)
 			Else
-				mdrStop = mobjDRDropoff
+				drStop = mobjDRDropoff
 				txtControl = txtDestination
 				frm.IsReadOnly = (mbDropoffIsReadOnly Or mbIsAdjustment)
 			End If
-			frm.SetStopDataRow(mdrStop, mobjLoad.LoadDataSet)
+			frm.SetStopDataRow(drStop, mobjLoad.LoadDataSet)
 
 			If frm.IsReadOnly = False Then frm.Modify()
 
@@ -329,8 +329,8 @@ Partial Public Class frmAuditInvoice
 				'Get the resulting address
 				objSystemUtilities = pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin"))
 				txtControl.Text = objSystemUtilities.GetFormattedAddress(pRequestSettings, _
-				  Trim(Nz(mdrStop("StopName"))), "", Trim(Nz(mdrStop("StopStreet"))), Trim(Nz(mdrStop("StopCity"))), _
-				  Trim(Nz(mdrStop("StopState"))), Trim(Nz(mdrStop("StopZip"))), Trim(Nz(mdrStop("StopCountry"))), True)
+				  Trim(Nz(drStop("StopName"))), "", Trim(Nz(drStop("StopStreet"))), Trim(Nz(drStop("StopCity"))), _
+				  Trim(Nz(drStop("StopState"))), Trim(Nz(drStop("StopZip"))), Trim(Nz(drStop("StopCountry"))), True)
 			End If
 
 			SetItemPanelProperties()

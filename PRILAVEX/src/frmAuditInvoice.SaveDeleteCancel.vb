@@ -16,8 +16,8 @@ Partial Public Class frmAuditInvoice
             Dim intCarrierContactID, intOrderContactID As Integer
             ' Every order row must have a contact, not just the first. Row 0 is also used for
             ' billing validation and the most recent order number.
-            For Each mobjDROrderCurrent As DataRow In mobjDROrders
-                If Nz(mobjDROrderCurrent.Item("OrderContactID"), 0) = 0 Then
+            For Each objDROrderCurrent As DataRow In mobjDROrders
+                If Nz(objDROrderCurrent.Item("OrderContactID"), 0) = 0 Then
                     Throw New Exception("Please specify the order contact.")
                 End If
             Next
@@ -55,10 +55,10 @@ Partial Public Class frmAuditInvoice
 
             ' Make sure the invoice codes are populated with a supporting value if they are required
             If mobjDRInvoice.Item("PaymentStatusID") = PaymentStatus.Approved Then
-                For Each mobjDRCurrent As DataRow In mobjLoad.LoadDataSet.Tables("LoadInvoiceCodes").Rows
-                    If Convert.ToBoolean(Nz(mobjDRCurrent.Item("IsRequired"), False)) = True Then
-                        If mobjDRCurrent.Item("CodeValue").ToString = "" Then
-                            Throw New Exception("Code " & mobjDRCurrent.Item("CodeName").ToString & " is required.")
+                For Each objDRCurrent As DataRow In mobjLoad.LoadDataSet.Tables("LoadInvoiceCodes").Rows
+                    If Convert.ToBoolean(Nz(objDRCurrent.Item("IsRequired"), False)) = True Then
+                        If objDRCurrent.Item("CodeValue").ToString = "" Then
+                            Throw New Exception("Code " & objDRCurrent.Item("CodeName").ToString & " is required.")
                         End If
                     End If
                 Next
@@ -72,7 +72,7 @@ Partial Public Class frmAuditInvoice
                     End If
                 End If
             End If
-            Dim astrReturn() As Integer
+            Dim aintReturn() As Integer
             Dim strWarningMessage, strResponsibleParty As String
 
             strWarningMessage = ""
@@ -81,14 +81,14 @@ Partial Public Class frmAuditInvoice
             ' The first attempt passes False. Only a "Validation" warning lets the user confirm a
             ' second attempt with True; any other warning throws.
             If mobjLoad.SaveLoad(False, True, True, strWarningMessage, strResponsibleParty, False) Then
-                astrReturn = mobjLoad.SaveAuditLoadReturnArray
+                aintReturn = mobjLoad.SaveAuditLoadReturnArray
             ElseIf strWarningMessage <> "" Then
                 If strResponsibleParty = "Validation" Then
                     ' DefaultButton2 makes No the default, so pressing Enter does not save past
                     ' the warning.
                     If MsgBox(strWarningMessage & vbNewLine & "Continue?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle) = MsgBoxResult.Yes Then
                         If mobjLoad.SaveLoad(True, True, True, strWarningMessage, strResponsibleParty, False) Then
-                            astrReturn = mobjLoad.SaveAuditLoadReturnArray
+                            aintReturn = mobjLoad.SaveAuditLoadReturnArray
                         Else
                             Throw New Exception("Save failed for an unexpected reason.")
                         End If
@@ -101,8 +101,8 @@ Partial Public Class frmAuditInvoice
             End If
             ' Return array order: 0 is the audit ID, 1 the load invoice ID, and 2 is passed to
             ' SetAuditInvoice as its third argument.
-            mobjDRAudit.Item("AuditID") = astrReturn(0)
-            mobjDRInvoice.Item("LoadInvoiceID") = astrReturn(1)
+            mobjDRAudit.Item("AuditID") = aintReturn(0)
+            mobjDRInvoice.Item("LoadInvoiceID") = aintReturn(1)
             pstrMostRecentOrderNumber = mobjDROrders(0).Item("OrderNumber").ToString
             Try
                 ' If the mileage does not parse, the error is swallowed and the previous
@@ -113,7 +113,7 @@ Partial Public Class frmAuditInvoice
 
             If mbIsNewLoad Then
                 If MsgBox("Audit saved. Would you like to create another?", MsgBoxStyle.YesNo, pstrMsgBoxTitle) = MsgBoxResult.No Then
-                    SetAuditInvoice(astrReturn(0), astrReturn(1), astrReturn(2), False)
+                    SetAuditInvoice(aintReturn(0), aintReturn(1), aintReturn(2), False)
                 Else
                     ' The contacts are read before SetAuditInvoice(0, 0, 0) clears the form, so
                     ' the next audit starts with the same order contact and carrier.
@@ -125,7 +125,7 @@ Partial Public Class frmAuditInvoice
                     txtPRONumber.Focus()
                 End If
             Else
-                SetAuditInvoice(astrReturn(0), astrReturn(1), astrReturn(2), False)
+                SetAuditInvoice(aintReturn(0), aintReturn(1), aintReturn(2), False)
             End If
             Return True
         Catch ex As Exception
