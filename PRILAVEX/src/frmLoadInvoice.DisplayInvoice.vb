@@ -53,7 +53,7 @@ Partial Public Class frmLoadInvoice
 
             If mbIsAdjustment = True Then
                 pagInvoice.Text = "Invoice Information " & _
-                    "(Adjustment to PRO # " & CStr(Nz(mobjDRInvoice("AdjustmentToPRONumber"))) & ")"
+                    "(Adjustment to PRO # " & Nz(mobjDRInvoice("AdjustmentToPRONumber")) & ")"
             Else
                 pagInvoice.Text = "Invoice Information"
             End If
