@@ -47,9 +47,7 @@ Partial Public Class frmLoadInvoice
 	''' </summary>
 	Public Sub SetAddress(ByVal strName As String, ByVal strStreet As String, ByVal strCity As String, ByVal strState As String, ByVal strZip As String, ByVal strCountry As String, ByVal strFormattedAddress As String, ByVal strPhone As String, ByVal strFax As String, ByVal strWATTs As String, ByVal strAttention As String, ByVal strEmail As String)
 
-		Dim objDR As DataRow
-		objDR = mobjDRInvoice
-		With objDR
+		With mobjDRInvoice
 			.Item("BillToName") = strName
 			.Item("BillToStreet") = strStreet
 			.Item("BillToCity") = strCity

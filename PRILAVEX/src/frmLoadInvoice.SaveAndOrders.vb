@@ -117,7 +117,6 @@ Partial Public Class frmLoadInvoice
 	''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 	Private Sub UpdateDataSetValues()
 		Dim intPaymentTermsID As Int32
-		Dim dr As DataRow
 
 		' A number typed in the box, rather than picked from the list, is taken as the number of
 		' days. For example, "45" gives 45, and "1200" throws. The exception goes to the caller
@@ -135,8 +134,7 @@ Partial Public Class frmLoadInvoice
 		End If
 
 		'initialize the values in the LoadInvoice data row
-		dr = mobjDRInvoice
-		With dr
+		With mobjDRInvoice
 			.Item("DefaultGLCodeID") = mintDefaultGLCodeID
 			.Item("BillToContactName") = txtBillToContactName.Text
 			.Item("AgentContactID") = mintAgentContactID
