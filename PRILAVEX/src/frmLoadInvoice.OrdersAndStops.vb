@@ -138,7 +138,7 @@ Partial Public Class frmLoadInvoice
             Else
                 Select Case CType(Me.cboPaymentStatus.SelectedItem, ComboItem).ID
                     ' Only payment status IDs 2 and 3 require a reason.
-                    Case 2, 3
+                    Case BridaLin.clsTFEnums.PaymentStatus.Hold, BridaLin.clsTFEnums.PaymentStatus.Rejected
                         ' Trim makes a reason made only of spaces count as missing.
                         If Me.cboPaymentStatusReason.Text.Trim = "" Then Throw New Exception("Please select a reason for the audit status '" & Me.cboPaymentStatus.Text & "'.")
                 End Select

@@ -113,7 +113,7 @@ Partial Public Class frmLoadInvoice
                         ' For these load type IDs, a carrier bill lists bill-tos from the order
                         ' contacts exactly as a customer bill does. Any other type gets at most
                         ' the user's default bill-to.
-                        If intLoadTypeID = 5 Or intLoadTypeID = 6 Or intLoadTypeID = 4 Then
+                        If intLoadTypeID = BridaLin.clsTFEnums.LoadTypeID.RouteAndPayBill Or intLoadTypeID = BridaLin.clsTFEnums.LoadTypeID.RouteAndPayQuote Or intLoadTypeID = BridaLin.clsTFEnums.LoadTypeID.RouteOnly Then
                             For Each dtrRow In mobjLoad.LoadDataSet.Tables("LoadOrders").Rows
                                 If Nz(dtrRow.Item("OrderContactID"), 0) <> 0 Then
                                     strContactCode = dtrRow.Item("OrderContactCode")
