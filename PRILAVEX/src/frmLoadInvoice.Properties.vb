@@ -217,7 +217,7 @@ Partial Public Class frmLoadInvoice
         Set(ByVal Value As Integer)
             Dim blnPopulating As Boolean
             Dim dtbAgent As DataTable
-            Dim intPreviousAgentContactID As Integer
+            Dim intAgentStopCount As Integer
             Dim blnFound As Boolean
             Dim dtrRow As DataRow
             Dim intResult As MsgBoxResult
@@ -331,15 +331,15 @@ Partial Public Class frmLoadInvoice
                     If tflvwOrders.Items.Count = 0 And (Not blnPopulating Or Me.mbSettingDefaults) And mintAgentContactID > 0 Then
                         For Each dtrRow In mobjLoad.LoadDataSet.Tables("LoadStops").Rows
                             If Nz(dtrRow.Item("AgentContactID"), 0) = mintAgentContactID Then
-                                intPreviousAgentContactID = intPreviousAgentContactID + 1
+                                intAgentStopCount = intAgentStopCount + 1
                             End If
                         Next
-                        If intPreviousAgentContactID > 0 Then
+                        If intAgentStopCount > 0 Then
                             If Me.mbSettingDefaults Then
                                 intResult = MsgBoxResult.Yes
                             Else
                                 strAgentName = Nz(dtbAgent.Rows(0).Item("ContactName"))
-                                intResult = MsgBox("This load has " & intPreviousAgentContactID & " stop" & IIf(intPreviousAgentContactID = 1, "", "s") & " with " & strAgentName & " as the carrier." & vbNewLine & "Would you like to add " & IIf(intPreviousAgentContactID = 1, "this stop", "these stops") & " to this PRO?", MsgBoxStyle.YesNo, pstrMsgBoxTitle)
+                                intResult = MsgBox("This load has " & intAgentStopCount & " stop" & IIf(intAgentStopCount = 1, "", "s") & " with " & strAgentName & " as the carrier." & vbNewLine & "Would you like to add " & IIf(intAgentStopCount = 1, "this stop", "these stops") & " to this PRO?", MsgBoxStyle.YesNo, pstrMsgBoxTitle)
                             End If
 
                             If intResult = MsgBoxResult.Yes Then
@@ -506,7 +506,7 @@ Partial Public Class frmLoadInvoice
     End Property
 #End Region
 
-#Region " ChargeID "
+#Region " ChargeGLCodeID "
     Private WriteOnly Property ChargeGLCodeID() As Integer
         Set(ByVal Value As Integer)
             Dim dtbGLCode As DataTable

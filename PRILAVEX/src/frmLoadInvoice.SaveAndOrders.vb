@@ -464,7 +464,7 @@ Partial Public Class frmLoadInvoice
 	End Sub
 
 	Private Sub lnkOrdersEdit_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkOrdersEdit.LinkClicked
-		Dim frmNewInvoice As frmLoadOrder
+		Dim frmEditOrder As frmLoadOrder
 		Dim drInvoiceOrder As DataRow
 
 		Try
@@ -479,25 +479,25 @@ Partial Public Class frmLoadInvoice
 			' BeginEdit lets CancelEdit undo anything the dialog changed if it is dismissed.
 			drInvoiceOrder.BeginEdit()
 
-			frmNewInvoice = New frmLoadOrder
-			frmNewInvoice.ReturnForm = Me
+			frmEditOrder = New frmLoadOrder
+			frmEditOrder.ReturnForm = Me
 
 			' A read-only invoice opens its orders read-only. Otherwise, an order locked elsewhere
 			' opens read-only after a message.
 			If Me.IsReadOnly Then
-				frmNewInvoice.IsReadOnly = True
+				frmEditOrder.IsReadOnly = True
 			Else
 				Dim strReadOnlyDescription As String
 				strReadOnlyDescription = BridaLin.ClientObjects.clsDataFunctions.GetRowReadOnlyStatus(mobjLoad.LoadDataSet, intOrderScreenID, "LoadOrder", basMain.pobjUser.UserInfo)
 				If strReadOnlyDescription <> "" Then
 					MsgBox(strReadOnlyDescription,, basMain.pstrMsgBoxTitle)
-					frmNewInvoice.IsReadOnly = True
+					frmEditOrder.IsReadOnly = True
 				End If
 			End If
 
-			frmNewInvoice.SetOrderDataRow(drInvoiceOrder, mobjLoad)
+			frmEditOrder.SetOrderDataRow(drInvoiceOrder, mobjLoad)
 
-			If frmNewInvoice.ShowDialog(basMain.pfrmMDIMain) = Windows.Forms.DialogResult.OK Then
+			If frmEditOrder.ShowDialog(basMain.pfrmMDIMain) = Windows.Forms.DialogResult.OK Then
 				MyBase.Modified = True
 				drInvoiceOrder.EndEdit()
 				UpdateDataSetValues()			'this pushes the UI values back down to the dataset right away
@@ -518,7 +518,7 @@ Partial Public Class frmLoadInvoice
 			drInvoiceOrder = Nothing
 			' Forms shown with ShowDialog are not disposed when they close, so the dialog is
 			' disposed here.
-			frmNewInvoice?.Dispose()
+			frmEditOrder?.Dispose()
 			UpdateUI()
 		End Try
 	End Sub
