@@ -197,7 +197,7 @@ Partial Public Class frmInvoiceExport
 
                     ' Line breaks in the street are turned into spaces so a multi-line address
                     ' stays in one CSV record. A null street is written as empty.
-                    strRecord = strRecord & strQuote & Replace(CStr(Nz(drIC.Item("ContactStreet"))), vbCrLf, " ") & strQuote & strDelimiter
+                    strRecord = strRecord & strQuote & Replace(Nz(drIC.Item("ContactStreet")), vbCrLf, " ") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactCity") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactState") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactZip") & strQuote & strDelimiter
@@ -215,7 +215,7 @@ Partial Public Class frmInvoiceExport
                     strRecord = strRecord & strQuote & "FALSE" & strQuote & strDelimiter
 
                     ' Same line-break and null handling as the physical street.
-                    strRecord = strRecord & strQuote & Replace(CStr(Nz(drIC.Item("ContactBillingStreet"))), vbCrLf, " ") & strQuote & strDelimiter
+                    strRecord = strRecord & strQuote & Replace(Nz(drIC.Item("ContactBillingStreet")), vbCrLf, " ") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingCity") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingState") & strQuote & strDelimiter
                     strRecord = strRecord & strQuote & drIC.Item("ContactBillingZip") & strQuote & strDelimiter

@@ -153,7 +153,7 @@ Partial Public Class frmInvoiceExport
                     strLine = strLine & strQuote & "FALSE" & strQuote & strComma
                     ' CrLf pairs in a multi-line street become spaces, so each customer stays on
                     ' one CSV row.
-                    strLine = strLine & strQuote & Replace(CStr(Nz(drSource("ContactStreet"))), vbCrLf, " ") & strQuote & strComma
+                    strLine = strLine & strQuote & Replace(Nz(drSource("ContactStreet")), vbCrLf, " ") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactCity") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactState") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactZip") & strQuote & strComma
@@ -164,7 +164,7 @@ Partial Public Class frmInvoiceExport
                 Else
                     strLine = strLine & strQuote & drSource("ContactBillingName") & strQuote & strComma
                     strLine = strLine & strQuote & "FALSE" & strQuote & strComma
-                    strLine = strLine & strQuote & Replace(CStr(Nz(drSource("ContactBillingStreet"))), vbCrLf, " ") & strQuote & strComma
+                    strLine = strLine & strQuote & Replace(Nz(drSource("ContactBillingStreet")), vbCrLf, " ") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingCity") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingState") & strQuote & strComma
                     strLine = strLine & strQuote & drSource("ContactBillingZip") & strQuote & strComma
