@@ -382,7 +382,7 @@ Partial Public Class frmLoadInvoice
 					''''''''''''''''''''''''''
 						'look at the foreign key field to the Orders or Stops table
 					''''''''''''''''''''''''''
-					' 022408, changed delete code to check for row not deleted too. See bug #2549
+					' 022408, changed delete code to check for row not deleted too.
 					If drInvoiceDetail.RowState <> DataRowState.Deleted AndAlso drInvoiceDetail.Item("LoadOrderScreenID") = intOrderScreenID Then
 						bFound = True
 						Exit For
@@ -418,7 +418,7 @@ Partial Public Class frmLoadInvoice
 					''''''''''''''''''''''''''
 						'look at the foreign key field to the Orders or Stops table
 					''''''''''''''''''''''''''
-					' 022408, changed delete code to check for row not deleted too. See bug #2549
+					' 022408, changed delete code to check for row not deleted too.
 					If drInvoiceDetail.RowState <> DataRowState.Deleted AndAlso drInvoiceDetail.Item("LoadStopScreenID") = intOrderScreenID Then
 						bFound = True
 						Exit For

@@ -444,7 +444,7 @@ Friend Class frmLoadInvoiceSearch
 
                             'Special handling for PRO number field.
                             If objControl.Name = "txtPRONumber" Then
-                                'If user has specified multiple PROs to search for (RFC #1635)
+                                'If user has specified multiple PROs to search for
                                 If objControl.Text = "(multi)" Then
                                     ' "(multi)" is the text the PRONumberSearchList setter writes.
                                     ' It swaps the single LIKE value for the whole stored list and
@@ -561,7 +561,6 @@ Friend Class frmLoadInvoiceSearch
                     End With
 
                 ElseIf optUnauditedBrokerageAP.Checked Then
-                    'Added to fix 2012 bug # 725.
                     colFilters.Add(New BridaLin.clsQueryFilter)
                     With CType(colFilters.Item(colFilters.Count), BridaLin.clsQueryFilter)
                         ReDim objFilterValue(0)
@@ -620,7 +619,6 @@ Friend Class frmLoadInvoiceSearch
             Next
 
             '--------------------------------------------------------------------------------------------------------------------------
-            'RFC #1866
             'Convert this synchronous BO call into an asynchronous one.  Use a delegate to make the BO call on a seperate thread
             'then wait until that call is complete before unlocking the screen thread.
             '--------------------------------------------------------------------------------------------------------------------------
@@ -1484,7 +1482,6 @@ Friend Class frmLoadInvoiceSearch
     ''' </summary>
     Private Sub tabMain_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabMain.SelectedIndexChanged
         If tabMain.SelectedIndex = TAB_FILTERS Then
-            'RFC #1867
             Modified = False
         ElseIf tabMain.SelectedIndex = TAB_RESULTS Then
             If Modified Then Search()
@@ -1532,7 +1529,6 @@ Friend Class frmLoadInvoiceSearch
             If tabMain.SelectedIndex = TAB_FILTERS Then
                 Modified = True
                 tabMain.SelectedIndex = TAB_RESULTS
-                'RFC #1867
             Else
                 Search()
             End If
