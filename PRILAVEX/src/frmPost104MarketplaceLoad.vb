@@ -114,7 +114,7 @@ Public Class frmPost104MarketplaceLoad
             If mintBidID = 0 Then
                 objDT = objBids.GetBids(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, CInt(basMain.Nz(mobjDRBid("LoadID"), 0)), CInt(basMain.Nz(mobjDRBid("CustomerOrderID"), 0)), CInt(basMain.Nz(mobjDRBid("LoadInvoiceID"), 0))).Tables(0)
                 For Each objDR In objDT.Rows
-                    If CStr(basMain.Nz(objDR("BidType"))) = "Post" And CStr(basMain.Nz(objDR("AgentContactPersonName"))) = "Internet Truckstop" Then
+                    If basMain.Nz(objDR("BidType")) = "Post" And basMain.Nz(objDR("AgentContactPersonName")) = "Internet Truckstop" Then
                         'This is a posted bid, let's grab the bid ID.
                         mintBidID = CInt(objDR("BidID"))
                         If Not mobjLoad Is Nothing Then
@@ -245,7 +245,7 @@ Public Class frmPost104MarketplaceLoad
 
             'Load the values from the database
             With objDR
-                txtAccountNumber.Text = CStr(basMain.Nz(.Item("TruckstopAccount")))
+                txtAccountNumber.Text = basMain.Nz(.Item("TruckstopAccount"))
                 ' A loaded posting always reopens as an update, whatever action it was last saved
                 ' with.
                 mstrAction = ITS_UPDATE_LOAD
@@ -264,10 +264,10 @@ Public Class frmPost104MarketplaceLoad
                 End If
                 lblNotes.Text = Trim(lblNotes.Text)
 
-                txtOriginCity.Text = CStr(basMain.Nz(.Item("StartingCity")))
-                txtOriginState.Text = CStr(basMain.Nz(.Item("StartingState")))
-                txtDestinationCity.Text = CStr(basMain.Nz(.Item("DestinationCity")))
-                txtDestinationState.Text = CStr(basMain.Nz(.Item("DestinationState")))
+                txtOriginCity.Text = basMain.Nz(.Item("StartingCity"))
+                txtOriginState.Text = basMain.Nz(.Item("StartingState"))
+                txtDestinationCity.Text = basMain.Nz(.Item("DestinationCity"))
+                txtDestinationState.Text = basMain.Nz(.Item("DestinationState"))
                 tfdecMileage.Value = CDec(basMain.Nz(.Item("Distance"), 0))
                 tfdecActualWeight.Value = CDec(basMain.Nz(.Item("Weight"), 0))
                 datPickupRequestedDate.IntValue = basMain.Nz(.Item("PickupDateInt"), 0)
@@ -283,13 +283,13 @@ Public Class frmPost104MarketplaceLoad
                 ' The stored equipment code is matched against the combo item values. If nothing
                 ' matches, the selection is not changed here.
                 For Each objItem In cboEquipmentType.Items
-                    If objItem.Value = CStr(basMain.Nz(.Item("EquipmentCode"))) Then
+                    If objItem.Value = basMain.Nz(.Item("EquipmentCode")) Then
                         cboEquipmentType.SelectedItem = objItem
                         Exit For
                     End If
                 Next
                 ' Any value other than "P", including an empty one, shows as a full truckload.
-                If CStr(basMain.Nz(.Item("PartialOrFull"))) = "P" Then
+                If basMain.Nz(.Item("PartialOrFull")) = "P" Then
                     radPartial.Checked = True
                 Else
                     radFull.Checked = True

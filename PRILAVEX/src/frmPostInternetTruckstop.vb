@@ -117,8 +117,8 @@ Public Class frmPostInternetTruckstop
                 ' row wins, and the loop stops there.
                 For Each drwTruckstopPosting In dtbTruckstopPostings.Rows
                     'Check if a posting type bid with ITS as the name exists
-                    If CStr(Nz(drwTruckstopPosting("BidType"))) = "Post" And _
-                        CStr(Nz(drwTruckstopPosting("AgentContactPersonName"))) = "Internet Truckstop" Then
+                    If Nz(drwTruckstopPosting("BidType")) = "Post" And _
+                        Nz(drwTruckstopPosting("AgentContactPersonName")) = "Internet Truckstop" Then
                         mintBidID = CInt(drwTruckstopPosting("BidID")) ' Set the local bidID object to the existent truckstop posting 
                         If mobjLoad IsNot Nothing Then
                             MsgBox("There is an existing Internet Truckstop posting for this load. You can make updates to this posting.")
@@ -253,7 +253,7 @@ Public Class frmPostInternetTruckstop
                 ' removes the trailing space when only the date is set.
                 lblNotes.Text = "Last post sent: "
                 If Nz(.Item("TransmissionDateInt"), Nothing) <> Nothing Then lblNotes.Text &= FormatDateTime(ConvertIntegerToDate(CInt(.Item("TransmissionDateInt"))), DateFormat.ShortDate) & " "
-                If CStr(Nz(.Item("TransmissionDateTime"))) <> "" Then lblNotes.Text &= .Item("TransmissionDateTime").ToString()
+                If Nz(.Item("TransmissionDateTime")) <> "" Then lblNotes.Text &= .Item("TransmissionDateTime").ToString()
                 lblNotes.Text = Trim(lblNotes.Text)
 
                 txtOriginCity.Text = Nz(.Item("StartingCity"))
