@@ -1012,7 +1012,7 @@ Public Class clsDataFunctions
             'numbers within this range replace the number of days
             intNumberOfDays = intPaymentTerms
         End If
-        Return CInt(intNumberOfDays)
+        Return intNumberOfDays
 
     End Function
 

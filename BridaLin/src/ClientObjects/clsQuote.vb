@@ -529,14 +529,14 @@ Namespace ClientObjects
                 ' intNewQuoteID is reused as the loop variable here. Its value as the new quote ID
                 ' is no longer needed, because the ID is already stamped into the rows.
                 For Each intNewQuoteID In mcolDeleteCharges.Values
-                    aryDeleteCharges(i) = CType(intNewQuoteID, Integer)
+                    aryDeleteCharges(i) = intNewQuoteID
                     i += 1
                 Next
 
                 i = 0
                 ReDim aryDeleteItems(mcolDeleteItems.Count - 1)
                 For Each intNewQuoteID In mcolDeleteItems.Values
-                    aryDeleteItems(i) = CType(intNewQuoteID, Integer)
+                    aryDeleteItems(i) = intNewQuoteID
                     i += 1
                 Next
 

@@ -38,7 +38,7 @@ Public Class clsStringFunctions
   Public Shared Function Nz(objValue As Object) As String
     ' A DBNull or Nothing becomes "", and any other value is returned through its ToString.
     If IsDBNull(objValue) OrElse objValue Is Nothing Then
-      Nz = CStr("")
+      Nz = ""
     Else
       Nz = objValue.ToString
     End If
