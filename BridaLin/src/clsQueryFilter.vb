@@ -35,15 +35,13 @@ Public Class clsQueryFilter
     Private Shared Function UTF8ByteArrayToString(ByVal characters() As Byte) As String
 
         Dim encoding As New System.Text.UTF8Encoding()
-        Dim constructedString As String = encoding.GetString(characters)
-        Return constructedString
+        Return encoding.GetString(characters)
 
     End Function
     Private Shared Function StringToUTF8ByteArray(ByVal pXmlString As String) As Byte()
 
         Dim encoding As New System.Text.UTF8Encoding()
-        Dim byteArray() As Byte = encoding.GetBytes(pXmlString)
-        Return byteArray
+        Return encoding.GetBytes(pXmlString)
 
     End Function
 

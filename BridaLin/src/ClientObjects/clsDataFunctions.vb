@@ -183,13 +183,10 @@ Public Class clsDataFunctions
     ''' <param name="dat">The date to convert to integer</param>
     ''' <returns>The integer result of the conversion of the input <paramref name="dat"/> variable</returns>
     Public Shared Function ConvertDateToInteger(dat As Date) As Integer
-        Dim strInt As String
-
         ' Month and day are zero-padded to two digits, so month 3, day 7 ends in 0307. A year
         ' below 1000 loses its leading zero in CInt, producing fewer than 8 digits, which
         ' ConvertIntegerToDate rejects.
-        strInt = dat.Year.ToString.PadLeft(4, "0"c) & dat.Month.ToString.PadLeft(2, "0"c) & dat.Day.ToString.PadLeft(2, "0"c)
-        Return CInt(strInt)
+        Return CInt(dat.Year.ToString.PadLeft(4, "0"c) & dat.Month.ToString.PadLeft(2, "0"c) & dat.Day.ToString.PadLeft(2, "0"c))
     End Function
 
     ''' <summary>
