@@ -866,32 +866,32 @@ Public Class clsDataFunctions
                 ' Descriptions must match exactly. Anything not listed stays at 0.
                 Select Case strRateType
                     Case "Flat Charge"
-                        intRateTypeID = 1
+                        intRateTypeID = clsTFEnums.RateTypeID.FlatCharge
 
                     Case "Per CWT"
-                        intRateTypeID = 3
+                        intRateTypeID = clsTFEnums.RateTypeID.PerCWT
 
                     Case "% of Net"
-                        intRateTypeID = 13
+                        intRateTypeID = clsTFEnums.RateTypeID.PercentOfNet
 
                     Case "% of Gross"
-                        intRateTypeID = 14
+                        intRateTypeID = clsTFEnums.RateTypeID.PercentOfGross
 
                     Case "% of COD Amt"
-                        intRateTypeID = 17
+                        intRateTypeID = clsTFEnums.RateTypeID.PercentOfCODAmt
                 End Select
             End If
 
             Select Case intRateTypeID
-                Case 1
+                Case clsTFEnums.RateTypeID.FlatCharge
                     tfdecChargeAmount = tfdecUnitCharge
 
-                Case 3, 18
+                Case clsTFEnums.RateTypeID.PerCWT, clsTFEnums.RateTypeID.PerCWTOver
                     ' The quantity is counted in hundreds. A unit charge of 25 on a quantity of
                     ' 1250 gives 25 x 12.5 = 312.50.
                     tfdecChargeAmount = tfdecUnitCharge * (tfdecUnitQuantity / 100.0)
 
-                Case 13, 14
+                Case clsTFEnums.RateTypeID.PercentOfNet, clsTFEnums.RateTypeID.PercentOfGross
 
                     Select Case strChargeType
                         ' A base charge that is itself a percent-of-total charge gets 0. This
@@ -921,16 +921,16 @@ Public Class clsDataFunctions
 
                             ' Rate 13 uses the total including discounts and rebates. With Freight
                             ' 1000 and Discount -200, a unit charge of 5 gives 5% of 800 = 40.
-                            If intRateTypeID = 13 Then
+                            If intRateTypeID = clsTFEnums.RateTypeID.PercentOfNet Then
                                 tfdecChargeAmount = (tfdecUnitCharge / 100.0) * tfdecTotalCharges
-                            ElseIf intRateTypeID = 14 Then
+                            ElseIf intRateTypeID = clsTFEnums.RateTypeID.PercentOfGross Then
                                 ' Rate 14 leaves out discounts and rebates. With the same rows, a
                                 ' unit charge of 5 gives 5% of 1000 = 50.
                                 tfdecChargeAmount = (tfdecUnitCharge / 100.0) * tfdecTotalAccessorialCharges
                             End If
                     End Select
 
-                Case 17
+                Case clsTFEnums.RateTypeID.PercentOfCODAmt
                     ' The unit charge is a percentage of the quantity. A unit charge of 2 on 5000
                     ' gives 100.
                     tfdecChargeAmount = (tfdecUnitCharge / 100.0) * tfdecUnitQuantity
