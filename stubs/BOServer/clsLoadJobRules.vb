@@ -58,7 +58,7 @@ Partial Public Class clsAnswers
         objEvent("LoadEventID") = mobjStore.NextID(objEvents)
         objEvent("LoadID") = objStop("LoadID")
         objEvent("LoadStopID") = objStop("LoadStopID")
-        objEvent("EventTypeID") = 7
+        objEvent("EventTypeID") = BridaLin.clsTFEnums.EventTypeID.Assigned
         SetValue(objEvent, "EventDateInt", If(IsEmpty(Arg(objArgs, "EventDate")), CInt(Today.ToString("yyyyMMdd")), Arg(objArgs, "EventDate")))
         SetValue(objEvent, "EventDateTime", Arg(objArgs, "EventTime"))
         objEvent("EventDescription") = strEvent
@@ -173,7 +173,7 @@ Partial Public Class clsAnswers
     Private Function OpenLoads(ByVal objMethod As MethodInfo, ByVal objArgs As List(Of clsArg)) As DataSet
         Dim objDS As DataSet = QueryWithout(objMethod, objArgs, "BillToContactID", "AgentContactID", "PRONumber", "PaymentStatusID", "ServiceModeID", "DeliveredOnly", "ApprovedOnly")
         Dim objTests As New List(Of Func(Of DataRow, Boolean)) From {
-            Function(r) CompareCell(r("LoadStatusID"), 5, GetType(Integer)) <> 0,
+            Function(r) CompareCell(r("LoadStatusID"), BridaLin.clsTFEnums.LoadStatusID.Canceled, GetType(Integer)) <> 0,
             Function(r) LoadBills(r("LoadID")).Length = 0 OrElse LoadBills(r("LoadID")).Any(Function(b) b("InvoiceStatus").ToString <> "Closed")}
         Dim objBillTo As Object = Arg(objArgs, "BillToContactID")
         If Not IsEmpty(objBillTo) Then objTests.Add(Function(r) HasBill(r("LoadID"), "Charge", "BillToContactID", objBillTo))
@@ -183,7 +183,7 @@ Partial Public Class clsAnswers
         If Not IsEmpty(objPRO) Then objTests.Add(Function(r) HasBill(r("LoadID"), "", "PRONumber", objPRO))
         Dim objPayment As Object = Arg(objArgs, "PaymentStatusID")
         If Not IsEmpty(objPayment) Then objTests.Add(Function(r) HasBill(r("LoadID"), "Cost", "PaymentStatusID", objPayment))
-        If CBool(If(Arg(objArgs, "DeliveredOnly"), False)) Then objTests.Add(Function(r) CompareCell(r("LoadStatusID"), 4, GetType(Integer)) = 0)
+        If CBool(If(Arg(objArgs, "DeliveredOnly"), False)) Then objTests.Add(Function(r) CompareCell(r("LoadStatusID"), BridaLin.clsTFEnums.LoadStatusID.Delivered, GetType(Integer)) = 0)
         Dim objLoads As DataTable = objDS.Tables(0)
         For Each objRow As DataRow In objLoads.Rows.Cast(Of DataRow).ToArray
             If objTests.All(Function(f) f(objRow)) Then FillLoadRow(objRow) Else objLoads.Rows.Remove(objRow)
@@ -329,8 +329,8 @@ Partial Public Class clsAnswers
                     Next
                     objBill.Delete()
                 Next
-                objLoad("LoadStatusID") = 1
-                objLoad("LoadStatusDescription") = objData.Tables("LoadStatuses").Rows.Find(1)("LoadStatusDescription")
+                objLoad("LoadStatusID") = BridaLin.clsTFEnums.LoadStatusID.Available
+                objLoad("LoadStatusDescription") = objData.Tables("LoadStatuses").Rows.Find(BridaLin.clsTFEnums.LoadStatusID.Available)("LoadStatusDescription")
             End If
             If Not bDates Then
                 For Each objRow As DataRow In objStops.Concat(objOrders)

@@ -36,7 +36,7 @@ Partial Public Class clsAnswers
             objEvent("LoadEventID") = mobjStore.NextID(objEvents)
             objEvent("LoadID") = objLoadID
             objEvent("LoadStopID") = objStop("LoadStopID")
-            objEvent("EventTypeID") = If(objMethod.Name = "DispatchLoadStop", 9, 20)
+            objEvent("EventTypeID") = If(objMethod.Name = "DispatchLoadStop", BridaLin.clsTFEnums.EventTypeID.Dispatched, BridaLin.clsTFEnums.EventTypeID.DispatchCanceled)
             objEvent("EventDateInt") = Arg(objArgs, "EventDate")
             objEvent("EventDateTime") = Arg(objArgs, "EventTime")
             objEvent("Comments") = Arg(objArgs, "Comments")
@@ -73,18 +73,18 @@ Partial Public Class clsAnswers
         Dim StopOrders = Function(objOn As DataRow()) objData.Tables("LoadStopOrders").Rows.Cast(Of DataRow).Where(Function(r) objOn.Any(Function(s) s("LoadStopID").Equals(r("LoadStopID")))).ToArray
         Dim HasPOD = Function(r As DataRow) CompareCell(r("PODDateTimeInt"), 0, GetType(Integer)) > 0
 
-        Dim intStatus As Integer = CInt(If(IsDBNull(objLoad("LoadStatusID")), 1, objLoad("LoadStatusID")))
-        If intStatus <> 5 AndAlso intStatus <> 7 Then
+        Dim intStatus As Integer = CInt(If(IsDBNull(objLoad("LoadStatusID")), BridaLin.clsTFEnums.LoadStatusID.Available, objLoad("LoadStatusID")))
+        If intStatus <> BridaLin.clsTFEnums.LoadStatusID.Canceled AndAlso intStatus <> BridaLin.clsTFEnums.LoadStatusID.LostOrReturned Then
             Dim objDropOrders As DataRow() = StopOrders(objDrops)
             Dim objDispatches As DataRow() = Rows("LoadEvents", "LoadEventID").Where(Function(r) {"9", "20"}.Contains(r("EventTypeID").ToString)).ToArray
             If objDropOrders.Length > 0 AndAlso objDropOrders.All(HasPOD) Then
-                intStatus = 4
+                intStatus = BridaLin.clsTFEnums.LoadStatusID.Delivered
             ElseIf StopOrders(objStops).Any(HasPOD) Then
-                intStatus = 3
+                intStatus = BridaLin.clsTFEnums.LoadStatusID.InTransit
             ElseIf objStops.Any(Function(r) CompareCell(r("AgentContactID"), 0, GetType(Integer)) > 0) AndAlso objBills.Any(Function(r) r("LoadInvoiceType").ToString = "Cost" AndAlso CompareCell(r("AgentContactID"), 0, GetType(Integer)) > 0) Then
-                intStatus = If(objDispatches.Length > 0 AndAlso objDispatches.Last()("EventTypeID").ToString = "9", 6, 2)
+                intStatus = If(objDispatches.Length > 0 AndAlso objDispatches.Last()("EventTypeID").ToString = "9", BridaLin.clsTFEnums.LoadStatusID.Dispatched, BridaLin.clsTFEnums.LoadStatusID.Assigned)
             Else
-                intStatus = 1
+                intStatus = BridaLin.clsTFEnums.LoadStatusID.Available
             End If
         End If
         objLoad("LoadStatusID") = intStatus
