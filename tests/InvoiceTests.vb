@@ -41,7 +41,7 @@ Public Class InvoiceTests
         Return ClientSession.OnUI(Function()
                                       Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False, False)
                                       objLoad.LoadID = 0
-                                      objLoad.LoadDataRow("LoadTypeID") = 1
+                                      objLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.Brokerage
                                       For Each objBill As Object() In {New Object() {"Charge", strPRO, intCustomerID, 0, New Object() {"LH", decLinehaul, "FSC", 50D}}, New Object() {"Cost", strPRO & "C", 4, intCarrierID, New Object() {"LH", decCost}}}
                                           Dim drBill As DataRow = objLoad.LoadDataSet.Tables("LoadInvoices").NewRow
                                           drBill("LoadInvoiceType") = objBill(0) : drBill("InvoiceStatus") = "Open" : drBill("PRONumber") = objBill(1) : drBill("PRODateInt") = 20240501
@@ -519,7 +519,7 @@ Public Class InvoiceTests
     Private Shared Function LoadWithFreightBill(ByVal strType As String) As BridaLin.ClientObjects.clsLoad
         Dim objLoad As New BridaLin.ClientObjects.clsLoad(basMain.pRequestSettings, basMain.pobjRemotingHelper.ObjectActivator, basMain.pobjUser.UserInfo, False)
         objLoad.LoadID = 0
-        objLoad.LoadDataRow("LoadTypeID") = 1
+        objLoad.LoadDataRow("LoadTypeID") = BridaLin.clsTFEnums.LoadTypeID.Brokerage
         With objLoad.LoadDataSet
             Dim objPickup As DataRow = .Tables("LoadStops").NewRow
             objPickup("LoadStopScreenID") = 1 : objPickup("PickupOrDropoff") = "P" : objPickup("StopContactID") = 1 : objPickup("PickupOrDropoffDateTimeBeginInt") = 20240115
