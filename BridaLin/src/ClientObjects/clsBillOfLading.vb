@@ -242,9 +242,9 @@ Public Class clsBillOfLading
 			mobjDSLoad = objDSLoad
 
 			' Enumerate load invoices until we find the one specified
-			For Each drLoadStop In mobjDSLoad.Tables("LoadInvoices").Rows
-				If drLoadStop("LoadInvoiceID") = intLoadInvoiceID Then
-					drLoadInvoice = drLoadStop
+			For Each drInvoice As DataRow In mobjDSLoad.Tables("LoadInvoices").Rows
+				If drInvoice("LoadInvoiceID") = intLoadInvoiceID Then
+					drLoadInvoice = drInvoice
 					Exit For
 				End If
 			Next

@@ -120,13 +120,13 @@ Public Class clsLoadInvoice
 			' its own orders and adds up all their lengths.
 			If drLoadInvoice("LoadInvoiceType") = "Cost" Then
 
-				For Each drLoadOrder In drLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceStops")
+				For Each drLoadInvoiceStop As DataRow In drLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceStops")
 
-					marrLoadStopScreenIDs.Add(CType(drLoadOrder("LoadStopScreenID"), Integer))
+					marrLoadStopScreenIDs.Add(CType(drLoadInvoiceStop("LoadStopScreenID"), Integer))
 
 					' Orders and items can appear on more than one stop, so the loops below add
 					' each screen ID only once.
-					With objLoad.LoadDataSet.Tables("LoadStops").Rows.Find(CType(drLoadOrder("LoadStopScreenID"), Integer))
+					With objLoad.LoadDataSet.Tables("LoadStops").Rows.Find(CType(drLoadInvoiceStop("LoadStopScreenID"), Integer))
 
 						decStopLength = 0
 
@@ -149,8 +149,8 @@ Public Class clsLoadInvoice
 							For Each drLoadOrderItem In drLoadStopOrder.GetChildRows("LoadStopOrdersToLoadStopOrderItems")
 
 								bFound = False
-								For Each intLoadOrderScreenID In marrLoadOrderItemScreenIDs
-									If intLoadOrderScreenID = drLoadOrderItem("LoadOrderItemScreenID") Then
+								For Each intLoadOrderItemScreenID As Integer In marrLoadOrderItemScreenIDs
+									If intLoadOrderItemScreenID = drLoadOrderItem("LoadOrderItemScreenID") Then
 										bFound = True
 										Exit For
 									End If
