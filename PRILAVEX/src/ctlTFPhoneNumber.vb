@@ -124,7 +124,7 @@ Public Class ctlTFPhoneNumber
     Private Function FormatPhoneNumber(ByVal strPhoneNumber As String, ByVal strCountry As String) As String
         Dim cSepChars() As Char = {"("c, ")"c, "-"c, " "c}
 
-        Dim mstrValue As String
+        Dim strValue As String
         Dim iTotalDigits As Integer
         Dim strReturn As String
         Dim i As Integer
@@ -134,7 +134,7 @@ Public Class ctlTFPhoneNumber
                 FormatPhoneNumber = strPhoneNumber
                 Exit Function
             Else
-                mstrValue = strPhoneNumber
+                strValue = strPhoneNumber
 
             End If
 
@@ -143,15 +143,15 @@ Public Class ctlTFPhoneNumber
             strReturn = ""
 
             ' Loop through the mask and enter digits.
-            For i = 0 To Len(mstrValue) - 1
-                If IsNumeric(mstrValue.Substring(i, 1)) Then
-                    strReturn = strReturn & mstrValue.Substring(i, 1)
+            For i = 0 To Len(strValue) - 1
+                If IsNumeric(strValue.Substring(i, 1)) Then
+                    strReturn = strReturn & strValue.Substring(i, 1)
                     If Len(strReturn) >= iTotalDigits Then
                         Exit For
                     End If
                 Else
                     ' We've got a character that's not a valid number. Maybe it's a separator.
-                    If mstrValue.Substring(i, 1).IndexOfAny(cSepChars) < 0 Then
+                    If strValue.Substring(i, 1).IndexOfAny(cSepChars) < 0 Then
                         ' We've got a character that is not valid in the number, so return the original.
                         Exit For
                     End If
@@ -163,7 +163,7 @@ Public Class ctlTFPhoneNumber
                 strReturn = ApplyPhoneNumberFormat(strReturn, strCountry)
 
                 ' Return the formatted number with any remaining original characters
-                FormatPhoneNumber = strReturn & mstrValue.Substring(i + 1)
+                FormatPhoneNumber = strReturn & strValue.Substring(i + 1)
             Else
                 ' Not enough characters were entered in the number, so return the original.
                 FormatPhoneNumber = strPhoneNumber

@@ -122,7 +122,7 @@ Partial Public Class frmAuditInvoice
 
     Private Sub lnkMapContacts_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkMapContacts.LinkClicked
 
-        Dim mintLoadID As Integer
+        Dim intLoadID As Integer
         Dim lobjDS As DataSet
         Dim lobjDT As DataTable
         Dim lstrSearchContext As String = ""

@@ -166,15 +166,15 @@ Public Class frmInvoice
         Dim objInvoice As IInvoices
         ' CreateInvoicePrintBatch takes an array of IDs, so this single invoice goes in as a
         ' one-element array.
-        Dim mintInvoiceIDs(0) As Integer
-        Dim mintInvoicePrintBatchID As Integer
+        Dim intInvoiceIDs(0) As Integer
+        Dim intInvoicePrintBatchID As Integer
         Dim bPrinted As Boolean
 
         Try
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
             ' Create the print batch
-            mintInvoiceIDs(0) = mintInvoiceID
+            intInvoiceIDs(0) = mintInvoiceID
 
             frmPrint.ReturnForm = Me
 
@@ -183,18 +183,18 @@ Public Class frmInvoice
             If frmPrint.ShowDialog(basMain.pfrmMDIMain) = DialogResult.Cancel Then Exit Sub
 
             objInvoice = CType(basMain.pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IInvoices,BridaLin")), IInvoices)
-            mintInvoicePrintBatchID = objInvoice.CreateInvoicePrintBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintInvoiceIDs, basMain.pobjUser.UserName)
+            intInvoicePrintBatchID = objInvoice.CreateInvoicePrintBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intInvoiceIDs, basMain.pobjUser.UserName)
 
             ' Invoke app-defined print method
             Try
                 ' The print flags come from SetPrintParameters, which is their only setter here.
                 ' If nothing sets them they are all False.
-                bPrinted = basMain.pfrmMDIMain.PrintInvoicePrintBatch(mintInvoicePrintBatchID, mbPrintConsolidatedInvoice, mbPrintPreview, False, mbRunExtract)
+                bPrinted = basMain.pfrmMDIMain.PrintInvoicePrintBatch(intInvoicePrintBatchID, mbPrintConsolidatedInvoice, mbPrintPreview, False, mbRunExtract)
                 If Not bPrinted Then
                     Throw New Exception("Print failed.")
                 End If
             Catch ex As Exception
-                objInvoice.DeleteInvoicePrintBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, mintInvoicePrintBatchID, basMain.pobjUser.UserName)
+                objInvoice.DeleteInvoicePrintBatch(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, intInvoicePrintBatchID, basMain.pobjUser.UserName)
             End Try
 
             ' Re-read invoice

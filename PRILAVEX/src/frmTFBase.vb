@@ -288,16 +288,16 @@ Partial Public Class frmTFBase
             MyBase.OnClosing(e)
 
             If mbModified And Not mbIsReadOnly Then
-                Dim mbActive As Boolean
+                Dim bActive As Boolean
                 ' Inside the main MDI window, the prompt appears only while File.Save is enabled
                 ' there. Forms with any other parent, or none, always prompt when modified.
                 If Me.MdiParent Is pfrmMDIMain Then
-                    mbActive = pfrmMDIMain.IsApplicationFunctionEnabled("File.Save")
+                    bActive = pfrmMDIMain.IsApplicationFunctionEnabled("File.Save")
                 Else
-                    mbActive = True
+                    bActive = True
                 End If
 
-                If mbActive Then
+                If bActive Then
                     If MsgBox("Abandon changes?", vbYesNo, pstrMsgBoxTitle) = vbNo Then
                         e.Cancel = True
                     Else
