@@ -40,8 +40,8 @@ Namespace ClientObjects
             Try
                 ' Cleared first so the caller sees only warnings from this call.
                 strWarnings = ""
-                intLoadType = CInt(clsStringFunctions.Nz(LoadDataRow("LoadTypeID"), CInt(0)))
-                intLoadStatus = CInt(clsStringFunctions.Nz(LoadDataRow("LoadStatusID"), CInt(0)))
+                intLoadType = CInt(clsStringFunctions.Nz(LoadDataRow("LoadTypeID"), 0))
+                intLoadStatus = CInt(clsStringFunctions.Nz(LoadDataRow("LoadStatusID"), 0))
 
                 ' Nz turns a null ID into 0, so a missing value fails here as well.
                 If intLoadType = 0 Then
@@ -246,10 +246,10 @@ Namespace ClientObjects
                         clsStringFunctions.Nz(odrLoadOrder("LastDropoffLoadStopScreenID"), 0) <> 0 Then
                             ' Runs only when both stop IDs are set. Rows.Find needs a primary key
                             ' on LoadStops.
-                            odrLoadStop = CType(mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("FirstPickupLoadStopScreenID")), DataRow)
+                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("FirstPickupLoadStopScreenID"))
                             Dim intPickupStopSequence As Integer = CInt(odrLoadStop("StopSequence"))
 
-                            odrLoadStop = CType(mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("LastDropoffLoadStopScreenID")), DataRow)
+                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("LastDropoffLoadStopScreenID"))
                             Dim intDropoffStopSequence As Integer = CInt(odrLoadStop("StopSequence"))
 
                             If intPickupStopSequence > intDropoffStopSequence Then
@@ -306,12 +306,12 @@ Namespace ClientObjects
                                     astrLoadInvoices = mobjDSLoad.Tables("LoadInvoiceOrders").Select("LoadInvoiceScreenID = " & odrLoadInvoice("LoadInvoiceScreenID"), "OrderSequence")
 
                                     If astrLoadInvoices.Length > 0 Then
-                                        drLoadOrder = CType(mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID")), DataRow)
+                                        drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID"))
 
                                         astrLoadInvoices = mobjDSLoad.Tables("LoadStopOrders").Select("LoadOrderScreenID = " & drLoadOrder("LoadOrderScreenID"), "OrderSequence")
 
                                         For intRowNumber = 0 To astrLoadInvoices.Length - 1
-                                            odrLoadStop = CType(mobjDSLoad.Tables("LoadStops").Rows.Find(astrLoadInvoices(intRowNumber)("LoadStopScreenID")), DataRow)
+                                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(astrLoadInvoices(intRowNumber)("LoadStopScreenID"))
 
                                             If odrLoadStop("PickupOrDropoff") = "P" Then
                                                 If drFirstPickupStop Is Nothing Then
@@ -343,7 +343,7 @@ Namespace ClientObjects
                                         astrLoadInvoices = mobjDSLoad.Tables("LoadStopOrders").Select("LoadStopScreenID = " & drFirstPickupStop("LoadStopScreenID"), "OrderSequence")
 
                                         If astrLoadInvoices.Length > 0 Then
-                                            drLoadOrder = CType(mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID")), DataRow)
+                                            drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID"))
                                         End If
                                     End If
                                 End If
