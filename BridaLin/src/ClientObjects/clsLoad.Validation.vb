@@ -73,7 +73,7 @@ Namespace ClientObjects
                     If odrLoadInvoice.RowState <> DataRowState.Deleted Then
                         ' Costs with PaymentStatusID 5 add nothing to the total the charges must
                         ' carry, and neither do costs whose status is neither Open nor Closed.
-                        If CInt(clsStringFunctions.Nz(odrLoadInvoice("PaymentStatusID"), 0)) = 5 Then
+                        If CInt(clsStringFunctions.Nz(odrLoadInvoice("PaymentStatusID"), 0)) = clsTFEnums.PaymentStatus.EDIMatch Then
 
                         ElseIf odrLoadInvoice("InvoiceStatus") = "Open" Or odrLoadInvoice("InvoiceStatus") = "Closed" Then
                             decTotalCosts += clsStringFunctions.Nz(odrLoadInvoice("LoadInvoiceAmount"), 0)
