@@ -14,13 +14,13 @@ Namespace ClientObjects
         Private Function ValidateLoad(ByVal bOverrideWarnings As Boolean, ByRef strWarnings As String, ByVal bIgnoreBillToErrors As Boolean) As Boolean
             Dim odrLoadInvoice As DataRow
             Dim odrLoadStop As DataRow
-            Dim odrLoadOrder As DataRow
+            Dim odrLoadOrderItem As DataRow
             Dim drLoadOrder As DataRow
             Dim drFirstPickupStop As DataRow
             Dim drLastDropoffStop As DataRow
 
             Dim objDSDriversAndEquipment As DataSet = Nothing
-            Dim astrLoadInvoices() As DataRow
+            Dim objDRFoundRows() As DataRow
             Dim intLoadType As Integer
             Dim intLoadStatus As Integer
             Dim intNumPickups As Integer
@@ -35,7 +35,7 @@ Namespace ClientObjects
             Dim bCostAllocationComplete As Boolean
             Dim decTotalChargeCostsAllocatedSoFar As Decimal
             Dim intNumUnallocatedCharges As Integer
-            Dim decCustomerBillingInvoiceCost As Decimal
+            Dim decChargeInvoiceCount As Decimal
 
             Try
                 ' Cleared first so the caller sees only warnings from this call.
@@ -95,7 +95,7 @@ Namespace ClientObjects
                     decReadOnlyChargeCosts = 0
                     intNumUnallocatedCharges = 0
                     decTotalChargeCostsAllocatedSoFar = 0
-                    decCustomerBillingInvoiceCost = 0
+                    decChargeInvoiceCount = 0
 
                     For Each odrLoadInvoice In mobjDSLoad.Tables("LoadInvoices").Select("LoadInvoiceType='Charge'")
                         ' Charges whose status contains "Client Quote" take no part in allocation
@@ -104,7 +104,7 @@ Namespace ClientObjects
 
                             ' Counts eligible charges, despite the Decimal type. The count decides
                             ' below whether any charge exists and whether exactly one does.
-                            decCustomerBillingInvoiceCost += 1
+                            decChargeInvoiceCount += 1
 
                             ' Before an error, Closed charges keep their allocation. After one,
                             ' they are editable unless tied to a billing or payment ID.
@@ -187,13 +187,13 @@ Namespace ClientObjects
                             ' With at least one editable charge the shares always add up to
                             ' decTotalChargeCosts. A mismatch here means a nonzero remainder had
                             ' no editable charge to go to.
-                            If decCustomerBillingInvoiceCost > 0 And decTotalCustomerBilling <> decTotalChargeCosts Then
+                            If decChargeInvoiceCount > 0 And decTotalCustomerBilling <> decTotalChargeCosts Then
                                 If bCostAllocationError = True Then
                                     ' On the retry, a load with exactly one eligible charge puts
                                     ' the whole total cost on that charge, but only if that raises
                                     ' its amount. Otherwise allocation stays incomplete and the
                                     ' exception below is thrown.
-                                    If decCustomerBillingInvoiceCost = 1 Then
+                                    If decChargeInvoiceCount = 1 Then
                                         odrLoadInvoice = Nothing
 
                                         For Each odrLoadInvoice In mobjDSLoad.Tables("LoadInvoices").Select("LoadInvoiceType='Charge'")
@@ -228,10 +228,10 @@ Namespace ClientObjects
                     End If
                 Loop
 
-                For Each odrLoadOrder In mobjDSLoad.Tables("LoadOrderItems").Rows
-                    If odrLoadOrder.RowState <> DataRowState.Deleted Then
-                        intNumPickups = clsDataFunctions.ConvertDisplayCountToInteger(clsStringFunctions.Nz(odrLoadOrder("PickupCount")))
-                        intNumDropoffs = clsDataFunctions.ConvertDisplayCountToInteger(clsStringFunctions.Nz(odrLoadOrder("DropoffCount")))
+                For Each odrLoadOrderItem In mobjDSLoad.Tables("LoadOrderItems").Rows
+                    If odrLoadOrderItem.RowState <> DataRowState.Deleted Then
+                        intNumPickups = clsDataFunctions.ConvertDisplayCountToInteger(clsStringFunctions.Nz(odrLoadOrderItem("PickupCount")))
+                        intNumDropoffs = clsDataFunctions.ConvertDisplayCountToInteger(clsStringFunctions.Nz(odrLoadOrderItem("DropoffCount")))
 
                         ' Each order item adds its own warning, so the same text can repeat.
                         If intNumPickups < intNumDropoffs Then
@@ -242,14 +242,14 @@ Namespace ClientObjects
                             strWarnings &= "WARNING! There are items on this load which have been picked up more times than they have been dropped off."
                         End If
 
-                        If clsStringFunctions.Nz(odrLoadOrder("FirstPickupLoadStopScreenID"), 0) <> 0 And
-                        clsStringFunctions.Nz(odrLoadOrder("LastDropoffLoadStopScreenID"), 0) <> 0 Then
+                        If clsStringFunctions.Nz(odrLoadOrderItem("FirstPickupLoadStopScreenID"), 0) <> 0 And
+                        clsStringFunctions.Nz(odrLoadOrderItem("LastDropoffLoadStopScreenID"), 0) <> 0 Then
                             ' Runs only when both stop IDs are set. Rows.Find needs a primary key
                             ' on LoadStops.
-                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("FirstPickupLoadStopScreenID"))
+                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrderItem("FirstPickupLoadStopScreenID"))
                             Dim intPickupStopSequence As Integer = CInt(odrLoadStop("StopSequence"))
 
-                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrder("LastDropoffLoadStopScreenID"))
+                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(odrLoadOrderItem("LastDropoffLoadStopScreenID"))
                             Dim intDropoffStopSequence As Integer = CInt(odrLoadStop("StopSequence"))
 
                             If intPickupStopSequence > intDropoffStopSequence Then
@@ -276,9 +276,9 @@ Namespace ClientObjects
                     Case CInt(clsTFEnums.LoadTypeID.Dedicated)
                         ' Select returns current rows only, so deleted Cost rows do not block a
                         ' Dedicated load.
-                        astrLoadInvoices = mobjDSLoad.Tables("LoadInvoices").Select("LoadInvoiceType = 'Cost'")
+                        objDRFoundRows = mobjDSLoad.Tables("LoadInvoices").Select("LoadInvoiceType = 'Cost'")
 
-                        If astrLoadInvoices.Length > 0 Then
+                        If objDRFoundRows.Length > 0 Then
                             Throw New System.Exception("Loads of type 'Dedicated' may not have carrier PROs.")
                         End If
 
@@ -303,15 +303,15 @@ Namespace ClientObjects
                                 drLastDropoffStop = Nothing
 
                                 If odrLoadInvoice("LoadInvoiceType") = "Charge" Then
-                                    astrLoadInvoices = mobjDSLoad.Tables("LoadInvoiceOrders").Select("LoadInvoiceScreenID = " & odrLoadInvoice("LoadInvoiceScreenID"), "OrderSequence")
+                                    objDRFoundRows = mobjDSLoad.Tables("LoadInvoiceOrders").Select("LoadInvoiceScreenID = " & odrLoadInvoice("LoadInvoiceScreenID"), "OrderSequence")
 
-                                    If astrLoadInvoices.Length > 0 Then
-                                        drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID"))
+                                    If objDRFoundRows.Length > 0 Then
+                                        drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(objDRFoundRows(0)("LoadOrderScreenID"))
 
-                                        astrLoadInvoices = mobjDSLoad.Tables("LoadStopOrders").Select("LoadOrderScreenID = " & drLoadOrder("LoadOrderScreenID"), "OrderSequence")
+                                        objDRFoundRows = mobjDSLoad.Tables("LoadStopOrders").Select("LoadOrderScreenID = " & drLoadOrder("LoadOrderScreenID"), "OrderSequence")
 
-                                        For intRowNumber = 0 To astrLoadInvoices.Length - 1
-                                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(astrLoadInvoices(intRowNumber)("LoadStopScreenID"))
+                                        For intRowNumber = 0 To objDRFoundRows.Length - 1
+                                            odrLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(objDRFoundRows(intRowNumber)("LoadStopScreenID"))
 
                                             If odrLoadStop("PickupOrDropoff") = "P" Then
                                                 If drFirstPickupStop Is Nothing Then
@@ -325,9 +325,9 @@ Namespace ClientObjects
                                 Else
                                     For Each odrLoadStop In mobjDSLoad.Tables("LoadStops").Select("", "StopSequence")
                                         If odrLoadStop.RowState <> DataRowState.Deleted Then
-                                            astrLoadInvoices = mobjDSLoad.Tables("LoadInvoiceStops").Select("LoadInvoiceScreenID = " & odrLoadInvoice("LoadInvoiceScreenID") & " AND LoadStopScreenID = " & odrLoadStop("LoadStopScreenID"))
+                                            objDRFoundRows = mobjDSLoad.Tables("LoadInvoiceStops").Select("LoadInvoiceScreenID = " & odrLoadInvoice("LoadInvoiceScreenID") & " AND LoadStopScreenID = " & odrLoadStop("LoadStopScreenID"))
 
-                                            If astrLoadInvoices.Length > 0 Then
+                                            If objDRFoundRows.Length > 0 Then
                                                 If odrLoadStop("PickupOrDropoff") = "P" Then
                                                     If drFirstPickupStop Is Nothing Then
                                                         drFirstPickupStop = odrLoadStop
@@ -340,10 +340,10 @@ Namespace ClientObjects
                                     Next
 
                                     If Not (drFirstPickupStop Is Nothing) Then
-                                        astrLoadInvoices = mobjDSLoad.Tables("LoadStopOrders").Select("LoadStopScreenID = " & drFirstPickupStop("LoadStopScreenID"), "OrderSequence")
+                                        objDRFoundRows = mobjDSLoad.Tables("LoadStopOrders").Select("LoadStopScreenID = " & drFirstPickupStop("LoadStopScreenID"), "OrderSequence")
 
-                                        If astrLoadInvoices.Length > 0 Then
-                                            drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(astrLoadInvoices(0)("LoadOrderScreenID"))
+                                        If objDRFoundRows.Length > 0 Then
+                                            drLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(objDRFoundRows(0)("LoadOrderScreenID"))
                                         End If
                                     End If
                                 End If
@@ -393,7 +393,7 @@ Namespace ClientObjects
             Catch Exc As Exception
                 Throw Exc
             Finally
-                astrLoadInvoices = Nothing
+                objDRFoundRows = Nothing
 
                 ' The dataset exists only for existing loads that are neither Dedicated nor Mixed.
                 If objDSDriversAndEquipment IsNot Nothing Then
@@ -405,7 +405,7 @@ Namespace ClientObjects
                 drFirstPickupStop = Nothing
                 drLastDropoffStop = Nothing
                 odrLoadStop = Nothing
-                odrLoadOrder = Nothing
+                odrLoadOrderItem = Nothing
             End Try
 
         End Function
