@@ -31,7 +31,7 @@ Partial Public Class clsLoad
         Dim objrowLoadStopOrderItem As DataRow = Nothing
         Dim objrowLoadOrderItem As DataRow = Nothing
         Dim objrowAudit As DataRow = Nothing
-        Dim objrowsAuditCharges() As DataRow = Nothing
+        Dim objrowsChildRows() As DataRow = Nothing
         Dim objrowsAuditLoadInvoiceAdjustments() As DataRow = Nothing
         Dim decPallets As Integer
         Dim decPieces As Integer
@@ -43,8 +43,8 @@ Partial Public Class clsLoad
         Dim decPickupCount As Integer
         Dim decDropoffCount As Integer
         Dim decInvoiceCount As Integer
-        Dim decPickupIDs As Integer
-        Dim decDropoffIDs As Integer
+        Dim intFirstPickupScreenID As Integer
+        Dim intLastDropoffScreenID As Integer
         Dim decCostInvoice As Integer
         Dim decChargeInvoice As Integer
         Dim decClientInvoice As Integer
@@ -52,7 +52,7 @@ Partial Public Class clsLoad
         ' "K".
         Dim hsetStopScreenIDs As Collection = New Collection()
         Dim i As Integer
-        Dim strStopPrefix As String
+        Dim strCountText As String
         Dim strSystemOfMeasurement As String
         Dim strUserDefaultCountry As String
         Dim strLoadStops As String
@@ -60,8 +60,8 @@ Partial Public Class clsLoad
         Dim strCountry As String
         Dim decTotalMileage As Decimal
         Dim decTotalLength As Decimal
-        Dim row As Integer
-        Dim cause As String
+        Dim intAmountIndex As Integer
+        Dim strAmountPrefix As String
         Dim decTotalGrossAmount(4) As Decimal
         Dim decTotalDiscountAmount(4) As Decimal
         Dim decTotalRebateAmount(4) As Decimal
@@ -93,8 +93,8 @@ Partial Public Class clsLoad
                         ' IsUS is True only when every non-deleted stop of the order is in the US.
                         ' A blank stop country counts as the user's default country. An order with
                         ' no stops stays True.
-                        objrowsAuditCharges = objrowLoadOrder.GetChildRows("LoadOrdersToLoadStopOrders")
-                        For Each objrowChild In objrowsAuditCharges
+                        objrowsChildRows = objrowLoadOrder.GetChildRows("LoadOrdersToLoadStopOrders")
+                        For Each objrowChild In objrowsChildRows
                             If objrowChild.RowState <> DataRowState.Deleted Then
                                 objrowLoadStop = mobjDSLoad.Tables("LoadStops").Rows.Find(objrowChild("LoadStopScreenID"))
                                 strCountry = clsStringFunctions.Nz(objrowLoadStop("StopCountry"))
@@ -115,8 +115,8 @@ Partial Public Class clsLoad
                         decActualWeight = 0
                         decDimWeight = 0
                         decCube = 0
-                        objrowsAuditCharges = objrowLoadOrder.GetChildRows("LoadOrdersToLoadOrderItems")
-                        For Each objrowChild In objrowsAuditCharges
+                        objrowsChildRows = objrowLoadOrder.GetChildRows("LoadOrdersToLoadOrderItems")
+                        For Each objrowChild In objrowsChildRows
                             If objrowChild.RowState <> DataRowState.Deleted Then
                                 'Calculate the dimweight for the item
                                 'This is not optimal because we should really be calculating this at the load level and this may cause
@@ -181,7 +181,7 @@ Partial Public Class clsLoad
 
                         'If load total length is 0, calculate it
                         If clsStringFunctions.Nz(objrowLoadOrder.Item("TotalLength"), 0) = 0 Then
-                            Dim decLength As Decimal = clsDataFunctions.CalculateLength(strSystemOfMeasurement, objrowsAuditCharges)
+                            Dim decLength As Decimal = clsDataFunctions.CalculateLength(strSystemOfMeasurement, objrowsChildRows)
                             'If we got a nonzero value calculated from the items, replace the total length
                             If decLength <> 0 Then
                                 objrowLoadOrder.Item("TotalLength") = decLength
@@ -212,8 +212,8 @@ Partial Public Class clsLoad
 
                         ' DimWeight read here is the value written to each item in the first pass,
                         ' so this pass must run after it.
-                        objrowsAuditCharges = objrowLoadOrderStop.GetChildRows("LoadStopOrdersToLoadStopOrderItems")
-                        For Each objrowChild In objrowsAuditCharges
+                        objrowsChildRows = objrowLoadOrderStop.GetChildRows("LoadStopOrdersToLoadStopOrderItems")
+                        For Each objrowChild In objrowsChildRows
                             If objrowChild.RowState <> DataRowState.Deleted Then
                                 objrowLoadOrderItem = mobjDSLoad.Tables("LoadOrderItems").Rows.Find(objrowChild("LoadOrderItemScreenID"))
                                 If objrowLoadOrderItem Is Nothing Then
@@ -296,8 +296,8 @@ Partial Public Class clsLoad
                         decCube = 0
                         decTotalMileage = 0
                         decTotalLength = 0
-                        objrowsAuditCharges = objrowLoadStop.GetChildRows("LoadStopsToLoadStopOrders")
-                        For Each objrowChild In objrowsAuditCharges
+                        objrowsChildRows = objrowLoadStop.GetChildRows("LoadStopsToLoadStopOrders")
+                        For Each objrowChild In objrowsChildRows
                             If objrowChild.RowState <> DataRowState.Deleted Then
                                 decPallets += clsStringFunctions.Nz(objrowChild("StopPallets"), 0)
                                 decPieces += clsStringFunctions.Nz(objrowChild("StopPieces"), 0)
@@ -379,8 +379,8 @@ Partial Public Class clsLoad
                     If .RowState <> DataRowState.Deleted AndAlso .Item("InvoiceStatus").ToString <> "Canceled" Then
                         'Calculate the total amount of the invoice and concurrently sync the stops
                         decCharge = 0
-                        objrowsAuditCharges = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
-                        For Each objrowChild In objrowsAuditCharges
+                        objrowsChildRows = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceCharges")
+                        For Each objrowChild In objrowsChildRows
                             If objrowChild.RowState <> DataRowState.Deleted Then
                                 decCharge += clsStringFunctions.Nz(objrowChild("ChargeAmount"), 0)
                             End If
@@ -419,8 +419,8 @@ Partial Public Class clsLoad
                         ' When an invoice has no stops, 0 is written as its first pickup and last
                         ' dropoff.
                         strLoadStops = ""
-                        decPickupIDs = 0
-                        decDropoffIDs = 0
+                        intFirstPickupScreenID = 0
+                        intLastDropoffScreenID = 0
                         'If this is a charge, add up all the orders associated with the invoice to calculate the total amount and sync the stops
                         If objrowLoadInvoice("LoadInvoiceType") = "Charge" Then
                             'Clear out the hash set which we use to calculate the unique count of stops
@@ -429,8 +429,8 @@ Partial Public Class clsLoad
                             Next
                             ' These totals read order TotalPallets through TotalLength, which the
                             ' first pass has already refreshed.
-                            objrowsAuditCharges = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceOrders")
-                            For Each objrowChild In objrowsAuditCharges
+                            objrowsChildRows = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceOrders")
+                            For Each objrowChild In objrowsChildRows
                                 If objrowChild.RowState <> DataRowState.Deleted Then
                                     objrowLoadOrder = mobjDSLoad.Tables("LoadOrders").Rows.Find(objrowChild("LoadOrderScreenID"))
                                     If objrowLoadOrder Is Nothing Then
@@ -478,8 +478,8 @@ Partial Public Class clsLoad
                             decInvoiceCount = hsetStopScreenIDs.Count
                         Else
                             'If this is a cost or a client quote, just add up all the stops
-                            objrowsAuditCharges = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceStops")
-                            For Each objrowChild In objrowsAuditCharges
+                            objrowsChildRows = objrowLoadInvoice.GetChildRows("LoadInvoicesToLoadInvoiceStops")
+                            For Each objrowChild In objrowsChildRows
                                 If objrowChild.RowState <> DataRowState.Deleted Then
                                     If strLoadStops = "" Then
                                         strLoadStops = objrowChild("LoadStopScreenID")
@@ -571,31 +571,31 @@ Partial Public Class clsLoad
                             'Find the first pickup for this load
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'P') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence")
                             If objrowsChildren.Length > 0 Then
-                                decPickupIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intFirstPickupScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decPickupIDs = 0
+                                intFirstPickupScreenID = 0
                             End If
 
                             'Find the last dropoff for this load
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'D') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence DESC")
                             If objrowsChildren.Length > 0 Then
-                                decDropoffIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intLastDropoffScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decDropoffIDs = 0
+                                intLastDropoffScreenID = 0
                             End If
                         End If
                         If IsDBNull(objrowLoadInvoice("FirstPickupLoadStopScreenID")) Then
-                            objrowLoadInvoice("FirstPickupLoadStopScreenID") = decPickupIDs
+                            objrowLoadInvoice("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                         Else
-                            If objrowLoadInvoice("FirstPickupLoadStopScreenID") <> decPickupIDs Then
-                                objrowLoadInvoice("FirstPickupLoadStopScreenID") = decPickupIDs
+                            If objrowLoadInvoice("FirstPickupLoadStopScreenID") <> intFirstPickupScreenID Then
+                                objrowLoadInvoice("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                             End If
                         End If
                         If IsDBNull(objrowLoadInvoice("LastDropoffLoadStopScreenID")) Then
-                            objrowLoadInvoice("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            objrowLoadInvoice("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                         Else
-                            If objrowLoadInvoice("LastDropoffLoadStopScreenID") <> decDropoffIDs Then
-                                objrowLoadInvoice("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            If objrowLoadInvoice("LastDropoffLoadStopScreenID") <> intLastDropoffScreenID Then
+                                objrowLoadInvoice("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                             End If
                         End If
                     End If
@@ -609,8 +609,8 @@ Partial Public Class clsLoad
                         ' All counters and ids are reset for each order, so an order with no links
                         ' gets empty counts and 0 ids.
                         strLoadStops = ""
-                        decPickupIDs = 0
-                        decDropoffIDs = 0
+                        intFirstPickupScreenID = 0
+                        intLastDropoffScreenID = 0
                         decCostInvoice = 0
                         decChargeInvoice = 0
                         decClientInvoice = 0
@@ -690,30 +690,30 @@ Partial Public Class clsLoad
                         Next
                         ' Counts are stored as display text: 2 pickups gives "2x", and zero gives
                         ' an empty string, not "0x".
-                        strStopPrefix = IIf(decPickupCount = 0, "", decPickupCount.ToString & "x")
+                        strCountText = IIf(decPickupCount = 0, "", decPickupCount.ToString & "x")
                         If IsDBNull(objrowLoadOrder("PickupCount")) Then
-                            objrowLoadOrder("PickupCount") = strStopPrefix
+                            objrowLoadOrder("PickupCount") = strCountText
                         Else
-                            If objrowLoadOrder("PickupCount") <> strStopPrefix Then
-                                objrowLoadOrder("PickupCount") = strStopPrefix
+                            If objrowLoadOrder("PickupCount") <> strCountText Then
+                                objrowLoadOrder("PickupCount") = strCountText
                             End If
                         End If
 
-                        strStopPrefix = IIf(decDropoffCount = 0, "", decDropoffCount.ToString & "x")
+                        strCountText = IIf(decDropoffCount = 0, "", decDropoffCount.ToString & "x")
                         If IsDBNull(objrowLoadOrder("DropoffCount")) Then
-                            objrowLoadOrder("DropoffCount") = strStopPrefix
+                            objrowLoadOrder("DropoffCount") = strCountText
                         Else
-                            If objrowLoadOrder("DropoffCount") <> strStopPrefix Then
-                                objrowLoadOrder("DropoffCount") = strStopPrefix
+                            If objrowLoadOrder("DropoffCount") <> strCountText Then
+                                objrowLoadOrder("DropoffCount") = strCountText
                             End If
                         End If
 
-                        strStopPrefix = IIf(decInvoiceCount = 0, "", decInvoiceCount.ToString & "x")
+                        strCountText = IIf(decInvoiceCount = 0, "", decInvoiceCount.ToString & "x")
                         If IsDBNull(objrowLoadOrder("InvoiceCount")) Then
-                            objrowLoadOrder("InvoiceCount") = strStopPrefix
+                            objrowLoadOrder("InvoiceCount") = strCountText
                         Else
-                            If objrowLoadOrder("InvoiceCount") <> strStopPrefix Then
-                                objrowLoadOrder("InvoiceCount") = strStopPrefix
+                            If objrowLoadOrder("InvoiceCount") <> strCountText Then
+                                objrowLoadOrder("InvoiceCount") = strCountText
                             End If
                         End If
 
@@ -722,17 +722,17 @@ Partial Public Class clsLoad
                             'Find the first pickup for this load
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'P') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence")
                             If objrowsChildren.Length > 0 Then
-                                decPickupIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intFirstPickupScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decPickupIDs = 0
+                                intFirstPickupScreenID = 0
                             End If
 
                             'Find the last dropoff for this load
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'D') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence DESC")
                             If objrowsChildren.Length > 0 Then
-                                decDropoffIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intLastDropoffScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decDropoffIDs = 0
+                                intLastDropoffScreenID = 0
                             End If
                         End If
 
@@ -755,17 +755,17 @@ Partial Public Class clsLoad
                         End If
 
                         If IsDBNull(objrowLoadOrder("FirstPickupLoadStopScreenID")) Then
-                            objrowLoadOrder("FirstPickupLoadStopScreenID") = decPickupIDs
+                            objrowLoadOrder("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                         Else
-                            If objrowLoadOrder("FirstPickupLoadStopScreenID") <> decPickupIDs Then
-                                objrowLoadOrder("FirstPickupLoadStopScreenID") = decPickupIDs
+                            If objrowLoadOrder("FirstPickupLoadStopScreenID") <> intFirstPickupScreenID Then
+                                objrowLoadOrder("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                             End If
                         End If
                         If IsDBNull(objrowLoadOrder("LastDropoffLoadStopScreenID")) Then
-                            objrowLoadOrder("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            objrowLoadOrder("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                         Else
-                            If objrowLoadOrder("LastDropoffLoadStopScreenID") <> decDropoffIDs Then
-                                objrowLoadOrder("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            If objrowLoadOrder("LastDropoffLoadStopScreenID") <> intLastDropoffScreenID Then
+                                objrowLoadOrder("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                             End If
                         End If
 
@@ -803,8 +803,8 @@ Partial Public Class clsLoad
                     If .RowState <> DataRowState.Deleted Then
                         'Get the detail items associated with the load order items
                         strLoadStops = ""
-                        decPickupIDs = 0
-                        decDropoffIDs = 0
+                        intFirstPickupScreenID = 0
+                        intLastDropoffScreenID = 0
                         decPickupCount = 0
                         decDropoffCount = 0
                         decInvoiceCount = 0
@@ -844,21 +844,21 @@ Partial Public Class clsLoad
                             End With
                         Next
 
-                        strStopPrefix = IIf(decPickupCount = 0, "", decPickupCount.ToString & "x")
+                        strCountText = IIf(decPickupCount = 0, "", decPickupCount.ToString & "x")
                         If IsDBNull(objrowLoadOrderItem("PickupCount")) Then
-                            objrowLoadOrderItem("PickupCount") = strStopPrefix
+                            objrowLoadOrderItem("PickupCount") = strCountText
                         Else
-                            If objrowLoadOrderItem("PickupCount") <> strStopPrefix Then
-                                objrowLoadOrderItem("PickupCount") = strStopPrefix
+                            If objrowLoadOrderItem("PickupCount") <> strCountText Then
+                                objrowLoadOrderItem("PickupCount") = strCountText
                             End If
                         End If
 
-                        strStopPrefix = IIf(decDropoffCount = 0, "", decDropoffCount.ToString & "x")
+                        strCountText = IIf(decDropoffCount = 0, "", decDropoffCount.ToString & "x")
                         If IsDBNull(objrowLoadOrderItem("DropoffCount")) Then
-                            objrowLoadOrderItem("DropoffCount") = strStopPrefix
+                            objrowLoadOrderItem("DropoffCount") = strCountText
                         Else
-                            If objrowLoadOrderItem("DropoffCount") <> strStopPrefix Then
-                                objrowLoadOrderItem("DropoffCount") = strStopPrefix
+                            If objrowLoadOrderItem("DropoffCount") <> strCountText Then
+                                objrowLoadOrderItem("DropoffCount") = strCountText
                             End If
                         End If
 
@@ -868,32 +868,32 @@ Partial Public Class clsLoad
                             'If yes, then select the first pickup
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'P') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence")
                             If objrowsChildren.Length > 0 Then
-                                decPickupIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intFirstPickupScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decPickupIDs = 0
+                                intFirstPickupScreenID = 0
                             End If
                             'Then, select the last dropoff
                             objrowsChildren = Me.mobjDSLoad.Tables("LoadStops").Select("(PickupOrDropoff = 'D') AND (LoadStopScreenID IN (" & strLoadStops & "))", "StopSequence DESC")
                             If objrowsChildren.Length > 0 Then
-                                decDropoffIDs = objrowsChildren(0).Item("LoadStopScreenID")
+                                intLastDropoffScreenID = objrowsChildren(0).Item("LoadStopScreenID")
                             Else
-                                decDropoffIDs = 0
+                                intLastDropoffScreenID = 0
                             End If
                         End If
 
                         'Update it
                         If IsDBNull(objrowLoadOrderItem("FirstPickupLoadStopScreenID")) Then
-                            objrowLoadOrderItem("FirstPickupLoadStopScreenID") = decPickupIDs
+                            objrowLoadOrderItem("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                         Else
-                            If objrowLoadOrderItem("FirstPickupLoadStopScreenID") <> decPickupIDs Then
-                                objrowLoadOrderItem("FirstPickupLoadStopScreenID") = decPickupIDs
+                            If objrowLoadOrderItem("FirstPickupLoadStopScreenID") <> intFirstPickupScreenID Then
+                                objrowLoadOrderItem("FirstPickupLoadStopScreenID") = intFirstPickupScreenID
                             End If
                         End If
                         If IsDBNull(objrowLoadOrderItem("LastDropoffLoadStopScreenID")) Then
-                            objrowLoadOrderItem("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            objrowLoadOrderItem("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                         Else
-                            If objrowLoadOrderItem("LastDropoffLoadStopScreenID") <> decDropoffIDs Then
-                                objrowLoadOrderItem("LastDropoffLoadStopScreenID") = decDropoffIDs
+                            If objrowLoadOrderItem("LastDropoffLoadStopScreenID") <> intLastDropoffScreenID Then
+                                objrowLoadOrderItem("LastDropoffLoadStopScreenID") = intLastDropoffScreenID
                             End If
                         End If
                     End If
@@ -926,12 +926,12 @@ Partial Public Class clsLoad
                             End With
                         Next
 
-                        strStopPrefix = IIf(decInvoiceCount = 0, "", decInvoiceCount.ToString & "x")
+                        strCountText = IIf(decInvoiceCount = 0, "", decInvoiceCount.ToString & "x")
                         If IsDBNull(objrowLoadStop("InvoiceCount")) Then
-                            objrowLoadStop("InvoiceCount") = strStopPrefix
+                            objrowLoadStop("InvoiceCount") = strCountText
                         Else
-                            If objrowLoadStop("InvoiceCount") <> strStopPrefix Then
-                                objrowLoadStop("InvoiceCount") = strStopPrefix
+                            If objrowLoadStop("InvoiceCount") <> strCountText Then
+                                objrowLoadStop("InvoiceCount") = strCountText
                             End If
                         End If
                     End If
@@ -949,15 +949,15 @@ Partial Public Class clsLoad
                             ' Index 0 is Benchmark, 1 is Pay, 2 is Carrier and 3 is Contract. The
                             ' arrays have five slots, but only 0 to 3 are used. All four are reset
                             ' for each audit so that totals do not carry over between audits.
-                            For row = 0 To 3
-                                decTotalGrossAmount(row) = 0
-                                decTotalDiscountAmount(row) = 0
-                                decTotalRebateAmount(row) = 0
-                                decTotalAmount(row) = 0
+                            For intAmountIndex = 0 To 3
+                                decTotalGrossAmount(intAmountIndex) = 0
+                                decTotalDiscountAmount(intAmountIndex) = 0
+                                decTotalRebateAmount(intAmountIndex) = 0
+                                decTotalAmount(intAmountIndex) = 0
                             Next
 
-                            objrowsAuditCharges = objrowAudit.GetChildRows("AuditsToAuditCharges")
-                            For Each objrowChild In objrowsAuditCharges
+                            objrowsChildRows = objrowAudit.GetChildRows("AuditsToAuditCharges")
+                            For Each objrowChild In objrowsChildRows
                                 If objrowChild.RowState <> DataRowState.Deleted Then
                                     Select Case clsStringFunctions.Nz(objrowChild("ChargeType"))
                                         Case "Freight", "Deficit", "Minimum Adjustment"
@@ -1007,50 +1007,50 @@ Partial Public Class clsLoad
                                 End If
                             Next
 
-                            For row = 0 To 3
-                                Select Case row
+                            For intAmountIndex = 0 To 3
+                                Select Case intAmountIndex
                                     Case 0
-                                        cause = "Benchmark"
+                                        strAmountPrefix = "Benchmark"
                                     Case 1
-                                        cause = "Pay"
+                                        strAmountPrefix = "Pay"
                                     Case 2
-                                        cause = "Carrier"
+                                        strAmountPrefix = "Carrier"
                                     Case 3
-                                        cause = "Contract"
+                                        strAmountPrefix = "Contract"
                                 End Select
 
                                 ' Column names are built from the prefix, for example
                                 ' "CarrierGrossAmount". The Audits table must have all sixteen
                                 ' prefix-and-suffix columns, or indexing by name throws.
-                                If IsDBNull(objrowAudit(cause & "GrossAmount")) Then
-                                    objrowAudit(cause & "GrossAmount") = decTotalGrossAmount(row)
+                                If IsDBNull(objrowAudit(strAmountPrefix & "GrossAmount")) Then
+                                    objrowAudit(strAmountPrefix & "GrossAmount") = decTotalGrossAmount(intAmountIndex)
                                 Else
-                                    If objrowAudit(cause & "GrossAmount") <> decTotalGrossAmount(row) Then
-                                        objrowAudit(cause & "GrossAmount") = decTotalGrossAmount(row)
+                                    If objrowAudit(strAmountPrefix & "GrossAmount") <> decTotalGrossAmount(intAmountIndex) Then
+                                        objrowAudit(strAmountPrefix & "GrossAmount") = decTotalGrossAmount(intAmountIndex)
                                     End If
                                 End If
 
-                                If IsDBNull(objrowAudit(cause & "DiscountAmount")) Then
-                                    objrowAudit(cause & "DiscountAmount") = decTotalDiscountAmount(row)
+                                If IsDBNull(objrowAudit(strAmountPrefix & "DiscountAmount")) Then
+                                    objrowAudit(strAmountPrefix & "DiscountAmount") = decTotalDiscountAmount(intAmountIndex)
                                 Else
-                                    If objrowAudit(cause & "DiscountAmount") <> decTotalDiscountAmount(row) Then
-                                        objrowAudit(cause & "DiscountAmount") = decTotalDiscountAmount(row)
+                                    If objrowAudit(strAmountPrefix & "DiscountAmount") <> decTotalDiscountAmount(intAmountIndex) Then
+                                        objrowAudit(strAmountPrefix & "DiscountAmount") = decTotalDiscountAmount(intAmountIndex)
                                     End If
                                 End If
 
-                                If IsDBNull(objrowAudit(cause & "RebateAmount")) Then
-                                    objrowAudit(cause & "RebateAmount") = decTotalRebateAmount(row)
+                                If IsDBNull(objrowAudit(strAmountPrefix & "RebateAmount")) Then
+                                    objrowAudit(strAmountPrefix & "RebateAmount") = decTotalRebateAmount(intAmountIndex)
                                 Else
-                                    If objrowAudit(cause & "RebateAmount") <> decTotalRebateAmount(row) Then
-                                        objrowAudit(cause & "RebateAmount") = decTotalRebateAmount(row)
+                                    If objrowAudit(strAmountPrefix & "RebateAmount") <> decTotalRebateAmount(intAmountIndex) Then
+                                        objrowAudit(strAmountPrefix & "RebateAmount") = decTotalRebateAmount(intAmountIndex)
                                     End If
                                 End If
 
-                                If IsDBNull(objrowAudit(cause & "Amount")) Then
-                                    objrowAudit(cause & "Amount") = decTotalAmount(row)
+                                If IsDBNull(objrowAudit(strAmountPrefix & "Amount")) Then
+                                    objrowAudit(strAmountPrefix & "Amount") = decTotalAmount(intAmountIndex)
                                 Else
-                                    If objrowAudit(cause & "Amount") <> decTotalAmount(row) Then
-                                        objrowAudit(cause & "Amount") = decTotalAmount(row)
+                                    If objrowAudit(strAmountPrefix & "Amount") <> decTotalAmount(intAmountIndex) Then
+                                        objrowAudit(strAmountPrefix & "Amount") = decTotalAmount(intAmountIndex)
                                     End If
                                 End If
                             Next
