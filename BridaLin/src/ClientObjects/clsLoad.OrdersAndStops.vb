@@ -205,10 +205,10 @@ Namespace ClientObjects
                     For Each objDRItem In objDROrder.GetChildRows("LoadOrdersToLoadOrderItems")
                         If objDRItem.RowState = DataRowState.Deleted Then Continue For
                         bValidItem = False
-                        Dim intOrderItemPickupStopSequence As Integer
-                        intOrderItemPickupStopSequence = Nz(objDRItem.Item("FirstPickupLoadStopScreenID"), 0)
-                        Dim intOrderItemDropoffStopSequence As Integer
-                        intOrderItemDropoffStopSequence = Nz(objDRItem.Item("LastDropoffLoadStopScreenID"), 0)
+                        Dim intOrderItemFirstPickupScreenID As Integer
+                        intOrderItemFirstPickupScreenID = Nz(objDRItem.Item("FirstPickupLoadStopScreenID"), 0)
+                        Dim intOrderItemLastDropoffScreenID As Integer
+                        intOrderItemLastDropoffScreenID = Nz(objDRItem.Item("LastDropoffLoadStopScreenID"), 0)
 
                         ' A pickup stop takes items not currently on board, where picked up is not
                         ' more than dropped. A dropoff stop takes items still on board. For
