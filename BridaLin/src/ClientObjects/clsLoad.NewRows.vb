@@ -282,7 +282,6 @@ Namespace ClientObjects
 
                 Else
                     'invoice fields
-                    'bug #2486
                     objNewRow("PRONumber") = ""
                     Dim intLoadType As Integer = CInt(LoadDataRow("LoadTypeID"))
                     objNewRow("PaymentStatusID") = clsTFEnums.PaymentStatus.New
