@@ -24,8 +24,8 @@ Partial Public Class clsLoad
 		Dim arLoadInvoiceOrders() As DataRow
 		Dim arLoadStopOrders() As DataRow
 		Dim intCounter As Integer
-		Dim intDefaultBillToContactID As Integer
 		Dim intPickupBillToContactID As Integer
+		Dim intBillToContactID As Integer
 		Dim intDropoffBillToContactID As Integer
 		Dim bGetSalesRepData As Boolean
 		Dim bGetAddressData As Boolean
@@ -106,9 +106,9 @@ Partial Public Class clsLoad
 				' ParentStopContactID 40 with StopContactID 512 gives 40, while a null or 0 parent
 				' gives 512.
 				If Nz(drPickupStop.Item("ParentStopContactID"), 0) = 0 Then
-					intDefaultBillToContactID = Nz(drPickupStop.Item("StopContactID"), 0)
+					intPickupBillToContactID = Nz(drPickupStop.Item("StopContactID"), 0)
 				Else
-					intDefaultBillToContactID = Nz(drPickupStop.Item("ParentStopContactID"), 0)
+					intPickupBillToContactID = Nz(drPickupStop.Item("ParentStopContactID"), 0)
 				End If
 			End If
 			
@@ -124,22 +124,22 @@ Partial Public Class clsLoad
 			' method of payment then follows from it: PPD if it matches the shipper, COL if it
 			' matches the consignee, otherwise 3P.
 			If bOverrideMethodOfPayment Then
-				intPickupBillToContactID = int3PBillToContactID
+				intBillToContactID = int3PBillToContactID
 				
-				dsGetContact = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intPickupBillToContactID, False)
+				dsGetContact = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intBillToContactID, False)
 				dtContact = dsGetContact.Tables(0)
 				' If the contact is not found, the payer is cleared to 0 and MethodOfPayment is
 				' left as it was.
 				If dtContact.Rows.Count = 0 Then
-					intPickupBillToContactID = 0
+					intBillToContactID = 0
 				Else
 					If Nz(dtContact.Rows(0).Item("ParentContactID"), 0) <> 0 Then
-						intPickupBillToContactID = dtContact.Rows(0).Item("ParentContactID")
+						intBillToContactID = dtContact.Rows(0).Item("ParentContactID")
 					End If
 					
-					If intPickupBillToContactID = intDefaultBillToContactID Then
+					If intBillToContactID = intPickupBillToContactID Then
 						drLoadInvoice.Item("MethodOfPayment") = "PPD"
-					ElseIf intPickupBillToContactID = intDropoffBillToContactID Then 
+					ElseIf intBillToContactID = intDropoffBillToContactID Then 
 						drLoadInvoice.Item("MethodOfPayment") = "COL"
 					Else
 						drLoadInvoice.Item("MethodOfPayment") = "3P"
@@ -153,35 +153,35 @@ Partial Public Class clsLoad
 				' other than PPD or COL, including an empty one, falls back to the passed contact.
 				Select Case Nz(drLoadInvoice.Item("MethodOfPayment"))
 					Case "PPD"
-						intPickupBillToContactID = intDefaultBillToContactID
+						intBillToContactID = intPickupBillToContactID
 					Case "COL"
-						intPickupBillToContactID = intDropoffBillToContactID
+						intBillToContactID = intDropoffBillToContactID
 					Case Else
-						intPickupBillToContactID = int3PBillToContactID
+						intBillToContactID = int3PBillToContactID
 				End Select
 			End If
 			
 			' The override path has already rejected ids of 0 or less, so a negative id here can
 			' only come from the passed contact. In that case the invoice is left untouched.
-			If intPickupBillToContactID < 0 Then
+			If intBillToContactID < 0 Then
 				Return True
 			End If
 			
 			' Payment terms and sales reps are only replaced on Charge invoices whose payer has
 			' changed. An unchanged payer keeps any reps edited by hand.
 			bGetSalesRepData = False
-			If drLoadInvoice.Item("LoadInvoiceType") = "Charge" And Nz(drLoadInvoice.Item("BillToContactID"), 0) <> intPickupBillToContactID Then bGetSalesRepData = True
+			If drLoadInvoice.Item("LoadInvoiceType") = "Charge" And Nz(drLoadInvoice.Item("BillToContactID"), 0) <> intBillToContactID Then bGetSalesRepData = True
 			
 			bGetAddressData = False
 			' The contact's address list is only requested for Cost invoices whose payer has
 			' changed.
-			If drLoadInvoice.Item("LoadInvoiceType") = "Cost" And Nz(drLoadInvoice.Item("BillToContactID"), 0) <> intPickupBillToContactID Then bGetAddressData = True
+			If drLoadInvoice.Item("LoadInvoiceType") = "Cost" And Nz(drLoadInvoice.Item("BillToContactID"), 0) <> intBillToContactID Then bGetAddressData = True
 			
 			'Now set up the BillToXYZ fields on the Invoice
 			If dtContact Is Nothing OrElse bGetSalesRepData Then
 				' The contact already read on the override path is reused unless sales reps are
 				' needed. This lookup asks for the extra tables only when sales reps or addresses are needed.
-				dsGetContact = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intPickupBillToContactID, (bGetSalesRepData Or bGetAddressData))
+				dsGetContact = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), IContacts).GetContact(mRequestSettings, mobjUserInfo.CompanyID, mintSubscriberID, intBillToContactID, (bGetSalesRepData Or bGetAddressData))
 				dtContact = dsGetContact.Tables(0)
 				
 				If bGetAddressData AndAlso dsGetContact.Tables.Contains("ContactAddresses") Then
@@ -191,7 +191,7 @@ Partial Public Class clsLoad
 			End If
 			
 			If dtContact.Rows.Count = 0 Then
-				intPickupBillToContactID = 0
+				intBillToContactID = 0
 			Else
 				If bGetSalesRepData Then
 					
@@ -233,7 +233,7 @@ Partial Public Class clsLoad
 			
 			' With no payer, every bill-to field is blanked so nothing from a previous payer
 			' remains.
-			If intPickupBillToContactID = 0 Then
+			If intBillToContactID = 0 Then
 				
                 drLoadInvoice.Item("BillToContactID") = 0
                 drLoadInvoice.Item("ParentBillToContactID") = 0
