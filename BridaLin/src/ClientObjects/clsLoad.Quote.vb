@@ -22,12 +22,12 @@ Namespace ClientObjects
             Dim objItemsDR As DataRow
             Dim objServicesDR As DataRow
             Dim objInvoicesDR As DataRow
-            Dim sChargeInvoiceScreenID As String
+            Dim sChargeInvoicePRONumber As String
             Dim objSQL As ISystemUtilities
             Dim lWriteLockID As Long
             Dim dsTemp As DataSet
             Dim objContacts As IContacts
-            Dim objContactRows() As DataRow = Nothing
+            Dim objChargeRows() As DataRow = Nothing
             Dim objSourceBidRows() As DataRow = Nothing
             Dim objBids As IBids
             Dim sCostContactPersonName As String
@@ -40,11 +40,11 @@ Namespace ClientObjects
             Dim objDropoffDR As DataRow
             Dim lSourceChargeContactID As Integer
             Dim lCostContactServiceID As Integer
-            Dim lSourceCostContactServiceID As Integer
+            Dim lSourceLoadOrderID As Integer
             Dim objParentOrderDR As DataRow = Nothing
             Dim lChargeLoadOrderScreenID(0) As Integer
-            Dim lCostLoadOrderScreenID() As Integer
-            Dim bUseLoadOrderInsteadOfQuote As Boolean = False
+            Dim lCostLoadStopScreenIDs() As Integer
+            Dim bUseBidTermsInsteadOfQuote As Boolean = False
             Dim dtBillToAddress As DataTable
 
             Try
@@ -62,7 +62,7 @@ Namespace ClientObjects
                     ' A nonzero LoadOrderID means the quote was already assigned to an existing
                     ' load order. That order is then locked and converted into the new order, and
                     ' this value drives that path.
-                    lSourceCostContactServiceID = clsStringFunctions.Nz(.QuoteDataRow.Item("LoadOrderID"), 0)
+                    lSourceLoadOrderID = clsStringFunctions.Nz(.QuoteDataRow.Item("LoadOrderID"), 0)
 
                     ' An existing quote renews its write lock before it is marked as converted. A
                     ' new, unsaved quote has no lock to renew.
@@ -101,11 +101,11 @@ Namespace ClientObjects
 
                     'verify that the quote was assigned to a load order.  If so, then we need
                     'to change the load order into the new order
-                    If lSourceCostContactServiceID <> 0 Then
+                    If lSourceLoadOrderID <> 0 Then
                         dsTemp = CType(mobjObjectActivator.GetObject(Type.GetType("BridaLin.ILoadOrders,BridaLin")), ILoadOrders).GetLoadOrder(mRequestSettings, _
                                                            mobjUserInfo.CompanyID, _
                                                            mintSubscriberID, _
-                                                           lSourceCostContactServiceID)
+                                                           lSourceLoadOrderID)
                         ' The source load order must exist and must not already be on a load.
                         If dsTemp.Tables("LoadOrders").Rows.Count = 0 Then
                             Throw New Exception("Could not retrieve order from database.")
@@ -120,7 +120,7 @@ Namespace ClientObjects
                         ' whether or not the load is completed.
                         lWriteLockID = objSQL.GetWriteLock(mRequestSettings, _
                                                            "Load Order", _
-                                                           lSourceCostContactServiceID, _
+                                                           lSourceLoadOrderID, _
                                                            False, _
                                                            mobjUserInfo.UserName)
                         If lWriteLockID = 0 Then
@@ -150,14 +150,14 @@ Namespace ClientObjects
                                     ' An order built only from the quote is a customer order
                                     ' described by its quote ID. A converted load order keeps its
                                     ' parent's source type and description.
-                                    If lSourceCostContactServiceID = 0 Then
+                                    If lSourceLoadOrderID = 0 Then
                                         .Item(objCol.ColumnName) = clsTFEnums.OrderSourceTypeID.CustomerOrder
                                     Else
                                         .Item(objCol.ColumnName) = objParentOrderDR.Item(objCol.ColumnName)
                                     End If
 
                                 Case "OrderSourceDescription"
-                                    If lSourceCostContactServiceID = 0 Then
+                                    If lSourceLoadOrderID = 0 Then
                                         .Item(objCol.ColumnName) = "Quote ID " & _
                                                                     CStr(clsStringFunctions.Nz(mobjSourceQuote.QuoteDataRow("CustomerOrderID"), 0))
                                     Else
@@ -475,10 +475,10 @@ Namespace ClientObjects
 
                     'now, create the client invoice
                     lSourceChargeContactID = clsStringFunctions.Nz(mobjSourceQuote.QuoteDataRow.Item("BillToContactID"), 0)
-                    sChargeInvoiceScreenID = ""
+                    sChargeInvoicePRONumber = ""
 
                     ' A charge invoice is created only when the quote has charge lines and is not
-                    ' route-only. Otherwise sChargeInvoiceScreenID stays "".
+                    ' route-only. Otherwise sChargeInvoicePRONumber stays "".
                     If mobjSourceQuote.QuoteDataSet.Tables("CustomerOrderCharges").Rows.Count > 0 And _
                                 mobjSourceQuote.QuoteDataRow.Item("LoadTypeID") <> clsTFEnums.LoadTypeID.RouteOnly Then
 
@@ -486,7 +486,7 @@ Namespace ClientObjects
 
                         ' Select with an empty filter returns all current rows, so deleted charge
                         ' lines are already left out.
-                        objContactRows = mobjSourceQuote.QuoteDataSet.Tables("CustomerOrderCharges").Select("")
+                        objChargeRows = mobjSourceQuote.QuoteDataSet.Tables("CustomerOrderCharges").Select("")
 
                         ' Brokerage, Dedicated and route-and-pay loads bill under the quote's
                         ' charge agent service, while other types bill under the carrier service.
@@ -520,10 +520,10 @@ Namespace ClientObjects
                                                             lChargeLoadOrderScreenID, _
                                                             clsStringFunctions.Nz(objPickupDR.Item("PickupOrDropoffDateTimeBeginInt"), 0), _
                                                             sBilltoMOP, _
-                                                            objContactRows, 0)
+                                                            objChargeRows, 0)
                         objInvoicesDR = mobjDSLoad.Tables("LoadInvoices").Rows.Find(Me.NewChargeLoadInvoiceScreenID)
                         ' The charge invoice's PRO number is passed to the cost invoice.
-                        sChargeInvoiceScreenID = objInvoicesDR.Item("PRONumber").ToString
+                        sChargeInvoicePRONumber = objInvoicesDR.Item("PRONumber").ToString
                     End If
 
                     'create the carrier invoice here
@@ -533,7 +533,7 @@ Namespace ClientObjects
 
                             'if the quote has a carrier (non-route), then we need to 
                             'update the load order and invoice to mirror this
-                            bUseLoadOrderInsteadOfQuote = False
+                            bUseBidTermsInsteadOfQuote = False
                             objSourceBidRows = Nothing
                             'first see if the accepted bid should be used
                             If bUseAcceptedBidTerms AndAlso clsStringFunctions.Nz(.Item("BidID"), 0) > 0 Then
@@ -553,12 +553,12 @@ Namespace ClientObjects
                                 If clsStringFunctions.Nz(dsTemp.Tables("Bids").Rows(0).Item("BillToContactID"), 0) <> 0 Then
                                     lSourceChargeContactID = dsTemp.Tables("Bids").Rows(0).Item("BillToContactID")
                                     sBilltoMOP = dsTemp.Tables("Bids").Rows(0).Item("MethodOfPayment").ToString
-                                    bUseLoadOrderInsteadOfQuote = True
+                                    bUseBidTermsInsteadOfQuote = True
                                 End If
                             End If
 
                             'if we didn't use the accepted bid's terms, then use the quote's terms
-                            If Not bUseLoadOrderInsteadOfQuote Then
+                            If Not bUseBidTermsInsteadOfQuote Then
                                 ' Route load types keep the quote's bill-to contact and take its
                                 ' method of payment. Other types bill the charge agent and derive
                                 ' the payment method from who that agent is: none gives 3P, the
@@ -592,17 +592,17 @@ Namespace ClientObjects
 
                             ' ReDim to upper bound 1 gives two slots, which hold the pickup and
                             ' dropoff stop screen IDs.
-                            ReDim lCostLoadOrderScreenID(1)
-                            lCostLoadOrderScreenID(0) = Me.NewPickupLoadStopScreenID
-                            lCostLoadOrderScreenID(1) = Me.NewDropoffLoadStopScreenID
+                            ReDim lCostLoadStopScreenIDs(1)
+                            lCostLoadStopScreenIDs(0) = Me.NewPickupLoadStopScreenID
+                            lCostLoadStopScreenIDs(1) = Me.NewDropoffLoadStopScreenID
 
                             Me.NewCostLoadInvoiceScreenID = Me.CreateCostInvoice(lSourceChargeContactID, _
                                                                         clsStringFunctions.Nz(.Item("CostAgentContactServiceID"), 0), _
-                                                                        lCostLoadOrderScreenID, _
+                                                                        lCostLoadStopScreenIDs, _
                                                                         clsStringFunctions.Nz(objPickupDR.Item("PickupOrDropoffDateTimeBeginInt"), 0), _
                                                                         sBilltoMOP, _
                                                                         objSourceBidRows, clsStringFunctions.Nz(.Item("BidID"), 0), _
-                                                                        sChargeInvoiceScreenID, False)
+                                                                        sChargeInvoicePRONumber, False)
 
                             'set a few column values after the line is created
                             objInvoicesDR = mobjDSLoad.Tables("LoadInvoices").Rows.Find(Me.NewCostLoadInvoiceScreenID)
@@ -718,7 +718,7 @@ Namespace ClientObjects
                     dtContactPerson.Dispose()
                 End If
                 objPickupDR = Nothing
-                objContactRows = Nothing
+                objChargeRows = Nothing
                 If Not dsTemp Is Nothing Then
                     dsTemp.Dispose()
                 End If
