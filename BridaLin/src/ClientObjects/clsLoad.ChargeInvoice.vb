@@ -29,7 +29,6 @@ Partial Public Class clsLoad
 		Dim intLoadInvoiceScreenID As Integer
 		Dim intCurCount As Integer
 		Dim strResult As String = ""
-		Dim intReturnID As Integer
 
 		Try
 
@@ -233,8 +232,7 @@ Partial Public Class clsLoad
 
 			' The screen ID is returned because a new invoice has a LoadInvoiceID of 0 until it is
 			' saved.
-			intReturnID = intLoadInvoiceScreenID
-			Return intReturnID
+			Return intLoadInvoiceScreenID
 		Catch ex As Exception
 			Throw ex
 		Finally
