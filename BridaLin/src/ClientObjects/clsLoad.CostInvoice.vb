@@ -32,10 +32,10 @@ Namespace ClientObjects
 
             Dim objDTChargeGLCodes As DataTable = Nothing
             Dim objDRCostLoadOrder As DataRow = Nothing
-            ' Despite its prefix this is a Boolean. It is True only when the caller passed an
+            ' It is True only when the caller passed an
             ' empty method of payment, and it allows the later steps to replace the method of
             ' payment.
-            Dim intOrigMOP As Boolean = False
+            Dim bDeriveMOP As Boolean = False
             Dim objDRAgentContactService As DataRow
             Dim objIcontacts As IContacts
             Dim intLoadInvoiceScreenID As Integer
@@ -44,7 +44,7 @@ Namespace ClientObjects
             Dim intCounter As Integer
             Dim objDRCharge As DataRow
             Dim objDRBillToChargeGLCode As DataRow()
-            Dim bFoundMultipleSellBookToRows As Boolean = False
+            Dim bFoundReferenceNumber As Boolean = False
             Dim intPurchaseBillToContactID As Integer = 0
             Dim intSellBillToContactID As Integer = 0
             Dim objAddedStopRows As New List(Of DataRow)
@@ -52,7 +52,7 @@ Namespace ClientObjects
             Try
                 '===============================================================================
                 If strMethodOfPayment = "" Then
-                    intOrigMOP = True
+                    bDeriveMOP = True
                     ' Route-type loads default to PPD and all others to 3P. The same load type
                     ' test is repeated before the bill-to is taken from the load order.
                     If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteOnly Then
@@ -131,7 +131,7 @@ Namespace ClientObjects
                         ' order with a non-blank ReferenceNumber overwrite the invoice
                         ' ReferenceNumber. That includes the strCustomerInvoicePRONumber set
                         ' above.
-                        bFoundMultipleSellBookToRows = False
+                        bFoundReferenceNumber = False
                         For Each objDRCostInvoiceStop In objDRBillToChargeGLCode
                             ' The last order visited is kept in objDRCostLoadOrder and used below
                             ' for the bill-to and COD copy. That is the last order of the last
@@ -147,7 +147,7 @@ Namespace ClientObjects
                             If objDRCostLoadOrder("OrderNumber").ToString.Trim <> "" AndAlso objDRCostInvoice("ReferenceBOLNumber") = "" Then
                                 objDRCostInvoice("ReferenceBOLNumber") = objDRCostLoadOrder("OrderNumber")
                             End If
-                            If Not bFoundMultipleSellBookToRows AndAlso objDRCostLoadOrder("ReferenceNumber").ToString.Trim <> "" Then
+                            If Not bFoundReferenceNumber AndAlso objDRCostLoadOrder("ReferenceNumber").ToString.Trim <> "" Then
                                 ' intBillToContactID here is still the caller's value, before any
                                 ' defaulting below. For this pairing the two order values are
                                 ' swapped into the invoice reference fields.
@@ -158,7 +158,7 @@ Namespace ClientObjects
                                     objDRCostInvoice("ReferenceNumber") = objDRCostLoadOrder("ReferenceNumber").ToString
                                 End If
 
-                                bFoundMultipleSellBookToRows = True
+                                bFoundReferenceNumber = True
                             End If
                         Next
                     End If
@@ -173,7 +173,7 @@ Namespace ClientObjects
                 'the first carrier.
                 '============================================================
 
-                If intOrigMOP And intBillToContactID = 0 Then
+                If bDeriveMOP And intBillToContactID = 0 Then
                     If clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayBill Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteAndPayQuote Or clsStringFunctions.Nz(Me.LoadDataRow("LoadTypeID"), 0) = clsTFEnums.LoadTypeID.RouteOnly Then
                         ' objDRCostLoadOrder is Nothing when no stops were passed or the stops
                         ' have no orders. The load order then never supplies the bill-to or method
@@ -190,7 +190,7 @@ Namespace ClientObjects
 
                 'Handle the case where we are given a bill-to ID which does not match the
                 'method of payment specified in the LoadOrder.
-                If intOrigMOP Then
+                If bDeriveMOP Then
                     ' The first pickup stop with a non-zero contact gives the purchase side. The
                     ' last non-pickup stop with a non-zero contact gives the sell side.
                     For intCounter = 0 To intLoadStopScreenIDs.Count - 1 'This loop simply scans the stop list and does not update anything
@@ -238,9 +238,9 @@ Namespace ClientObjects
                     SetLoadInvoiceBillTo(objDRCostInvoice("LoadInvoiceScreenID"), intBillToContactID, False)
 
                 Else
-                    ' The third argument carries intOrigMOP only when a bill-to contact is known.
+                    ' The third argument carries bDeriveMOP only when a bill-to contact is known.
                     ' The defaulted path always passes False.
-                    SetLoadInvoiceBillTo(objDRCostInvoice("LoadInvoiceScreenID"), intBillToContactID, intOrigMOP)
+                    SetLoadInvoiceBillTo(objDRCostInvoice("LoadInvoiceScreenID"), intBillToContactID, bDeriveMOP)
                 End If
 
                 'Check if we were able to successfully determine the bill to.   
