@@ -24,7 +24,7 @@ Namespace ClientObjects
         ''' missing or has more than two stop orders.
         ''' </summary>
         Public Function SyncLoadOrderToStopsAndInvoices(ByVal intLoadOrderScreenID As Integer) As Boolean
-            Dim lngEquipmentTypeID As Integer = 0
+            Dim intPickupDateInt As Integer = 0
 
             Dim drInvoiceOrder As DataRow
             Dim drLoadOrder As DataRow
@@ -45,15 +45,14 @@ Namespace ClientObjects
                 ' has its totals recalculated before the exception below is raised.
                 SyncLoadTotals(mbIncludeAuditTables)
 
-                ' Here lngEquipmentTypeID receives the pickup begin date as an integer, not an
-                ' equipment type. Convert.ToInt32 throws on DBNull or any unconvertible value, and
+                ' Convert.ToInt32 throws on DBNull or any unconvertible value, and
                 ' then today's date, converted with ConvertDateToInteger, is used instead. So
                 ' invoices always get a date even when the order has no pickup date.
                 Try
                     'This may be null, so we need to handle that possibility.
-                    lngEquipmentTypeID = Convert.ToInt32(drLoadOrder("PickupRequestedDateTimeBeginInt"))
+                    intPickupDateInt = Convert.ToInt32(drLoadOrder("PickupRequestedDateTimeBeginInt"))
                 Catch ex As Exception
-                    lngEquipmentTypeID = clsDataFunctions.ConvertDateToInteger(Today)
+                    intPickupDateInt = clsDataFunctions.ConvertDateToInteger(Today)
                 End Try
 
                 'If we have more than one stop, we're in trouble: throw an error.
@@ -171,8 +170,8 @@ Namespace ClientObjects
                         ' PRODateInt is only changed on Open invoices and only for a positive date
                         ' integer. All other fields below are overwritten whatever the status.
                         If .Item("InvoiceStatus").ToString = "Open" _
-                            And lngEquipmentTypeID > 0 Then
-                            .Item("PRODateInt") = lngEquipmentTypeID
+                            And intPickupDateInt > 0 Then
+                            .Item("PRODateInt") = intPickupDateInt
                         End If
 
                         'Update regardless
@@ -207,8 +206,8 @@ Namespace ClientObjects
                                 .Item("ImportExportDomestic") = drLoadOrder.Item("ImportExportDomestic")
 
                                 If .Item("InvoiceStatus").ToString = "Open" _
-                                   And lngEquipmentTypeID > 0 Then
-                                    .Item("PRODateInt") = lngEquipmentTypeID
+                                   And intPickupDateInt > 0 Then
+                                    .Item("PRODateInt") = intPickupDateInt
                                 End If
 
                                 ' Payment method and bill-to details are copied onto stop-linked
