@@ -48,7 +48,7 @@ Partial Public Class clsLoad
         Dim decNumBoxes As Decimal = 0.0
         Dim decBoxDensity As Decimal = 0.0
         Dim decMaxBoxDensity As Decimal = 0.0
-        Dim decLength As Decimal = 0.0
+        Dim decMaxHeight As Decimal = 0.0
 
         Try
             SyncLoadTotals(False)
@@ -160,12 +160,12 @@ Partial Public Class clsLoad
             dtShipmentItemsGroupedByClass.TableName = "ShipmentItemsGroupedByClass"
             objAvgRateProfileDS.Tables.Add(dtShipmentItemsGroupedByClass)
 
-            decLength = 0
-            For Each intCount As Object In CurrentLoadInvoice.LoadOrderItemScreenIDs
+            decMaxHeight = 0
+            For Each objLoadOrderItemScreenID As Object In CurrentLoadInvoice.LoadOrderItemScreenIDs
                 drShipmentItems = objAvgRateProfileDS.Tables("ShipmentItems").NewRow
-                drItems = LoadDataSet.Tables("LoadOrderItems").Rows.Find(intCount)
+                drItems = LoadDataSet.Tables("LoadOrderItems").Rows.Find(objLoadOrderItemScreenID)
                 With drShipmentItems
-                    .Item("ScreenID") = intCount
+                    .Item("ScreenID") = objLoadOrderItemScreenID
                     .Item("ItemCode") = drItems("ItemCode")
                     .Item("ItemDescription") = drItems("ItemDescription")
                     .Item("ActualWeight") = clsStringFunctions.Nz(drItems("ActualWeight"), 0)
@@ -186,8 +186,8 @@ Partial Public Class clsLoad
                     .Item("Height") = drItems("Height")
                     ' Tracks the tallest item height, which is later stored as MaxHeight. Because
                     ' it starts at 0, only heights of zero or more count.
-                    If clsStringFunctions.Nz(drItems("Height"), 0) >= decLength Then
-                        decLength = CDec(clsStringFunctions.Nz(drItems("Height"), 0))
+                    If clsStringFunctions.Nz(drItems("Height"), 0) >= decMaxHeight Then
+                        decMaxHeight = CDec(clsStringFunctions.Nz(drItems("Height"), 0))
                     End If
                     .Item("Cube") = clsStringFunctions.Nz(drItems("Cube"), 0)
                     .Item("IsStackable") = drItems("IsStackable")
@@ -239,7 +239,7 @@ Partial Public Class clsLoad
 
             ' Written only after the loop, once every item has been seen.
             drShipmentParameters("UnitWeight") = decMaxBoxDensity
-            drShipmentParameters("MaxHeight") = decLength
+            drShipmentParameters("MaxHeight") = decMaxHeight
 
             ' Adds one accessorial row per charge code on the invoice.
             For intCount As Integer = 0 To CurrentLoadInvoice.Accessorials.Count - 1
