@@ -21,7 +21,7 @@ Partial Public Class clsLoad
         Dim objTableContractRateProfilePricing As DataTable
         Dim objDRBenchmark As DataRow = Nothing
         Dim objDRContract As DataRow
-        Dim objTableRatingResults As DataTable
+        Dim objTableShipmentProfilePricing As DataTable
         Dim objDataSetRatingResults As DataSet
         Dim objDRLoadStopOrigin As DataRow
         Dim objDRLoadStopDestination As DataRow
@@ -232,9 +232,9 @@ Partial Public Class clsLoad
 
                 ' Clone copies only the schema. This table holds the single pricing row that
                 ' RateShipment rates against, and it is refilled on every pass.
-                objTableRatingResults = objTableContractRateProfilePricing.Clone
-                objTableRatingResults.TableName = "ShipmentProfilePricing"
-                objDataSetShipment.Tables.Add(objTableRatingResults)
+                objTableShipmentProfilePricing = objTableContractRateProfilePricing.Clone
+                objTableShipmentProfilePricing.TableName = "ShipmentProfilePricing"
+                objDataSetShipment.Tables.Add(objTableShipmentProfilePricing)
             End If 'one and only one contract rate profile pricing record
 
             ' This decides whether contract amounts replace the bill's charge amounts. Saved
@@ -261,8 +261,8 @@ Partial Public Class clsLoad
             Do While strRateProfileToUseForRating <> ""
                 ' This leaves exactly one pricing row, that of the profile being rated in this
                 ' pass.
-                objTableRatingResults.Rows.Clear()
-                objDRShipmentProfilePricing = objTableRatingResults.NewRow
+                objTableShipmentProfilePricing.Rows.Clear()
+                objDRShipmentProfilePricing = objTableShipmentProfilePricing.NewRow
                 If strRateProfileToUseForRating = "Contract" Then
                     ' GoTo skips rating but still reaches the benchmark fill-in and the choice of
                     ' the next profile.
@@ -272,7 +272,7 @@ Partial Public Class clsLoad
                     If objDRBenchmark Is Nothing Then GoTo NextProfileToRate
                     objDRShipmentProfilePricing.ItemArray = objDRBenchmark.ItemArray
                 End If
-                objTableRatingResults.Rows.Add(objDRShipmentProfilePricing)
+                objTableShipmentProfilePricing.Rows.Add(objDRShipmentProfilePricing)
 
                 For Each objDRShipment In objDataSetShipment.Tables("ShipmentItems").Rows
                     ' FAK is cleared on live items before each pass, so one profile's FAK is not
@@ -418,8 +418,8 @@ Partial Public Class clsLoad
                     ' 0.125 on "% of Net". It is set after RateShipment, so it reaches
                     ' ApplyProfile in this pass, not the rating call just made.
                     If clsStringFunctions.Nz(objDRAudit("FuelSurchargePercentage"), 0) <> 0 Then
-                        objTableRatingResults.Rows(0).Item("FuelSurchargePricingMethod") = "% of Net"
-                        objTableRatingResults.Rows(0).Item("FuelSurchargePricingMethodFactor") = _
+                        objTableShipmentProfilePricing.Rows(0).Item("FuelSurchargePricingMethod") = "% of Net"
+                        objTableShipmentProfilePricing.Rows(0).Item("FuelSurchargePricingMethodFactor") = _
                             Convert.ToDouble(CDec(objDRAudit("FuelSurchargePercentage"))) / 100
                     End If
 
