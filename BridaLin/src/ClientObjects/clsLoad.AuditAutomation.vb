@@ -122,12 +122,12 @@ Partial Public Class clsLoad
 
             ' The rows are copied into a separate set so the agent columns added below do not
             ' change the LoadInvoiceCharges schema in mobjDSLoad. Clone copies schema only.
-            Dim drRateShipmentParameterss As DataRow() =
+            Dim drLoadInvoiceCharges As DataRow() =
                 mobjDSLoad.Tables("LoadInvoiceCharges").Select("LoadInvoiceScreenID=" & drLoadInvoice("LoadInvoiceScreenID"))
 
             dsShipmentParameters = New DataSet("LoadInvoiceChargesSet")
             dsShipmentParameters.Tables.Add(mobjDSLoad.Tables("LoadInvoiceCharges").Clone)
-            For Each drRateProfile In drRateShipmentParameterss
+            For Each drRateProfile In drLoadInvoiceCharges
                 drRateShipmentParameters = dsShipmentParameters.Tables(0).NewRow
                 drRateShipmentParameters.ItemArray = drRateProfile.ItemArray
                 dsShipmentParameters.Tables(0).Rows.Add(drRateShipmentParameters)
