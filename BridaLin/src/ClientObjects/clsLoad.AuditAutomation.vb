@@ -349,7 +349,6 @@ Partial Public Class clsLoad
         intLoadInvoiceScreenID As Integer
         ) As Integer
         Dim drCostLoadInvoice() As DataRow
-        Dim intCostLoadInvoiceScreenID As Integer = 0
 
         Try
             ' An unknown screen ID makes Find return Nothing, and reading the type then fails.
@@ -364,8 +363,7 @@ Partial Public Class clsLoad
             If drCostLoadInvoice.Length = 0 Then GetCostLoadInvoiceForChargeLoadInvoice = 0 : Exit Try
             If drCostLoadInvoice.Length > 1 Then Throw New Exception("Multiple carrier invoices found for customer invoice.")
 
-            intCostLoadInvoiceScreenID = drCostLoadInvoice(0)("LoadInvoiceScreenID")
-            GetCostLoadInvoiceForChargeLoadInvoice = intCostLoadInvoiceScreenID
+            GetCostLoadInvoiceForChargeLoadInvoice = drCostLoadInvoice(0)("LoadInvoiceScreenID")
 
         Catch ex As Exception
             Throw ex
@@ -380,7 +378,6 @@ Partial Public Class clsLoad
     Public Function GetChargeLoadInvoiceForLoadOrder(intLoadOrderScreenID As Integer) As Integer
 
         Dim drChildren() As DataRow
-        Dim intChargeLoadInvoiceScreenID As Integer = 0
         Try
 
             ' An unknown load order screen ID makes Find return Nothing, and GetChildRows then
@@ -393,9 +390,7 @@ Partial Public Class clsLoad
                 Throw New Exception("Multiple charge load invoices found for specified load order."
                     )
             End If
-            intChargeLoadInvoiceScreenID = drChildren(0)("LoadInvoiceScreenID")
-
-            Return intChargeLoadInvoiceScreenID
+            Return drChildren(0)("LoadInvoiceScreenID")
         Catch ex As Exception
             Throw ex
         End Try
