@@ -490,7 +490,7 @@ Partial Friend Class frmMDIMain
                 blnAllowCut = False
             Else
                 '      ...and the field is not empty and the form is not read only...
-                blnAllowPaste = CStr(ClipboardGetText()) <> "" And objOpenControl.Enabled And Not CType(objOpenControl, TextBox).ReadOnly
+                blnAllowPaste = ClipboardGetText() <> "" And objOpenControl.Enabled And Not CType(objOpenControl, TextBox).ReadOnly
                 '      ...allow copying if something is selected.
                 blnAllowCopy = CType(objOpenControl, TextBox).SelectionLength > 0
                 '      ...allow cut if there is something selected and the form is not read only
