@@ -289,7 +289,7 @@ Partial Friend Class frmMDIMain
         Dim frmNextCheckNumber As frmGetNextCheckNumber
         Dim pcolReportParams As Collection = New Collection
         Dim pobjPrintBatch As DataTable
-        Dim pblnHaveNumbers As Boolean = False
+        Dim pblnAssignNumbers As Boolean = False
         Dim pintTransactionsWithNumbersQty As Integer
         Dim pintBankAccountID As Integer
 
@@ -321,7 +321,7 @@ Partial Friend Class frmMDIMain
                     pintTransactionsWithNumbersQty = Nz(.Item("HaveCheckNumberCount"), 0)
                     'determine if checks have numbers
                     If pintTransactionsWithNumbersQty = 0 Then 'checks do not have numbers from batch
-                        pblnHaveNumbers = True
+                        pblnAssignNumbers = True
                     ElseIf pintTransactionsWithNumbersQty = pintTransactionsQty Then 'all checks have numbers
                         ' DefaultButton2 makes No the default, so pressing Enter keeps the
                         ' existing check numbers.
@@ -330,10 +330,10 @@ Partial Friend Class frmMDIMain
                             Return False
                         ElseIf objResult = MsgBoxResult.Yes Then
                             'update the checks with numbers below
-                            pblnHaveNumbers = True
+                            pblnAssignNumbers = True
                         Else
                             'no need to update but need the bank account id
-                            pblnHaveNumbers = False
+                            pblnAssignNumbers = False
                             If pintBankAccountID = 0 Then
                                 Throw New Exception("There is no bank account associated with this check batch.")
                             End If
@@ -343,11 +343,11 @@ Partial Friend Class frmMDIMain
                         If objResult = MsgBoxResult.Cancel Then
                             Return False
                         Else
-                            pblnHaveNumbers = True
+                            pblnAssignNumbers = True
                         End If
                     End If
                 End With
-                If pblnHaveNumbers Then
+                If pblnAssignNumbers Then
                     'ask for the next check number and save the records in the batch
                     frmNextCheckNumber = New frmGetNextCheckNumber(pintBankAccountID)
                     frmNextCheckNumber.ReturnForm = Me

@@ -495,9 +495,9 @@ Partial Friend Class frmMDIMain
             'Allow a refresh to paint the current
             Application.DoEvents()
 
-            Dim stchSessionStatus() As String = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IConnection,BridaLin")), BridaLin.IConnection).CheckSession(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, plngSessionID, pobjUser.SubscriberLoginID)
+            Dim strSessionStatus() As String = CType(pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IConnection,BridaLin")), BridaLin.IConnection).CheckSession(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, plngSessionID, pobjUser.SubscriberLoginID)
 
-            Dim intStatus As Integer = CType(stchSessionStatus(0), Integer)
+            Dim intStatus As Integer = CType(strSessionStatus(0), Integer)
 
             ' Element 0 holds the session status and element 1 holds the message shown to the
             ' user. Status 0 means the session is valid; any other value ends the program and is
@@ -508,7 +508,7 @@ Partial Friend Class frmMDIMain
 
             Else
 
-                MsgBox(stchSessionStatus(1), MsgBoxStyle.Critical, pstrMsgBoxTitle)
+                MsgBox(strSessionStatus(1), MsgBoxStyle.Critical, pstrMsgBoxTitle)
 
                 ' Setting this flag before EndProgram keeps the Finally block from restarting the
                 ' timer once shutdown has begun.
