@@ -317,11 +317,10 @@ Partial Friend Class frmMDIMain
                             basMain.pobjUser.SubscriberID = CType(frmOptions, frmSelectSubscriberLogin).SubscriberID
 
                             Const SEPARATOR As String = " - "
-                            Dim frmOptnsSbscribrNm As String = CType(frmOptions, frmSelectSubscriberLogin).SubscriberName
                             ' The title becomes application name, user subscriber name and picked
                             ' subscriber name, each joined by " - ". For example, "App", "North"
                             ' and "South" give "App - North - South".
-                            Text = basMain.pstrApplicationName & SEPARATOR & basMain.pobjUser.SubscriberName & SEPARATOR & frmOptnsSbscribrNm
+                            Text = basMain.pstrApplicationName & SEPARATOR & basMain.pobjUser.SubscriberName & SEPARATOR & CType(frmOptions, frmSelectSubscriberLogin).SubscriberName
                         End If
                         frmOptions.Dispose()
                         Exit Select
