@@ -29,7 +29,7 @@ Partial Public Class frmClaim
         Dim intStops As Integer
         Dim drLoadStopToUse As DataRow
         Dim drChosenStop As DataRow
-        Dim drAgentsCtc As DataRow
+        Dim drAgentContact As DataRow
         Dim drLoadStopOrder As DataRow
         Dim drLoadStopOrderItem As DataRow
         Dim drLoadOrder As DataRow
@@ -121,13 +121,13 @@ Partial Public Class frmClaim
                 ' CInt fails on a stop with no agent contact, and an empty contact table fails on
                 ' Rows(0). In either case the claim is abandoned through the Catch block and the
                 ' method returns False.
-                drAgentsCtc = objIContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, CInt(drLoadStop.Item("AgentContactID")), False).Tables(0).Rows(0)
-                If Not drAgentsCtc Is Nothing Then
-                    .Item("AgentStreet") = drAgentsCtc.Item("ContactStreet")
-                    .Item("AgentCity") = drAgentsCtc.Item("ContactCity")
-                    .Item("AgentState") = drAgentsCtc.Item("ContactState")
-                    .Item("AgentZip") = drAgentsCtc.Item("ContactZip")
-                    .Item("AgentCountry") = drAgentsCtc.Item("ContactCountry")
+                drAgentContact = objIContacts.GetContact(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, CInt(drLoadStop.Item("AgentContactID")), False).Tables(0).Rows(0)
+                If Not drAgentContact Is Nothing Then
+                    .Item("AgentStreet") = drAgentContact.Item("ContactStreet")
+                    .Item("AgentCity") = drAgentContact.Item("ContactCity")
+                    .Item("AgentState") = drAgentContact.Item("ContactState")
+                    .Item("AgentZip") = drAgentContact.Item("ContactZip")
+                    .Item("AgentCountry") = drAgentContact.Item("ContactCountry")
                 End If
                 .Item("AgentContactPersonName") = drLoadStop.Item("AgentContactPersonName")
                 .Item("AgentContactPersonPhone") = drLoadStop.Item("AgentContactPersonPhone")
@@ -242,7 +242,7 @@ Partial Public Class frmClaim
             objISystemUtils = Nothing
             objIContacts = Nothing
             drLoadStop = Nothing
-            drAgentsCtc = Nothing
+            drAgentContact = Nothing
             ' Populating is restored before UpdateUI runs, so the refresh sees the caller's state.
             Populating = blnPopulating
             UpdateUI()
