@@ -104,9 +104,8 @@ Partial Public Class frmClaim
 		Dim frmMain As frmMDIMain
 		Dim ctlTemp As System.Windows.Forms.Control
 		Try
-			Dim blnTempPopulatingValue As Boolean = Populating
 			' Skipped while populating, so menus are not updated from half-loaded controls.
-			If blnTempPopulatingValue Then Exit Sub
+			If Populating Then Exit Sub
 
 			frmMain = pfrmMDIMain
 
