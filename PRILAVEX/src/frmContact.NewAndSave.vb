@@ -40,7 +40,7 @@ Partial Friend Class frmContact
 
 		Dim intPaymentTerms As Integer
 		Dim intNumItems As Integer
-		Dim intLargestPRONumber As Integer
+		Dim intSavedContactID As Integer
 		Dim intLoop As Integer
 		Dim intContactPersonID As Integer
 		Dim intPreferredServiceID As Integer
@@ -56,7 +56,7 @@ Partial Friend Class frmContact
 
 
         ' This one row variable is reused for the bill-as, logo and PRO rows created below.
-        Dim mobjDRContactBillAs As DataRow
+        Dim objDRNewRow As DataRow
 		
 		Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -229,9 +229,9 @@ Partial Friend Class frmContact
 
             'Add in a blank bill as details dataset since the user is pimary key is not being set
             If Me.chkIsBillAs.Checked = True AndAlso mobjDSContact.Tables("ContactBillAsDetails").Rows.Count = 0 Then
-                mobjDRContactBillAs = mobjDSContact.Tables("ContactBillAsDetails").NewRow
-                mobjDRContactBillAs("ContactID") = mobjDRContact("ContactID")
-                mobjDSContact.Tables("ContactBillAsDetails").Rows.Add(mobjDRContactBillAs)
+                objDRNewRow = mobjDSContact.Tables("ContactBillAsDetails").NewRow
+                objDRNewRow("ContactID") = mobjDRContact("ContactID")
+                mobjDSContact.Tables("ContactBillAsDetails").Rows.Add(objDRNewRow)
             End If
 
             'Set the bill as details if a bill as details row exists
@@ -260,10 +260,10 @@ Partial Friend Class frmContact
                 If mobjDSContact.Tables("ContactLogos").Rows.Count = 0 Then
                     'If no previous logo has been created for this contact and there is an existing local logo,
                     'create a logo record
-                    mobjDRContactBillAs = mobjDSContact.Tables("ContactLogos").NewRow
-                    mobjDRContactBillAs.Item("ContactID") = mobjDRContact.Item("ContactID")
-                    mobjDRContactBillAs.Item("ContactLogo") = mbytContactLogo
-                    mobjDSContact.Tables("ContactLogos").Rows.Add(mobjDRContactBillAs)
+                    objDRNewRow = mobjDSContact.Tables("ContactLogos").NewRow
+                    objDRNewRow.Item("ContactID") = mobjDRContact.Item("ContactID")
+                    objDRNewRow.Item("ContactLogo") = mbytContactLogo
+                    mobjDSContact.Tables("ContactLogos").Rows.Add(objDRNewRow)
                 Else
                     'If the contact has a logo, update the row with the new logo information
                     mobjDSContact.Tables("ContactLogos").Rows(0).Item("ContactLogo") = mbytContactLogo
@@ -290,13 +290,13 @@ Partial Friend Class frmContact
                 ' A new PRO row is created only when both the next number and the prefix are
                 ' filled in. If only one is entered, nothing is added to ContactPRONumbers.
                 If txtNextPRONumber.Text <> "" And txtPRONumberPrefix.Text <> "" Then
-                    mobjDRContactBillAs = mobjDSContact.Tables("ContactPRONumbers").NewRow
-                    mobjDRContactBillAs.Item("ContactID") = mobjDRContact.Item("ContactID")
-                    mobjDRContactBillAs.Item("NextPRONumber") = txtNextPRONumber.Text.Trim
-                    mobjDRContactBillAs.Item("NextPRONumberModified") = True
-                    mobjDRContactBillAs.Item("PRONumberPrefix") = txtPRONumberPrefix.Text.Trim
-                    mobjDRContactBillAs.Item("PRONumberPrefixModified") = True
-                    mobjDSContact.Tables("ContactPRONumbers").Rows.Add(mobjDRContactBillAs)
+                    objDRNewRow = mobjDSContact.Tables("ContactPRONumbers").NewRow
+                    objDRNewRow.Item("ContactID") = mobjDRContact.Item("ContactID")
+                    objDRNewRow.Item("NextPRONumber") = txtNextPRONumber.Text.Trim
+                    objDRNewRow.Item("NextPRONumberModified") = True
+                    objDRNewRow.Item("PRONumberPrefix") = txtPRONumberPrefix.Text.Trim
+                    objDRNewRow.Item("PRONumberPrefixModified") = True
+                    mobjDSContact.Tables("ContactPRONumbers").Rows.Add(objDRNewRow)
                 End If
             End If
 
@@ -305,7 +305,7 @@ Partial Friend Class frmContact
             ' reads RowState or GetChanges after this line sees no pending changes.
             mobjDSContact.AcceptChanges()
 
-            intLargestPRONumber = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")),
+            intSavedContactID = CType(basMain.pobjRemotingHelper.GetObject(System.Type.GetType("BridaLin.IContacts,BridaLin")),
                                         IContacts).SaveContact(basMain.pRequestSettings, basMain.pobjUser.CompanyID,
                                             basMain.pobjUser.SubscriberID,
                                             mobjDSContact, intContactPersonID, intPreferredServiceID,
@@ -315,7 +315,7 @@ Partial Friend Class frmContact
                                             intDeleteContactItems, intDeleteContactNotifications, basMain.pobjUser.UserName)
 
 			' The value returned by SaveContact is assigned to ContactID.
-			ContactID = intLargestPRONumber
+			ContactID = intSavedContactID
 			' Modified is cleared only after the server call succeeds. On failure the form stays
 			' modified, and UpdateUI keeps Save and Undo enabled.
 			Me.Modified = False
@@ -325,7 +325,7 @@ Partial Friend Class frmContact
 			ShowErrorMsg(err, False)
 			SaveContact = False
 		Finally
-            mobjDRContactBillAs = Nothing
+            objDRNewRow = Nothing
 			lvwItem = Nothing
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		End Try
