@@ -595,23 +595,14 @@ Partial Friend Class frmContact
 				' every other case the tab list would come out the same, and the rebuild is
 				' skipped.
 				Case "chkIsShipper"
-					'''''''''''''''''''''''''''''''''''''''''''''''''
-					' Fix defect 818. 
-					'''''''''''''''''''''''''''''''''''''''''''''''''
 					If Not (chkIsConsignee.Checked Or chkIsBillTo.Checked) Then
 						ShowTabs()
 					End If
 				Case "chkIsConsignee"
-					'''''''''''''''''''''''''''''''''''''''''''''''''
-					' Fix defect 818. 
-					'''''''''''''''''''''''''''''''''''''''''''''''''
 					If Not (chkIsShipper.Checked Or chkIsBillTo.Checked) Then
 						ShowTabs()
 					End If
 				Case "chkIsBillTo"
-					'''''''''''''''''''''''''''''''''''''''''''''''''
-					' Fix defect 818. 
-					'''''''''''''''''''''''''''''''''''''''''''''''''
 					If Not (chkIsShipper.Checked Or chkIsConsignee.Checked) Then
 						ShowTabs()
 					End If
