@@ -582,12 +582,10 @@ Partial Friend Class frmContact
 	End Sub
 
 	Private Sub ConactTypes_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkIsShipper.CheckedChanged, chkIsConsignee.CheckedChanged, chkIsBillTo.CheckedChanged, chkIsAgent.CheckedChanged, chkIsBillAs.CheckedChanged
-		Dim strName As Object
 		' Skipped while Populating, so loading a contact's saved roles does not rebuild the tabs
 		' once for each checkbox.
 		If Not Populating Then
-			strName = sender.name
-			Select Case strName
+			Select Case sender.name
 				Case "chkIsAgent"
 					ShowTabs()
 				' The Shipping tab shows while any of Shipper, Consignee or Bill To is checked, so
