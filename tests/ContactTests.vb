@@ -289,6 +289,43 @@ Public Class ContactTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ANoteAddedToAContactIsGoneOnceDeleted()
+        Dim c As frmContact = CType(ClientSession.RunFunction("Directory.Contacts.New"), frmContact)
+        ClientSession.OnUI(Sub()
+                               c.ContactID = 3
+                               c.Modified = False
+                           End Sub)
+        Dim strNotes As String() = Nothing
+        Dim bAdded As Boolean
+        ClientSession.OnDialog = Function(d)
+                                     Dim v As frmEvents = TryCast(d, frmEvents)
+                                     If v Is Nothing Then Return False
+                                     v.BeginInvoke(New MethodInvoker(Sub()
+                                                                         ClientSession.OnDialog = Function(g)
+                                                                                                      If Not TypeOf g Is frmGenericEvent Then Return False
+                                                                                                      CType(g, frmGenericEvent).txtComments.Text = "Call back Monday"
+                                                                                                      DirectoryTests.Click(CType(g, frmGenericEvent).lnkOk)
+                                                                                                      Return True
+                                                                                                  End Function
+                                                                         DirectoryTests.Click(v.lnkAddNote)
+                                                                         bAdded = DirectoryTests.Pick(v.tflvwResults, 2, "Call back Monday")
+                                                                         ClientSession.Answers.Enqueue(DialogResult.Yes)
+                                                                         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(v.tflvwResults, {New KeyEventArgs(Keys.Delete)})
+                                                                         v.optShowAllEvents.Checked = True
+                                                                         strNotes = v.tflvwResults.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray
+                                                                         v.Close()
+                                                                     End Sub))
+                                     Return True
+                                 End Function
+        DirectoryTests.Click(c.lnkContactEvents)
+        ClientSession.OnUI(Sub() c.Close())
+
+        Assert.True(bAdded)
+        Assert.Equal({"Are you sure you want to delete the selected note?"}, ClientSession.Messages)
+        Assert.DoesNotContain("Call back Monday", strNotes)
+    End Sub
+
     ''' <summary>The rules window of a new routing guide of the seed contact 3, opened as the guide's Edit Details opens it, on a new rule (File.New).</summary>
     Private Shared Function NewRuleOfANewRoutingGuide() As frmRoutingGuideRules
         ClientSession.Start()

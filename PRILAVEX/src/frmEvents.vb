@@ -650,6 +650,7 @@ Public Class frmEvents
 
         Dim dlgRes As MsgBoxResult
         Dim dr As DataRow
+        Dim strTypeColumn As String
 
         Try
 
@@ -661,18 +662,20 @@ Public Class frmEvents
             If tflvwResults.SelectedItems.Count <> 1 Then Exit Sub
 
             dr = tflvwResults.GetItem(CStr(tflvwResults.SelectedItems(0).Tag))
+            ' Contact rows name their type column ContactEventTypeDescription.
+            strTypeColumn = IIf(mstrObjectType = "Contact", "ContactEventTypeDescription", "EventTypeDescription")
 
             'Right now, we only allow Notes or Tracking Update to be deleted
-            If dr("EventTypeDescription") = "Note" Then
+            If dr(strTypeColumn) = "Note" Then
                 dlgRes = MsgBox("Are you sure you want to delete the selected note?", _
                         MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
-            ElseIf dr("EventTypeDescription") = "Tracking" Then
+            ElseIf dr(strTypeColumn) = "Tracking" Then
                 dlgRes = MsgBox("Are you sure you want to delete the selected tracking update?", _
                         MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, pstrMsgBoxTitle)
             Else
                 ' Any other type stops here and is shown through ShowErrorMsg. UpdateUI still runs
                 ' in Finally.
-                Throw New Exception("Events of type '" & dr("EventTypeDescription") & "' cannot be deleted.")
+                Throw New Exception("Events of type '" & dr(strTypeColumn) & "' cannot be deleted.")
             End If
 
             ' DefaultButton2 makes No the default, so pressing Enter on the prompt does not delete
@@ -687,6 +690,14 @@ Public Class frmEvents
 
                 DeleteDriverEvent()
 
+            ElseIf mstrObjectType = "Contact" Then
+
+                With CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.IContacts,BridaLin")), _
+                        BridaLin.IContacts)
+                    If .DeleteContactEvent(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, _
+                            CInt(dr("ContactEventID")), pobjUser.UserName) Then tflvwResults.SelectedItems(0).Remove()
+                End With
+
             Else
 
                 With CType(pobjRemotingHelper.GetObject(Type.GetType("BridaLin.ISystemUtilities,BridaLin")), _
@@ -695,8 +706,8 @@ Public Class frmEvents
                             CInt(dr("EventID")), pobjUser.UserName)
                 End With
 
-                ' Only this branch removes the item directly. The equipment and driver helpers
-                ' remove it only when the server returns True.
+                ' Only this branch removes the item whatever the server returns. The equipment and
+                ' driver helpers and the contact branch remove it only when the server returns True.
                 tflvwResults.SelectedItems(0).Remove()
 
             End If
