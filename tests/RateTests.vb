@@ -183,6 +183,28 @@ Public Class RateTests
         Assert.Empty(ClientSession.Messages)
     End Sub
 
+    <Fact>
+    Public Sub ARowOfTheRateHistoryOpensNoLoadForAUserWhoMayNotViewLoads()
+        ClientSession.Start()
+        ' newhire (no rights to view loads) with the seed password, which it keeps at the forced change.
+        CType(basMain.pobjRemotingHelper.GetObject(GetType(BridaLin.ISystemUtilities)), BridaLin.ISystemUtilities).SaveSubscriberLoginPassword(basMain.pRequestSettings, 2, "welcome")
+        Try
+            ClientSession.OnDialog = ToolsTests.AnswerPassword("welcome", "welcome")
+            Assert.True(ClientSession.Login("newhire", "welcome"), String.Join(vbLf, ClientSession.Messages))
+            Dim f As frmRateHistory = CType(ClientSession.RunFunction("Tools.RateSearch.CustomerRateHistory"), frmRateHistory)
+            DirectoryTests.Click(f.lnkFind)
+            Assert.True(DirectoryTests.Pick(f.tflvwResults, 2, "PRO1001"))
+            Dim intLoads As Integer = ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoad).Count)
+            DirectoryTests.Activate(f.tflvwResults)
+            Assert.Equal(intLoads, ClientSession.OnUI(Function() Application.OpenForms.OfType(Of frmLoad).Count))
+            ClientSession.OnUI(Sub() f.Close())
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            Assert.True(ClientSession.Login("admin", "admin"))
+        End Try
+    End Sub
+
     ''' <summary>Raises a control's Enter or Leave as moving the focus into or out of it does.</summary>
     Private Shared Sub Focus(ByVal objControl As Control, ByVal strEvent As String)
         GetType(Control).GetMethod("On" & strEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(objControl, {EventArgs.Empty})

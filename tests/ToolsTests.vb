@@ -5,7 +5,7 @@ Imports PRILAVEX
 Public Class ToolsTests
 
     ''' <summary>Answers the password dialog with the two entries and OK; True once it has closed.</summary>
-    Private Shared Function AnswerPassword(ByVal strNew As String, ByVal strConfirm As String) As Func(Of Form, Boolean)
+    Friend Shared Function AnswerPassword(ByVal strNew As String, ByVal strConfirm As String) As Func(Of Form, Boolean)
         Return Function(f)
                    Dim frmPassword As frmPasswd = CType(f, frmPasswd)
                    frmPassword.txtNewPassword.Text = strNew

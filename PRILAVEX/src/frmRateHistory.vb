@@ -462,7 +462,8 @@ Public Class frmRateHistory
 #Region "Grid Double Clicked"
     Private Sub tflvwResults_ItemActivate(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles tflvwResults.ItemActivate
-        OpenLoad(sender, New EventArgs)
+        ' Like the Open Load menu item, a double click opens the load only with the right to view it.
+        If mbCanViewLoad Then OpenLoad(sender, New EventArgs)
     End Sub
 #End Region
 
