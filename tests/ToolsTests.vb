@@ -81,6 +81,36 @@ Public Class ToolsTests
     End Sub
 
     <Fact>
+    Public Sub TheMileageCalculatorOfAMetricQuoteShowsItsDistancesUnderKilometreHeaders()
+        ClientSession.Start()
+        ' A user whose default unit is metric makes metric quotes.
+        basMain.pobjUser.DefaultSystemOfMeasurement = "Metric"
+        Dim frmQuote As frmQuote = CType(ClientSession.RunFunction("Manage.Quotes.New"), frmQuote)
+        Dim strShown As String = ""
+        Try
+            ClientSession.OnDialog = Function(f)
+                                         Dim frmMileage As frmMileageCalculator = CType(f, frmMileageCalculator)
+                                         strShown = frmMileage.lblResults.Text & "|" & frmMileage.tflvwLegs.Columns(2).Text & "|" & frmMileage.tflvwLegs.Columns(6).Text
+                                         ReportTests.ClickLink(frmMileage.lnkCancel)
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub()
+                                   frmQuote.txtShipperZip.Text = "60601"
+                                   frmQuote.txtConsigneeZip.Text = "46204"
+                                   ReportTests.ClickLink(frmQuote.lnkCalculateMileage)
+                               End Sub)
+        Finally
+            basMain.pobjUser.DefaultSystemOfMeasurement = "English"
+            ClientSession.OnUI(Sub()
+                                   frmQuote.Modified = False
+                                   frmQuote.Close()
+                               End Sub)
+        End Try
+        Assert.Empty(ClientSession.Messages)
+        Assert.Equal("Total Distance (km): 295.2|Distance (Km)|Trip Distance (Km)", strShown)
+    End Sub
+
+    <Fact>
     Public Sub TheMileageCalculatorWantsTwoZips()
         Dim frmMileage As frmMileageCalculator = ClientSession.RunFunction("Tools.MileageCalculator")
 

@@ -106,6 +106,8 @@ Partial Public Class frmMileageCalculator
         End Get
         Set(ByVal Value As String)
             mstrSystemOfMeasurement = Value
+            ' The leg headers name the unit, so they are built again for it.
+            Call SetupColumnHeaders("tflvwLegs")
         End Set
     End Property
 
