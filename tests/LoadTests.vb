@@ -741,6 +741,45 @@ Public Class LoadTests
         End Try
     End Sub
 
+    ''' <summary>The freight bill search showing the customer bills (Customer Bills) or the carrier bills of one load, its first row selected.</summary>
+    Private Shared Function SearchLoadInvoices(ByVal intLoadID As Integer, ByVal bCustomerBills As Boolean) As frmLoadInvoiceSearch
+        Dim frm As frmLoadInvoiceSearch = CType(ClientSession.RunFunction("Manage.Loads.SearchLoadInvoices"), frmLoadInvoiceSearch)
+        ClientSession.OnUI(Sub()
+                               frm.optAuditedAR.Checked = bCustomerBills
+                               frm.optAuditedAP.Checked = Not bCustomerBills
+                               frm.tfdecLoadID.Value = intLoadID
+                               frm.tabMain.SelectedTab = frm.pagResults
+                           End Sub)
+        Return frm
+    End Function
+
+    ''' <summary>Clicks the item of that text on the results' menu.</summary>
+    Private Shared Sub ClickBillMenu(ByVal frm As frmLoadInvoiceSearch, ByVal strItem As String)
+        ClientSession.OnUI(Sub() frm.tflvwInvoices.ContextMenu.MenuItems.Cast(Of MenuItem).Single(Function(m) m.Text = strItem).PerformClick())
+    End Sub
+
+    <Fact>
+    Public Sub SearchLoadInvoicesAddToLoadGroupPutsTheBillsLoadInTheChosenGroupAndShowsIt()
+        Dim intLoadID As Integer = ContentLoad("Alpine", 1, "FASTCAR")
+        Dim intInGroup As Integer = ContentLoad("Alpine")
+        Dim intGroupID As Integer = CType(basMain.pobjRemotingHelper.GetObject(GetType(ILoads)), ILoads).CreateLoadGroup(basMain.pRequestSettings, basMain.pobjUser.CompanyID, basMain.pobjUser.SubscriberID, "Alpine", {intInGroup}, "admin")
+        Dim frm As frmLoadInvoiceSearch = SearchLoadInvoices(intLoadID, False)
+        Try
+            AnswerDialog(Of frmLoadGroupSearch)(Sub(frmFind)
+                                                    frmFind.tfdecLoadID.Value = intInGroup
+                                                    Click(frmFind.lnkFind)
+                                                    Activate(frmFind.tflvwLoadGroups, CStr(intGroupID))
+                                                End Sub)
+            Dim frmGroup As frmLoadGroup = ClientSession.Opened(Of frmLoadGroup)(Sub() ClickBillMenu(frm, "Add To Load Group"))
+            Assert.Equal({intInGroup, intLoadID}.Select(Function(i) CStr(i)).OrderBy(Function(s) s), Column(frmGroup.tflvwResults, "LoadID").OrderBy(Function(s) s))
+            ClientSession.OnUI(Sub() frmGroup.Close())
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnDialog = Nothing
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ManageTrackListsALoadInEachStateOfItsLifeCycleWithItsSummary()
         Dim intLoadID As Integer = NewLoad("Abilene")

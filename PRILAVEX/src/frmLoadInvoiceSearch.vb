@@ -980,9 +980,11 @@ Friend Class frmLoadInvoiceSearch
             End With
             'Check if need to create new instance or find existing
             Dim bFound As Boolean = False
+            Dim objForm As Form
             ' A window already showing this group is reused and brought to the front.
-            For Each frmLoadGroup In basFormUtilities.Forms
-                If frmLoadGroup.Name = "frmLoadGroup" AndAlso frmLoadGroup.LoadGroupID = mintLoadGroupID Then
+            For Each objForm In basFormUtilities.Forms
+                If objForm.Name = "frmLoadGroup" AndAlso CType(objForm, frmLoadGroup).LoadGroupID = mintLoadGroupID Then
+                    frmLoadGroup = CType(objForm, frmLoadGroup)
                     bFound = True
                     Exit For
                 End If
