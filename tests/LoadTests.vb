@@ -781,6 +781,21 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub SearchLoadInvoicesShowsCustomerBillsUnderBillAsAndOpensThemAsCustomerFreightBills()
+        Dim frm As frmLoadInvoiceSearch = SearchLoadInvoices(ContentLoad("Uvalde", 1, "FASTCAR"), True)
+        Try
+            Assert.Equal("Bill As", ClientSession.OnUI(Function() frm.tflvwInvoices.Columns(5).Text))
+            Dim frmBill As frmLoadInvoice = ClientSession.Opened(Of frmLoadInvoice)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(frm.tflvwInvoices)))
+            Dim strShown As String = ClientSession.OnUI(Function() frmBill.Text & " | " & frmBill.lnkCreateTransaction.Text)
+            ClientSession.OnUI(Sub() frmBill.Close())
+            Assert.Matches("^Customer Freight Bill.* \| Receive Advance$", strShown)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManageTrackListsALoadInEachStateOfItsLifeCycleWithItsSummary()
         Dim intLoadID As Integer = NewLoad("Abilene")
         Dim frm As frmLoad = OpenLoad(intLoadID)

@@ -260,7 +260,7 @@ Friend Class frmLoadInvoiceSearch
                     .TFAddColumn("LoadID", "Load ID", 80, HorizontalAlignment.Center, "ID")
                     .TFAddColumn("OrderNumber", "Order #", 80, HorizontalAlignment.Left)
                     .TFAddColumn("BillToContactName", "Bill To", 120, HorizontalAlignment.Left)
-                    .TFAddColumn("AgentContactName", CType(IIf(optUnauditedBrokerageAR.Checked, "Bill As", "Carrier"), String), 120, HorizontalAlignment.Left)
+                    .TFAddColumn("AgentContactName", CType(IIf(optAuditedAR.Checked Or optUnauditedBrokerageAR.Checked, "Bill As", "Carrier"), String), 120, HorizontalAlignment.Left)
                     .TFAddColumn("LoadInvoiceAmount", "Amount", 80, HorizontalAlignment.Center, "Currency")
                     .TFAddColumn("OriginLocation", "Origin", 80, HorizontalAlignment.Left)
                     .TFAddColumn("DestinationLocation", "Dest.", 80, HorizontalAlignment.Left)
@@ -1149,9 +1149,9 @@ Friend Class frmLoadInvoiceSearch
         Try
             frmQueryFilter = New frmQueryFilter()
             objQueryFilter = New BridaLin.clsQueryFilter()
-            ' The new filter takes its invoice side from this option and its group name from the
-            ' clicked link's text.
-            objQueryFilter.QueryFilterContext = IIf(optUnauditedBrokerageAR.Checked, "Customer", "Carrier") & " Invoice"
+            ' The new filter takes its invoice side from the options that choose Search's invoice
+            ' type and its group name from the clicked link's text.
+            objQueryFilter.QueryFilterContext = IIf(optAuditedAR.Checked Or optUnauditedBrokerageAR.Checked, "Customer", "Carrier") & " Invoice"
             objQueryFilter.QueryFilterGroupName = sender.text
 
             frmQueryFilter.ReturnForm = Me
@@ -1200,9 +1200,9 @@ Friend Class frmLoadInvoiceSearch
                 objActiveForm.MdiParent = pfrmMDIMain
                 CType(objActiveForm, frmAuditInvoice).SetAuditInvoice(intAuditID, intLoadInvoiceID, intLoadID, bCreateAdjustmentInvoice)
             Else
-                ' Brokerage A/R opens the "Charge" side and every other option opens "Cost".
-                ' PrintInvoice makes the same choice.
-                If optUnauditedBrokerageAR.Checked Then
+                ' Either A/R option (Customer Bills) opens the "Charge" side and every other option
+                ' opens "Cost". PrintInvoice makes the same choice.
+                If optAuditedAR.Checked Or optUnauditedBrokerageAR.Checked Then
                     objActiveForm = New frmLoadInvoice("Charge")
                 Else
                     objActiveForm = New frmLoadInvoice("Cost")
@@ -1226,7 +1226,7 @@ Friend Class frmLoadInvoiceSearch
 
         Try
             intLoadInvoiceID = CInt(tflvwInvoices.SelectedItems(0).Tag)
-            pfrmMDIMain.PrintLoadInvoices(intLoadInvoiceID, CStr(IIf(optUnauditedBrokerageAR.Checked, "Charge", "Cost")), True)
+            pfrmMDIMain.PrintLoadInvoices(intLoadInvoiceID, CStr(IIf(optAuditedAR.Checked Or optUnauditedBrokerageAR.Checked, "Charge", "Cost")), True)
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
         End Try
