@@ -796,6 +796,22 @@ Public Class LoadTests
     End Sub
 
     <Fact>
+    Public Sub SearchLoadInvoicesPrintInvoicePrintsTheFoundCustomerBillThroughTheFreightBillReport()
+        Dim frm As frmLoadInvoiceSearch = SearchLoadInvoices(ContentLoad("Llano", 1, "FASTCAR"), True)
+        Try
+            Dim strPRO As String = Column(frm.tflvwInvoices, "PRONumber").Single
+            Dim frmViewer As frmReportViewerActiveReports = ClientSession.Opened(Of frmReportViewerActiveReports)(Sub() ClickBillMenu(frm, "Print Invoice"))
+            Dim strPages As String() = ReportTests.Pages(frmViewer.ctlViewer)
+            ClientSession.OnUI(Sub() frmViewer.Close())
+            Assert.StartsWith("Freight Bill", Assert.Single(strPages))
+            Assert.Contains("PRONumber: " & strPRO, strPages(0))
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            ClientSession.OnUI(Sub() frm.Close())
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ManageTrackListsALoadInEachStateOfItsLifeCycleWithItsSummary()
         Dim intLoadID As Integer = NewLoad("Abilene")
         Dim frm As frmLoad = OpenLoad(intLoadID)

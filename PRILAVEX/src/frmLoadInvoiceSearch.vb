@@ -1225,7 +1225,7 @@ Friend Class frmLoadInvoiceSearch
         Dim intLoadInvoiceID As Integer
 
         Try
-            intLoadInvoiceID = CInt(tflvwInvoices.SelectedItems(0).Tag)
+            intLoadInvoiceID = CInt(tflvwInvoices.GetItem(CStr(tflvwInvoices.SelectedItems(0).Tag))("LoadInvoiceID"))
             pfrmMDIMain.PrintLoadInvoices(intLoadInvoiceID, CStr(IIf(optAuditedAR.Checked Or optUnauditedBrokerageAR.Checked, "Charge", "Cost")), True)
         Catch ex As Exception
             basErrorHandler.ShowErrorMsg(ex, False)
