@@ -1097,10 +1097,11 @@ Friend Class frmLoadInvoiceSearch
                     ' Approval needs the carrier amount at or under the contract amount, or an
                     ' overcharge below intQuickAuditOverchargeAaudtNum (1) as a fraction of the
                     ' contract. For example, contract 200 and carrier 350 give 150 / 200 = 0.75,
-                    ' so the audit is approved; carrier 450 gives 1.25, so it is held.
+                    ' so the audit is approved; carrier 450 gives 1.25, so it is held. Any carrier
+                    ' amount over a contract amount of 0 is held.
                     If decCarrierAmount <= decContractAmount Then
                         bAudit = True
-                    ElseIf ((decCarrierAmount - decContractAmount) / decContractAmount) < intQuickAuditOverchargeAaudtNum Then
+                    ElseIf decContractAmount <> 0 AndAlso ((decCarrierAmount - decContractAmount) / decContractAmount) < intQuickAuditOverchargeAaudtNum Then
                         bAudit = True
                     End If
                     If bAudit Then
