@@ -224,6 +224,19 @@ Public Class DirectoryTests
     End Sub
 
     <Fact>
+    Public Sub AnAirportSaveRefusedForAMissingNameStillAsksBeforeItsEditsAreAbandoned()
+        Dim f As frmAirport = CType(ClientSession.RunFunction("Directory.Airports.New"), frmAirport)
+        ClientSession.OnUI(Sub()
+                               f.txtAirportCode.Text = "rfd"
+                               f.txtCity.Text = "Rockford"
+                           End Sub)
+        Run("File.Save")
+        ClientSession.Answers.Enqueue(DialogResult.Yes)
+        ClientSession.OnUI(Sub() f.Close())
+        Assert.Equal({"Airport name required.", "Abandon changes?"}, ClientSession.Messages)
+    End Sub
+
+    <Fact>
     Public Sub AZipCodeSavedFromNewIsFoundBySearchAndOpens()
         Dim f As frmZipCodes = CType(ClientSession.RunFunction("Directory.ZipsPostCodes.New"), frmZipCodes)
         ClientSession.OnUI(Sub()

@@ -208,14 +208,15 @@ Partial Friend Class frmAirport
             'Call the BE's save method passing the ID. 
             'If the ID is new, then the BE is expected to return the new PK of this new Airport.
             Me.AirportID = objAirports.SaveAirport(pRequestSettings, pobjUser.CompanyID, pobjUser.SubscriberID, mintAirportID, UCase(Trim(txtAirportCode.Text)), Trim(txtAirportName.Text), Trim(txtCity.Text), Trim(txtState.Text), Trim(txtZip.Text), Trim(tfcouCountry.Value), pobjUser.UserName)
+            ' Only a save that went through clears Modified; a refused or failed one keeps the edits
+            ' marked, so closing or opening another airport still asks before abandoning them.
+            Me.Modified = False
 
         Catch ex As Exception
 
             ShowErrorMsg(ex, False)
 
         Finally
-            ' This runs in Finally, so it happens whether the save succeeded or not.
-            Me.Modified = False
             objAirports = Nothing
             ' The cursor is restored in every path, including a failed validation.
             System.Windows.Forms.Cursor.Current = Cursors.Default
