@@ -1,5 +1,8 @@
+Imports System.Windows.Forms
 Imports BridaLin
+Imports PRILAVEX
 
+<Collection("Client")>
 Public Class QueryFilterTests
 
     <Fact>
@@ -26,6 +29,45 @@ Public Class QueryFilterTests
         Assert.Equal("=", objFilter.OperatorsAllowed)
         objFilter.ColumnDataType = clsQueryFilter.FilterDataType.fdtNumber
         Assert.Equal("=,!=,>,>=,<,<=,IN,NOT IN,BETWEEN", objFilter.OperatorsAllowed)
+    End Sub
+
+    <Fact>
+    Public Sub AGroupTheServerHasNoFiltersForOpensAnEmptyDialogThatCancels()
+        ' The server is set up with no filters for the claim search's Recon. To Carrier group.
+        Dim objFilters As DataTable = InvoiceTests.ServerStore().Data.Tables("QueryFilters")
+        Dim objRows As DataRow() = objFilters.Select("QueryFilterContext = 'Claim' AND QueryFilterGroupName = 'Recon. To Carrier'")
+        Dim objValues As Object()() = objRows.Select(Function(r) r.ItemArray).ToArray
+        SyncLock InvoiceTests.ServerStore()
+            For Each objRow As DataRow In objRows : objFilters.Rows.Remove(objRow) : Next
+        End SyncLock
+        Try
+            Dim f As frmClaimSearch = CType(ClientSession.RunFunction("Manage.Claims.Search"), frmClaimSearch)
+            Dim intFilters As Integer = -1
+            ClientSession.OnDialog = Function(d)
+                                         Dim q As frmQueryFilter = TryCast(d, frmQueryFilter)
+                                         If q Is Nothing Then Return False
+                                         intFilters = q.cboQueryFilter.Items.Count
+                                         ' The window becoming active, as it does on a desktop (Xvfb has no window manager to activate it).
+                                         Try
+                                             GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(q, {EventArgs.Empty})
+                                         Catch ex As Reflection.TargetInvocationException
+                                             ClientSession.Messages.Add(ex.InnerException.Message)
+                                         End Try
+                                         q.BeginInvoke(New MethodInvoker(Sub() ClaimTests.ClickLink(q.lnkCancel)))
+                                         Return True
+                                     End Function
+            ClientSession.OnUI(Sub()
+                                   f.tabMain.SelectedTab = f.tabFilters
+                                   ClaimTests.ClickLink(f.lnkAddDeliveryAgentContactFilter)
+                                   f.Close()
+                               End Sub)
+            Assert.Equal(0, intFilters)
+            Assert.Empty(ClientSession.Messages)
+        Finally
+            SyncLock InvoiceTests.ServerStore()
+                For Each objValue As Object() In objValues : objFilters.Rows.Add(objValue) : Next
+            End SyncLock
+        End Try
     End Sub
 
 End Class

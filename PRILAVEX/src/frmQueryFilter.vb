@@ -740,10 +740,11 @@ Public Class frmQueryFilter
 
         MyBase.OnActivated(e)
 
-        ' Focuses the first value control on the first activation only. SetQueryFilter must run
-        ' before the form is shown, or mctlValue1 is Nothing.
+        ' Focuses the first value control on the first activation only. mctlValue1 is Nothing
+        ' when SetQueryFilter has not run or the server has no filters for the group, as
+        ' SetupScreen then exits before choosing the value controls; nothing is focused then.
         If Not mbActivated Then
-            mctlValue1.Focus()
+            If Not mctlValue1 Is Nothing Then mctlValue1.Focus()
             mbActivated = True
         End If
 
