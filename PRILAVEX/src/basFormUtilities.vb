@@ -49,8 +49,10 @@ Module basFormUtilities
 
             If ds.Tables(0).Rows.Count = 0 Then
                 ' No row back means the record no longer exists for this company and subscriber,
-                ' so its entry is taken off the list instead of being refreshed.
-                lvw.Items.Remove(lvw.SelectedItems(0))
+                ' so the row and item of strKey are taken off the list instead of being refreshed,
+                ' and there is nothing left for UpdateRow to update.
+                lvw.RemoveRow(strKey)
+                Exit Sub
             Else
                 For Each lcol In dr.Table.Columns
                     ' Each column is copied in its own Try so a column the service result lacks
