@@ -260,4 +260,45 @@ Public Class AuditTests
         Assert.Equal({"Feature Coming Soon!"}, ClientSession.Messages)
     End Sub
 
+    <Theory>
+    <InlineData("lnkAllocateCosts")>
+    Public Sub AnsweringNoToTheServiceModeQuestionStopsTheStepAndLosesNoEditOfTheAudit(ByVal strStep As String)
+        Dim strPRO As String = "SVM-PRO-" & strStep.Length
+        SaveNewAudit(strPRO, "ORD-" & strPRO)
+        Dim f As frmLoadInvoiceSearch = SearchAudits(strPRO)
+        ' The audit's load also has a customer freight bill.
+        InvoiceTests.AddServerRow("LoadInvoices", "LoadInvoiceID", 97040 + strStep.Length * 100, "LoadID", ClientSession.OnUI(Function() f.tflvwInvoices.GetItem(CStr(f.tflvwInvoices.Items(0).Tag))("LoadID")), "LoadInvoiceType", "Charge", "PRONumber", strPRO & "R", "BillToContactID", 1, "InvoiceStatus", "Open")
+        Dim g As frmAuditInvoice = ClientSession.Opened(Of frmAuditInvoice)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(f.tflvwInvoices)))
+        ' A dialog that opens all the same is cancelled.
+        ClientSession.OnDialog = Function(dlg)
+                                     ClaimTests.ClickLink(CType(dlg.Controls.Find("lnkCancel", True)(0), LinkLabel))
+                                     Return True
+                                 End Function
+        ClientSession.OnUI(Sub()
+                               LeaveWithCode(g.txtOrderContactCode, "BREWCO")
+                               g.tfdecBillableMileage.Value = 321D
+                               g.cboServiceMode.SelectedIndex = If(g.cboServiceMode.SelectedIndex = 1, 2, 1)
+                               ClientSession.Answers.Enqueue(DialogResult.No)
+                               If strStep = "File.Save" Then
+                                   basMain.pfrmMDIMain.RunApplicationFunction(strStep)
+                               ElseIf strStep = "lnkOtherFreightBills" Then
+                                   g.lnkOtherFreightBills.ContextMenu.MenuItems(0).PerformClick()
+                               Else
+                                   ClaimTests.ClickLink(CType(g.Controls.Find(strStep, True)(0), LinkLabel))
+                               End If
+                               ClientSession.OnDialog = Nothing
+                               ClientSession.Answers.Enqueue(DialogResult.Yes)
+                               basMain.pfrmMDIMain.RunApplicationFunction("File.Save")
+                               g.Close()
+                           End Sub)
+        Dim h As frmAuditInvoice = ClientSession.Opened(Of frmAuditInvoice)(Sub() ClientSession.OnUI(Sub() InvoiceTests.OpenFirstRow(f.tflvwInvoices)))
+        Dim strSaved As String = ClientSession.OnUI(Function() h.txtOrderContactCode.Text & "|" & h.tfdecBillableMileage.Value.ToString("0"))
+        ClientSession.OnUI(Sub()
+                               h.Close()
+                               f.Close()
+                           End Sub)
+
+        Assert.Equal("BREWCO|321", strSaved)
+    End Sub
+
 End Class

@@ -536,7 +536,7 @@ hell:
 
         Try
 
-            If Me.Modified Then Call UpdateDataSetValues()
+            If Me.Modified AndAlso Not UpdateDataSetValues() Then Exit Sub
 
             lfrm = New frmLoadInvoiceCostAllocation
 
@@ -546,8 +546,8 @@ hell:
 
             If lfrm.ShowDialog(pfrmMDIMain) = Windows.Forms.DialogResult.OK Then
                 ' AcceptChanges and RejectChanges act on every table in the load dataset. Screen
-                ' edits pushed by UpdateDataSetValues above are committed or rolled back along
-                ' with the allocation changes.
+                ' edits pushed by UpdateDataSetValues above were accepted there, so only the
+                ' allocation changes are committed or rolled back.
                 mobjLoad.LoadDataSet.AcceptChanges()
                 Call Modify()
             Else
