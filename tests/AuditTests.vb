@@ -262,6 +262,7 @@ Public Class AuditTests
 
     <Theory>
     <InlineData("lnkAllocateCosts")>
+    <InlineData("lnkOtherFreightBills")>
     Public Sub AnsweringNoToTheServiceModeQuestionStopsTheStepAndLosesNoEditOfTheAudit(ByVal strStep As String)
         Dim strPRO As String = "SVM-PRO-" & strStep.Length
         SaveNewAudit(strPRO, "ORD-" & strPRO)

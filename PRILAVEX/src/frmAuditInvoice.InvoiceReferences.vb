@@ -40,7 +40,7 @@ Partial Public Class frmAuditInvoice
 
             Else
 
-                UpdateDataSetValues()
+                If Not UpdateDataSetValues() Then Exit Sub
                 frmInvoice = New frmLoadInvoice(drInvoice.Item("LoadInvoiceType").ToString())
 
                 ' A read-only audit form always opens the linked bill read-only, without checking
