@@ -262,6 +262,7 @@ Public Class AuditTests
 
     <Theory>
     <InlineData("lnkAllocateCosts")>
+    <InlineData("lnkViewAuditDetails")>
     <InlineData("lnkOtherFreightBills")>
     Public Sub AnsweringNoToTheServiceModeQuestionStopsTheStepAndLosesNoEditOfTheAudit(ByVal strStep As String)
         Dim strPRO As String = "SVM-PRO-" & strStep.Length

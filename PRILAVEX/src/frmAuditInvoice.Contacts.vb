@@ -485,7 +485,7 @@ Partial Public Class frmAuditInvoice
             ' Every item must be valid before the audit runs. Screen values are then pushed into
             ' the rows that SetDataReferences hands to the details dialog, so the dialog sees the
             ' current edits.
-            UpdateDataSetValues()
+            If Not UpdateDataSetValues() Then Exit Sub
 
             frmCRAudit = New frmAuditDetails
             With frmCRAudit
@@ -507,9 +507,9 @@ Partial Public Class frmAuditInvoice
                     UpdateTotals()
                     Modify()
                 Else
-                    ' RejectChanges reverts the whole load data set to its last accepted state.
-                    ' Unaccepted edits made on this form before the dialog opened are discarded
-                    ' too, not only the dialog's.
+                    ' RejectChanges reverts the whole load data set to its last accepted state,
+                    ' which UpdateDataSetValues set before the dialog opened, so only the
+                    ' dialog's changes are discarded.
                     mobjLoad.LoadDataSet.RejectChanges()
                 End If
             End With
