@@ -264,6 +264,7 @@ Public Class AuditTests
     <InlineData("lnkAllocateCosts")>
     <InlineData("lnkViewAuditDetails")>
     <InlineData("lnkOtherFreightBills")>
+    <InlineData("File.Save")>
     Public Sub AnsweringNoToTheServiceModeQuestionStopsTheStepAndLosesNoEditOfTheAudit(ByVal strStep As String)
         Dim strPRO As String = "SVM-PRO-" & strStep.Length
         SaveNewAudit(strPRO, "ORD-" & strPRO)

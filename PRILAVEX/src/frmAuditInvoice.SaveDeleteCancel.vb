@@ -44,7 +44,7 @@ Partial Public Class frmAuditInvoice
             If Trim(txtPRONumber.Text) = "" Then Exit Function
 
 
-            UpdateDataSetValues()
+            If Not UpdateDataSetValues() Then Exit Function
 
             ' This runs before the billing validation and the save. Once it runs, the edits count
             ' as unchanged even if a later step abandons the save.
