@@ -217,6 +217,41 @@ Public Class InvoiceTests
         Assert.Empty(strLeft)
     End Sub
 
+    <Fact>
+    Public Sub ACloseOutOfALoadGroupStaysOnItsGroupAfterAddToAnExistingGroupIsPickedWithNoBillChecked()
+        Dim strPRO As String = "LGC" & Process.GetCurrentProcess.Id & "-"
+        Dim intLoadID As Integer = SaveLoadWithBills(strPRO & "1", 1, 400D, 2, 300D)
+        SaveLoadWithBills(strPRO & "2", 1, 500D, 2, 350D)
+        Dim strListed As String() = Nothing
+        Dim strTitle As String = Nothing
+        ClientSession.OnDialog = Function(dlg)
+                                     Dim f As frmCreateInvoices = TryCast(dlg, frmCreateInvoices)
+                                     If f Is Nothing Then Return False
+                                     f.BeginInvoke(New MethodInvoker(Sub()
+                                                                         ClaimTests.ClickLink(f.lnkDeselectAll)
+                                                                         f.lnkAddToLoadGroup.ContextMenu.MenuItems(1).PerformClick()
+                                                                         strListed = CloseOutList(f, strPRO)
+                                                                         strTitle = f.Text
+                                                                         ClaimTests.ClickLink(f.lnkCancel)
+                                                                     End Sub))
+                                     Return True
+                                 End Function
+        Dim frm As frmLoadGroup = CType(ClientSession.RunFunction("Tools.OpenLoads"), frmLoadGroup)
+        ClientSession.OnUI(Sub()
+                               frm.tfdecLoadID.Value = intLoadID
+                               ClaimTests.ClickLink(frm.lnkGetOpenLoads)
+                               frm.tflvwResults.Items(0).Checked = True
+                               frm.chkAR.Checked = True
+                               frm.chkAP.Checked = False
+                               ClaimTests.ClickLink(frm.lnkCloseout)
+                               frm.Close()
+                           End Sub)
+
+        Assert.Contains("Please select at least one load to add to a load group.", ClientSession.Messages)
+        Assert.Matches(" for Load Group [1-9][0-9]*$", strTitle)
+        Assert.Equal({strPRO & "1"}, strListed)
+    End Sub
+
     ''' <summary>Activates (double-clicks) the first row of a list.</summary>
     Friend Shared Sub OpenFirstRow(ByVal lvw As ListView)
         lvw.Items(0).Selected = True

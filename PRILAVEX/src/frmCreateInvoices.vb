@@ -846,14 +846,14 @@ Inherits frmTFBase
 		Dim objForm As Form
 
 		Try
-			If tflvwResults.CheckedItems.Count = 0 Then
-				Throw New Exception("Please select at least one load to add to a load group.")
-			End If
-
 			' mintLoadGroupID also serves as the filter used by GetLoadInvoicesToCloseout. It is
 			' borrowed here to receive the group chosen or created, and Finally puts the saved
 			' value back on every exit path, including Exit Sub.
 			intCurrentLoadGroupID = mintLoadGroupID
+
+			If tflvwResults.CheckedItems.Count = 0 Then
+				Throw New Exception("Please select at least one load to add to a load group.")
+			End If
 
 			ReDim intLoadArray(tflvwResults.CheckedItems.Count - 1)
 
